@@ -1,0 +1,62 @@
+Partial Public Class CS_Maker
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents BlistAM As System.Windows.Forms.Panel
+    Friend WithEvents BlistPM As System.Windows.Forms.Panel
+    Friend WithEvents BlistEv As System.Windows.Forms.Panel
+    Friend WithEvents BlistHT As System.Windows.Forms.Panel
+    Friend WithEvents TopHdr As System.Windows.Forms.Panel
+    Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage2 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage3 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage4 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage6 As System.Windows.Forms.TabPage
+    Friend WithEvents ComboBox6 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents ComboBox7 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label26 As System.Windows.Forms.Label
+    Friend WithEvents ComboBox8 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label27 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents but_Add As System.Windows.Forms.Button
+    Friend WithEvents tb_Text As System.Windows.Forms.TextBox
+    Friend WithEvents Txt_Texte As System.Windows.Forms.Label
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents cb_FontStyle As System.Windows.Forms.ComboBox
+    Friend WithEvents Txt_Style As System.Windows.Forms.Label
+    Friend WithEvents Txt_Size As System.Windows.Forms.Label
+    Friend WithEvents cb_FontName As System.Windows.Forms.ComboBox
+    Friend WithEvents Txt_Name As System.Windows.Forms.Label
+    Friend WithEvents cb_Justify As System.Windows.Forms.ComboBox
+    Friend WithEvents Txt_Justify As System.Windows.Forms.Label
+    Friend WithEvents cb_format As System.Windows.Forms.ComboBox
+    Friend WithEvents Txt_format As System.Windows.Forms.Label
+    Friend WithEvents Txt_Maxwidth As System.Windows.Forms.Label
+    Friend WithEvents Txt_Locy As System.Windows.Forms.Label
+    Friend WithEvents Txt_Locx As System.Windows.Forms.Label
+    Friend WithEvents cbo_Info As System.Windows.Forms.ComboBox
+    Friend WithEvents Txt_Info As System.Windows.Forms.Label
+    Friend WithEvents but_Remove As System.Windows.Forms.Button
+    Friend WithEvents dgv_hdr2_1 As System.Windows.Forms.Panel
+    Friend WithEvents ButExport As System.Windows.Forms.Button
+    Friend WithEvents but_Print As System.Windows.Forms.Button
+    Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
+    Friend WithEvents FilterName As System.Windows.Forms.ComboBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents chk_ShowZones As System.Windows.Forms.CheckBox
+    Friend WithEvents Save_Btn As System.Windows.Forms.Button
+    Friend WithEvents Num_Locx As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Num_Max_Wdth As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Num_LocY As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Font_Nm As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Font_St As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents dgvHdr1 As System.Windows.Forms.DataGridView
+    Friend WithEvents dgvHDR2 As System.Windows.Forms.DataGridView
+    Friend WithEvents dgvBlist As System.Windows.Forms.DataGridView
+    Friend WithEvents dgvPRN As System.Windows.Forms.DataGridView
+    Friend WithEvents dgvTopHD As System.Windows.Forms.DataGridView
+    Friend WithEvents Num_FontSize As System.Windows.Forms.NumericUpDown
+    Friend WithEvents HScrollBar1 As System.Windows.Forms.HScrollBar
+    Friend WithEvents VScrollBar1 As System.Windows.Forms.VScrollBar
+
+End Class

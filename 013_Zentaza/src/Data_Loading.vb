@@ -1,0 +1,13 @@
+Imports Main_Module
+
+''' <summary>
+''' With no control box, users cannot close this form; the caller must.
+''' </summary>
+Public Class Data_Loading
+    Private Sub FormClosingDlg_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+
+        Me.Icon = Get_App_Icon(False)
+
+        DoEvents()
+    End Sub
+End Class

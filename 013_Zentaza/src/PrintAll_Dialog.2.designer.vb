@@ -1,0 +1,55 @@
+Partial Class PrintAll_Dialog
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents OK_Button As System.Windows.Forms.Button
+    Friend WithEvents Cancel_Button As System.Windows.Forms.Button
+    Friend WithEvents PrintAll_DGV As DataGridView
+    Friend WithEvents Num_Days As NumericUpDown
+    Friend WithEvents Start_Date As DateTimePicker
+    Friend WithEvents Label2 As Label
+    Friend WithEvents Label1 As Label
+    Friend WithEvents SelectAll_Btn As Button
+    Friend WithEvents Clear_Btn As Button
+    Friend WithEvents Print_SElect_Btn As Button
+    Friend WithEvents Gen_Empty_MAR As CheckBox
+    Friend WithEvents Label3 As Label
+    Friend WithEvents Chk_Fac_Label As CheckBox
+    Friend WithEvents Chk_Fac_POS As CheckBox
+    Friend WithEvents Chk_Fac_MAR As CheckBox
+    Friend WithEvents FacilityCListBox As CheckedListBox
+    Friend WithEvents Chk_Fac_MDC As CheckBox
+    Friend WithEvents Chk_Fac_MVR As CheckBox
+    Friend WithEvents Chk_Fac_RxList As CheckBox
+    Friend WithEvents Prt_Sel_Menu As MenuStrip
+    Friend WithEvents SelectReportsToShowToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents MedAdminReportMARToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents PhysORderSheetPOSToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents MedDeliveryChecklistMDCToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents MedVerifReportMVRToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents RxListRxLstToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ProfileReportToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents Chk_Fac_Profile As CheckBox
+    Friend WithEvents Label_MenuStrip1 As ContextMenuStrip
+    Friend WithEvents SelectAllToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ClearAllToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents Fill_Date As DateTimePicker
+    Friend WithEvents Label4 As Label
+    Friend WithEvents PRNSheetToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents Chk_Fac_PRN_Sheet As CheckBox
+    Friend WithEvents MedicationForecastToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents Chk_Fac_Med_ForeCast As CheckBox
+    Friend WithEvents Chk_Fac_Ctrl_Drug As CheckBox
+    Friend WithEvents ControlledDrugReportCDRToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents MOR_ToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents POC_ToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents Chk_Fac_MOR As CheckBox
+    Friend WithEvents Chk_Fac_POC As CheckBox
+    Friend WithEvents Video_Print_Selection As PictureBox
+    Friend WithEvents Out_Of_Cycle As CheckBox
+    Friend WithEvents Out_of_Cycle_Vid As PictureBox
+    Friend WithEvents LastName As DataGridViewTextBoxColumn
+    Friend WithEvents FirstName As DataGridViewTextBoxColumn
+    Friend WithEvents PID As DataGridViewTextBoxColumn
+    Friend WithEvents BirthDate As DataGridViewTextBoxColumn
+    Friend WithEvents IDNO As DataGridViewTextBoxColumn
+End Class
