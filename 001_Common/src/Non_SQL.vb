@@ -38,7 +38,6 @@ Partial Public Class Non_SQL
     Public Shared Zentaza_Std_File As String = ""
 
     ' strings
-    Public Const Secure_Pw As String = "YOUR_SECURE_PASSWORD"
     Public Const Zentaza_Pw As String = "YOUR_ENCRYPTED_PASSWORD"
     Public Const SQL_Tstamp As String = "yyyy-MM-dd HH:mm:ss"
     Public Const SQL_ms_Tstamp As String = "yyyy-MM-dd HH:mm:ss.ff"

@@ -548,4 +548,11 @@ Partial Public Class Non_SQL : Implements IDisposable
         Return data.Trim
     End Function
 
+    ' One field that differs between two values compared by DetailedCompare / HL7_Compare.
+    Public Class Variance
+        Public Prop As String
+        Public valA As Object
+        Public valB As Object
+    End Class
+
 End Class

@@ -1,6 +1,5 @@
 Imports System.Data.SQLite
 Imports Microsoft.VisualBasic.FileIO
-Imports Microsoft.VisualBasic.CallType
 Imports Microsoft.VisualBasic.DateAndTime
 Imports Amazon
 Imports Amazon.Translate

@@ -405,7 +405,7 @@ Partial Public Class SQL_Cls
                             Pharmacy_Rec.Pharm_State = ValueCharStr
                             ' When the employee check is true, the stored state is replaced for
                             ' display. An AUTOTEST.TXT file in DataDir keeps the stored state.
-                            If Is_Zentaza_Employee() AndAlso Not My.Computer.FileSystem.FileExists(DataDir & "\AUTOTEST.TXT") Then
+                            If Cmn_NonSQL.Is_Zentaza_Employee() AndAlso Not My.Computer.FileSystem.FileExists(DataDir & "\AUTOTEST.TXT") Then
                                 Pharmacy_Rec.Pharm_State = "ZZ - Other"
                             End If
                         Case "PHARM STATE PRINT"
@@ -485,7 +485,7 @@ Partial Public Class SQL_Cls
                         Case "FAC ZIP"
                             Facility_Rec.Facility_Zip = CStr(ValueCharStr)
                         Case "FAC PHONE"
-                            Facility_Rec.Facility_Phone = Format_Phone(ValueCharStr)
+                            Facility_Rec.Facility_Phone = Cmn_NonSQL.Format_Phone(ValueCharStr)
                         Case "FAC INTAKE"
                             Facility_Rec.Facility_Intake = ValueCharStr
                         Case "FAC CUSTOM_SET"
@@ -836,7 +836,7 @@ Skip_Sort:
                         Case "PATCHES INFO"
                             Config.Patches_Info = CStr(ValueCharStr)
                         Case "LAST INSTALLATION INFO"
-                            Config.Last_Installation_Info = Return_Date(CStr(ValueCharStr))
+                            Config.Last_Installation_Info = Cmn_NonSQL.Return_Date(CStr(ValueCharStr))
                         Case "MACHINE GUID"
                             Config.Machine_GUID = CStr(ValueCharStr)
                         Case "DEBUG ACTIVE"
@@ -1018,7 +1018,7 @@ Skip_Sort:
                         Case "OFFSETRIGHT", "OFFSETDOWN", "STARTPOS32", "OFFSETDOWN32", "OFFSETRIGHT32", "STARTPOS28", "MAR_OFFSET", "MAR OFFSET RIGHT", "COLORTRAY", "PRNTRAY", "PLAIN TRAY", "YELLOW BLUE TRAY", "8-DAY WHITE TRAY", "8-DAY YELLOW TRAY", "8-DAY ORANGE TRAY", "8-DAY BLUE TRAY", "8-DAY COLOR TRAY", "8-DAY YB TRAY", "ADD COLOR 28", "ADD COLOR 32", "ADD WHITE 28", "ADD WHITE 32", "ADD YB 28", "ADD YB 32", "ADD ORANGE 32", "ADD YELLOW 32", "ADD BLUE 32"
                             Assign_Value_to_Printer_Settings(Config.Printer_List, ItemStr, ValueIntInt, ValueCharStr)
                         Case "DATA REMINDER"
-                            Config.Data_Reminder = Return_Date(CStr(ValueCharStr))
+                            Config.Data_Reminder = Cmn_NonSQL.Return_Date(CStr(ValueCharStr))
                         Case "LAST PRINTER USED"
                             Config.Last_Printer_Used = CStr(ValueCharStr)
                         Case Else
@@ -1075,7 +1075,7 @@ Skip_Sort:
         ' is not found, the name is split at its last backslash, and a name with no backslash
         ' gives an empty path with the whole name as the filter.
         If Config.ExtractFileName.Trim.Length > 0 And Config.Extract_Manual_Pick <> "MANUAL" And Config.Extract_Manual_Pick <> "TERMINAL" Then
-            If File_Exists(Config.ExtractFileName, Config.No_Ping) Then
+            If Cmn_NonSQL.File_Exists(Config.ExtractFileName, Config.No_Ping) Then
                 Dim File As IO.FileInfo
                 File = My.Computer.FileSystem.GetFileInfo(Config.ExtractFileName)
                 Config.ExtractFile_Filter = File.Name

@@ -320,6 +320,7 @@ Partial Public Class SQL_Cls
     End Function
 
     Public Class SQLite_Connectors
+        Public Const Verify_Patient As Int32 = 1
         Public Conn As SQLiteConnection
         Public Cmd As SQLiteCommand
         Public Rdr As SQLiteDataReader
@@ -380,6 +381,9 @@ Partial Public Class SQL_Cls
     End Class
 
     Public Class SQL_Connectors
+        Public Enum Database As Int32
+            Shadow_Minder = 1
+        End Enum
         Public Conn As SQLiteConnection
         Public Cmd As SQLiteCommand
         Public Rdr As SQLiteDataReader

@@ -317,7 +317,7 @@ Module Common_Module
             If Config.Common.Languages.Item(i).Full.Trim.Length = 0 Then
                 For k = 0 To Cmn_NonSQL.Language_List.Count - 1
                     If Cmn_NonSQL.Language_List.Item(k).Abbrev.ToUpper.Trim = Config.Common.Languages.Item(i).Abbrev.ToUpper.Trim Then
-                        Dim Lang_Item As Non_SQL.Language_List_Struc = Cmn_NonSQL.Language_List.Item(k)
+                        Dim Lang_Item As Non_SQL.Language_Info_Struc = Cmn_NonSQL.Language_List.Item(k)
                     End If
                 Next
             End If
