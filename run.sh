@@ -1,0 +1,37 @@
+#!/usr/bin/env bash
+# Starts a Zentaza program (or builds and tests the suite) under Mono, with Xvfb when there is no display.
+#   ./run.sh test                      build everything and run all tests
+#   ./run.sh data                      make the data folder (DataDir) and create every database in it
+#   ./run.sh "Zentaza Reprint" [args]  start a built program by its assembly name
+#   ./run.sh service                   run the Zentaza_Service service (DispSrvTask) under mono-service
+set -euo pipefail
+ROOT="$(cd "$(dirname "$0")" && pwd)"
+export MONO_IOMAP=all
+DATADIR="${ZENTAZA_DATADIR:-/usr/share/Zentaza}"
+
+with_display() {
+  if [ -n "${DISPLAY:-}" ]; then "$@"; else xvfb-run -a -s "-screen 0 1280x1024x24" "$@"; fi
+}
+
+case "${1:-}" in
+  test)
+    cd "$ROOT"
+    dotnet build Zentaza.sln -v q -nologo
+    with_display dotnet test Zentaza.sln --no-build -nologo
+    ;;
+  data)
+    mkdir -p "$DATADIR"
+    [ -f "$DATADIR/DISPDDL.DB3" ] || cp "$ROOT/build/DISPDDL.DB3" "$DATADIR/"
+    cd "$ROOT/build" && with_display mono UAC_Zentaza.exe DB_UPGRADE
+    ;;
+  service)
+    cd "$ROOT/build" && exec mono-service --no-daemon -l:/tmp/DispSrvTask.lock DispSrvTask.exe
+    ;;
+  "" )
+    sed -n '2,7p' "$0"; exit 2
+    ;;
+  *)
+    name="$1"; shift
+    cd "$ROOT/build" && with_display mono "$name.exe" "$@"
+    ;;
+esac
