@@ -92,9 +92,9 @@ NEXT_CHAR:
     Public Date_Format_Code() As String = {"Nothing", "MMM dd", "MMM-dd, yyyy", "MMMM dd", "MMMM dd, yyyy", "ddd MMM-dd", "ddd MMM-dd, yyyy", "ddd MMMM dd", "ddd MMMM dd, yyyy", "dddd MMM-dd", "dddd MMM-dd, yyyy", "dddd MMMM dd", "dddd MMMM dd, yyyy", Save_Date_Format, Print_Date_Format, "dd/MM/yyyy", "ddd yyyy/MM/dd", "dddd yyyy/MM/dd", "ddd MM/dd/yyyy", "dddd MM/dd/yyyy", "ddd dd/MM/yyyy", "dddd dd/MM/yyyy", "ddd", "dddd", "ddd dd", "dddd dd", "ddd dd/MM", "dddd dd/MM", "ddd MM/dd", "dddd MM/dd", "MMM-dd ddd", "MMM-dd, yyyy ddd", "MMMM-dd ddd", "MMMM dd, yyyy ddd", "MMM-dd dddd", "MMM-dd, yyyy dddd", "MMMM dd dddd", "MMMM dd, yyyy dddd", "yyyy/MM/dd ddd", "yyyy/MM/dd dddd", "MM/dd/yyyy ddd", "MM/dd/yyyy dddd", "dd/MM/yyyy ddd", "dd/MM/yyyy dddd", "dd ddd", "dd dddd", "dd/MM ddd", "dd/MM dddd", "MM/dd ddd", "MM/dd dddd"}
     Public Rx_List_Avail_Fields() As String = {"Manufacturer", "Original Rx Date", "Rx No", "Main Indications", "NDC No", "Rx Start Date", "Rx End Date", "Rx Batch", "Rx Expiry", "Drug Name", "Drug Description", "Qty", "Rx Form", "Instructions", "Prescriber", "Intake Times", "First Dispense Date", "Med Photo", "Custom1", "Custom2", "Custom3", "NDC_Custom1", "NDC_Custom2", "NDC_Custom3"}
     Public MDC_Avail_Fields() As String = {"Manufacturer", "Side Effects", "Rx No", "Main Indications", "NDC No", "Rx Start Date", "Rx End Date", "Drug Name", "Drug Description", "Qty", "Rx Form", "Instructions", "Prescriber", "Imprint", "Generic Name", "Brand Name", "Med Photo", "Custom1", "Custom2", "Custom3"}
-    Public URL_Ngrok As String = "https://ws-tunnel.example/Zentaza_WS452/Service1.asmx" 'this is just an alias to PageKite
-    Public URL_Ngrok2 As String = "https://ws-tunnel2.example/Zentaza_WS452/Service1.asmx"  'this is just an alias to PageKite
-    Public URL_PageKite As String = "https://ws-kite.example/Zentaza_WS452/Service1.asmx" 'magic link does not change, works always
+    Public URL_Ngrok As String = Server_URL("https://ws-tunnel.example/Zentaza_WS452/Service1.asmx") 'this is just an alias to PageKite
+    Public URL_Ngrok2 As String = Server_URL("https://ws-tunnel2.example/Zentaza_WS452/Service1.asmx")  'this is just an alias to PageKite
+    Public URL_PageKite As String = Server_URL("https://ws-kite.example/Zentaza_WS452/Service1.asmx") 'magic link does not change, works always
     Public StrBuild As New System.Text.StringBuilder
 
 #Region "LangUAGES"  ' For Google translate App

@@ -16,7 +16,7 @@ Public Class Activity_Rpt
         ' Starting value far in the past, so the first row read normally differs from it and opens
         ' a new date row.
         Dim Cur_Date As DateTime = Now.AddDays(-2000)
-        If OpenConnection2(SQL_Conn.Conn, History_DataBase, True, True) Then
+        If Common.OpenConnection2(SQL_Conn.Conn, Common.History_DataBase, True, True) Then
             SQL_Conn.Cmd.CommandText = sqlcmd
             Try
                 SQL_Conn.Rdr = SQL_Conn.Cmd.ExecuteReader()
@@ -58,7 +58,7 @@ ExitRoutine:
     End Sub
     Sub DoSummaryQuery(sqlcmd As String)
         Dim SQL_Conn As New Common.SQL_Cls.SQL_Connectors(1)
-        If OpenConnection2(SQL_Conn.Conn, History_DataBase, True, True) Then
+        If Common.OpenConnection2(SQL_Conn.Conn, Common.History_DataBase, True, True) Then
             SQL_Conn.Cmd.CommandText = sqlcmd
             Try
                 Dim Old_Fac_Name As String
@@ -116,7 +116,7 @@ ExitRoutine:
     Sub DoDetailedQuery(sqlcmd As String, sql_cnt As String)
         Dim SQL_Conn As New Common.SQL_Cls.SQL_Connectors(1)
         Dim Nb_Recs As Integer
-        If OpenConnection2(SQL_Conn.Conn, History_DataBase, True, True) Then
+        If Common.OpenConnection2(SQL_Conn.Conn, Common.History_DataBase, True, True) Then
             Try
                 Dim Old_Fac_Name As String
                 Dim Facility_Total As Integer
@@ -151,7 +151,7 @@ ExitRoutine:
                     ' DoEvents update only when that value rises, not on every row.
                     If ((I_Rec / Nb_Recs) * 100 > ProgressBar1.Value) Then
                         ProgressBar1.Value = (I_Rec / Nb_Recs) * 100
-                        DoEvents()
+                        Common.DoEvents()
                     End If
                     ' On a new facility, the patient and facility totals of the previous one are
                     ' written before its header.
@@ -236,7 +236,7 @@ ExitRoutine:
         ProgressBar1.Visible = True
         ProgressBar1.Value = 0
         ' DoEvents lets the bar paint before the query blocks the UI thread.
-        DoEvents()
+        Common.DoEvents()
         DoDailyyQuery(sql)
         ProgressBar1.Visible = False
     End Sub
@@ -244,7 +244,7 @@ ExitRoutine:
         Report_Name = Rpt_Name
         ProgressBar1.Visible = True
         ProgressBar1.Value = 0
-        DoEvents()
+        Common.DoEvents()
         DoSummaryQuery(sql)
         ProgressBar1.Visible = False
     End Sub
@@ -252,7 +252,7 @@ ExitRoutine:
         Report_Name = Rpt_Name
         ProgressBar1.Visible = True
         ProgressBar1.Value = 0
-        DoEvents()
+        Common.DoEvents()
         DoDetailedQuery(sql, sql_Cnt)
         ProgressBar1.Visible = False
     End Sub
@@ -336,7 +336,7 @@ ExitRoutine:
         ' This is row 2, the header row that DoDailyyQuery matches paper type names against.
         Chooser.dgv_List.Rows.Add("Date", "", "", "", "", "", "", "", "")
         Col_Nb = 2
-        If OpenConnection2(SQL_Conn.Conn, History_DataBase, True, True) Then
+        If Common.OpenConnection2(SQL_Conn.Conn, Common.History_DataBase, True, True) Then
             SQL_Conn.Cmd.CommandText = Sqlcmd
             SQL_Conn.Rdr = SQL_Conn.Cmd.ExecuteReader
             Do While (SQL_Conn.Rdr.Read)

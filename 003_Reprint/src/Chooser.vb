@@ -86,7 +86,7 @@ Public Class Chooser
 
                 ' The bar shows rows done before this one: with 4 rows it reads 0, 25, 50, 75.
                 ProgressBar1.Value = ((row) / dgv_List.RowCount) * 100
-                DoEvents()
+                Common.DoEvents()
 
             Next row
 
@@ -196,7 +196,7 @@ Ending:
                 Next column
                 List.Add(rowstring.TrimEnd(","))
                 ProgressBar1.Value = ((row) / dgv_List.RowCount) * 100
-                DoEvents()
+                Common.DoEvents()
 
             Next row
         Catch ex As Exception

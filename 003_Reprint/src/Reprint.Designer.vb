@@ -1065,5 +1065,35 @@ Partial Class Reprint
     Friend WithEvents FileName As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents F_LINE As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents Version As System.Windows.Forms.DataGridViewTextBoxColumn
-
+    Public WithEvents Serial_Srch As System.Windows.Forms.Button
+    Public WithEvents Clr_Btn As System.Windows.Forms.Button
+    Public WithEvents Search_Button As System.Windows.Forms.Button
+    Public WithEvents Showall_button As System.Windows.Forms.Button
+    Public WithEvents Exit_Button As System.Windows.Forms.Button
+    Public WithEvents Select_Btn As System.Windows.Forms.Button
+    Public WithEvents Pos_Select As CheckBox
+    Public WithEvents MAR_Button As Button
+    Public WithEvents MAR_Select As CheckBox
+    Public WithEvents MVR_Button As Button
+    Public WithEvents MVR_Select As Button
+    Public WithEvents MDC_Button As Button
+    Public WithEvents POS_Button As Button
+    Public WithEvents QOH_Select As CheckBox
+    Public WithEvents QOH As Button
+    Public WithEvents STD_Select As CheckBox
+    Public WithEvents MOR_Button As Button
+    Public WithEvents MOR_Select As CheckBox
+    Public WithEvents P_Profile_Btn As Button
+    Public WithEvents P_Profile_Select As CheckBox
+    Public WithEvents Hdr_Button As Button
+    Public WithEvents RxList_Select As CheckBox
+    Public WithEvents CSMDR_Select As CheckBox
+    Public WithEvents CSMDR_Button As Button
+    Public WithEvents CtrlDrug_Select As CheckBox
+    Public WithEvents Ctrl_Drug_Button As Button
+    Public WithEvents MDC_Select As Button
+    Public WithEvents Printall_Btn As Button
+    Public WithEvents Refresh_Button As Button
+    Public WithEvents RXList_Button As Button
+    Public WithEvents Facility As ComboBox
 End Class

@@ -41,7 +41,7 @@ Module Reprint_Module
     Public Sub Reload_Config_If_Needed()
         Dim Act As String
 
-        Act = Common.Get_Last_Config_Chg_Tstmp(Last_Tstamp_Config_Read, -1)
+        Act = String.Concat(Common.Get_Last_Config_Chg_Tstmp(Last_Tstamp_Config_Read, -1).Select(Function(c) c.Component))
         If Act.Contains("A") Or Act.Contains("C") Then
             Last_Tstamp_Config_Read = Now
             Load_Config()

@@ -70,7 +70,7 @@ Public Class Search_Dlg
         End If
         Dim Conn As New SQL_Connectors(1)
         Dim Ct As Integer = 0
-        If OpenConnection2(Conn.Conn, Archive_DataBase, True, True) Then
+        If Common.OpenConnection2(Conn.Conn, Common.Archive_DataBase, True, True) Then
             With Conn.Cmd
                 ' Rows for the same name, file and birthdate count once.
                 .CommandText += " SELECT COUNT(DISTINCT NAME||FILENAME||BIRTHDATE) " + Res
@@ -113,13 +113,13 @@ Public Class Search_Dlg
     End Sub
 
     Private Sub Search_Dlg_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        Me.Icon = Get_App_Icon(False)
+        Me.Icon = Common.Get_App_Icon(False)
         PAtient.Text = ""
         Facility.Text = ""
         SerNo.Text = ""
         ' Archive_Period selects the default look-back, e.g. 3 gives 1095 days; unknown values
         ' fall back to 730.
-        Select Case Archive_Period
+        Select Case Config.Common.Archive_Period
             Case 0
                 St_Date.Value = Today.AddDays(-185)
             Case 1
@@ -145,7 +145,7 @@ Public Class Search_Dlg
         End Select
 
         ' The label range ends Retention_Period days before today by default.
-        End_Date.Value = Today.AddDays(Retention_Period * -1)
+        End_Date.Value = Today.AddDays(Config.Common.Retention_Period * -1)
         OK_Button.Enabled = False
         DateRange_Incl.Checked = False
         PrintDate_Incl.Checked = False

@@ -88,7 +88,7 @@ Partial Public Class SQL_Cls
                 SQLiteDB = DataDir & "\" & DB & SqLite_DB_Ext
             End If
 
-            Conn.ConnectionString = "Data Source=" & SQLiteDB
+            Conn.ConnectionString = "Data Source=" & SQLiteDB.Replace("\", IO.Path.DirectorySeparatorChar)
 
 
             Dim Cmd = New SQLiteCommand

@@ -99,7 +99,7 @@ Partial Public Class SQL_Cls
         Dim Result As Boolean
 
         If Conn.State = ConnectionState.Closed Then
-            Conn.ConnectionString = "Data Source=" & DataDir & "\" & DB & SqLite_DB_Ext
+            Conn.ConnectionString = "Data Source=" & (DataDir & "\" & DB & SqLite_DB_Ext).Replace("\", IO.Path.DirectorySeparatorChar)
             Try
                 Conn.SetPassword("DB_PASSWORD_PLACEHOLDER")
                 Conn.Open()
@@ -107,6 +107,9 @@ Partial Public Class SQL_Cls
                 Cmd.CommandText = "SELECT COUNT(*) From SQLITE_MASTER"
                 Cmd.ExecuteScalar()
                 Result = True
+            Catch ex As EntryPointNotFoundException ' no encryption in this SQLite build
+                Conn.SetPassword("")
+                Result = OpenConnection_Local_UnEncrypted(Conn, DB)
             Catch ex As SQLiteException
                 If ex.ErrorCode = 26 Then
                     Try

@@ -73,7 +73,7 @@ Public Class BAA_Reval
         Orig_F = ""
         Orig_L = ""
         ' If the connection fails, the fields stay empty and Set_Buttons keeps Submit disabled.
-        If Common.OpenConnection2(SQL.Conn, Stats_DataBase, True, True) Then
+        If Common.OpenConnection2(SQL.Conn, Common.Stats_DataBase, True, True) Then
             Try
                 ' Newest acceptance first; only the first row is read to prefill the signer.
                 SQL.Cmd.CommandText = "SELECT ACCEP_FIRSTNAME, ACCEP_LASTNAME, ACCEP_eMAIL, ACCEP_TIME FROM BAA ORDER BY ACCEP_TIME DESC"
@@ -88,7 +88,7 @@ Public Class BAA_Reval
                 End If
                 SQL.Rdr.Close()
             Catch ex As Exception
-                Send_Error(Reflection.MethodInfo.GetCurrentMethod.Name, SQL.Cmd.CommandText, ex.Message)
+                Common.Send_Error(Reflection.MethodInfo.GetCurrentMethod.Name, SQL.Cmd.CommandText, ex.Message)
             End Try
             SQL.Conn.Close()
         End If

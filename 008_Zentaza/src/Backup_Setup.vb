@@ -6,7 +6,7 @@ Imports Common.Non_SQL
 
 Public Class Backup_Setup
 
-    Dim Config As Common_Config_Struc
+    Friend Config As Common_Config_Struc
     Dim Init_Folder As String
     ''' <summary>
     ''' This is a form field, filled by whichever save method OK_Button_Click calls.

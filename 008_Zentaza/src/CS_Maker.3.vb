@@ -74,9 +74,9 @@ Partial Public Class CS_Maker
         ' The first entry whose Abbrev matches Langue (ignoring case and spaces) and has a
         ' non-blank Culture wins. Blank-culture entries are skipped, so a later duplicate can
         ' still supply one. With no match, or an empty list, en-US is used.
-        For I As Integer = 0 To Language_List.Count - 1
-            If Language_List(I).Abbrev.ToUpper.Trim = Langue.ToUpper.Trim AndAlso Language_List(I).Culture.Trim.Length > 0 Then
-                Return New CultureInfo(Language_List(I).Culture)
+        For I As Integer = 0 To Cmn_NonSQL.Language_List.Count - 1
+            If Cmn_NonSQL.Language_List(I).Abbrev.ToUpper.Trim = Langue.ToUpper.Trim AndAlso Cmn_NonSQL.Language_List(I).Culture.Trim.Length > 0 Then
+                Return New CultureInfo(Cmn_NonSQL.Language_List(I).Culture)
             End If
         Next
         Return Df

@@ -18,7 +18,7 @@ Public Class Choose_DB_Image
         Page_No = 1
 
         ' If the connection fails, the list stays empty and the no-images notice is shown.
-        If Common_Module.Common.OpenConnection2(SQL_Com.Conn, Image_DataBase, True) = True Then
+        If Common_Module.Common.OpenConnection2(SQL_Com.Conn, Common.Image_DataBase, True) = True Then
             ' With no ORDER BY, the order of the pages follows whatever order the database
             ' returns.
             SQL_Com.Cmd.CommandText = "SELECT DISTINCT FILENAME FROM IMAGES"
@@ -77,51 +77,51 @@ Public Class Choose_DB_Image
                 ' 8, then 9 to 12.
                 Select Case I Mod 12
                     Case 0
-                        PictureBox1.Image = Get_DB_Image(Img_List.Item(I))
+                        PictureBox1.Image = Common.Get_DB_Image(Img_List.Item(I))
                         PictureBox1.Tag = Img_List.Item(I)
                         PictureBox1.Visible = True
                     Case 1
-                        PictureBox2.Image = Get_DB_Image(Img_List.Item(I))
+                        PictureBox2.Image = Common.Get_DB_Image(Img_List.Item(I))
                         PictureBox2.Tag = Img_List.Item(I)
                         PictureBox2.Visible = True
                     Case 2
-                        PictureBox3.Image = Get_DB_Image(Img_List.Item(I))
+                        PictureBox3.Image = Common.Get_DB_Image(Img_List.Item(I))
                         PictureBox3.Tag = Img_List.Item(I)
                         PictureBox3.Visible = True
                     Case 3
-                        PictureBox4.Image = Get_DB_Image(Img_List.Item(I))
+                        PictureBox4.Image = Common.Get_DB_Image(Img_List.Item(I))
                         PictureBox4.Tag = Img_List.Item(I)
                         PictureBox4.Visible = True
                     Case 4
-                        PictureBox5.Image = Get_DB_Image(Img_List.Item(I))
+                        PictureBox5.Image = Common.Get_DB_Image(Img_List.Item(I))
                         PictureBox5.Tag = Img_List.Item(I)
                         PictureBox5.Visible = True
                     Case 5
-                        PictureBox6.Image = Get_DB_Image(Img_List.Item(I))
+                        PictureBox6.Image = Common.Get_DB_Image(Img_List.Item(I))
                         PictureBox6.Tag = Img_List.Item(I)
                         PictureBox6.Visible = True
                     Case 6
-                        PictureBox7.Image = Get_DB_Image(Img_List.Item(I))
+                        PictureBox7.Image = Common.Get_DB_Image(Img_List.Item(I))
                         PictureBox7.Tag = Img_List.Item(I)
                         PictureBox7.Visible = True
                     Case 7
-                        PictureBox8.Image = Get_DB_Image(Img_List.Item(I))
+                        PictureBox8.Image = Common.Get_DB_Image(Img_List.Item(I))
                         PictureBox8.Tag = Img_List.Item(I)
                         PictureBox8.Visible = True
                     Case 8
-                        PictureBox9.Image = Get_DB_Image(Img_List.Item(I))
+                        PictureBox9.Image = Common.Get_DB_Image(Img_List.Item(I))
                         PictureBox9.Tag = Img_List.Item(I)
                         PictureBox9.Visible = True
                     Case 9
-                        PictureBox10.Image = Get_DB_Image(Img_List.Item(I))
+                        PictureBox10.Image = Common.Get_DB_Image(Img_List.Item(I))
                         PictureBox10.Tag = Img_List.Item(I)
                         PictureBox10.Visible = True
                     Case 10
-                        PictureBox11.Image = Get_DB_Image(Img_List.Item(I))
+                        PictureBox11.Image = Common.Get_DB_Image(Img_List.Item(I))
                         PictureBox11.Tag = Img_List.Item(I)
                         PictureBox11.Visible = True
                     Case 11
-                        PictureBox12.Image = Get_DB_Image(Img_List.Item(I))
+                        PictureBox12.Image = Common.Get_DB_Image(Img_List.Item(I))
                         PictureBox12.Tag = Img_List.Item(I)
                         PictureBox12.Visible = True
                 End Select

@@ -7,7 +7,7 @@ Public Class Chooser
     End Sub
 
     Private Sub Btn_Email_Click(sender As Object, e As EventArgs) Handles Btn_Email.Click
-        Dim fromAddress As New Net.Mail.MailAddress(MAil_Userid, "Zentaza Info")
+        Dim fromAddress As New Net.Mail.MailAddress(Config.Common.MAil_Userid, "Zentaza Info")
         If eMAil_Selector.ShowDialog() = Windows.Forms.DialogResult.OK Then
             ' The typed address is also used as the display name.
             Dim toAddress As New Net.Mail.MailAddress(eMAil_Selector.email.Text, eMAil_Selector.email.Text)
@@ -21,7 +21,7 @@ Public Class Chooser
             smtp.UseDefaultCredentials = True
             smtp.EnableSsl = True
             message.Subject = "Zentaza : " & Report_Name.Text
-            smtp.Credentials = New Net.NetworkCredential(MAil_Userid, Mail_password)
+            smtp.Credentials = New Net.NetworkCredential(Config.Common.MAil_Userid, Config.Common.Mail_password)
             message.Sender = fromAddress
             ' Needed because the body is an HTML table.
             message.IsBodyHtml = True

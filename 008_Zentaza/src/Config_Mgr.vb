@@ -21,7 +21,7 @@ Public Class Config_Mgr
         Cfg_List.Items.Clear()
         Cfg_Dflt.Clear()
         Cfg_No_Lst.Clear()
-        If OpenConnection2(Config.Conn, Config_DataBase, True, True) Then
+        If Common.OpenConnection2(Config.Conn, Common.Config_DataBase, True, True) Then
             ' The ORDER BY fixes the combo order, and the parallel lists follow the same order.
             Config.Cmd.CommandText = "SELECT NAME, DFLT_CFG, CONFIG_NO from CFG_MGR order by NAME"
             Config.Rdr = Config.Cmd.ExecuteReader
@@ -40,7 +40,7 @@ Public Class Config_Mgr
     End Sub
 
     Private Sub Config_Mgr_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Me.Icon = Get_App_Icon(False)
+        Me.Icon = Common.Get_App_Icon(False)
         Me.ControlBox = True
 
         Call Load_Config_List()
@@ -66,8 +66,8 @@ Public Class Config_Mgr
             ElseIf New_Config.Trim.Length <= 0 Then
                 ' nothing happens -- cancel or no data
                 Exit Sub
-            ElseIf Not (OpenConnection2(Config.Conn, Config_DataBase, True, True) And
-                    OpenConnection2(Config_L.Conn, Config_DataBase, True, True)) Then
+            ElseIf Not (Common.OpenConnection2(Config.Conn, Common.Config_DataBase, True, True) And
+                    Common.OpenConnection2(Config_L.Conn, Common.Config_DataBase, True, True)) Then
                 ' Skips the Close calls because opening failed.
                 GoTo Get_Out_Dispose
             End If
@@ -187,7 +187,7 @@ Public Class Config_Mgr
             Config.Cmd.ExecuteNonQuery()
             Config.Trx.Commit()
 
-            Dim New_Log As Integer = Insert_Config_Log(New_Config, pUserProfile.Logon_User_Id, -1)
+            Dim New_Log As Integer = Common.Insert_Config_Log(New_Config, pUserProfile.Logon_User_Id, -1)
             Dim Config_Change As Non_SQL.Config_Change_Struct
             With Config_Change
                 .Component = "NEW CONFIG"
@@ -199,7 +199,7 @@ Public Class Config_Mgr
             ' Shared list; cleared so the log details hold only this change.
             Config_Change_List.Clear()
             Config_Change_List.Add(Config_Change)
-            Insert_Config_Log_Details(New_Log, Config_Change_List, -1)
+            Common.Insert_Config_Log_Details(New_Log, Config_Change_List, -1)
 
         Catch ex As Exception
             MsgBox("Error Creating New Config : " & ex.Message)
@@ -240,7 +240,7 @@ Get_Out_Dispose:
         Dim Config As New SQL_Cls.SQL_Connectors(1)
         ' Read before the updates run, so the log's old value reflects the state before this
         ' change.
-        Dim Old_Config As Non_SQL.Cfg_Mgr_Struc = Get_Config_Mgr(-1, -1)
+        Dim Old_Config As Non_SQL.Cfg_Mgr_Struc = Common.Get_Config_Mgr(-1, -1)
         ' Unchecking is refused. A default is only changed by checking another set, so one set
         ' always stays default.
         If Not Dflt_Config.Checked Then
@@ -248,7 +248,7 @@ Get_Out_Dispose:
             GoTo Get_Out_Dispose
         End If
 
-        If Not OpenConnection2(Config.Conn, Config_DataBase, True, True) Then GoTo Get_Out_Dispose
+        If Not Common.OpenConnection2(Config.Conn, Common.Config_DataBase, True, True) Then GoTo Get_Out_Dispose
         Config.Trx = Config.Conn.BeginTransaction
         Config.Cmd.Transaction = Config.Trx
         ' Both updates share one transaction: the selected name gets 'Y' and every other name 'N',
@@ -270,7 +270,7 @@ Get_Out_Dispose:
             GoTo Get_Out
         End Try
         Config.Trx.Commit()
-        Dim New_Log As Integer = Insert_Config_Log(Cfg_List.Text.ToUpper.Trim, pUserProfile.Logon_User_Id, -1)
+        Dim New_Log As Integer = Common.Insert_Config_Log(Cfg_List.Text.ToUpper.Trim, pUserProfile.Logon_User_Id, -1)
         Dim Config_Change As Non_SQL.Config_Change_Struct
         With Config_Change
             .Component = "DEFAULT CONFIG"
@@ -281,7 +281,7 @@ Get_Out_Dispose:
         End With
         Config_Change_List.Clear()
         Config_Change_List.Add(Config_Change)
-        Insert_Config_Log_Details(New_Log, Config_Change_List, -1)
+        Common.Insert_Config_Log_Details(New_Log, Config_Change_List, -1)
         MsgBox("Default Changed", MsgBoxStyle.ApplicationModal + 65)
 Get_Out:
         Config.Conn.Close()
@@ -296,7 +296,7 @@ Get_Out_Dispose:
             Dim Config As New SQL_Cls.SQL_Connectors(1)
             Dim Config_L As New SQL_Cls.SQLite_Connectors(1)
 
-            If OpenConnection2(Config.Conn, Config_DataBase, True, True) Then
+            If Common.OpenConnection2(Config.Conn, Common.Config_DataBase, True, True) Then
                 Config.Trx = Config.Conn.BeginTransaction
                 Config.Cmd.Transaction = Config.Trx
                 ' Deletes by CONFIG_NO from the parallel list, not by name.
@@ -327,7 +327,7 @@ Get_Out_Dispose:
                 Config.Trx.Commit()
                 ' Cfg_List.Text still holds the deleted name because the list is not reloaded
                 ' until the end.
-                Dim New_Log As Integer = Insert_Config_Log(Cfg_List.Text, pUserProfile.Logon_User_Id, -1)
+                Dim New_Log As Integer = Common.Insert_Config_Log(Cfg_List.Text, pUserProfile.Logon_User_Id, -1)
                 Dim Config_Change As Non_SQL.Config_Change_Struct
                 With Config_Change
                     .Component = "DELETE CONFIG"
@@ -338,14 +338,14 @@ Get_Out_Dispose:
                 End With
                 Config_Change_List.Clear()
                 Config_Change_List.Add(Config_Change)
-                Insert_Config_Log_Details(New_Log, Config_Change_List, -1)
+                Common.Insert_Config_Log_Details(New_Log, Config_Change_List, -1)
 Get_Out:
                 Config.Conn.Close()
                 MsgBox("Configuration Deleted")
             End If
             ' LCL_CONFIG rows are deleted on a separate connection outside the transaction above.
             ' This step runs regardless of how the first part ended.
-            If OpenConnection2(Config_L.Conn, Config_DataBase, True, True) Then
+            If Common.OpenConnection2(Config_L.Conn, Common.Config_DataBase, True, True) Then
                 Config_L.Cmd.CommandText = "DELETE FROM LCL_CONFIG WHERE CONFIG_NO = " & Cfg_No_Lst(Cfg_List.SelectedIndex).ToString
                 Try
                     Config_L.Cmd.ExecuteNonQuery()

@@ -103,7 +103,7 @@ Public Class Customizer_Loader
             End Try
 
 
-            Dim File As System.IO.StreamReader = New System.IO.StreamReader(Common.SQL_Cls.DataDir & "\CustomInstr.txt")
+            Dim File As System.IO.StreamReader = New System.IO.StreamReader(Global.Common.SQL_Cls.DataDir & "\CustomInstr.txt")
             Dim pos As Integer
             Try
                 'Start a local transaction
@@ -174,9 +174,9 @@ Exit2: 'And finally the commit
     Public Function Retrieve_Custom_File() As Boolean
         CustomSets.Clear()
         Try
-            _Downloader.DownloadFile("https://www.customization-server.example/Customization/CustomList.txt", Common.SQL_Cls.DataDir & "\CustomList.txt")
-            If My.Computer.FileSystem.FileExists(Common.SQL_Cls.DataDir & "\CUSTOMLIST.TXT") Then
-                Dim File As New Microsoft.VisualBasic.FileIO.TextFieldParser(Common.SQL_Cls.DataDir & "\CUSTOMLIST.TXT")
+            _Downloader.DownloadFile("https://www.customization-server.example/Customization/CustomList.txt", Global.Common.SQL_Cls.DataDir & "\CustomList.txt")
+            If My.Computer.FileSystem.FileExists(Global.Common.SQL_Cls.DataDir & "\CUSTOMLIST.TXT") Then
+                Dim File As New Microsoft.VisualBasic.FileIO.TextFieldParser(Global.Common.SQL_Cls.DataDir & "\CUSTOMLIST.TXT")
                 File.TextFieldType = FileIO.FieldType.Delimited
                 File.Delimiters = New String() {","}
 
@@ -250,7 +250,7 @@ Exit2: 'And finally the commit
             Select_Button.Visible = False
 
 
-            DL.DownloadFile("https://www.customization-server.example/Customization/" & Custom_File, Common.SQL_Cls.DataDir & "\CustomInstr.txt")
+            DL.DownloadFile("https://www.customization-server.example/Customization/" & Custom_File, Global.Common.SQL_Cls.DataDir & "\CustomInstr.txt")
             Config_DB_Txt.Visible = True
             Refresh()
             System.Threading.Thread.Sleep(500)

@@ -18,7 +18,7 @@ Partial Public Class Secure_Access
     End Sub
 
     Private Sub Admin_Login_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Me.Icon = Get_App_Icon(False) : Me.ControlBox = True
+        Me.Icon = Common.Get_App_Icon(False) : Me.ControlBox = True
         PasswordTextBox.Text = ""
         ' Clearing the text on load disables OK, so the dialog always opens locked.
         OK.Enabled = False : PasswordTextBox.Focus()

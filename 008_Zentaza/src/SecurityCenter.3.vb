@@ -31,7 +31,7 @@ Partial Public Class SecurityCenter
                     TBoxes.User_Name = UserName_TB.Text
                     TBoxes.Email_addr = Email_TB.Text
                     With New SQL_Connectors(1)
-                        If OpenConnection2(.Conn, SECURITY_DB, True, True) Then
+                        If Common.OpenConnection2(.Conn, SECURITY_DB, True, True) Then
                             .Cmd.CommandText = "UPDATE USERS SET USER_NAME = @USER_NAME, "
                             .Cmd.CommandText += "EMAIL_ADDR = @EMAIL_ADDR "
                             ' The row is matched on User_Id, not on the logon id shown in the
@@ -86,7 +86,7 @@ Partial Public Class SecurityCenter
         If Role.Role_Id > 0 And User.User_Id > 0 Then
 
             With New SQL_Connectors(1)
-                If OpenConnection2(.Conn, SECURITY_DB, True, True) Then
+                If Common.OpenConnection2(.Conn, SECURITY_DB, True, True) Then
                     .Cmd.CommandText = "DELETE FROM USER_BY_ROLES "
                     .Cmd.CommandText += "WHERE USER_ID = " & User.User_Id.ToString
                     .Cmd.CommandText += " AND ROLE_ID = " & Role.Role_Id.ToString
@@ -139,7 +139,7 @@ Partial Public Class SecurityCenter
         Next
 
         With New SQL_Connectors(1)
-            If OpenConnection2(.Conn, SECURITY_DB, True, True) Then
+            If Common.OpenConnection2(.Conn, SECURITY_DB, True, True) Then
                 .Cmd.CommandText = " UPDATE USERS SET PASSWORD = @PASSWORD, NEW_FLG = 'Y', "
                 ' All right-hand values in an SQL UPDATE are read from the row before the update,
                 ' so the history shifts one slot regardless of assignment order. LAST_PASSWORD1
@@ -563,7 +563,7 @@ Partial Public Class SecurityCenter
     End Sub
 
     Private Sub SecurityCenter_Load(sender As Object, e As EventArgs)
-        Me.Icon = Get_App_Icon(False)
+        Me.Icon = Common.Get_App_Icon(False)
         Read_All_Security_Items()
         Load_UserTab_component()
         Set_Create_Button()

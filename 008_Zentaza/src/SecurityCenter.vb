@@ -67,8 +67,8 @@ Partial Public Class SecurityCenter
         Dim U_Rec = Get_User_Info(Values(0).Trim)
         Dim R1_Rec = Get_Role_Info(Role1_LB.SelectedItem.ToString, False)
         If R1_Rec.Role_Id > 0 And U_Rec.User_Id > 0 Then
-            Dim D1 As New SQL_Connectors(1)
-            If Common.OpenConnection2(D1.Conn, SECURITY_DB, True, True) Then
+            Dim D1 As New SQL_Cls.SQL_Connectors(1)
+            If Common.OpenConnection2(D1.Conn, SQL_Cls.SECURITY_DB, True, True) Then
                 D1.Cmd.CommandText = "INSERT INTO USER_BY_ROLES ( USER_ID, ROLE_ID, LAST_TMST, USERID) VALUES("
                 D1.Cmd.CommandText &= "@USER_ID,@ROLE_ID,"
                 D1.Cmd.CommandText &= "@LAST_TMST,@USERID)"
@@ -136,9 +136,9 @@ Partial Public Class SecurityCenter
         Dim updateTime As String = Format(Date.Now, "yyyy-MM-dd HH:mm")
         If Not Valid_User_creation() Then Exit Sub
 
-        Dim D1 As New SQL_Connectors(1)
+        Dim D1 As New SQL_Cls.SQL_Connectors(1)
         Dim User_Id As Integer : User_Id = 0
-        If Common.OpenConnection2(D1.Conn, SECURITY_DB, True, True) Then
+        If Common.OpenConnection2(D1.Conn, SQL_Cls.SECURITY_DB, True, True) Then
             D1.Cmd.CommandText = "SELECT MAX(USER_ID) FROM USERS "
             Try
                 User_Id = CInt(D1.Cmd.ExecuteScalar)

@@ -41,17 +41,17 @@ Public Class Thread_BAA
             Response.Close()
             Request.Abort()
 
-            Xmit_Key = Return_HTTP_Key_Response(Reply)
+            Xmit_Key = Cmn_NonSQL.Return_HTTP_Key_Response(Reply)
             If Xmit_Key.Valid_Call Then Log_Events.Add("Successful BAA sent with Server " & Config.Common.Zentaza_Service_URL)
             ' The reply counts as a response even when Valid_Call is False. The event carries the
             ' actual outcome.
             BAA_Response = True
-            Delete_Local_Web_Error(ThreadName)
+            Common.Delete_Local_Web_Error(ThreadName)
             RaiseEvent BAA_Success(Xmit_Key.Valid_Call)
             Me.Dispose()
         Catch ex As Exception
             Log_Events.Add("Error sending BAA with Server " & Config.Common.Zentaza_Service_URL & " : " & ex.Message)
-            Save_Local_Web_Error(ThreadName, System.Reflection.MethodInfo.GetCurrentMethod.Name, ex.Message, Config.Common.Zentaza_Service_URL)
+            Common.Save_Local_Web_Error(ThreadName, System.Reflection.MethodInfo.GetCurrentMethod.Name, ex.Message, Config.Common.Zentaza_Service_URL)
             ' BAA_Response is still False, so a count past the maximum makes any later Key_Timer
             ' tick report failure.
             BAA_Timer_Count = BAA_Timer_Max_Count + 1 : Me.Dispose()
@@ -61,7 +61,7 @@ Public Class Thread_BAA
     Public Sub Run_Thread_Socket() Handles Thread_Socket.DoWork
         Dim Loop_Ctr As Integer = 0
         ' Waits up to 20 seconds for another socket task to finish, then sends anyway.
-        Do While Socket_Thread_In_Progress(Loop_Ctr)
+        Do While Cmn_NonSQL.Socket_Thread_In_Progress(Loop_Ctr)
             Threading.Thread.Sleep(1000)
             Loop_Ctr = Loop_Ctr + 1
             If Loop_Ctr = 20 Then Log_Events.Add("Socket Thread in Progress for more than 20 seconds") : Exit Do
@@ -70,14 +70,14 @@ Public Class Thread_BAA
         Try
             Log_Events.Add("Trying to Send BAA on Socket")
             ' Marks this task as the active socket user. Dispose_Socket releases the mark.
-            Active_Socket_Thread = ThreadName : Socket_Thread_Start_Progress(Active_Socket_Thread)
+            Active_Socket_Thread = ThreadName : Cmn_NonSQL.Socket_Thread_Start_Progress(Active_Socket_Thread)
             Key_Client = New NewSocket
             ' These handlers are attached through the type name, so they are shared by every
             ' NewSocket. Dispose_Socket must remove them, or later sockets would call back into
             ' this instance.
             AddHandler NewSocket.OnError, AddressOf BAA_Session_Rejected
             AddHandler NewSocket.OnSuccess_K, AddressOf Receive_Key_Response
-            Key_Client.Socket_Client(Return_Socket_Msg(Xmit_Key))
+            Key_Client.Socket_Client(Cmn_NonSQL.Return_Socket_Msg(Xmit_Key))
         Catch ex As Exception
             BAA_Session_Rejected(ex.Message)
         End Try
@@ -87,7 +87,7 @@ Public Class Thread_BAA
         Log_Events.Add("Error sending BAA Socket : " & Msg)
         ' 150 is well past BAA_Timer_Max_Count, so a later timer tick still sees a failure.
         RaiseEvent BAA_Success(False) : BAA_Timer_Count = 150
-        Save_Local_Web_Error(ThreadName, System.Reflection.MethodInfo.GetCurrentMethod.Name, Msg, "BAA Socket Fail")
+        Common.Save_Local_Web_Error(ThreadName, System.Reflection.MethodInfo.GetCurrentMethod.Name, Msg, "BAA Socket Fail")
         Dispose_Socket() : Me.Dispose()
     End Sub
 
@@ -109,7 +109,7 @@ Public Class Thread_BAA
     Public Sub Dispose_Socket()
         RemoveHandler NewSocket.OnError, AddressOf BAA_Session_Rejected
         RemoveHandler NewSocket.OnSuccess_K, AddressOf Receive_Key_Response
-        Socket_Thread_Stop_Progress()
+        Cmn_NonSQL.Socket_Thread_Stop_Progress()
         If Not Key_Client Is Nothing Then Key_Client.Dispose()
     End Sub
 
@@ -139,7 +139,7 @@ Public Class Thread_BAA
             If Not Config.Common.Comm_Method_Disabled.Contains("1") And Not Config.Common.Comm_Method_Disabled.Contains("2") And
                             Not Config.Common.Comm_Method_Disabled.Contains("P") And Config.Common.Zentaza_Service_URL.Trim.Length > 0 Then
                 Try
-                    Dim Msg As String = Return_HTTP_Key_Msg(Xmit_Key)
+                    Dim Msg As String = Cmn_NonSQL.Return_HTTP_Key_Msg(Xmit_Key)
                     Log_Events.Add("Trying to send BAA using " & Config.Common.Zentaza_Service_URL)
                     Dim ByteStream As Byte() = System.Text.Encoding.UTF8.GetBytes(Msg)
                     Request = Net.WebRequest.Create(Config.Common.Zentaza_Service_URL)
@@ -158,7 +158,7 @@ Public Class Thread_BAA
                     Request.BeginGetResponse(New AsyncCallback(AddressOf BAA_Call_Completed), Key_AsyncState)
 
                 Catch ex As Net.WebException
-                    Save_Local_Web_Exception(ThreadName, System.Reflection.MethodInfo.GetCurrentMethod.Name, ex, Config.Common.Zentaza_Service_URL)
+                    Common.Save_Local_Web_Exception(ThreadName, System.Reflection.MethodInfo.GetCurrentMethod.Name, ex, Config.Common.Zentaza_Service_URL)
                     Log_Events.Add("Error sending BAA on " & Config.Common.Zentaza_Service_URL & " : " & ex.Message)
                     Me.Dispose()
                 Catch ex As Exception
@@ -166,7 +166,7 @@ Public Class Thread_BAA
                     ' The next tick raises the count to 76, which is at least 75, so it reports
                     ' failure again.
                     BAA_Timer_Count = BAA_Timer_Max_Count
-                    Save_Local_Web_Error(ThreadName, System.Reflection.MethodInfo.GetCurrentMethod.Name, ex.Message, Config.Common.Zentaza_Service_URL)
+                    Common.Save_Local_Web_Error(ThreadName, System.Reflection.MethodInfo.GetCurrentMethod.Name, ex.Message, Config.Common.Zentaza_Service_URL)
                     RaiseEvent BAA_Success(False) : Me.Dispose()
                 End Try
             Else
@@ -191,7 +191,7 @@ Public Class Thread_BAA
             If disposing Then
                 ' The log is written only in debug mode or for employees, and only when there are
                 ' entries.
-                If (Config.Common.Debug_Active Or Is_Zentaza_Employee()) And Log_Events.Count > 0 Then
+                If (Config.Common.Debug_Active Or Cmn_NonSQL.Is_Zentaza_Employee()) And Log_Events.Count > 0 Then
                     'update the Requests.log file
                     Dim File_Ctr As Integer = 0, F_Logging As System.IO.StreamWriter
                     Do

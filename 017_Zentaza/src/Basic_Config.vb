@@ -1,7 +1,7 @@
 Public Class Basic_Config
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         Dim Cls As New Common.SQL_Cls.SQL_Connectors(1)
-        If LORRENIA_Module.Common.OpenConnection_Port(Cls.Conn, LORRENIA_Module.Common.Config_DataBase, LORRENIA_Port) = True Then
+        If UAC_Module.Common.OpenConnection_Port(Cls.Conn, UAC_Module.Common.Config_DataBase, UAC_Port) = True Then
             Cls.Trx = Cls.Conn.BeginTransaction
             Cls.Cmd.Transaction = Cls.Trx
             '**************** Clean the old data
@@ -153,7 +153,7 @@ Public Class Basic_Config
     End Sub
 
     Private Sub Basic_Config_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        Icon = LORRENIA_Module.Common.Get_App_Icon(False)
+        Icon = UAC_Module.Common.Get_App_Icon(False)
         Application.EnableVisualStyles()
 
         Dflt_ph_name.Text = Config.Common.Pharm_Info(0).Pharm_Name

@@ -13,7 +13,7 @@ Public Class Form1
     Private WithEvents updateTimer As System.Windows.Forms.Timer = New System.Windows.Forms.Timer With {.Interval = 200}
 
     Private Sub Form1_Load(sender As Object, e As EventArgs) Handles Me.Load
-        Icon = Get_App_Icon()
+        Icon = Common.Get_App_Icon(False)
         ControlBox = True
         TopMost = False
         Auto_Backup_Icon.Visible = False
@@ -49,9 +49,9 @@ Public Class Form1
         AddHandler Common.Reformat_Progress_Changed, AddressOf Reformat_Progress_Change
         Application.EnableVisualStyles()
 
-        If My.Computer.Filesystem.FileExists(Common.DataDir & "\" & Config_DataBase & ".DB3") Then
+        If My.Computer.Filesystem.FileExists(Common.DataDir & "\" & Common.Config_DataBase & ".DB3") Then
             Try
-                Exec_Load_Common_Config(Config.Common, -1)
+                Common.Exec_Load_Common_Config(Config.Common, -1)
             Catch ex As Exception
             End Try
         End If
@@ -62,7 +62,7 @@ Public Class Form1
 
 
     Sub Do_Validate_Config_DB()
-        Error_List.AddRange(Validate_SQlite_Config_DB())
+        Error_List.AddRange(Common.Validate_SQlite_Config_DB())
     End Sub
 
 
@@ -83,10 +83,10 @@ Public Class Form1
             ProgressBar1.Visible = False
             Reformat_Label.Visible = False
         End If
-        DoEvents()
+        Common.DoEvents()
     End Sub
 
-    Function Valid_Pharmacist(Pharmacist As List(Of Pharmacist_Struc)) As Boolean
+    Function Valid_Pharmacist(Pharmacist As List(Of Non_SQL.Pharmacist_Struc)) As Boolean
         If Pharmacist.count = 0 Then
             Return False
         ElseIf Pharmacist.count = 1 AndAlso Pharmacist.Item(0).pharmacist.Length = 0 Then
@@ -106,10 +106,10 @@ Public Class Form1
         Error_Box.Visible = False
         ProgressBar1.Visible = False
 
-        Dim Empty_Directory As Boolean = Not My.Computer.Filesystem.FileExists(Common.DataDir & "\" & Config_DataBase & ".DB3")
+        Dim Empty_Directory As Boolean = Not My.Computer.Filesystem.FileExists(Common.DataDir & "\" & Common.Config_DataBase & ".DB3")
 
         Backup_Copy_txt.Visible = True
-        DoEvents()
+        Common.DoEvents()
         Thread.Sleep(300)
         If Do_Take_Backup_Copy() Then
             If Enough_Disk_Space() Then
@@ -121,14 +121,14 @@ Public Class Form1
             Backup_Copy_Icon.Image = Security_Icon.ErrorImage
         End If
 
-        DoEvents()
+        Common.DoEvents()
         Thread.Sleep(300)
         Backup_Copy_Icon.Visible = True
-        DoEvents()
+        Common.DoEvents()
 
         Thread.Sleep(300)
         Security_Txt.Visible = True
-        DoEvents()
+        Common.DoEvents()
         If Do_Set_Privileges() Then
             Security_Icon.Image = Security_Icon.InitialImage
         Else
@@ -137,20 +137,20 @@ Public Class Form1
         Security_Icon.Visible = True
 
         Config_DB_Txt.Visible = True
-        DoEvents()
+        Common.DoEvents()
         Thread.Sleep(100)
         Remove_Nothing_Errors()
 
         If Error_List.Count = 0 Then
-            Error_List.AddRange(Drop_Tables_No_Longer_Required)
+            Error_List.AddRange(Common.Drop_Tables_No_Longer_Required)
         End If
 
         Do_Validate_Config_DB()
 
-        Transfer_Common_Config()
-        Error_List.AddRange(Validate_SQlite_Database(Image_DataBase))
+        Common.Transfer_Common_Config()
+        Error_List.AddRange(Common.Validate_SQlite_Database(Common.Image_DataBase))
 
-        Exec_Load_Config(Config, True, True, True, False)
+        Common.Exec_Load_Config(Config, True, True, True, False)
         Error_Count = Error_List.Count
 
         If Error_List.Count = Error_Count Then
@@ -177,8 +177,8 @@ Public Class Form1
 
 
         If Config.Common.Pharm_ID.Trim.Length = 0 Then
-            Generate_Pharm_ID()
-            Exec_Load_Common_Config(Config.Common, -1)
+            Common.Generate_Pharm_ID()
+            Common.Exec_Load_Common_Config(Config.Common, -1)
         End If
 
         Dim components() As String = Split(Config.Common.Version, ".")
@@ -203,18 +203,18 @@ Public Class Form1
 
         Base_Config_Icon.Image = Security_Icon.InitialImage
         Base_Config_Icon.Visible = True
-        DoEvents()
+        Common.DoEvents()
         Thread.Sleep(300)
 
         Perf_DB_Text.Visible = True
 
-        DoEvents()
+        Common.DoEvents()
 
         Error_Count = Error_List.Count
 
-        Error_List.AddRange(Validate_SQlite_Database(Stats_DataBase))
-        Error_List.AddRange(Validate_SQlite_Database(Custom_DataBase))
-        Error_List.AddRange(Validate_SQlite_Database(Error_DataBase))
+        Error_List.AddRange(Common.Validate_SQlite_Database(Common.Stats_DataBase))
+        Error_List.AddRange(Common.Validate_SQlite_Database(Common.Custom_DataBase))
+        Error_List.AddRange(Common.Validate_SQlite_Database(Common.Error_DataBase))
 
         If Error_List.Count = Error_Count Then
             Perf_DB_Icon.Image = Security_Icon.InitialImage
@@ -224,7 +224,7 @@ Public Class Form1
             Perf_DB_Icon.Visible = True
         End If
 
-        DoEvents()
+        Common.DoEvents()
         Thread.Sleep(300)
 
 
@@ -242,15 +242,15 @@ Public Class Form1
         If Config.Common.MAil_Userid.Trim.Length = 0 Or Config.Common.Mail_password.Trim.Length = 0 Then
             Dim userid As String = Cmn_NonSQL.AES_Decrypt("ENCRYPTED_MAIL_USERID_PLACEHOLDER")
             Dim password As String = Cmn_NonSQL.AES_Decrypt("ENCRYPTED_MAIL_PASSWORD_PLACEHOLDER")
-            Save_Credentials(userid, password)
+            Common.Save_Credentials(userid, password)
         End If
 
         History_DB_txt.Visible = True
 
-        DoEvents()
+        Common.DoEvents()
 
         Error_Count = Error_List.Count
-        Error_List.AddRange(Validate_SQlite_Database(History_DataBase))
+        Error_List.AddRange(Common.Validate_SQlite_Database(Common.History_DataBase))
         Migrate_Security_Entries()
 
         If Error_Count = Error_List.Count Then
@@ -261,17 +261,17 @@ Public Class Form1
             History_DB_Icon.Visible = True
         End If
 
-        DoEvents()
+        Common.DoEvents()
         Thread.Sleep(300)
 
 
         Manual_DB_Txt.Visible = True
 
-        DoEvents()
+        Common.DoEvents()
 
         Error_Count = Error_List.Count
-        Error_List.AddRange(Validate_SQlite_Database(Manual_Interface_DataBase))
-        Validate_Manual_Cfg_Fields()
+        Error_List.AddRange(Common.Validate_SQlite_Database(Common.Manual_Interface_DataBase))
+        Common.Validate_Manual_Cfg_Fields()
 
         If Error_List.Count = Error_Count Then
             Manual_DB_Icon.Image = Security_Icon.InitialImage
@@ -281,17 +281,17 @@ Public Class Form1
             Manual_DB_Icon.Visible = True
         End If
 
-        DoEvents()
+        Common.DoEvents()
         Thread.Sleep(300)
 
         Drug_DB_Text.Visible = True
 
-        DoEvents()
+        Common.DoEvents()
 
         Error_Count = Error_List.Count
-        Error_List.AddRange(Validate_SQlite_Database(Drug_DataBase))
-        Error_List.AddRange(Validate_SQlite_Database(Pill_Photo_DataBase))
-        Error_List.AddRange(Validate_SQlite_Database(Manual_Photo_DataBase))
+        Error_List.AddRange(Common.Validate_SQlite_Database(Common.Drug_DataBase))
+        Error_List.AddRange(Common.Validate_SQlite_Database(Common.Pill_Photo_DataBase))
+        Error_List.AddRange(Common.Validate_SQlite_Database(Common.Manual_Photo_DataBase))
 
         If Error_List.Count = Error_Count Then
             Drug_DB_Icon.Image = Security_Icon.InitialImage
@@ -301,14 +301,14 @@ Public Class Form1
             Drug_DB_Icon.Visible = True
         End If
 
-        DoEvents()
+        Common.DoEvents()
         Thread.Sleep(300)
 
         Archive_Text.Visible = True
-        DoEvents()
+        Common.DoEvents()
 
         Error_Count = Error_List.Count
-        Error_List.AddRange(Validate_SQlite_Database(Archive_DataBase))
+        Error_List.AddRange(Common.Validate_SQlite_Database(Common.Archive_DataBase))
 
         If Config.Common.Retention_Period > 93 Then
             UAC_Archive.Reprint_Retention.Value = 93
@@ -323,49 +323,49 @@ Public Class Form1
             Archive_Icon.Image = Security_Icon.ErrorImage
             Archive_Icon.Visible = True
         End If
-        DoEvents()
+        Common.DoEvents()
         Thread.Sleep(300)
 
-        Transfer_Facilities_In_Config()
+        Common.Transfer_Facilities_In_Config()
 
-        Transfer_Intake_Times_In_Config()
+        Common.Transfer_Intake_Times_In_Config()
 
-        Transfer_Reporting_Config()
+        Common.Transfer_Reporting_Config()
 
         Create_SIGS_In_Config()
 
         Create_SIGS_Convert()
 
-        Transfer_Prescribers_Config()
+        Common.Transfer_Prescribers_Config()
 
-        Reset_Drug_Forms()
+        Common.Reset_Drug_Forms()
 
-        Error_List.AddRange(Transfer_Images_in_DB())
+        Error_List.AddRange(Common.Transfer_Images_in_DB())
 
-        Cleanup_Images_in_DB()
+        Common.Cleanup_Images_in_DB()
 
-        Recreate_Missing_Images_in_DB()
+        Common.Recreate_Missing_Images_in_DB()
 
-        Change_Default_To_Standard_Cfg()
-        Transfer_Color_Usage_to_Local()
-        Convert_MOR_Date_Block_Entries_in_Config()
-        Convert_MAR_To_MOR_and_Color_Sets_in_Config()
-        Convert_History_PRT_To_No()
+        Common.Change_Default_To_Standard_Cfg()
+        Common.Transfer_Color_Usage_to_Local()
+        Common.Convert_MOR_Date_Block_Entries_in_Config()
+        Common.Convert_MAR_To_MOR_and_Color_Sets_in_Config()
+        Common.Convert_History_PRT_To_No()
 
         Add_Basic_Security_Entries()
 
-        Renumber_Security_ID()
+        Common.Renumber_Security_ID()
 
-        Change_Default_To_Standard_MI()
+        Common.Change_Default_To_Standard_MI()
 
-        Remove_PRNO_Entries()
+        Common.Remove_PRNO_Entries()
 
         Copy_Manual_Config()
         Xfer_Manual_Config_And_Add_Pharmacist_STDSETS()
         ReSet_Prescribers()
 
 
-        Standardize_HOAs()
+        Common.Standardize_HOAs()
 
         Reset_BirthDates_1950()
 
@@ -373,63 +373,63 @@ Public Class Form1
 
         Remove_Old_Stats()
 
-        Set_News_List()
+        Common.Set_News_List()
 
         Set_Profile_Signoff_In_Config()
 
         Change_OpusISM_to_Interx()
 
 
-        Rpt_Config_Add_Defaults(Config)
-        Remove_MAR_All_Meds()
+        Common.Rpt_Config_Add_Defaults(Config)
+        Common.Remove_MAR_All_Meds()
 
-        Create_Default_Printer_Settings()
+        Common.Create_Default_Printer_Settings()
 
-        Update_Patient_Grouping_Config()
+        Common.Update_Patient_Grouping_Config()
 
-        Transfer_Table_From_DB("LICENSE", Manual_Interface_DataBase, Stats_DataBase)
-        Transfer_Table_From_DB("BAA", Manual_Interface_DataBase, Stats_DataBase)
-        Transfer_Table_From_DB("EULA", Manual_Interface_DataBase, Stats_DataBase)
+        Common.Transfer_Table_From_DB("LICENSE", Common.Manual_Interface_DataBase, Common.Stats_DataBase)
+        Common.Transfer_Table_From_DB("BAA", Common.Manual_Interface_DataBase, Common.Stats_DataBase)
+        Common.Transfer_Table_From_DB("EULA", Common.Manual_Interface_DataBase, Common.Stats_DataBase)
 
         Set_PRN_Other_To_NoPrint()
 
         Apply_STD_Config_In_Grouping()
 
-        Convert_Abbreviations(Config.Common.Abbreviations)
-        Save_Common_Config_Element("ARCHIVE ERRORS", "False")
+        Common.Convert_Abbreviations(Config.Common.Abbreviations)
+        Common.Save_Common_Config_Element("ARCHIVE ERRORS", "False", 0, "Y", "", False)
 
-        Migrate_PTL_FILLED()
-        Set_Data_Reminder_for_First_Use(Config.Common)
+        Common.Migrate_PTL_FILLED()
+        Common.Set_Data_Reminder_for_First_Use(Config.Common)
 
-        Remove_Config_Duplicates()
-        Adjust_Expiry_Config()
+        Common.Remove_Config_Duplicates()
+        Common.Adjust_Expiry_Config()
 
         Std_DB_Dates_Text.Visible = True
-        DoEvents()
+        Common.DoEvents()
 
         Error_Count = Error_List.Count
-        Error_List.AddRange(Reformat_Dates(Manual_Interface_DataBase, "PATIENT", "____-__-__", "BIRTHDATE", "IDNO", "I", , , "yyyy-MM-dd", CDate("1/1/1900")))
+        Error_List.AddRange(Common.Reformat_Dates(Common.Manual_Interface_DataBase, "PATIENT", "____-__-__", "BIRTHDATE", "IDNO", "I", "", "", "yyyy-MM-dd", CDate("1/1/1900")))
 
-        Error_List.AddRange(Reformat_Dates("ZENTAZA", "NDC", "____-__-__ __:__:__", "LAST_UPDT", "NDC_NO", "S", , , "yyyy-MM-dd HH:mm:ss.ff", CDate("1/1/2012")))
+        Error_List.AddRange(Common.Reformat_Dates("ZENTAZA", "NDC", "____-__-__ __:__:__", "LAST_UPDT", "NDC_NO", "S", "", "", "yyyy-MM-dd HH:mm:ss.ff", CDate("1/1/2012")))
 
-        Error_List.AddRange(Reformat_Dates(Manual_Interface_DataBase, "PATIENT", "____-__-__ __:__:__", "LAST_TSTMP", "IDNO", "I", , , "yyyy-MM-dd HH:mm:ss.ff", CDate("1/1/1900")))
+        Error_List.AddRange(Common.Reformat_Dates(Common.Manual_Interface_DataBase, "PATIENT", "____-__-__ __:__:__", "LAST_TSTMP", "IDNO", "I", "", "", "yyyy-MM-dd HH:mm:ss.ff", CDate("1/1/1900")))
 
-        Error_List.AddRange(Reformat_Dates(Manual_Interface_DataBase, "PATIENT", "____-__-__", "LAST_DISP_DATE", "IDNO", "I", , , "yyyy-MM-dd", CDate("1/1/1900")))
+        Error_List.AddRange(Common.Reformat_Dates(Common.Manual_Interface_DataBase, "PATIENT", "____-__-__", "LAST_DISP_DATE", "IDNO", "I", "", "", "yyyy-MM-dd", CDate("1/1/1900")))
 
-        Error_List.AddRange(Reformat_Dates(Manual_Interface_DataBase, "MEDS", "____-__-__", "START_DATE", "IDNO", "I", "PILL_NO", "I", "yyyy-MM-dd", CDate("1/1/2012")))
+        Error_List.AddRange(Common.Reformat_Dates(Common.Manual_Interface_DataBase, "MEDS", "____-__-__", "START_DATE", "IDNO", "I", "PILL_NO", "I", "yyyy-MM-dd", CDate("1/1/2012")))
 
-        Error_List.AddRange(Reformat_Dates(Manual_Interface_DataBase, "MEDS", "____-__-__", "END_DATE", "IDNO", "I", "PILL_NO", "I", "yyyy-MM-dd", CDate("1/1/1900")))
+        Error_List.AddRange(Common.Reformat_Dates(Common.Manual_Interface_DataBase, "MEDS", "____-__-__", "END_DATE", "IDNO", "I", "PILL_NO", "I", "yyyy-MM-dd", CDate("1/1/1900")))
 
-        Error_List.AddRange(Reformat_Dates(Manual_Interface_DataBase, "MEDS", "____-__-__", "HOLD_DATE", "IDNO", "I", "PILL_NO", "I", "yyyy-MM-dd", CDate("1/1/1900")))
+        Error_List.AddRange(Common.Reformat_Dates(Common.Manual_Interface_DataBase, "MEDS", "____-__-__", "HOLD_DATE", "IDNO", "I", "PILL_NO", "I", "yyyy-MM-dd", CDate("1/1/1900")))
 
 
-        Error_List.AddRange(Reformat_Dates(History_DataBase, "HISTORY", "____-__-__ __:__:__.__", "CALL_TSTMP", "CALL_TSTMP", "S", , , "yyyy-MM-dd HH:mm:ss.ff", CDate("1/1/1900")))
+        Error_List.AddRange(Common.Reformat_Dates(Common.History_DataBase, "HISTORY", "____-__-__ __:__:__.__", "CALL_TSTMP", "CALL_TSTMP", "S", "", "", "yyyy-MM-dd HH:mm:ss.ff", CDate("1/1/1900")))
 
-        Error_List.AddRange(Reformat_Dates(History_DataBase, "HIST_DETAIL", "____-__-__ __:__:__.__", "CALL_TSTMP", "CALL_TSTMP", "S", , , "yyyy-MM-dd HH:mm:ss.ff", CDate("1/1/1900")))
+        Error_List.AddRange(Common.Reformat_Dates(Common.History_DataBase, "HIST_DETAIL", "____-__-__ __:__:__.__", "CALL_TSTMP", "CALL_TSTMP", "S", "", "", "yyyy-MM-dd HH:mm:ss.ff", CDate("1/1/1900")))
 
-        Error_List.AddRange(Reformat_Dates(History_DataBase, "HIST_MEDS", "____-__-__ __:__:__.__", "CALL_TSTMP", "CALL_TSTMP", "S", , , "yyyy-MM-dd HH:mm:ss.ff", CDate("1/1/1900")))
+        Error_List.AddRange(Common.Reformat_Dates(Common.History_DataBase, "HIST_MEDS", "____-__-__ __:__:__.__", "CALL_TSTMP", "CALL_TSTMP", "S", "", "", "yyyy-MM-dd HH:mm:ss.ff", CDate("1/1/1900")))
 
-        Error_List.AddRange(Reformat_Dates(History_DataBase, "HIST_SERIAL", "____-__-__ __:__:__.__", "CALL_TSTMP", "CALL_TSTMP", "S", , , "yyyy-MM-dd HH:mm:ss.ff", CDate("1/1/1900")))
+        Error_List.AddRange(Common.Reformat_Dates(Common.History_DataBase, "HIST_SERIAL", "____-__-__ __:__:__.__", "CALL_TSTMP", "CALL_TSTMP", "S", "", "", "yyyy-MM-dd HH:mm:ss.ff", CDate("1/1/1900")))
 
         Remove_Duplicate_NDC()
 
@@ -440,15 +440,15 @@ Public Class Form1
             Std_DB_Dates_Icon.Image = Security_Icon.ErrorImage
             Std_DB_Dates_Icon.Visible = True
         End If
-        DoEvents()
+        Common.DoEvents()
         Thread.Sleep(300)
 
         Auto_Backup_Txt.Visible = True
-        DoEvents()
-        Dim Service_Error_Message As String = Start_Service()
+        Common.DoEvents()
+        Dim Service_Error_Message As String = Cmn_NonSQL.Start_Service()
 
-        Validate_Last_Backup(Config.Common)
-        Exec_Load_Backup_Config(Config.Common)
+        Common.Validate_Last_Backup(Config.Common)
+        Common.Exec_Load_Backup_Config(Config.Common)
 
         If Config.Common.Backup_Alert.Trim.Length > 0 Or Service_Error_Message <> "" Or Empty_Directory Then
 
@@ -463,7 +463,7 @@ Public Class Form1
         End If
         Auto_Backup_Icon.Visible = True
 
-        DoEvents()
+        Common.DoEvents()
         Thread.Sleep(300)
 
 
@@ -471,19 +471,19 @@ Public Class Form1
 
         ProgressBar1.Visible = True
         ProgressBar1.Value = 0
-        DoEvents()
+        Common.DoEvents()
 
-        Apply_Translation()
+        Common.Apply_Translation()
 
         Dim SPC_Cutoff As String = Format(Now.AddSeconds(-10), "yyyy-MM-dd HH:mm:ss.ff")
 
 
         If Config_Version <= 5932 Then
-            Flush_Drug_DB()
+            Common.Flush_Drug_DB()
         End If
 
-        If Replicate_Master_Drug_DB(True).Result Then
-            If ReApply_SPC_Process(SPC_Cutoff) Then
+        If Common.Replicate_Master_Drug_DB(True).Result Then
+            If Common.ReApply_SPC_Process(SPC_Cutoff) Then
                 Master_Drug_DB_Icon.Image = Security_Icon.InitialImage
                 Master_Drug_DB_Icon.Visible = True
             Else
@@ -505,7 +505,7 @@ Public Class Form1
 
         Remove_Nothing_Errors()
         If Error_List.Count = 0 Then
-            Error_List.AddRange(Drop_Tables_No_Longer_Required)
+            Error_List.AddRange(Common.Drop_Tables_No_Longer_Required)
         End If
 
         If Error_List.Count > 0 Then
@@ -524,7 +524,7 @@ Public Class Form1
 
             Show()
             Focus()
-            DoEvents()
+            Common.DoEvents()
 
         Else
             Close()

@@ -20,7 +20,7 @@ Public Class Reset_BirthDate
 
         Dim Conn As New SQL_Cls.SQL_Connectors(1)
 
-        If OpenConnection2(Conn.Conn, Manual_Interface_DataBase, True, True) Then
+        If Common.OpenConnection2(Conn.Conn, Common.Manual_Interface_DataBase, True, True) Then
 
             For b As Integer = 0 To DataGridView2.Rows.Count - 1
 
@@ -33,10 +33,10 @@ Public Class Reset_BirthDate
                     Conn.Cmd.Parameters.AddWithValue("@IDNO", DataGridView2.Rows(b).Cells(1).Value.ToString)
                     Conn.Cmd.ExecuteNonQuery()
                     Dim Name As String = DataGridView2.Rows(b).Cells(2).Value.ToString & ", " & DataGridView2.Rows(b).Cells(3).Value.ToString
-                    Dim VV As Integer = Insert_Log(CInt(DataGridView2.Rows(b).Cells(1).Value.ToString), Name, "UAC", "UAC")
+                    Dim VV As Integer = Common.Insert_Log(CInt(DataGridView2.Rows(b).Cells(1).Value.ToString), Name, "UAC", "UAC")
                     ' Details are written only when the log header returns an id other than -1.
                     If VV <> -1 Then
-                        Insert_Log_Details(VV, "BIRTHDATE", "1950-01-01", "1900-01-01", Name)
+                        Common.Insert_Log_Details(VV, "BIRTHDATE", "1950-01-01", "1900-01-01", Name)
                     End If
                 End If
 
@@ -46,7 +46,7 @@ Public Class Reset_BirthDate
 
         ' This runs even when no row was chosen. Confirm is the only way to close, since the form
         ' has no control box.
-        Save_Common_Config_Element("BIRTHDATE RESET", "True", 0, "Y", "", False, -1)
+        Common.Save_Common_Config_Element("BIRTHDATE RESET", "True", 0, "Y", "", False, -1)
 
         Conn.Dispose()
 
@@ -62,7 +62,7 @@ Public Class Reset_BirthDate
         Dim BirthDate As Date
 
         DataGridView2.Rows.Clear()
-        If OpenConnection2(Conn.Conn, Manual_Interface_DataBase, True, True) Then
+        If Common.OpenConnection2(Conn.Conn, Common.Manual_Interface_DataBase, True, True) Then
 
             Conn.Cmd.CommandText = "SELECT IDNO, FIRSTNAME, LASTNAME, BIRTHDATE, FACILITY_ID "
             ' Only a value exactly equal to the text '1950-01-01' matches.

@@ -105,7 +105,7 @@ Public Class Thread_Set_Comm_Method
                     SyncLock UAC_Module.Server_Request_FileLock
                         ' A logging failure is swallowed so that disposal never throws.
                         Try
-                            Using LOGFILE As New IO.StreamWriter(Common.SQL_Cls.DataDir & "\Server_Requests.log", True)
+                            Using LOGFILE As New IO.StreamWriter(Global.Common.SQL_Cls.DataDir & "\Server_Requests.log", True)
                                 LOGFILE.WriteLine(Format(Now(), "yyyy-MM-dd HH:mm:ss") & " : " & "Communication Method Thread")
                                 For Each lEvent As String In log_events
                                     LOGFILE.WriteLine(lEvent)

@@ -7,7 +7,7 @@ Module UAC_Module
     Public Error_Message As String
     Public WithEvents Common As New Common.SQL_Cls(My.Application.CommandLineArgs)
     Public Cmn_NonSQL As New Common.Non_SQL
-    Public Config As Common.Non_SQL.Config_Struc
+    Public Config As Common.Non_SQL.Full_Config_Struc
     Public Error_List As New List(Of String)
     Public Error_Count As Integer = 0
     Public CurPatch_No As String = System.Diagnostics.FileVersionInfo.GetVersionInfo(Application.ExecutablePath).FileMajorPart

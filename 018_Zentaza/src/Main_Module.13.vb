@@ -6,7 +6,6 @@ Imports Microsoft.Win32
 
 Partial Module Main_Module
 #Region " General Variables "
-    Public Property Common As SQL_Cls
     ''' <summary>
     ''' All positions are derived from tabcontrol1, so its size must be set first. Example: a 1200
     ''' wide form with the pump panel hidden gives a tab 1175 wide, DGV_Patient 705, DGV_Med at x

@@ -7,7 +7,6 @@ Imports System.Data.SQLite
 
 
 Partial Module Main_Module
-    Public Property Common As Common.SQL_Cls
 
     Public Sub Set_Med_Filled_Values(ByVal Pack_Guids As String, Pass_No As Integer)
         'sets Packed value on the DataGrid for each med listed in MLine column on each row for the current Pack_Guid and calls a procedure to set rows's status and color

@@ -38,7 +38,6 @@ Partial Module Main_Module
     Public usrProfile As New Common.UserProfile
     Public pUserProfile As Common.UserProfile.Users_Profile_Struc = usrProfile.Init_User_Profile
     Public WithEvents Auto_Logoff_Timer As New System.Timers.Timer(1000)
-    Public Patient_Sort_Order As String
     Public Full_Config As Non_SQL.Full_Config_Struc
     Public WithEvents Common As New Common.SQL_Cls(My.Application.CommandLineArgs)
     Public Config As Non_SQL.Config_Struc
