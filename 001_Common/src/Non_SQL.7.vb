@@ -214,6 +214,12 @@ Partial Public Class Non_SQL
         Public Backup_Password As String
         Public Backup_Corporate As Boolean
         Public Backup_Archive As Boolean
+        Public Backup_Check As Boolean
+        Public Backup_Frequency As String
+        Public Backup_Day As String
+        Public Backup_Copies As Integer
+        Public Backup_Drug_DB As Boolean
+        Public Backup_Pill_Photos As Boolean
         Public Backup_In_Progress As String
         Public Backup_Alert As String
         Public Active_Pharmacist As String

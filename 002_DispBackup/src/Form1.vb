@@ -22,7 +22,8 @@ Public Class Form1
         Dim lst As New List(Of String)
         lst.Add(Tbl_List(Tbl_No).Tb_Name)
         mb.ExportInfo.TablesToBeExportedList = lst
-        mb.ExportInfo.EncryptionPassword = "ENCRYPTION_PASSWORD_PLACEHOLDER"
+        ' The restorer reads every backup with ImportInfo.EncryptionPassword, so the export uses that one.
+        mb.ExportInfo.EncryptionPassword = mb.ImportInfo.EncryptionPassword
         mb.ExportInfo.GetTotalRowsBeforeExport = True
         mb.ExportInfo.IntervalForProgressReport = 1000
         ' For DB_Name "Main", table "Users" and Engine "SQLITE", the name is
@@ -77,6 +78,13 @@ Public Class Form1
 
         Dim Rev As String = FileVersionInfo.GetVersionInfo(Application.ExecutablePath).FileMajorPart
         Me.Text = "Zentaza Backup  v" & My.Application.Info.Version.ToString & " Rev." & Rev.ToString & " ( " & Kicker & " )"
+        OK_Button.Enabled = True
+        ' A Task Scheduler run (argument T) ends by itself once the backup is done.
+        If My.Application.CommandLineArgs.Contains("T") Then BeginInvoke(New MethodInvoker(AddressOf Close))
+    End Sub
+
+    Private Sub OK_Button_Click(sender As Object, e As EventArgs) Handles OK_Button.Click
+        Close()
     End Sub
 
     Private Sub Form1_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing

@@ -10,12 +10,12 @@ Imports Common
 Public Class Med_Selection
 
     ''' <summary>
-    ''' Writes DSPREPRINT.TXT in the data directory. The first line is the first patient's Guid.
+    ''' Writes the reprint job file (Non_SQL.DispReprint) in the data directory. The first line is the first patient's Guid.
     ''' Each patient group then has a rebuilt patient line, a "T" mode line and an "I" line,
     ''' followed by one line per checked medication.
     ''' </summary>
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
-        Dim Path As String = Global.Common.SQL_Cls.DataDir & "\DSPREPRINT.TXT"
+        Dim Path As String = Global.Common.SQL_Cls.DataDir & Global.Common.Non_SQL.DispReprint
         Dim Patient_SElected_Tag_Str As String()
         Dim Wr As StreamWriter
         Dim Last_Patient_Guid As String = ""

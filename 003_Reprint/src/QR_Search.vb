@@ -58,7 +58,7 @@ Public Class QR_Search
             ' Cells(0) is the hidden GUID column. Packs are passed in grid order.
             List_Of_Packs.Add(DataGridView1.Rows(x).Cells(0).Value.ToString)
         Next
-        Common.MDC_QR_Generate(List_Of_Packs, Config, DB_To_Use, Common.DataDir & "\DSPREPRINT.TXT")
+        Common.MDC_QR_Generate(List_Of_Packs, Config, DB_To_Use, Common.DataDir & Global.Common.Non_SQL.DispReprint)
         TextBox1.Text = ""
         TextBox1.Focus()
     End Sub
@@ -69,7 +69,7 @@ Public Class QR_Search
         For x = 0 To DataGridView1.Rows.Count - 1
             List_Of_Packs.Add(DataGridView1.Rows(x).Cells(0).Value.ToString)
         Next
-        Common.MVR_QR_Generate(List_Of_Packs, DB_To_Use, Common.DataDir & "\DSPREPRINT.TXT")
+        Common.MVR_QR_Generate(List_Of_Packs, DB_To_Use, Common.DataDir & Global.Common.Non_SQL.DispReprint)
         TextBox1.Text = ""
         TextBox1.Focus()
     End Sub

@@ -477,7 +477,7 @@ Module Reprint_Module
         '-------- Now we Save the File
         '
         If NPrnStruc.Count > 0 Then
-            OutFile = SQL_Cls.DataDir & "\DSPREPRINT.TXT"
+            OutFile = SQL_Cls.DataDir & Non_SQL.DispReprint
             Dim PrtStream As New StreamWriter(OutFile, False)
 
             Dim OutLine As String = ""
@@ -530,7 +530,7 @@ Module Reprint_Module
                 MDC_File.Add(fargs)
 
             Next
-            Common.MDC_File_Generate(MDC_File, Config, DB_To_Use, SQL_Cls.DataDir & "\DSPREPRINT.TXT")
+            Common.MDC_File_Generate(MDC_File, Config, DB_To_Use, SQL_Cls.DataDir & Non_SQL.DispReprint)
         End If
 
     End Sub
@@ -760,7 +760,7 @@ Module Reprint_Module
         '
         '-------- Now we Save the File
         '
-        Dim PrtStream As New StreamWriter(SQL_Cls.DataDir & "\DSPREPRINT.TXT", False)
+        Dim PrtStream As New StreamWriter(SQL_Cls.DataDir & Non_SQL.DispReprint, False)
         PrtStream.Write(Cmn_Nonsql.AES_Encrypt(rawdata.TrimEnd(vbNewLine)))
         PrtStream.Close()
         PrtStream.Dispose()
@@ -939,6 +939,7 @@ Module Reprint_Module
             fargs.File = Reprint.DataGridView2.SelectedRows.Item(J).Cells(6).Value.ToString
             fargs.Fline = Reprint.DataGridView2.SelectedRows.Item(J).Cells(7).Value.ToString
             fargs.Label_Type = Reprint.MVR_Select.Text
+            MVR_File.Add(fargs)
         Next
 
 
@@ -971,7 +972,7 @@ Module Reprint_Module
             End If
             com.Dispose()
 
-            Common.MVR_File_Generate_New(TStampList, Config, DB_To_Use, SQL_Cls.DataDir & "\DSPREPRINT.TXT", Reprint.MVR_Select.Text)
+            Common.MVR_File_Generate_New(TStampList, Config, DB_To_Use, SQL_Cls.DataDir & Non_SQL.DispReprint, Reprint.MVR_Select.Text)
         Else
             MsgBox("Cannot Produce MVR for this Printout.")
         End If
@@ -1240,7 +1241,7 @@ Module Reprint_Module
         '
         '-------- Now we Save the File
         '
-        OutFile = SQL_Cls.DataDir & "\DSPORIG.TXT"
+        OutFile = SQL_Cls.DataDir & Non_SQL.DispOrig
         Dim PrtStream As New StreamWriter(OutFile)
         PrtStream.Write(Cmn_Nonsql.AES_Encrypt(TstampStruc.TrimEnd(vbNewLine)))
         PrtStream.Close()
@@ -1440,7 +1441,7 @@ Module Reprint_Module
     End Sub
 
     Public Sub ReprintListToolStripMenuItem_Click(sender As Object, e As EventArgs)
-        Dim OutFile As String = SQL_Cls.DataDir & "\DSPREPRINT.TXT"
+        Dim OutFile As String = SQL_Cls.DataDir & Non_SQL.DispReprint
         Dim PrtStream As StreamWriter
         Dim i As Integer
         Dim rowstr As String
@@ -1858,7 +1859,7 @@ Module Reprint_Module
 
             Next
 
-            Common.SNList_File_Generate_Old(FileChoice, SQL_Cls.DataDir & "\DSPREPRINT.TXT", DB_To_Use)
+            Common.SNList_File_Generate_Old(FileChoice, SQL_Cls.DataDir & Non_SQL.DispReprint, DB_To_Use)
         Else
 
             Dim TStamp_List As New List(Of String)
@@ -1888,7 +1889,7 @@ Module Reprint_Module
 
             End If
 
-            Common.SNList_File_Generate_New(TStamp_List, SQL_Cls.DataDir & "\DSPREPRINT.TXT", DB_To_Use)
+            Common.SNList_File_Generate_New(TStamp_List, SQL_Cls.DataDir & Non_SQL.DispReprint, DB_To_Use)
         End If
 
         Connection.Dispose()

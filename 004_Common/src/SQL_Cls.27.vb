@@ -110,6 +110,12 @@ Partial Public Class SQL_Cls
         Cfg.Backup_Password = ""
         Cfg.Backup_Corporate = False
         Cfg.Backup_Archive = True
+        Cfg.Backup_Check = True
+        Cfg.Backup_Frequency = "Every Day"
+        Cfg.Backup_Day = "Sunday"
+        Cfg.Backup_Copies = 10
+        Cfg.Backup_Drug_DB = True
+        Cfg.Backup_Pill_Photos = True
         Cfg.Backup_In_Progress = ""
         Cfg.Backup_Alert = ""
 

@@ -82,6 +82,18 @@ Partial Public Class SQL_Cls
                             Config.Backup_Password = Cmn_NonSQL.AES_Decrypt(ValueCharStr)
                         Case "BACKUP ARCHIVE"
                             Config.Backup_Archive = CBool(ValueCharStr)
+                        Case "BACKUP CHECK"
+                            Config.Backup_Check = CBool(ValueCharStr)
+                        Case "BACKUP FREQUENCY"
+                            Config.Backup_Frequency = ValueCharStr
+                        Case "BACKUP DAY"
+                            Config.Backup_Day = ValueCharStr
+                        Case "BACKUP COPIES"
+                            Config.Backup_Copies = ValueIntInt
+                        Case "BACKUP DRUG DB"
+                            Config.Backup_Drug_DB = CBool(ValueCharStr)
+                        Case "BACKUP PILL PHOTOS"
+                            Config.Backup_Pill_Photos = CBool(ValueCharStr)
                         Case "BACKUP IN PROGRESS"
                             Config.Backup_In_Progress = CStr(ValueCharStr)
                         Case "ICON AM"

@@ -39,6 +39,12 @@ Partial Public Class SQL_Cls
                         Case "BACKUP PASSWORD" : Config.Backup_Password = Cmn_NonSQL.AES_Decrypt(ValueChar)
                         Case "BACKUP ARCHIVE" : Config.Backup_Archive = ValueChar
                         Case "BACKUP IN PROGRESS" : Config.Backup_In_Progress = ValueChar
+                        Case "BACKUP CHECK" : Config.Backup_Check = ValueChar
+                        Case "BACKUP FREQUENCY" : Config.Backup_Frequency = ValueChar
+                        Case "BACKUP DAY" : Config.Backup_Day = ValueChar
+                        Case "BACKUP COPIES" : Config.Backup_Copies = ValueInt
+                        Case "BACKUP DRUG DB" : Config.Backup_Drug_DB = ValueChar
+                        Case "BACKUP PILL PHOTOS" : Config.Backup_Pill_Photos = ValueChar
                     End Select
                 End While
             Catch Ex As Exception

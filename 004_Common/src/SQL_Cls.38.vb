@@ -324,6 +324,10 @@ Partial Public Class SQL_Cls
 
     Public Class SQLite_Connectors
         Public Const Verify_Patient As Int32 = 1
+        Public Enum Access_Type As Int32
+            Reader = 0
+            Writer = 1
+        End Enum
         Public Conn As SQLiteConnection
         Public Cmd As SQLiteCommand
         Public Rdr As SQLiteDataReader
@@ -383,7 +387,7 @@ Partial Public Class SQL_Cls
         End Sub
     End Class
 
-    Public Class SQL_Connectors
+    Public Class SQL_Connectors : Implements IDisposable
         Public Enum Database As Int32
             Shadow_Minder = 1
         End Enum
@@ -398,7 +402,7 @@ Partial Public Class SQL_Cls
             Cmd = Conn.CreateCommand()
         End Sub
 
-        Public Sub Dispose()
+        Public Sub Dispose() Implements IDisposable.Dispose
             If Not Rdr Is Nothing Then
                 Try
                     If Not Rdr.IsClosed Then

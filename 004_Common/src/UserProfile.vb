@@ -242,9 +242,9 @@ Public Class UserProfile
         FQL.Dispose()
     End Function
 
-    Public Function Validate_Authentification(ByVal Function_Name As String) As Users_Profile_Struc
+    Public Function Validate_Authentification(ByVal Function_Name As String, Optional ByVal WS_ID As String = "") As Users_Profile_Struc
         Dim UsrProfile As Users_Profile_Struc = Init_User_Profile()
-        Dim logged_Userid As String = User_Logged_On(Cmn_NonsqL.GetVirtualWorkstationId)
+        Dim logged_Userid As String = User_Logged_On(If(WS_ID = "", Cmn_NonsqL.GetVirtualWorkstationId, WS_ID))
         If logged_Userid = "" Then
             MsgBox("Please Logon in Zentaza before accessing this function")
             Return UsrProfile

@@ -47,23 +47,23 @@ Module Backup_Module
 
     Sub Startup_Tasks()
         ' Each call adds another Tick handler.
-        AddHandler Timer1.Tick, AddressOf Timer1_Tick
+        AddHandler Form1.Timer1.Tick, AddressOf Timer1_Tick
         Common.Exec_Load_Common_Config(Cmn_Config, -1)
 
-        DB_Backup_Lbl.Visible = False
-        DB_Backup_Progressbar.Visible = False
-        Backup_Table_Progress.Visible = False
-        Table_Progress_Lbl.Visible = False
-        OK_Button.Enabled = False
-        Backup_Error.Visible = False
-        Backup_Success.Visible = False
-        Backup_Estimate_Lbl.Visible = False
-        Backup_Speed_Lbl.Visible = False
-        ProgressBar1.Value = 0
-        Backup_Dtl.Text = "Backup Initial Steps"
-        Refresh()
+        Form1.DB_Backup_Lbl.Visible = False
+        Form1.DB_Backup_Progressbar.Visible = False
+        Form1.Backup_Table_Progress.Visible = False
+        Form1.Table_Progress_Lbl.Visible = False
+        Form1.OK_Button.Enabled = False
+        Form1.Backup_Error.Visible = False
+        Form1.Backup_Success.Visible = False
+        Form1.Backup_Estimate_Lbl.Visible = False
+        Form1.Backup_Speed_Lbl.Visible = False
+        Form1.ProgressBar1.Value = 0
+        Form1.Backup_Dtl.Text = "Backup Initial Steps"
+        Form1.Refresh()
         Common.DoEvents()
-        Timer1.Start()
+        Form1.Timer1.Start()
 
     End Sub
 
@@ -75,7 +75,7 @@ Module Backup_Module
         Base_Total_Time = 0
 
         Try
-            BRS = MySQL_Backup(Backup_Port)
+            BRS = Form1.MySQL_Backup(Backup_Port)
             If BRS.Export_Successful = False Then
                 DoLog_Debug("Error Backing Up : " & Tbl_List(Tbl_No).DB_Name & "." & Tbl_List(Tbl_No).Tb_Name & " Msg =  " & BRS.Return_Msg)
                 Backup_Details.Add("Error Backing Up : " & Tbl_List(Tbl_No).DB_Name & "." & Tbl_List(Tbl_No).Tb_Name & "  Msg = " & BRS.Return_Msg)
@@ -234,12 +234,12 @@ Module Backup_Module
             ' A table with zero rows makes the ratio infinite or NaN. CInt then throws an
             ' OverflowException and the catch skips this refresh.
             Backup_Percentage = CInt(Args.CurrentRowIndexInCurrentTable / Args.TotalRowsInCurrentTable * 100)
-            Backup_Table_Progress.Value = Math.Min(Backup_Percentage, 100)
+            Form1.Backup_Table_Progress.Value = Math.Min(Backup_Percentage, 100)
             Pct = CSng(Args.CurrentRowIndexInCurrentTable / Args.TotalRowsInCurrentTable)
             Backup_Total_Progress = CSng((Cur_Total_Rows + Args.CurrentRowIndexInCurrentTable) / Total_Table_Rows)
             ' Maps the overall fraction into the Start_PCT..End_PCT slice of ProgressBar1. With 10
             ' and 45 at half done, 10 + 35 * 0.5 = 27.5, which rounds to 28.
-            ProgressBar1.Value = CInt(Start_PCT + (End_PCT - Start_PCT) * Backup_Total_Progress)
+            Form1.ProgressBar1.Value = CInt(Start_PCT + (End_PCT - Start_PCT) * Backup_Total_Progress)
             '** Estimate Remaining time for file
             Backup_Current_Time = CSng((Now - CurFile_Start).TotalMilliseconds / Pct / 1000)
             If Base_Total_Time = 0 Then Base_Total_Time = CInt(Backup_Current_Time)
@@ -248,15 +248,15 @@ Module Backup_Module
             ' The label only changes when the estimate drops, so the shown time never climbs back
             ' up. Doit resets Base_Total_Time to 0 for each table.
             If Backup_Current_Time < Base_Total_Time Then
-                Backup_Estimate_Lbl.Text = "Current Table Estimate Backup Time : " & Backup_Current_Time.ToString("0") & " seconds"
+                Form1.Backup_Estimate_Lbl.Text = "Current Table Estimate Backup Time : " & Backup_Current_Time.ToString("0") & " seconds"
                 Base_Total_Time = CInt(Backup_Current_Time)
             End If
             '** Calculate Backup Speed
             Backup_Speed = CInt((Cur_Total_Rows + Args.CurrentRowIndexInCurrentTable) / (Now - DB_Backup_Start_Time).TotalSeconds)
-            Backup_Speed_Lbl.Text = "Backup Speed at : " & Backup_Speed.ToString("0") & " rows / second"
+            Form1.Backup_Speed_Lbl.Text = "Backup Speed at : " & Backup_Speed.ToString("0") & " rows / second"
             '*** Update Pct
             Backup_Percentage = CInt((Cur_Total_Rows + Args.CurrentRowIndexInCurrentTable) / Total_Table_Rows * 100)
-            DB_Backup_Progressbar.Value = Math.Min(Backup_Percentage, 100)
+            Form1.DB_Backup_Progressbar.Value = Math.Min(Backup_Percentage, 100)
             Common.DoEvents()
         Catch
             'Nothing - Just being invalid data here
@@ -310,14 +310,14 @@ Module Backup_Module
 
     Sub Backup_Databases(Start_PCT As Integer, End_PCT As Integer)
 
-        DB_Backup_Progressbar.Value = 0
-        DB_Backup_Lbl.Visible = True
-        DB_Backup_Progressbar.Visible = True
-        Backup_Table_Progress.Visible = True
-        Table_Progress_Lbl.Visible = True
-        Backup_Estimate_Lbl.Visible = True
-        Backup_Speed_Lbl.Visible = True
-        Backup_Dtl.Text = "Backup Databases"
+        Form1.DB_Backup_Progressbar.Value = 0
+        Form1.DB_Backup_Lbl.Visible = True
+        Form1.DB_Backup_Progressbar.Visible = True
+        Form1.Backup_Table_Progress.Visible = True
+        Form1.Table_Progress_Lbl.Visible = True
+        Form1.Backup_Estimate_Lbl.Visible = True
+        Form1.Backup_Speed_Lbl.Visible = True
+        Form1.Backup_Dtl.Text = "Backup Databases"
 
         DB_Backup_Start_Time = Now
 
@@ -331,8 +331,8 @@ Module Backup_Module
             ' Tbl_No and CurFile_Start must be set before RunWorkerAsync, since Doit and the time
             ' estimate read them.
             Tbl_No = i
-            DB_Backup_Lbl.Text = "Exporting : " & Tbl_List(i).DB_Name & ", Table : " & Tbl_List(i).Tb_Name
-            Backup_Table_Progress.Value = 0
+            Form1.DB_Backup_Lbl.Text = "Exporting : " & Tbl_List(i).DB_Name & ", Table : " & Tbl_List(i).Tb_Name
+            Form1.Backup_Table_Progress.Value = 0
             Common.DoEvents()
             DoLog_Debug("Executing Export of : " & Tbl_List(i).DB_Name & ", Table : " & Tbl_List(i).Tb_Name)
             CurFile_Start = Now
@@ -346,10 +346,10 @@ Module Backup_Module
         End While
 
         D.Dispose()
-        DB_Backup_Lbl.Visible = False
-        DB_Backup_Progressbar.Visible = False
-        Backup_Table_Progress.Visible = False
-        Table_Progress_Lbl.Visible = False
+        Form1.DB_Backup_Lbl.Visible = False
+        Form1.DB_Backup_Progressbar.Visible = False
+        Form1.Backup_Table_Progress.Visible = False
+        Form1.Table_Progress_Lbl.Visible = False
 
     End Sub
 
@@ -669,10 +669,10 @@ Module Backup_Module
             Success_Tables = 0
 
             Form1.Label1.Text = "Backup in Progress .... Please wait"
-            DB_Backup_Lbl.Visible = False
-            DB_Backup_Progressbar.Visible = False
-            Backup_Table_Progress.Visible = False
-            Table_Progress_Lbl.Visible = False
+            Form1.DB_Backup_Lbl.Visible = False
+            Form1.DB_Backup_Progressbar.Visible = False
+            Form1.Backup_Table_Progress.Visible = False
+            Form1.Table_Progress_Lbl.Visible = False
 
             ' Both ports are set: Common.MySQL_Auth for the shared helpers, and Backup_Port for
             ' the exports and checks in this module.
@@ -701,17 +701,17 @@ Module Backup_Module
                     GoTo Exit_Bup_Folder
                 End Try
             End If
-            OK_Button.Enabled = False
-            Backup_Error.Visible = False
-            Backup_Success.Visible = False
-            If My.Application.Info.Version.Major >= 11 And SQL_Instances.Count > 1 Then Label1.Text = "Backup Port #" & SQL_Instances(Inst).Port.ToString & " in Progress .... Please wait"
-            ProgressBar1.Value = 0
-            Refresh()
+            Form1.OK_Button.Enabled = False
+            Form1.Backup_Error.Visible = False
+            Form1.Backup_Success.Visible = False
+            If My.Application.Info.Version.Major >= 11 And SQL_Instances.Count > 1 Then Form1.Label1.Text = "Backup Port #" & SQL_Instances(Inst).Port.ToString & " in Progress .... Please wait"
+            Form1.ProgressBar1.Value = 0
+            Form1.Refresh()
             Common.DoEvents()
 
             'Cleanup Folders
-            Backup_Dtl.Text = "Cleaning Data Folder"
-            Refresh()
+            Form1.Backup_Dtl.Text = "Cleaning Data Folder"
+            Form1.Refresh()
             Common.DoEvents()
 
             ' Leftovers from an earlier run are removed first, since CopyFile, MoveFile and
@@ -721,9 +721,9 @@ Module Backup_Module
             Empty_Folder(SQL_Cls.DataDir, "*.SQLITEBKP")
             Empty_Folder(SQL_Cls.DataDir, "*.MYSQLBKP")
 
-            ProgressBar1.Value = 5
-            Backup_Dtl.Text = "Verifying Disk Space"
-            Refresh()
+            Form1.ProgressBar1.Value = 5
+            Form1.Backup_Dtl.Text = "Verifying Disk Space"
+            Form1.Refresh()
             Common.DoEvents()
 
             DoLog_Debug("Verifying if Drug Database Backup Required")
@@ -736,10 +736,10 @@ Module Backup_Module
             DoLog_Debug("Verifying Disk Space")
             'Check if enough disk space available:
             If Calc_Disk_Space(REG_CS, Backup_Port) Then
-                ProgressBar1.Value = 10
+                Form1.ProgressBar1.Value = 10
                 DoLog_Debug("Backup Started for Port #" & Backup_Port.ToString)
-                Backup_Dtl.Text = "Backing Up Databases"
-                Refresh()
+                Form1.Backup_Dtl.Text = "Backing Up Databases"
+                Form1.Refresh()
                 Common.DoEvents()
 
                 Try
@@ -761,15 +761,15 @@ Module Backup_Module
                     Err_Found = True
                 End If
 
-                ProgressBar1.Value = 45
+                Form1.ProgressBar1.Value = 45
                 DoLog_Debug("Database Exports Completed")
-                Backup_Table_Progress.Visible = False
-                DB_Backup_Progressbar.Visible = False
-                DB_Backup_Lbl.Visible = False
-                Table_Progress_Lbl.Visible = False
-                Backup_Estimate_Lbl.Visible = False
-                Backup_Speed_Lbl.Visible = False
-                Backup_Dtl.Text = "Gathering File List to Backup "
+                Form1.Backup_Table_Progress.Visible = False
+                Form1.DB_Backup_Progressbar.Visible = False
+                Form1.DB_Backup_Lbl.Visible = False
+                Form1.Table_Progress_Lbl.Visible = False
+                Form1.Backup_Estimate_Lbl.Visible = False
+                Form1.Backup_Speed_Lbl.Visible = False
+                Form1.Backup_Dtl.Text = "Gathering File List to Backup "
                 Common.DoEvents()
 
                 '**Backup Zentaza File
@@ -784,7 +784,7 @@ Module Backup_Module
                     End If
 
                     backup_file = Temp_Backup_Folder & Backup_Main_File
-                    Backup_Dtl.Text = "File : " & Backup_Main_File
+                    Form1.Backup_Dtl.Text = "File : " & Backup_Main_File
 
                     'Copy All files in Progamdata other than Exe, Jpg, Temp, SQLITE-*, BKP and Zip files to Zentaza_zip directory
                     For i As Integer = 0 To ProgramData_Files_To_Copy.Count - 1
@@ -797,8 +797,8 @@ Module Backup_Module
                         Catch
                         End Try
                     Next i
-                    ProgressBar1.Value = 50
-                    Backup_Dtl.Text = "Creating Zip File"
+                    Form1.ProgressBar1.Value = 50
+                    Form1.Backup_Dtl.Text = "Creating Zip File"
                     DoLog_Debug("Creating Main Zip File")
                     Try
                         ' The *.*BKP pattern picks up both SQLITEBKP and MYSQLBKP exports. Drug,
@@ -817,10 +817,10 @@ Module Backup_Module
                         Next i
 
                         'Now zip all the files
-                        DB_Backup_Lbl.Text = "Compressing Backup Files"
-                        DB_Backup_Progressbar.Value = 0
-                        DB_Backup_Lbl.Visible = True
-                        DB_Backup_Progressbar.Visible = True
+                        Form1.DB_Backup_Lbl.Text = "Compressing Backup Files"
+                        Form1.DB_Backup_Progressbar.Value = 0
+                        Form1.DB_Backup_Lbl.Visible = True
+                        Form1.DB_Backup_Progressbar.Visible = True
                         Common.DoEvents()
                         Cur_Files = My.Computer.FileSystem.GetFiles(ToZip_Folder, FileIO.SearchOption.SearchTopLevelOnly, "*.*")
                         If Cur_Files.Count > 0 Then
@@ -847,8 +847,8 @@ Module Backup_Module
                     DoLog_Debug("Main Backup File Successful !")
                 End If
 
-                ProgressBar1.Value = 55
-                DB_Backup_Progressbar.Visible = False
+                Form1.ProgressBar1.Value = 55
+                Form1.DB_Backup_Progressbar.Visible = False
                 Common.DoEvents()
                 '**Backup Drug File
                 Try
@@ -864,7 +864,7 @@ Module Backup_Module
                         End If
 
                         drug_backup_file = Temp_Backup_Folder & Backup_Drug_File
-                        Backup_Dtl.Text = "File : " & Backup_Drug_File
+                        Form1.Backup_Dtl.Text = "File : " & Backup_Drug_File
                         Try
                             Cur_Files = My.Computer.FileSystem.GetFiles(Temp_Backup_Folder, FileIO.SearchOption.SearchTopLevelOnly, "ZENTAZA-NDC*.*BKP")
                             For i As Integer = 0 To Cur_Files.Count - 1
@@ -896,8 +896,8 @@ Module Backup_Module
                     DoLog_Debug("Drug Database Backup Successful !")
                 End If
 
-                ProgressBar1.Value = 60
-                DB_Backup_Progressbar.Visible = False
+                Form1.ProgressBar1.Value = 60
+                Form1.DB_Backup_Progressbar.Visible = False
                 Common.DoEvents()
                 '**Backup Photo File
                 Try
@@ -910,7 +910,7 @@ Module Backup_Module
                             Backup_Pill_Photo_File = "\BACKUP ZENTAZA_PHOTOS " & Format(Now, "yyyy-MM-dd HH.mm.ss").ToString & "_" & My.Application.Info.Version.ToString & "-" & Kicker & "-V4.zip"
                         End If
                         photo_backup_file = Temp_Backup_Folder & Backup_Pill_Photo_File
-                        Backup_Dtl.Text = "File : " & Backup_Pill_Photo_File
+                        Form1.Backup_Dtl.Text = "File : " & Backup_Pill_Photo_File
                         Try
                             ' This takes every export whose name contains _PHOTOS, which covers
                             ' both photo databases.
@@ -944,8 +944,8 @@ Module Backup_Module
                     DoLog_Debug("Pill Photos Backup Successful !")
                 End If
 
-                ProgressBar1.Value = 65
-                DB_Backup_Progressbar.Visible = False
+                Form1.ProgressBar1.Value = 65
+                Form1.DB_Backup_Progressbar.Visible = False
                 Common.DoEvents()
                 '**Backup Archive Database
                 Try
@@ -958,7 +958,7 @@ Module Backup_Module
                             Backup_Arch_File = "\BACKUP ZENTAZA_ARCHIVE " & Format(Now, "yyyy-MM-dd HH.mm.ss").ToString & "_" & My.Application.Info.Version.ToString & "-" & Kicker & "-V4.zip"
                         End If
                         arch_backup_file = Temp_Backup_Folder & Backup_Arch_File
-                        Backup_Dtl.Text = "File : " & Backup_Arch_File
+                        Form1.Backup_Dtl.Text = "File : " & Backup_Arch_File
                         Try
                             Cur_Files = My.Computer.FileSystem.GetFiles(Temp_Backup_Folder, FileIO.SearchOption.SearchTopLevelOnly, "ZENTAZAARCH*.*BKP")
                             For i As Integer = 0 To Cur_Files.Count - 1
@@ -1083,9 +1083,9 @@ Module Backup_Module
                 'Copy Main Backup File to Final Location
                 If My.Computer.FileSystem.FileExists(backup_file) Then
                     Try
-                        DB_Backup_Lbl.Text = "Copying Main Backup File to Final Location"
+                        Form1.DB_Backup_Lbl.Text = "Copying Main Backup File to Final Location"
                         My.Computer.FileSystem.CopyFile(backup_file, Backup_Folder & "\" & Backup_Main_File)
-                        ProgressBar1.Value = 70
+                        Form1.ProgressBar1.Value = 70
                         Common.DoEvents()
                         Try
                             ' Each temp zip is deleted only after its copy has succeeded, so a
@@ -1102,14 +1102,14 @@ Module Backup_Module
                 If My.Computer.FileSystem.FileExists(drug_backup_file) Then
                     Try
                         DoLog_Debug("Copying Drug Database Backup File at Final Location")
-                        DB_Backup_Lbl.Text = "Copying Drug Database Backup File to Final Location"
+                        Form1.DB_Backup_Lbl.Text = "Copying Drug Database Backup File to Final Location"
                         My.Computer.FileSystem.CopyFile(drug_backup_file, Backup_Folder & "\" & Backup_Drug_File)
-                        ProgressBar1.Value = 73
+                        Form1.ProgressBar1.Value = 73
                         Common.DoEvents()
 
                         Try
                             My.Computer.FileSystem.DeleteFile(drug_backup_file)
-                            ProgressBar1.Value = 75
+                            Form1.ProgressBar1.Value = 75
                             Common.DoEvents()
                         Catch ex As Exception
                             DoLog_Debug("Error Deleting File " & drug_backup_file & " - " & ex.Message)
@@ -1124,14 +1124,14 @@ Module Backup_Module
                 If My.Computer.FileSystem.FileExists(photo_backup_file) Then
                     Try
                         DoLog_Debug("Copying Pill Photos Zip File at Final Location")
-                        DB_Backup_Lbl.Text = "Copying Pill Photos Backup File to Final Location"
+                        Form1.DB_Backup_Lbl.Text = "Copying Pill Photos Backup File to Final Location"
                         My.Computer.FileSystem.CopyFile(photo_backup_file, Backup_Folder & "\" & Backup_Pill_Photo_File)
-                        ProgressBar1.Value = 77
+                        Form1.ProgressBar1.Value = 77
                         Common.DoEvents()
 
                         Try
                             My.Computer.FileSystem.DeleteFile(photo_backup_file)
-                            ProgressBar1.Value = 80
+                            Form1.ProgressBar1.Value = 80
                             Common.DoEvents()
                         Catch ex As Exception
                             DoLog_Debug("Error Deleting File " & photo_backup_file & " - " & ex.Message)
@@ -1146,14 +1146,14 @@ Module Backup_Module
                 If My.Computer.FileSystem.FileExists(arch_backup_file) Then
                     Try
                         DoLog_Debug("Copying Archive Zip File at Final Location")
-                        DB_Backup_Lbl.Text = "Copying Archive Backup File to Final Location"
+                        Form1.DB_Backup_Lbl.Text = "Copying Archive Backup File to Final Location"
                         My.Computer.FileSystem.CopyFile(arch_backup_file, Backup_Folder & "\" & Backup_Arch_File)
-                        ProgressBar1.Value = 82
+                        Form1.ProgressBar1.Value = 82
                         Common.DoEvents()
 
                         Try
                             My.Computer.FileSystem.DeleteFile(arch_backup_file)
-                            ProgressBar1.Value = 85
+                            Form1.ProgressBar1.Value = 85
                             Common.DoEvents()
                         Catch ex As Exception
                             DoLog_Debug("Error Deleting File " & arch_backup_file & " - " & ex.Message)
@@ -1191,7 +1191,7 @@ Exit_Bup_Folder:
         Next Inst
 
         Debug_File = SQL_Cls.DataDir & "\Service.log"
-        Backup_Dtl.Visible = False
+        Form1.Backup_Dtl.Visible = False
 
     End Sub
 
@@ -1210,17 +1210,17 @@ Exit_Bup_Folder:
 
     Sub Log_Final_Backup_Result(Backup_Folder As String, Backup_Tstamp As String, PortNo As Integer)
 
-        ProgressBar1.Value = 96
-        DB_Backup_Lbl.Visible = False
+        Form1.ProgressBar1.Value = 96
+        Form1.DB_Backup_Lbl.Visible = False
         Common.DoEvents()
 
         If Err_Found Then
-            Backup_Success.Text = "Error during Backup !"
-            Backup_Success.BackColor = Color.Red
+            Form1.Backup_Success.Text = "Error during Backup !"
+            Form1.Backup_Success.BackColor = Color.Red
             Common.Log_Backup_History("Backup Failed - See details", CDate(Backup_Tstamp), PortNo)
         Else
             Common.Log_Backup_History("Backup Successful !", CDate(Backup_Tstamp), PortNo)
-            Backup_Success.Text = "Backup Successful !"
+            Form1.Backup_Success.Text = "Backup Successful !"
         End If
 
         'Clean Folders
@@ -1228,14 +1228,14 @@ Exit_Bup_Folder:
         Empty_Folder(Temp_Backup_Folder, "*.SQLITEBKP")
         Empty_Folder(Temp_Backup_Folder, "*.MYSQLBKP")
         Empty_Folder(ToZip_Folder)
-        ProgressBar1.Value = 97
+        Form1.ProgressBar1.Value = 97
         Common.DoEvents()
         Common.Clean_Backup_Copies(Backup_Folder, 10, CDate(Backup_Tstamp), PortNo)
         ' The current log exists by now, since DoLog_Debug has written to it during the run.
         ' Reading the length of a missing file would throw.
         KeepLast2MBOfFile(Debug_File)
 
-        ProgressBar1.Value = 98
+        Form1.ProgressBar1.Value = 98
         Common.DoEvents()
 
     End Sub
@@ -1245,7 +1245,7 @@ Exit_Bup_Folder:
     ''' Timer1 runs only once, because the first tick stops it.
     ''' </summary>
     Sub Timer1_Tick(sender As Object, e As EventArgs)
-        Timer1.Stop()
+        Form1.Timer1.Stop()
     End Sub
 
     ''' <summary>

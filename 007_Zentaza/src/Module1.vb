@@ -119,6 +119,8 @@ Module Module1
 
         Common.Exec_Load_Config(Full_Config, False, True)
         Config.Common = Full_Config.Common
+        MySQL_Auth = Common.MySQL_Auth
+        Startup_Tasks()
         ' A non-blank static GUID takes priority over the stored Machine_GUID.
         If Config.Common.Static_Machine_GUID.Trim.Length > 0 Then
             Machine_GUID = Config.Common.Static_Machine_GUID
@@ -203,8 +205,8 @@ Module Module1
         ' Archiving runs two hours after Backup_Time. For example, a backup at 01:00 means
         ' archiving at 03:00.
         If (Now().AddHours(-2).TimeOfDay.ToString.Substring(0, 5) = Config.Common.Backup_Time.Substring(0, 5)) Then
-            Common.Move_History_To_Archive(Config.Common.Retention_Period)
-            Common.Archive_Cleanup(Config.Common.Archive_Period)
+            Common.Move_History_To_Archive(Config.Common.Retention_Period, 0, Common.MySQL_Auth.Port)
+            Common.Archive_Cleanup(Config.Common.Archive_Period, 0, Common.MySQL_Auth.Port)
         End If
 
         ' The nightly check of the SQLite files runs at 03:00 only when MySQL is on localhost.

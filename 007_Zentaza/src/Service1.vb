@@ -59,6 +59,6 @@ Public Class Service1
     <System.Diagnostics.DebuggerStepThrough()>
     Private Sub InitializeComponent()
         components = New System.ComponentModel.Container()
-        Me.ServiceName = "Service1"
+        Me.ServiceName = "Zentaza_Service"
     End Sub
 End Class

@@ -62,7 +62,7 @@ Public Class Thread_Stats
         Dim SendStats As String = Cmn_NonSQL.Return_HTTP_Stats_Msg(Xmit_Stats)
         Try
             Dim STR As New StringContent(SendStats, System.Text.Encoding.UTF8, "text/xml")
-            Dim Msg As HttpResponseMessage = Await httpclient.PostAsync(Config.Common.BridaRia_URL, STR)
+            Dim Msg As HttpResponseMessage = Await httpclient.PostAsync(Config.Common.Zentaza_Service_URL, STR)
             Dim Resp As String = Await Msg.Content.ReadAsStringAsync()
             If Msg.IsSuccessStatusCode Then
                 Dim Return_Struc As Xmit_Stats_Data_Struc = Cmn_NonSQL.Return_HTTP_Stats_Response(Resp)
@@ -78,17 +78,17 @@ Public Class Thread_Stats
                     End If
                     ' A version is stored only if it contains a dot.
                     If Return_Struc.Version.Contains(".") Then
-                        Common.Save_Local_Config_Element("NEW_VERSION", Return_Struc.Version)
+                        Common.Save_Local_Config_Element("NEW_VERSION", Return_Struc.Version, 0, "Y", "Public", False)
                     End If
 
                 End If
                 ' Any success status clears the stored web error, even when Processed_Ok is false.
                 Common.Delete_Local_Web_Error(ThreadName)
             Else
-                Common.Save_Local_Web_Error(ThreadName, System.Reflection.MethodInfo.GetCurrentMethod.Name, "HTTP status: " & Msg.StatusCode, $"End Stats WebService at {Config.Common.BridaRia_URL}")
+                Common.Save_Local_Web_Error(ThreadName, System.Reflection.MethodInfo.GetCurrentMethod.Name, "HTTP status: " & Msg.StatusCode, $"End Stats WebService at {Config.Common.Zentaza_Service_URL}")
             End If
         Catch ex As Exception
-            Common.Save_Local_Web_Error(ThreadName, System.Reflection.MethodInfo.GetCurrentMethod.Name, ex.Message, $"End Stats WebService at {Config.Common.BridaRia_URL}")
+            Common.Save_Local_Web_Error(ThreadName, System.Reflection.MethodInfo.GetCurrentMethod.Name, ex.Message, $"End Stats WebService at {Config.Common.Zentaza_Service_URL}")
         End Try
         Me.Dispose()
     End Sub

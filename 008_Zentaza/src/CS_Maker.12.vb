@@ -6,6 +6,11 @@ Imports System.IO
 Partial Public Class CS_Maker
     Inherits System.Windows.Forms.Form
 
+    ' Connector kind passed to SQL_Connectors / SQLite_Connectors for the custom-set database.
+    Private Enum SQL_1 As Int32
+        TA_Primary_Connection = 1
+    End Enum
+
 #Region " Events"
 
 

@@ -277,7 +277,7 @@ Partial Public Class CS_Maker
             HScrollBar1.Maximum = 850
             dgvHdr1.ClearSelection()
             ' Hdr_Format is set to the grid being edited ("1" or "2") before that grid is redrawn.
-            Std.Hdr_Format = "1"
+            Config.Std.Hdr_Format = "1"
             If dgvHdr1.RowCount > 0 Then
                 dgvHdr1.CurrentCell = dgvHdr1.Rows(0).Cells(0)
                 dgvHdr1.Rows(0).Selected = True
@@ -314,7 +314,7 @@ Partial Public Class CS_Maker
             Txt_Maxwidth.Visible = False
 
             dgvHDR2.ClearSelection()
-            Std.Hdr_Format = "2"
+            Config.Std.Hdr_Format = "2"
             If dgvHDR2.RowCount > 0 Then
                 dgvHDR2.CurrentCell = dgvHDR2.Rows(0).Cells(0)
                 dgvHDR2.Rows(0).Selected = True
@@ -389,7 +389,7 @@ Partial Public Class CS_Maker
 
             ' 2] Set View type to Standard HDR View or PRN HDR View:
 
-            If Std.PRN_Std_Hdr Then
+            If Config.Std.PRN_Std_Hdr Then
                 ' The PRN tab picks its view from PRN_Std_Hdr and always redraws both header and
                 ' blisters, whatever the previous view.
                 Cur_View = "S"
@@ -636,23 +636,23 @@ Partial Public Class CS_Maker
         ' Loc Can be either "HDR" or "CELL"
         If Loc = "HDR" Then
             ' Expiry Date can only be displayed on Top of HDR.
-            If Print_Type = "PRN" And (Std.Expiry_On_HDR = "PRN" Or Std.Expiry_On_HDR = "BOTH") _
-            And Std.Expiry_Period_PRN > 0 Then
-                If Std.Expiry_CalcDate = 0 Then ' From Start Date (Printed or Current)
+            If Print_Type = "PRN" And (Config.Std.Expiry_On_HDR = "PRN" Or Config.Std.Expiry_On_HDR = "BOTH") _
+            And Config.Std.Expiry_Period_PRN > 0 Then
+                If Config.Std.Expiry_CalcDate = 0 Then ' From Start Date (Printed or Current)
                     ' .Date drops the time of day, so a 30-day period from a start at 14:00 gives
                     ' midnight of the day 30 days later. The same period counted from Now gives
                     ' the same day whenever the card is printed on the start day.
-                    RX_Expiry = Start_Date.AddDays(Std.Expiry_Period_PRN).Date
-                ElseIf Std.Expiry_CalcDate = 1 Then ' From Date of PRINTING
-                    RX_Expiry = Now.AddDays(Std.Expiry_Period_PRN).Date
+                    RX_Expiry = Start_Date.AddDays(Config.Std.Expiry_Period_PRN).Date
+                ElseIf Config.Std.Expiry_CalcDate = 1 Then ' From Date of PRINTING
+                    RX_Expiry = Now.AddDays(Config.Std.Expiry_Period_PRN).Date
                 End If
-            ElseIf Print_Type = "STD" And (Std.Expiry_On_HDR = "STD" Or Std.Expiry_On_HDR = "BOTH") _
-            And Std.Expiry_Period > 0 Then
+            ElseIf Print_Type = "STD" And (Config.Std.Expiry_On_HDR = "STD" Or Config.Std.Expiry_On_HDR = "BOTH") _
+            And Config.Std.Expiry_Period > 0 Then
 
-                If Std.Expiry_CalcDate = 0 Then ' From Start Date (Printed or Current)
-                    RX_Expiry = Start_Date.AddDays(Std.Expiry_Period).Date
-                ElseIf Std.Expiry_CalcDate = 1 Then ' From Date of PRINTING
-                    RX_Expiry = Now.AddDays(Std.Expiry_Period).Date
+                If Config.Std.Expiry_CalcDate = 0 Then ' From Start Date (Printed or Current)
+                    RX_Expiry = Start_Date.AddDays(Config.Std.Expiry_Period).Date
+                ElseIf Config.Std.Expiry_CalcDate = 1 Then ' From Date of PRINTING
+                    RX_Expiry = Now.AddDays(Config.Std.Expiry_Period).Date
                 End If
             Else
                 RX_Expiry = #12/31/2099#  ' Assures that by default Expiry Date Should never show in a Variable Field.
@@ -660,17 +660,17 @@ Partial Public Class CS_Maker
 
         ElseIf Loc = "CELL" Then
             ' Expiry Date can only be displayed inside a cell.
-            If Print_Type = "PRN" And (Std.Expiry_Within_cell = "PRN" Or Std.Expiry_Within_cell = "BOTH") And Std.Expiry_Period_PRN > 0 Then
-                If Std.Expiry_CalcDate = 0 Then ' From Start Date (Printed or Current)
-                    RX_Expiry = Start_Date.AddDays(Std.Expiry_Period_PRN).Date
-                ElseIf Std.Expiry_CalcDate = 1 Then ' From Date of PRINTING
-                    RX_Expiry = Now.AddDays(Std.Expiry_Period_PRN).Date
+            If Print_Type = "PRN" And (Config.Std.Expiry_Within_cell = "PRN" Or Config.Std.Expiry_Within_cell = "BOTH") And Config.Std.Expiry_Period_PRN > 0 Then
+                If Config.Std.Expiry_CalcDate = 0 Then ' From Start Date (Printed or Current)
+                    RX_Expiry = Start_Date.AddDays(Config.Std.Expiry_Period_PRN).Date
+                ElseIf Config.Std.Expiry_CalcDate = 1 Then ' From Date of PRINTING
+                    RX_Expiry = Now.AddDays(Config.Std.Expiry_Period_PRN).Date
                 End If
-            ElseIf Print_Type = "STD" And (Std.Expiry_Within_cell = "STD" Or Std.Expiry_Within_cell = "BOTH") And Std.Expiry_Period > 0 Then
-                If Std.Expiry_CalcDate = 0 Then ' From Start Date (Printed or Current)
-                    RX_Expiry = Start_Date.AddDays(Std.Expiry_Period).Date
-                ElseIf Std.Expiry_CalcDate = 1 Then ' From Date of PRINTING
-                    RX_Expiry = Now.AddDays(Std.Expiry_Period).Date
+            ElseIf Print_Type = "STD" And (Config.Std.Expiry_Within_cell = "STD" Or Config.Std.Expiry_Within_cell = "BOTH") And Config.Std.Expiry_Period > 0 Then
+                If Config.Std.Expiry_CalcDate = 0 Then ' From Start Date (Printed or Current)
+                    RX_Expiry = Start_Date.AddDays(Config.Std.Expiry_Period).Date
+                ElseIf Config.Std.Expiry_CalcDate = 1 Then ' From Date of PRINTING
+                    RX_Expiry = Now.AddDays(Config.Std.Expiry_Period).Date
                 End If
             Else
                 RX_Expiry = #12/31/2099#   ' Assures that by default Expiry Date Should never show in a Variable Field.

@@ -52,7 +52,7 @@ Partial Public Class Form1
     End Sub
 
     Sub Save_Click(sender As Object, e As EventArgs) Handles OK_Button.Click
-        Call Validate_Change_In_Config()
+        Call Validate_Change_In_Config(False)
         Call Save_Config()
         ' Detaching the cancel handler stops Me.Close() from also running the cancel path after a
         ' successful save. If it was never attached, this does nothing.
@@ -61,7 +61,7 @@ Partial Public Class Form1
     End Sub
 
     Sub Save_it(sender As Object, e As EventArgs) Handles Save_Btn.Click
-        Call Validate_Change_In_Config()
+        Call Validate_Change_In_Config(False)
         Call Save_Config()
         ' Setting TopMost on and then off again brings the form to the front after saving without
         ' leaving it above other windows.
@@ -189,7 +189,7 @@ Partial Public Class Form1
     ''' and the Change_Store event function is called to reset all items and collections of the newly created Store
     ''' </summary>
     Private Sub New_Store_Btn_Click(sender As Object, e As EventArgs) Handles New_Store_Btn.Click
-        Call Validate_Change_In_Config()
+        Call Validate_Change_In_Config(False)
         ' The user is prompted only when Validate_Change_In_Config has queued save commands.
         If Save_Cfg_Cmds.Count > 0 Then
             If MsgBox("Configuration has changed.  Do you want to Save before adding a New Store ?", MsgBoxStyle.YesNoCancel) = MsgBoxResult.Yes Then
@@ -231,7 +231,7 @@ Partial Public Class Form1
             ' The store is queued in Deleted_Stores before Save_Config runs, so that save
             ' processes the deletion.
             Deleted_Stores.Add(StoreDelete)
-            Call Validate_Change_In_Config()
+            Call Validate_Change_In_Config(False)
             Call Save_Config()
             Call ReLoad_Config(Curr_Cfg_No)
             ' After the reload the removed store's index is no longer meaningful, so the form

@@ -208,8 +208,8 @@ Partial Public Class SecurityCenter
     ''' </summary>
     Private Function Validate_Admin_UserId() As Boolean
         Validate_Admin_UserId = False
-        Dim SQL_Connectors As New Common.SQL_Cls.SQL_Connectors(1)
-        If Common.OpenConnection2(SQL_Connectors.Conn, Common.SQL_Cls.SECURITY_DB, True, True) Then
+        Dim SQL_Connectors As New Global.Common.SQL_Cls.SQL_Connectors(1)
+        If Common.OpenConnection2(SQL_Connectors.Conn, Global.Common.SQL_Cls.SECURITY_DB, True, True) Then
             SQL_Connectors.Cmd.CommandText = "SELECT A.USER_ID, COUNT(*) "
             SQL_Connectors.Cmd.CommandText += "FROM USERS A LEFT JOIN USER_BY_ROLES B ON A.USER_ID = B.USER_ID "
             SQL_Connectors.Cmd.CommandText += "LEFT JOIN FUNCTION_BY_ROLES C ON B.ROLE_ID = C.ROLE_ID "
@@ -276,9 +276,9 @@ Partial Public Class SecurityCenter
     ''' Fills Chooser.dgv_List with the query's columns and rows, then shows Chooser modally.
     ''' </summary>
     Public Sub Run_Report(ByVal Query As String)
-        Dim SQL_Connectors As New Common.SQL_Cls.SQL_Connectors(1)
+        Dim SQL_Connectors As New Global.Common.SQL_Cls.SQL_Connectors(1)
         Dim Row_Cnt As Integer = 0
-        If Common.OpenConnection2(SQL_Connectors.Conn, Common.SQL_Cls.SECURITY_DB, True, True) Then
+        If Common.OpenConnection2(SQL_Connectors.Conn, Global.Common.SQL_Cls.SECURITY_DB, True, True) Then
             SQL_Connectors.Cmd.CommandText = Query
             SQL_Connectors.Rdr = SQL_Connectors.Cmd.ExecuteReader()
             If SQL_Connectors.Rdr.HasRows Then
@@ -378,9 +378,9 @@ Partial Public Class SecurityCenter
     ''' message appears.
     ''' </summary>
     Public Function Check_Logon_errors() As Boolean
-        Dim SQL_Connectors As New Common.SQL_Cls.SQL_Connectors(1)
+        Dim SQL_Connectors As New Global.Common.SQL_Cls.SQL_Connectors(1)
         Dim Num_Rows As Integer = 0
-        If Common.OpenConnection2(SQL_Connectors.Conn, Common.SQL_Cls.SECURITY_DB, True, True) Then
+        If Common.OpenConnection2(SQL_Connectors.Conn, Global.Common.SQL_Cls.SECURITY_DB, True, True) Then
             SQL_Connectors.Cmd.CommandText = "SELECT COUNT(*) FROM LOGS"
             SQL_Connectors.Cmd.CommandText += " WHERE LOG_EVENT IN (1,2) AND "
             SQL_Connectors.Cmd.CommandText += " TSTMP >= '" + Format(Rpt_From_TimePicker.Value, "yyyy-MM-dd HH:mm:ss") + "' AND TSTMP < '" + Format(Rpt_To_TimePicker.Value.AddDays(1), "yyyy-MM-dd") + "'"
@@ -396,9 +396,9 @@ Partial Public Class SecurityCenter
         End If
     End Function
     Public Function Check_Access_Revoked() As Boolean
-        Dim SQL_Connectors As New Common.SQL_Cls.SQL_Connectors(1)
+        Dim SQL_Connectors As New Global.Common.SQL_Cls.SQL_Connectors(1)
         Dim Num_Rows As Integer = 0
-        If Common.OpenConnection2(SQL_Connectors.Conn, Common.SQL_Cls.SECURITY_DB, True, True) Then
+        If Common.OpenConnection2(SQL_Connectors.Conn, Global.Common.SQL_Cls.SECURITY_DB, True, True) Then
             SQL_Connectors.Cmd.CommandText = "SELECT COUNT(*) FROM LOGS"
             SQL_Connectors.Cmd.CommandText += " WHERE LOG_EVENT = 3 AND "
             SQL_Connectors.Cmd.CommandText += " TSTMP >= '" + Format(Rpt_From_TimePicker.Value, "yyyy-MM-dd HH:mm:ss") + "' AND TSTMP < '" + Format(Rpt_To_TimePicker.Value.AddDays(1), "yyyy-MM-dd") + "'"
@@ -418,9 +418,9 @@ Partial Public Class SecurityCenter
     ''' Rpt_Show_Btn_Click, or the pre-check and the report disagree.
     ''' </summary>
     Public Function Check_Security_Activity() As Boolean
-        Dim SQL_Connectors As New Common.SQL_Cls.SQL_Connectors(1)
+        Dim SQL_Connectors As New Global.Common.SQL_Cls.SQL_Connectors(1)
         Dim Num_Rows As Integer = 0
-        If Common.OpenConnection2(SQL_Connectors.Conn, Common.SQL_Cls.SECURITY_DB, True, True) Then
+        If Common.OpenConnection2(SQL_Connectors.Conn, Global.Common.SQL_Cls.SECURITY_DB, True, True) Then
             SQL_Connectors.Cmd.CommandText = "SELECT COUNT(*) FROM LOGS"
             SQL_Connectors.Cmd.CommandText += " WHERE LOG_EVENT IN (3,8,9,10,12,13,14) AND "
             SQL_Connectors.Cmd.CommandText += " TSTMP >= '" + Format(Rpt_From_TimePicker.Value, "yyyy-MM-dd HH:mm:ss") + "' AND TSTMP < '" + Format(Rpt_To_TimePicker.Value.AddDays(1), "yyyy-MM-dd") + "'"
@@ -439,9 +439,9 @@ Partial Public Class SecurityCenter
     ''' Mirrors the inactive-users report query with COUNT(*) in place of USER_NAME.
     ''' </summary>
     Public Function Check_Inactive_Users() As Boolean
-        Dim SQL_Connectors As New Common.SQL_Cls.SQL_Connectors(1)
+        Dim SQL_Connectors As New Global.Common.SQL_Cls.SQL_Connectors(1)
         Dim Num_Rows As Integer = 0
-        If Common.OpenConnection2(SQL_Connectors.Conn, Common.SQL_Cls.SECURITY_DB, True, True) Then
+        If Common.OpenConnection2(SQL_Connectors.Conn, Global.Common.SQL_Cls.SECURITY_DB, True, True) Then
             SQL_Connectors.Cmd.CommandText = "SELECT COUNT(*) FROM USERS T1 WHERE T1.USER_ID NOT IN (1,2,3) AND NOT EXISTS ("
             SQL_Connectors.Cmd.CommandText += " SELECT USERID FROM LOGS T2 WHERE T1.USER_ID = T2.USERID AND "
             SQL_Connectors.Cmd.CommandText += " TSTMP >= '" + Format(Rpt_From_TimePicker.Value, "yyyy-MM-dd HH:mm:ss") + "' AND TSTMP < '" + Format(Rpt_To_TimePicker.Value.AddDays(1), "yyyy-MM-dd") + "')"
@@ -463,10 +463,10 @@ Partial Public Class SecurityCenter
     ''' False is returned.
     ''' </summary>
     Public Function Load_User_Activity_CB() As Boolean
-        Dim SQL_Connectors As New Common.SQL_Cls.SQL_Connectors(1)
+        Dim SQL_Connectors As New Global.Common.SQL_Cls.SQL_Connectors(1)
 
         ComboBox2.Items.Clear()
-        If Common.OpenConnection2(SQL_Connectors.Conn, Common.SQL_Cls.SECURITY_DB, True, True) Then
+        If Common.OpenConnection2(SQL_Connectors.Conn, Global.Common.SQL_Cls.SECURITY_DB, True, True) Then
             SQL_Connectors.Cmd.CommandText = "SELECT DISTINCT USER_NAME FROM LOGS T1, USERS T2"
             SQL_Connectors.Cmd.CommandText += " WHERE LOG_EVENT IN (0,4,6,7) AND USER_ID NOT IN (1,2,3) AND "
             SQL_Connectors.Cmd.CommandText += " TSTMP >= '" + Format(Rpt_From_TimePicker.Value, "yyyy-MM-dd HH:mm:ss") + "' AND TSTMP < '" + Format(Rpt_To_TimePicker.Value.AddDays(1), "yyyy-MM-dd") + "'"

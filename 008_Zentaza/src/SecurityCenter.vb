@@ -5,6 +5,7 @@ Imports Zentaza.Common.SQL_Cls
 
 Partial Public Class SecurityCenter
     Inherits System.Windows.Forms.Form
+    Dim Cfg1 As Non_SQL.Common_Config_Struc
 
     Friend WithEvents Custom_Set_CB As System.Windows.Forms.CheckBox
     Friend WithEvents Label20 As System.Windows.Forms.Label

@@ -41,7 +41,7 @@ Public Class Thread_Error
         Dim ErrMsg As String = ""
         Dim Max As Integer = 0
 
-        If OpenConnection2(DB_Conn.Conn, Common.Error_DataBase, True, True) Then
+        If Common.OpenConnection2(DB_Conn.Conn, Common.Error_DataBase, True, True) Then
 
             DB_Conn.Cmd.CommandText = "SELECT ARG, ERROR, CNT, METHOD, FROM_TSTMP, TO_TSTMP " & _
                 "FROM WEB_ERROR " & _
@@ -97,7 +97,7 @@ Public Class Thread_Error
     Sub Delete_DB_Errors()
         Dim DB_Conn As New SQLite_Connectors(SQLite_Connectors.Access_Type.Reader)
         Dim Errors As Integer = 0
-        If OpenConnection2(DB_Conn.Conn, Common.Error_DataBase, True, True) Then
+        If Common.OpenConnection2(DB_Conn.Conn, Common.Error_DataBase, True, True) Then
             DB_Conn.Trx = DB_Conn.Conn.BeginTransaction()
             DB_Conn.Cmd.Transaction = DB_Conn.Trx
 

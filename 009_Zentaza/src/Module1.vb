@@ -33,6 +33,10 @@ Module Module1
     Dim Restore_Detail1 As Restore_Detail_Struc
     Public Restore_Details_List As List(Of Restore_Detail_Struc) = New List(Of Restore_Detail_Struc)
     Public Restore_Progress_List As List(Of Restore_Progress) = New List(Of Restore_Progress)
+    ' Read by DB_Update_Only (017's copy).
+    Public Error_List As New List(Of String)
+    Public Error_Count As Integer = 0
+    Public CurPatch_No As String = System.Diagnostics.FileVersionInfo.GetVersionInfo(Application.ExecutablePath).FileMajorPart
 
 
     Public Structure Restore_Detail_Struc
@@ -182,6 +186,11 @@ Module Module1
             Restore_Dialog.ProgressBar1.Value = Start_Pct + (Cur_Bytes / Total_Bytes) * Range_Pct
             Common.DoEvents()
         Next
+        'Wait ending of last thread
+        Do While D.IsBusy
+            Threading.Thread.Sleep(Wait_Time)
+            Show_Table_Progress(Wait_Time)
+        Loop
     End Sub
 
     Public Function Skip_Restore(Table As String, DB As String) As Boolean

@@ -23,7 +23,7 @@ Partial Public Class MedInfo
         Clr_Photo.Visible = False
         Button1.Visible = False
 
-        Exec_Load_Config(Config, True, True, False, False, -1)
+        Common.Exec_Load_Config(Config, True, True, False, False, -1)
 
         If Config.Common.Security_Auto_Logoff > 0 Then
             Auto_Logoff_Timer.Enabled = True
@@ -68,7 +68,7 @@ Partial Public Class MedInfo
         End If
 
         Set_Leave_Open_Fields()
-        Set_Field_Visibility_Based_On_Security(Me, Main_Leave_Open, Can_Edit)
+        Cmn_NonSQL.Set_Field_Visibility_Based_On_Security(Me, Main_Leave_Open, Can_Edit)
 
         Application.EnableVisualStyles()
 
@@ -97,9 +97,9 @@ Partial Public Class MedInfo
             Set_buttons()
         End If
 
-        Custom1_Lbl.Text = Get_Title(Config.Std(0).Field_Titles, "L"c, "NDC_CUSTOM1")
-        Custom2_Lbl.Text = Get_Title(Config.Std(0).Field_Titles, "L"c, "NDC_CUSTOM2")
-        Custom3_lbl.Text = Get_Title(Config.Std(0).Field_Titles, "L"c, "NDC_CUSTOM3")
+        Custom1_Lbl.Text = Cmn_NonSQL.Get_Title(Config.Std(0).Field_Titles, "L"c, "NDC_CUSTOM1")
+        Custom2_Lbl.Text = Cmn_NonSQL.Get_Title(Config.Std(0).Field_Titles, "L"c, "NDC_CUSTOM2")
+        Custom3_lbl.Text = Cmn_NonSQL.Get_Title(Config.Std(0).Field_Titles, "L"c, "NDC_CUSTOM3")
 
         ' Attached last so the assignments made during load do not count as user edits.
         Set_TextChanged_Handlers()
@@ -263,7 +263,7 @@ Partial Public Class MedInfo
         Custom2.Text = ""
         Custom3.Text = ""
 
-        If OpenConnection2(objConnectors.Conn, Drug_DataBase, True, True) Then
+        If Common.OpenConnection2(objConnectors.Conn, Common.Drug_DataBase, True, True) Then
             objConnectors.Cmd.CommandText = "SELECT CUSTOM1, CUSTOM2, CUSTOM3 FROM CUSTOM "
             objConnectors.Cmd.CommandText &= " WHERE NDC_NO = @NDC"
             objConnectors.Cmd.Parameters.AddWithValue("@NDC", NDC)
@@ -309,7 +309,7 @@ Partial Public Class MedInfo
         Manual_Status.Clear()
         Reset_Auto_Logoff_Timer()
 
-        If OpenConnection2(objConnectors.Conn, Drug_DataBase, True, True) Then
+        If Common.OpenConnection2(objConnectors.Conn, Common.Drug_DataBase, True, True) Then
             Q_Name = Drug_Name.Text.Trim.ToUpper
             objConnectors.Cmd.CommandText = "SELECT DRUG_NAME, NDC_NO, DRUG_DESC, DRUG_FORM, DRUG_BATCH, DRUG_EXPIRY, SIDE_EFFECTS, BRAND_NAME, DRUG_MFG, SPC_PROCESS, GENERIC_NAME, CSA_SCHEDULE, IMPRINT, PHOTO_ID, MANUAL_STATUS, CAUTION, MATCH11, ACTIVE, HD_GROUP"
             objConnectors.Cmd.CommandText &= " FROM NDC WHERE DRUG_NAME LIKE @NAME ORDER BY NDC_NO"

@@ -66,7 +66,7 @@ Public Class PrintAll_Dialog
                 For X = 0 To Temp_File_Line.Count - 1
                     Temp += Temp_File_Line(X) & ControlChars.CrLf        ' Save all as drug records
                 Next
-                file = New System.IO.StreamWriter(Common.SQL_Cls.DataDir & Common.Non_SQL.DispManual, False)
+                file = New System.IO.StreamWriter(Global.Common.SQL_Cls.DataDir & Global.Common.Non_SQL.DispManual, False)
                 file.Write(Cmn_NonSQL.AES_Encrypt(Temp.TrimEnd(ControlChars.CrLf)))
                 file.Close()
                 file.Dispose()

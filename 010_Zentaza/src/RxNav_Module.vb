@@ -1,4 +1,4 @@
-Imports Zentaza.Common
+Imports Common
 Imports System.Net.Http.Headers
 Imports System.Text
 Imports System.Xml
@@ -327,7 +327,7 @@ Module RxNav_Module
     Private Function Get_New_RxNav_NDC_List(url As String, Master_NDc As String) As List(Of NDC_List_Struc)
         Dim Lst As New List(Of NDC_List_Struc)
         Try
-            Dim XmlResp = httpClient.GetAsync(url).GetAwaiter().GetResult()
+            Dim XmlResp = httpClient.GetAsync(Non_SQL.Server_URL(url)).GetAwaiter().GetResult()
             If XmlResp.IsSuccessStatusCode Then
                 Dim xmlString = XmlResp.Content.ReadAsStringAsync().GetAwaiter().GetResult()
                 Dim xmlResource = XDocument.Parse(xmlString)
@@ -373,7 +373,7 @@ Module RxNav_Module
             ' requests.
             httpClient.DefaultRequestHeaders.Accept.Clear()
             httpClient.DefaultRequestHeaders.Accept.Add(New MediaTypeWithQualityHeaderValue("application/xml"))
-            Dim XmlResp = httpClient.GetAsync(url).GetAwaiter().GetResult()
+            Dim XmlResp = httpClient.GetAsync(Non_SQL.Server_URL(url)).GetAwaiter().GetResult()
             If XmlResp.IsSuccessStatusCode Then
                 Dim xmlString = XmlResp.Content.ReadAsStringAsync().GetAwaiter().GetResult()
                 Dim xmlResource = XDocument.Parse(xmlString)
@@ -620,7 +620,7 @@ Module RxNav_Module
         ' NDC_Properties ends in "id=", so the NDC is appended as the query value.
         Dim url As String = NDC_Properties & row.NDC_No ' always active here
         Try
-            Dim XmlResp = httpClient.GetAsync(url).GetAwaiter().GetResult()
+            Dim XmlResp = httpClient.GetAsync(Non_SQL.Server_URL(url)).GetAwaiter().GetResult()
             If XmlResp.IsSuccessStatusCode Then
                 Dim xmlString = XmlResp.Content.ReadAsStringAsync().GetAwaiter().GetResult()
                 Dim xmlResource = XDocument.Parse(xmlString)
@@ -662,7 +662,7 @@ Module RxNav_Module
 
         ' This request is outside the Try, so a network exception reaches the caller. The result
         ' is Nothing when the element is absent, and "" on a failed status or unparsable XML.
-        Dim XmlResp = httpClient.GetAsync(url).GetAwaiter().GetResult()
+        Dim XmlResp = httpClient.GetAsync(Non_SQL.Server_URL(url)).GetAwaiter().GetResult()
         If XmlResp.IsSuccessStatusCode Then
             Dim xmlString = XmlResp.Content.ReadAsStringAsync().GetAwaiter().GetResult()
             Dim x As XElement
@@ -686,7 +686,7 @@ Module RxNav_Module
     Private Function Get_RxNav_Related_Property(url As String) As List(Of ConceptProperties)
         Dim Lst As New List(Of ConceptProperties)
         Try
-            Dim XmlResp = httpClient.GetAsync(url).GetAwaiter().GetResult()
+            Dim XmlResp = httpClient.GetAsync(Non_SQL.Server_URL(url)).GetAwaiter().GetResult()
             If XmlResp.IsSuccessStatusCode Then
                 Dim xmlString = XmlResp.Content.ReadAsStringAsync().GetAwaiter().GetResult
                 Dim xmlResource = XDocument.Parse(xmlString)

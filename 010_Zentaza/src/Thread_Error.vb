@@ -20,7 +20,7 @@ Public Class Thread_Error
     Private Errors_Sent As Integer = 0
     Private Max_Web_Date As String = ""
     Private Max_Oth_Date As String = ""
-    Private Xmit_Stats As Xmit_Stats_Data_Struc = Tormebex_Module.Cmn_NonSQL.Reset_Xmit_Stats
+    Private Xmit_Stats As Xmit_Stats_Data_Struc = Medinfo_Module.Cmn_NonSQL.Reset_Xmit_Stats
     Private Store_No As Integer = 0
     Private Log_Events As New List(Of String)
 
@@ -43,7 +43,7 @@ Public Class Thread_Error
             ' run from also calling back into this instance.
             AddHandler Stats_Client.OnError, AddressOf Thread_Error_Session_Rejected
             AddHandler Stats_Client.OnSuccess_S, AddressOf Receive_Stats_Response
-            Stats_Client.Socket_Client(Tormebex_Module.Cmn_NonSQL.Return_Socket_Msg(Xmit_Stats))
+            Stats_Client.Socket_Client(Medinfo_Module.Cmn_NonSQL.Return_Socket_Msg(Xmit_Stats))
         Catch ex As Exception
             Thread_Error_Session_Rejected(ex.Message)
         End Try
@@ -88,7 +88,7 @@ Public Class Thread_Error
         Dim Err_Msgs As String = ""
         Dim Oth_Cnt As Integer = 0
 
-        If Tormebex_Module.Common.OpenConnection2(Db.Conn, Tormebex_Module.Common.Error_DataBase, True, True) Then
+        If Medinfo_Module.Common.OpenConnection2(Db.Conn, Medinfo_Module.Common.Error_DataBase, True, True) Then
             ' Only WEB_ERROR rows with CNT above 1 are sent and later deleted.
             Db.Cmd.CommandText = "SELECT ARG, ERROR, CNT, METHOD, FROM_TSTMP, TO_TSTMP FROM WEB_ERROR WHERE CNT > 1 ORDER BY TO_TSTMP "
             Db.Rdr = Db.Cmd.ExecuteReader
@@ -132,7 +132,7 @@ Public Class Thread_Error
         Dim Db As New SQLite_Connectors(1)
         Dim Err_Cnt As Integer = 0
 
-        If Tormebex_Module.Common.OpenConnection2(Db.Conn, Tormebex_Module.Common.Error_DataBase, True, True) Then
+        If Medinfo_Module.Common.OpenConnection2(Db.Conn, Medinfo_Module.Common.Error_DataBase, True, True) Then
             Db.Trx = Db.Conn.BeginTransaction
             Db.Cmd.Transaction = Db.Trx
             ' Only rows up to the newest TO_TSTMP that was read are deleted, so errors logged
@@ -173,19 +173,19 @@ Public Class Thread_Error
         ' When Cfg equals the default value, the configuration is reloaded instead of being taken
         ' from the caller.
         If Not Cfg.Equals(Nothing) Then
-            Tormebex_Module.Config.Common = Cfg
+            Medinfo_Module.Config.Common = Cfg
         Else
-            Call Tormebex_Module.Common.Exec_Load_Common_Config(Tormebex_Module.Config.Common, -1)
+            Call Medinfo_Module.Common.Exec_Load_Common_Config(Medinfo_Module.Config.Common, -1)
         End If
         Store_No = 0
         Dim version As String = My.Application.Info.Version.ToString & " Rev." & System.Diagnostics.FileVersionInfo.GetVersionInfo(System.Windows.Forms.Application.ExecutablePath).FileMajorPart.ToString
         Xmit_Stats.Task = "CATCH_ERROR_59"
         ' Only the first pharmacy entry identifies the sender.
-        Xmit_Stats.Pharm_Name = Tormebex_Module.Config.Common.Pharm_Info(Store_No).Pharm_Name
-        Xmit_Stats.Pharm_Phone = Tormebex_Module.Config.Common.Pharm_Info(Store_No).Pharm_Phone
+        Xmit_Stats.Pharm_Name = Medinfo_Module.Config.Common.Pharm_Info(Store_No).Pharm_Name
+        Xmit_Stats.Pharm_Phone = Medinfo_Module.Config.Common.Pharm_Info(Store_No).Pharm_Phone
         ' The header fields are interface|city|version|machine, ending in "{/}". Error records are
         ' appended after it.
-        Xmit_Stats.Parameters = Tormebex_Module.Config.Common.Interface_Name & "|" & Tormebex_Module.Config.Common.Pharm_Info(Store_No).Pharm_City & "|" & version & "|" & My.Computer.Name & "{/}"
+        Xmit_Stats.Parameters = Medinfo_Module.Config.Common.Interface_Name & "|" & Medinfo_Module.Config.Common.Pharm_Info(Store_No).Pharm_City & "|" & version & "|" & My.Computer.Name & "{/}"
         Xmit_Stats.Return_Msg = ""
         Xmit_Stats.Version = version
         ' This holds the header length. If Get_DB_Errors adds nothing, there is nothing to report
@@ -195,9 +195,9 @@ Public Class Thread_Error
         If Xmit_Stats.Parameters.Length > Place_Ptr Then
             ' When no transport is allowed, the object is disposed without sending, and the errors
             ' stay in the database.
-            If Tormebex_Module.Config.Common.Comm_Method.StartsWith("W") And Not Tormebex_Module.Config.Common.Comm_Method_Disabled.Contains("12P") And Tormebex_Module.Config.Common.Zentaza_Service_URL.Trim.Length > 0 Then
+            If Medinfo_Module.Config.Common.Comm_Method.StartsWith("W") And Not Medinfo_Module.Config.Common.Comm_Method_Disabled.Contains("12P") And Medinfo_Module.Config.Common.Zentaza_Service_URL.Trim.Length > 0 Then
                 Me.Thread_Web.RunWorkerAsync()
-            ElseIf Tormebex_Module.Config.Common.Comm_Method.StartsWith("S") And Not Tormebex_Module.Config.Common.Comm_Method_Disabled.Contains("S") Then
+            ElseIf Medinfo_Module.Config.Common.Comm_Method.StartsWith("S") And Not Medinfo_Module.Config.Common.Comm_Method_Disabled.Contains("S") Then
                 Me.Thread_Socket.RunWorkerAsync()
             Else
                 Me.Dispose()
@@ -214,19 +214,19 @@ Public Class Thread_Error
         Using cts As New System.Threading.CancellationTokenSource(15000)
             Try
                 ' -------------------- 1) Préparer les données --------------------
-                Me.Log_Events.Add("Trying to send Errors to " & Tormebex_Module.Config.Common.Zentaza_Service_URL)
-                Dim request As String = Tormebex_Module.Cmn_NonSQL.Return_HTTP_Stats_Msg(Me.Xmit_Stats)
+                Me.Log_Events.Add("Trying to send Errors to " & Medinfo_Module.Config.Common.Zentaza_Service_URL)
+                Dim request As String = Medinfo_Module.Cmn_NonSQL.Return_HTTP_Stats_Msg(Me.Xmit_Stats)
                 Dim content As New StringContent(request, Encoding.UTF8, "text/xml")
 
                 ' -------------------- 2) Envoyer la requête --------------------
-                Dim response = Await Tormebex_Module.httpClient.PostAsync(Tormebex_Module.Config.Common.Zentaza_Service_URL, content, cts.Token)
+                Dim response = Await Medinfo_Module.httpClient.PostAsync(Medinfo_Module.Config.Common.Zentaza_Service_URL, content, cts.Token)
 
                 ' -------------------- 3) Traiter la réponse --------------------
                 If response.IsSuccessStatusCode Then
                     Dim responseString As String = Await response.Content.ReadAsStringAsync()
-                    Dim Return_Struc = Tormebex_Module.Cmn_NonSQL.Return_HTTP_Stats_Response(responseString)
+                    Dim Return_Struc = Medinfo_Module.Cmn_NonSQL.Return_HTTP_Stats_Response(responseString)
                     If Return_Struc.Processed_Ok Then
-                        Me.Log_Events.Add("✅ Success sending Errors to " & Tormebex_Module.Config.Common.Zentaza_Service_URL)
+                        Me.Log_Events.Add("✅ Success sending Errors to " & Medinfo_Module.Config.Common.Zentaza_Service_URL)
                         Me.Delete_DB_Errors()
                     Else
                         Me.Log_Events.Add("⚠ Le service a répondu mais Processed_Ok = False")
@@ -258,11 +258,11 @@ Public Class Thread_Error
             ' and unmanaged resources.
             If disposing Then
                 ' Dispose managed resources.
-                If Tormebex_Module.Config.Common.Debug_Active Or Tormebex_Module.Cmn_NonSQL.Is_Zentaza_Employee Then
+                If Medinfo_Module.Config.Common.Debug_Active Or Medinfo_Module.Cmn_NonSQL.Is_Zentaza_Employee Then
                     If Log_Events.Count > 0 Then
                         ' The request log file is shared, so writes go through a common lock.
                         ' Write failures are swallowed so that cleanup still finishes.
-                        SyncLock Tormebex_Module.Server_Request_FileLock
+                        SyncLock Medinfo_Module.Server_Request_FileLock
                             Try
                                 Using objWriter As New System.IO.StreamWriter(Global.Common.SQL_Cls.DataDir & "\" & "Server_Requests.log", True)
                                     objWriter.WriteLine(Format(Now, "yyyy-MM-dd HH:mm:ss") & " : Errors Thread")

@@ -60,7 +60,7 @@ Public Class Thread_Unhandled
     Public Sub Send_Unhandled(Sender As String, Msg As String, Print_Caller As String, InnerException As String, baseException As String,
                               TargetSite As String, Stack As String)
 
-        Exec_Load_Common_Config(Config.Common, -1)
+        Medinfo_Module.Common.Exec_Load_Common_Config(Config.Common, -1)
         ' The log then holds only this attempt.
         Unhandled_Events.Clear()
         Dim Prog_Version As String = My.Application.Info.Version.ToString & " Rev." &
@@ -127,7 +127,7 @@ Public Class Thread_Unhandled
 
         Catch Ex As Exception
             Unhandled_Events.Add("Error :" & Ex.Message)
-            Send_Error(System.Reflection.MethodBase.GetCurrentMethod().Name, Config.Common.Comm_Method, Ex.Message)
+            Medinfo_Module.Common.Send_Error(System.Reflection.MethodBase.GetCurrentMethod().Name, Config.Common.Comm_Method, Ex.Message)
             Dispose()
         End Try
 
@@ -195,7 +195,7 @@ Public Class Thread_Unhandled
             Unhandled_Events.Add("⏱ Timeout reached sending data Unhandled.")
         Catch ex As Exception
             Unhandled_Events.Add("❌ Exception HttpClient: " & ex.Message)
-            Save_Local_Web_Error(ThreadName, Config.Common.Comm_Method, ex.Message, "")
+            Medinfo_Module.Common.Save_Local_Web_Error(ThreadName, Config.Common.Comm_Method, ex.Message, "")
         Finally
             RaiseEvent Thread_Completed()
             Dispose()

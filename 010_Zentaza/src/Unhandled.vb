@@ -18,7 +18,7 @@ Public Class Unhandled
             Try
                 ' Reading MainModule throws for processes this one cannot inspect; the outer Try
                 ' skips them.
-                If procs(i).MainModule.FileName.StartsWith(Common.SQL_Cls.ProgramDir) Then
+                If procs(i).MainModule.FileName.StartsWith(Global.Common.SQL_Cls.ProgramDir) Then
                     Try
                         procs(i).CloseMainWindow()
                         procs(i).Kill()
@@ -37,7 +37,7 @@ Public Class Unhandled
 
     Private Sub Create_Error_File()
 
-        Dim Out_File_Path As String = IO.Path.Combine(Common.SQL_Cls.DataDir, "UNHANDLED.TXT")
+        Dim Out_File_Path As String = IO.Path.Combine(Global.Common.SQL_Cls.DataDir, "UNHANDLED.TXT")
 
         Try
 
@@ -45,7 +45,7 @@ Public Class Unhandled
             ' lookup still leaves the file overwritten.
             Using ErrLog As StreamWriter = New StreamWriter(Out_File_Path, False)
 
-                Dim Local_Pharm As Zentaza.Common.Non_SQL.Pharmacy_Struc = Medinfo_Module.Config.Common.Pharm_Info(Store_No)
+                Dim Local_Pharm As Global.Common.Non_SQL.Pharmacy_Struc = Medinfo_Module.Config.Common.Pharm_Info(Store_No)
 
                 ErrLog.WriteLine("Zentaza Unhandled : " + Local_Pharm.Pharm_Name)
                 ErrLog.WriteLine("Pharmacy Name :  " + Local_Pharm.Pharm_Name + vbCrLf)
@@ -228,7 +228,7 @@ Public Class Unhandled
 
         Dim procInfo As New ProcessStartInfo
         procInfo.UseShellExecute = True
-        procInfo.FileName = Common.SQL_Cls.ProgramDir + "\PriveRel.exe"
+        procInfo.FileName = Global.Common.SQL_Cls.ProgramDir + "\PriveRel.exe"
 
         procInfo.WindowStyle = ProcessWindowStyle.Normal
         ' runas asks for elevation; declining the prompt makes Start throw, which lands in the

@@ -7,6 +7,8 @@ Imports System.Drawing
 ''' </summary>
 Public Class WebCam
    Public Initial_Image As Drawing.Image
+   Dim hHwnd As Integer
+   Dim iDevice As Integer
 
    Private Sub LoadDeviceList()
       On Error Resume Next

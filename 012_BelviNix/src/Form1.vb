@@ -319,7 +319,7 @@ Public Class Form1
       currentMyZentazaService = New ServiceController("Zentaza_Service")
       ' This removes the service registration in case the uninstall left it behind. Only a failure
       ' to start sc.exe marks the uninstall as failed.
-      Zentaza_Installer_Process.StartInfo.FileName = "C:\Windows\System32\sc.exe"
+      Zentaza_Installer_Process.StartInfo.FileName = Path.Combine(Environment.SystemDirectory, "sc.exe")
       Zentaza_Installer_Process.StartInfo.Arguments = "DELETE Zentaza_Service"
       Zentaza_Installer_Process.StartInfo.RedirectStandardOutput = True
       Zentaza_Installer_Process.StartInfo.RedirectStandardError = True

@@ -6,8 +6,8 @@ Imports Main_Module
 Public Class Data_Loading
     Private Sub FormClosingDlg_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
-        Me.Icon = Get_App_Icon(False)
+        Me.Icon = Common.Get_App_Icon(False)
 
-        DoEvents()
+        Common.DoEvents()
     End Sub
 End Class

@@ -11,7 +11,7 @@ Public Class Export_Dialog
         Reset_Auto_Logoff_Timer()
         '''''VIDEO STEP 34
         FolderBrowserDialog1.ShowNewFolderButton = True
-        FolderBrowserDialog1.SelectedPath = Common.SQL_Cls.DataDir
+        FolderBrowserDialog1.SelectedPath = Global.Common.SQL_Cls.DataDir
         If FolderBrowserDialog1.ShowDialog() = DialogResult.OK Then
             ' The chosen path may not exist yet, so it is created here. A failure is only
             ' reported, and the export still goes on.

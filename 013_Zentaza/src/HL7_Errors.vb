@@ -22,7 +22,7 @@ Public Class HL7_Errors
         Dim tmp_Med_Name As String
         tmp_Med_Name = ""
 
-        Me.Icon = Get_App_Icon(False)
+        Me.Icon = Common.Get_App_Icon(False)
         Apply_Btn.Visible = False
 
         ' The designer adds six columns, so a seventh is a button column left from an earlier load
@@ -46,7 +46,7 @@ Public Class HL7_Errors
         ' it.
         DataGridView1.Columns.Insert(0, splitButton.Clone)
 
-        If OpenConnection2(tmp_SQL.Conn, Manual_Interface_DataBase, True, True) Then
+        If Common.OpenConnection2(tmp_SQL.Conn, Common.Manual_Interface_DataBase, True, True) Then
 
             DataGridView1.Rows.Clear()
 
@@ -110,7 +110,7 @@ Public Class HL7_Errors
     Private Sub Apply_Btn_Click(sender As Object, e As EventArgs) Handles Apply_Btn.Click
         Dim tmp_SQL As New SQL_Cls.SQL_Connectors(1)
 
-        If OpenConnection2(tmp_SQL.Conn, Manual_Interface_DataBase, True, True) Then
+        If Common.OpenConnection2(tmp_SQL.Conn, Common.Manual_Interface_DataBase, True, True) Then
             For z As Integer = 0 To DataGridView1.RowCount - 1
 
                 If DataGridView1.Rows(z).Cells(0).Value = "Ignore" Then
@@ -139,7 +139,7 @@ Public Class HL7_Errors
 
             tmp_SQL = New SQL_Cls.SQL_Connectors(1)
 
-            If OpenConnection2(tmp_SQL.Conn, Manual_Interface_DataBase, True, True) Then
+            If Common.OpenConnection2(tmp_SQL.Conn, Common.Manual_Interface_DataBase, True, True) Then
 
                 ' No WHERE clause, so rows already marked 'I' are deleted too.
                 tmp_SQL.Cmd.CommandText = "DELETE FROM HL7"

@@ -4,7 +4,7 @@ Public Class Import_A
         Dim CSV_File As New System.IO.StreamReader(Import_File.Text)
         ' Output always goes to this fixed name. The writer opens it with append False, so each
         ' conversion overwrites the last one.
-        Dim New_Import_File As String = Common.SQL_Cls.DataDir & "\" & "IMPORT_CSV.DAT"
+        Dim New_Import_File As String = Global.Common.SQL_Cls.DataDir & "\" & "IMPORT_CSV.DAT"
         ' Create a new file.
         ' Use a variable to facilitate cleanup.
         Dim TXT_file As New System.IO.StreamWriter(New_Import_File, False)
@@ -174,7 +174,7 @@ Public Class Import_A
             OpenFileDialog1.Filters.Add(New Microsoft.WindowsAPICodePack.Dialogs.CommonFileDialogFilter("EXPORT Files", "EXPORT ZENTAZA*.dat") With {.ShowExtensions = True})
         End If
         OpenFileDialog1.DefaultFileName = "EXPORT ZENTAZA*.dat"
-        OpenFileDialog1.InitialDirectory = Common.SQL_Cls.DataDir
+        OpenFileDialog1.InitialDirectory = Global.Common.SQL_Cls.DataDir
         OpenFileDialog1.Title = "Select an Export File...."
         OpenFileDialog1.Multiselect = False
 

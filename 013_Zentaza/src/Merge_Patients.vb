@@ -31,7 +31,7 @@ Public Class Merge_Patients
         ProgressBar1.Visible = True
 
 
-        If OpenConnection2(Cmn_SQL.Conn, Manual_Interface_DataBase, True, True) Then
+        If Common.OpenConnection2(Cmn_SQL.Conn, Common.Manual_Interface_DataBase, True, True) Then
             For Node_Pos = 0 To TreeView1.Nodes.Count - 1
                 If TreeView1.Nodes(Node_Pos).Checked Then
                     RtrnStr = Split(TreeView1.Nodes(Node_Pos).Tag, "|")
@@ -63,13 +63,13 @@ Public Class Merge_Patients
                         Cmn_SQL.Cmd.CommandText = " SELECT PILL_NO FROM MEDS WHERE IDNO = " & IDNO_List.Item(IDNO_List.Count - 1).ToString
                         Cmn_SQL.Rdr = Cmn_SQL.Cmd.ExecuteReader
                         While Cmn_SQL.Rdr.Read
-                            Med_Info1 = Read_Current_Med(IDNO_List.Item(IDNO_List.Count - 1), Cmn_SQL.Rdr(0))
+                            Med_Info1 = Common.Read_Current_Med(IDNO_List.Item(IDNO_List.Count - 1), Cmn_SQL.Rdr(0))
                             Med_Info2 = Cmn_NonSQL.Reset_Med_Info
                             Med_Info2.IDNO = IDNO_List.Item(IDNO_List.Count - 2)
                             Med_Info2.NAME = Med_Info1.NAME
                             Med_Info2.NDC = Med_Info1.NDC
 
-                            Med_Info2 = Search_Med(Med_Info2, Config.Common.Interface_Name)
+                            Med_Info2 = Common.Search_Med(Med_Info2, Config.Common.Interface_Name)
 
                             ' A Med_No of -1 means the target has no matching med, so the source
                             ' med is moved. After that, the order of checks is: same RXNO and NDC
@@ -118,7 +118,7 @@ Public Class Merge_Patients
                                 ' Example: "PILL_NO = |NEXT_PILL|12| WHERE ..." becomes "PILL_NO =
                                 ' 7 WHERE ..." when Get_Next_Pill_No("12") returns 7. Every
                                 ' placeholder in the batch is resolved before any statement runs.
-                                Cmd_List(Cmd_Pos) = Cmd_List(Cmd_Pos).Replace("|" & RtrnStr(2) & "|", Get_Next_Pill_No(RtrnStr(2)).ToString)
+                                Cmd_List(Cmd_Pos) = Cmd_List(Cmd_Pos).Replace("|" & RtrnStr(2) & "|", Common.Get_Next_Pill_No(RtrnStr(2)).ToString)
                             End If
                         Next
 
@@ -134,7 +134,7 @@ Public Class Merge_Patients
                         ' A group of n rows adds n to Total_Records but runs only n-1 merges, so
                         ' the value stays below 100.
                         ProgressBar1.Value = Cur_Pos / Total_Records * 100
-                        DoEvents()
+                        Common.DoEvents()
                     Loop
 
                 End If
@@ -193,7 +193,7 @@ Public Class Merge_Patients
 
         Fld_Pos = 0
 
-        If OpenConnection2(Cmn_SQL.Conn, Manual_Interface_DataBase, True, True) Then
+        If Common.OpenConnection2(Cmn_SQL.Conn, Common.Manual_Interface_DataBase, True, True) Then
             TreeView1.Nodes.Clear()
 
             Cmn_SQL.Cmd.CommandText = " Select DISTINCT LASTNAME, FIRSTNAME, BIRTHDATE, Count(*)"
@@ -236,7 +236,7 @@ Public Class Merge_Patients
 
         OK_Button.Enabled = False
         Me.Refresh()
-        DoEvents()
+        Common.DoEvents()
 
         AddHandler TreeView1.AfterCheck, AddressOf Me.TreeView1_AfterCheck
     End Sub
@@ -312,7 +312,7 @@ Public Class Merge_Patients
         Dim Last_IDNO As Integer
         Dim Rtn_Struc As Import_Return_Struc
 
-        If OpenConnection2(Cmn_SQL.Conn, Manual_Interface_DataBase, True, True) Then
+        If Common.OpenConnection2(Cmn_SQL.Conn, Common.Manual_Interface_DataBase, True, True) Then
             Cmn_SQL.Cmd = Cmn_SQL.Conn.CreateCommand
             Try
                 Cmn_SQL.Cmd.CommandText = "Select T1.IDNO, PILL_NO, RXNO, NAME, LASTNAME, FIRSTNAME FROM MEDS T1, PATIENT T2 "
@@ -347,18 +347,18 @@ Public Class Merge_Patients
         ProgressBar1.Value = 0
 
         For Cur_Pos As Integer = 0 To IDNO.Count - 1
-            Rtn_Struc = Delete_Med_By_ID_And_No(IDNO(Cur_Pos), PILL(Cur_Pos))
+            Rtn_Struc = Common.Delete_Med_By_ID_And_No(IDNO(Cur_Pos), PILL(Cur_Pos))
             ' A med counts as deleted only when exactly one row was affected. Last_IDNO moves only
             ' on success, so a patient whose first delete fails still gets a header later.
             If Rtn_Struc.Success And Rtn_Struc.Meds_Affected = 1 Then
                 If Last_IDNO <> IDNO(Cur_Pos) Then
-                    Log_No = Insert_Log_Reuse(IDNO(Cur_Pos), NAME(Cur_Pos), "Zentaza", "QS1 HL7")
+                    Log_No = Common.Insert_Log_Reuse(IDNO(Cur_Pos), NAME(Cur_Pos), "Zentaza", "QS1 HL7")
                     Last_IDNO = IDNO(Cur_Pos)
                 End If
-                Call Insert_Log_Details(Log_No, "DELETE EXPIRED MED", "", MEDS(Cur_Pos), "")
+                Call Common.Insert_Log_Details(Log_No, "DELETE EXPIRED MED", "", MEDS(Cur_Pos), "")
             End If
             ProgressBar1.Value = Cur_Pos / IDNO.Count * 100
-            DoEvents()
+            Common.DoEvents()
 
         Next
 
@@ -377,7 +377,7 @@ Public Class Merge_Patients
         Dim NAME As List(Of String) = New List(Of String)
         Dim Fld_Pos As Integer
 
-        If OpenConnection2(Cmn_SQL.Conn, Manual_Interface_DataBase, True, True) Then
+        If Common.OpenConnection2(Cmn_SQL.Conn, Common.Manual_Interface_DataBase, True, True) Then
             Cmn_SQL.Cmd = Cmn_SQL.Conn.CreateCommand
             Try
                 Cmn_SQL.Cmd.CommandText = "SELECT T1.IDNO, RXNO, NAME, NDC, LASTNAME, FIRSTNAME, MIN(END_DATE), COUNT(*) FROM MEDS T1, PATIENT T2 "
@@ -469,18 +469,18 @@ Public Class Merge_Patients
 
                 For Fld_Pos1 = 0 To NewList.Count - 1
 
-                    Rtn_Struc = Delete_Med_By_ID_And_No(IDNO(Fld_Pos), NewList(Fld_Pos1))
+                    Rtn_Struc = Common.Delete_Med_By_ID_And_No(IDNO(Fld_Pos), NewList(Fld_Pos1))
                     Rtn_Str = "Rx:" & RtrnStr(0) & "  Med:" & RtrnStr(1)
                     If Rtn_Struc.Success And Rtn_Struc.Meds_Affected = 1 Then
                         ' A log header is written for each deleted row, not once per patient.
-                        Log_No = Insert_Log_Reuse(IDNO(Fld_Pos), NAME(Fld_Pos), "Zentaza", "Merge Cleanup")
-                        Call Insert_Log_Details(Log_No, "DELETE DUPLICATE MED", "", Rtn_Str, "")
+                        Log_No = Common.Insert_Log_Reuse(IDNO(Fld_Pos), NAME(Fld_Pos), "Zentaza", "Merge Cleanup")
+                        Call Common.Insert_Log_Details(Log_No, "DELETE DUPLICATE MED", "", Rtn_Str, "")
                     End If
 
                 Next
 
                 ProgressBar1.Value = Fld_Pos / IDNO.Count * 100
-                DoEvents()
+                Common.DoEvents()
 
             Next
             Cmn_SQL.Conn.Close()
@@ -496,11 +496,11 @@ Public Class Merge_Patients
         Dim App_Config As Full_Config_Struc
         Dim IDNO As List(Of Integer) = New List(Of Integer)
 
-        If OpenConnection2(Cmn_SQL.Conn, Manual_Interface_DataBase, True, True) Then
+        If Common.OpenConnection2(Cmn_SQL.Conn, Common.Manual_Interface_DataBase, True, True) Then
             Cmn_SQL.Cmd.CommandText = " DELETE FROM MEDS WHERE RXNO = -1 AND NAME = ''"
             Cmn_SQL.Cmd.ExecuteNonQuery()
 
-            Exec_Load_Config(App_Config, True, False, False, False, -1)
+            Common.Exec_Load_Config(App_Config, True, False, False, False, -1)
             ' Order matters here. Both cleanups delete meds first, so the orphan query below also
             ' catches patients they emptied.
             Call Cleanup_Expired_Meds(App_Config.HL7.Expired_Retention)

@@ -32,7 +32,7 @@ Public Class Post_Import
         Next
 
         Processed_Count = 0
-        If OpenConnection2(Del_SQL_Cmd.Conn, Manual_Interface_DataBase, True, True) Then
+        If Common.OpenConnection2(Del_SQL_Cmd.Conn, Common.Manual_Interface_DataBase, True, True) Then
 
             ' All deletes run in one transaction and are committed together after the loop. A
             ' DELETE that throws is skipped and the loop goes on.
@@ -55,7 +55,7 @@ Public Class Post_Import
                             End Try
                             ProgressBar1.Value = (Processed_Count / Records_Found) * 100
                             ' Lets the progress bar repaint during a long run of deletes.
-                            DoEvents()
+                            Common.DoEvents()
                         End If
                     Next
                 End If
@@ -128,9 +128,9 @@ Public Class Post_Import
         Dup_Count = 0
         ' Each command needs its own connection because the readers are nested. The patient reader
         ' stays open while Med_Cmd and then Med_Cmd2 read for each patient.
-        If (OpenConnection2(Patient_Cmd.Conn, Manual_Interface_DataBase, True, True) _
-                    And OpenConnection2(Med_Cmd.Conn, Manual_Interface_DataBase, True, True) _
-                    And OpenConnection2(Med_Cmd2.Conn, Manual_Interface_DataBase, True, True)) Then
+        If (Common.OpenConnection2(Patient_Cmd.Conn, Common.Manual_Interface_DataBase, True, True) _
+                    And Common.OpenConnection2(Med_Cmd.Conn, Common.Manual_Interface_DataBase, True, True) _
+                    And Common.OpenConnection2(Med_Cmd2.Conn, Common.Manual_Interface_DataBase, True, True)) Then
             Me.TreeView1.Nodes.Clear()
             Patient_Cmd.Cmd.CommandText = " select DISTINCT LASTNAME, FIRSTNAME, idno from"
             Patient_Cmd.Cmd.CommandText += " (select name, t1.idno AS IDNO, firstname, lastname,  count(*) as nb"
@@ -286,7 +286,7 @@ Public Class Post_Import
         ' Set_Delete_Button.
         OK_Button.Enabled = False
         Me.Refresh()
-        DoEvents()
+        Common.DoEvents()
         AddHandler TreeView1.AfterCheck, AddressOf TreeView1_AfterCheck
 
     End Sub

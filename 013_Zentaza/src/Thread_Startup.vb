@@ -35,7 +35,7 @@ Public Class Thread_Startup
 
 
     Sub Apply_Med_Changes()
-        Dim lSQL As New SQL_Cls.SQL_Connectors(TheMan.Local.State.WITH_TRANS_WITH_CMD)
+        Dim lSQL As New SQL_Cls.SQL_Connectors(1)
 
         If Common.OpenConnection2(lSQL.Conn, Common.Manual_Interface_DataBase, True, True) Then
             Dim lNDC As New List(Of String)
@@ -236,7 +236,7 @@ Public Class Thread_Startup
     End Sub
 
     Private Sub Reset_Refills_Value()
-        Dim lSQL As New SQL_Cls.SQL_Connectors(TheMan.Local.State.WITH_TRANS_WITH_CMD)
+        Dim lSQL As New SQL_Cls.SQL_Connectors(1)
 
         If Common.OpenConnection2(lSQL.Conn, Common.Manual_Interface_DataBase, True, True) Then
             ' Caps refill counts at two digits. Example: 150 becomes 99, and 99 is left unchanged.

@@ -8,7 +8,6 @@ Partial Public Class Form1
         Dim Type As Char
     End Structure
 
-    Public WithEvents PTL_Pump As PTL_Class
     Dim Last_Pump_Value As Integer
 
     ''' <summary>

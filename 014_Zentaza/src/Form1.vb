@@ -87,8 +87,4 @@ Partial Public Class Form1
     ''' </summary>
     Private WithEvents BGW As BG_Flash
     Private WithEvents BG_Rack As Rack_Flash
-#Region "PTL"
-    Public WithEvents PTL28 As PTL_Class
-    Public WithEvents PTL_Rack As PTL_Class
-#End Region
 End Class

@@ -10,10 +10,15 @@ Public Class Qty_Color_Cfg
     ''' the life of the form.
     ''' </summary>
     Private Ev_Day As Integer = 0
+    ''' <summary>
+    ''' Pick_to_Light keeps its colours in the PTL_ items; Visual Fill Board and the DorreVik
+    ''' Interface read the VFA_ items.
+    ''' </summary>
+    Private ReadOnly Item_Prefix As String = If(Stats_Abbrev = "PTL", "PTL", "VFA")
     Private Not_Ev_Day As Integer = 0
 
     ''' <summary>
-    ''' Replaces the PTL_COLOR_USE and PTL_QTY_COLOR rows in LCL_CONFIG with what the dialog shows,
+    ''' Replaces the PTL_ (or VFA_) COLOR_USE and QTY_COLOR rows in LCL_CONFIG with what the dialog shows,
     ''' then closes the form.
     ''' </summary>
     Public Sub Save_Config()
@@ -27,7 +32,9 @@ Public Class Qty_Color_Cfg
             ' part of this transaction, so a failing insert leaves the keys without rows.
             Hand_Cn.Trx = Hand_Cn.Conn.BeginTransaction()
 
-            Hand_Cn.Cmd.CommandText = "DELETE FROM LCL_CONFIG WHERE ITEM IN ('PTL_QTY_COLOR','PTL_COLOR_USE')"
+            Hand_Cn.Cmd.CommandText = "DELETE FROM LCL_CONFIG WHERE ITEM IN (@QTY_ITEM,@USE_ITEM)"
+            Hand_Cn.Cmd.Parameters.AddWithValue("@QTY_ITEM", Item_Prefix & "_QTY_COLOR")
+            Hand_Cn.Cmd.Parameters.AddWithValue("@USE_ITEM", Item_Prefix & "_COLOR_USE")
             Hand_Cn.Cmd.ExecuteNonQuery()
 
             Hand_Cn.Trx.Commit()
@@ -45,38 +52,45 @@ Public Class Qty_Color_Cfg
             ElseIf RB_QC.Checked Then
                 Tmp_str = "QC"
             End If
-            Hand_Cn.Cmd.CommandText = "INSERT INTO LCL_CONFIG (ITEM, VALUECHAR, VALUEINT, KEEP, CONFIG_NO) VALUES ('PTL_COLOR_USE',@VALUECHAR,0,'Y',-1)"
+            Hand_Cn.Cmd.CommandText = "INSERT INTO LCL_CONFIG (ITEM, VALUECHAR, VALUEINT, KEEP, CONFIG_NO) VALUES (@USE_ITEM,@VALUECHAR,0,'Y',-1)"
             Hand_Cn.Cmd.Parameters.Clear()
             Hand_Cn.Cmd.Parameters.AddWithValue("@VALUECHAR", Tmp_str)
+            Hand_Cn.Cmd.Parameters.AddWithValue("@USE_ITEM", Item_Prefix & "_COLOR_USE")
             Hand_Cn.Cmd.ExecuteNonQuery()
 
             ' Each row stores "quantity^^colour name", for example "0.5^^Red". VALUEINT holds the
             ' row's slot.
-            Hand_Cn.Cmd.CommandText = "INSERT INTO LCL_CONFIG (ITEM, VALUECHAR, VALUEINT, KEEP, CONFIG_NO) VALUES ('PTL_QTY_COLOR',@VALUECHAR,1,'Y',-1)"
+            Hand_Cn.Cmd.CommandText = "INSERT INTO LCL_CONFIG (ITEM, VALUECHAR, VALUEINT, KEEP, CONFIG_NO) VALUES (@QTY_ITEM,@VALUECHAR,1,'Y',-1)"
             Hand_Cn.Cmd.Parameters.Clear()
             Hand_Cn.Cmd.Parameters.AddWithValue("@VALUECHAR", NumericUpDown1.Value.ToString & "^^" & ComboBox1.Text)
+            Hand_Cn.Cmd.Parameters.AddWithValue("@QTY_ITEM", Item_Prefix & "_QTY_COLOR")
             Hand_Cn.Cmd.ExecuteNonQuery()
-            Hand_Cn.Cmd.CommandText = "INSERT INTO LCL_CONFIG (ITEM, VALUECHAR, VALUEINT, KEEP, CONFIG_NO) VALUES ('PTL_QTY_COLOR',@VALUECHAR,2,'Y',-1)"
+            Hand_Cn.Cmd.CommandText = "INSERT INTO LCL_CONFIG (ITEM, VALUECHAR, VALUEINT, KEEP, CONFIG_NO) VALUES (@QTY_ITEM,@VALUECHAR,2,'Y',-1)"
             Hand_Cn.Cmd.Parameters.Clear()
             Hand_Cn.Cmd.Parameters.AddWithValue("@VALUECHAR", NumericUpDown2.Value.ToString & "^^" & ComboBox2.Text)
+            Hand_Cn.Cmd.Parameters.AddWithValue("@QTY_ITEM", Item_Prefix & "_QTY_COLOR")
             Hand_Cn.Cmd.ExecuteNonQuery()
-            Hand_Cn.Cmd.CommandText = "INSERT INTO LCL_CONFIG (ITEM, VALUECHAR, VALUEINT, KEEP, CONFIG_NO) VALUES ('PTL_QTY_COLOR',@VALUECHAR,3,'Y',-1)"
+            Hand_Cn.Cmd.CommandText = "INSERT INTO LCL_CONFIG (ITEM, VALUECHAR, VALUEINT, KEEP, CONFIG_NO) VALUES (@QTY_ITEM,@VALUECHAR,3,'Y',-1)"
             Hand_Cn.Cmd.Parameters.Clear()
             Hand_Cn.Cmd.Parameters.AddWithValue("@VALUECHAR", NumericUpDown3.Value.ToString & "^^" & ComboBox3.Text)
+            Hand_Cn.Cmd.Parameters.AddWithValue("@QTY_ITEM", Item_Prefix & "_QTY_COLOR")
             Hand_Cn.Cmd.ExecuteNonQuery()
-            Hand_Cn.Cmd.CommandText = "INSERT INTO LCL_CONFIG (ITEM, VALUECHAR, VALUEINT, KEEP, CONFIG_NO) VALUES ('PTL_QTY_COLOR',@VALUECHAR,4,'Y',-1)"
+            Hand_Cn.Cmd.CommandText = "INSERT INTO LCL_CONFIG (ITEM, VALUECHAR, VALUEINT, KEEP, CONFIG_NO) VALUES (@QTY_ITEM,@VALUECHAR,4,'Y',-1)"
             Hand_Cn.Cmd.Parameters.Clear()
             Hand_Cn.Cmd.Parameters.AddWithValue("@VALUECHAR", NumericUpDown4.Value.ToString & "^^" & ComboBox4.Text)
+            Hand_Cn.Cmd.Parameters.AddWithValue("@QTY_ITEM", Item_Prefix & "_QTY_COLOR")
             Hand_Cn.Cmd.ExecuteNonQuery()
-            Hand_Cn.Cmd.CommandText = "INSERT INTO LCL_CONFIG (ITEM, VALUECHAR, VALUEINT, KEEP, CONFIG_NO) VALUES ('PTL_QTY_COLOR',@VALUECHAR,4,'Y',-1)"
+            Hand_Cn.Cmd.CommandText = "INSERT INTO LCL_CONFIG (ITEM, VALUECHAR, VALUEINT, KEEP, CONFIG_NO) VALUES (@QTY_ITEM,@VALUECHAR,4,'Y',-1)"
             Hand_Cn.Cmd.Parameters.Clear()
             Hand_Cn.Cmd.Parameters.AddWithValue("@VALUECHAR", NumericUpDown5.Value.ToString & "^^" & ComboBox5.Text)
+            Hand_Cn.Cmd.Parameters.AddWithValue("@QTY_ITEM", Item_Prefix & "_QTY_COLOR")
             Hand_Cn.Cmd.ExecuteNonQuery()
             ' The Other row is stored with quantity 99. Load recognises the Other entry by that
             ' value.
-            Hand_Cn.Cmd.CommandText = "INSERT INTO LCL_CONFIG (ITEM, VALUECHAR, VALUEINT, KEEP, CONFIG_NO) VALUES ('PTL_QTY_COLOR',@VALUECHAR,7,'Y',-1)"
+            Hand_Cn.Cmd.CommandText = "INSERT INTO LCL_CONFIG (ITEM, VALUECHAR, VALUEINT, KEEP, CONFIG_NO) VALUES (@QTY_ITEM,@VALUECHAR,7,'Y',-1)"
             Hand_Cn.Cmd.Parameters.Clear()
             Hand_Cn.Cmd.Parameters.AddWithValue("@VALUECHAR", "99^^" & ComboBox7.Text)
+            Hand_Cn.Cmd.Parameters.AddWithValue("@QTY_ITEM", Item_Prefix & "_QTY_COLOR")
             Hand_Cn.Cmd.ExecuteNonQuery()
 
             ' If the connection cannot be opened nothing is written, and the form still closes
@@ -674,7 +688,7 @@ Public Class Qty_Color_Cfg
         ComboBox7.SelectedIndex = 6
 
         ' A stored value that matches none of these cases leaves every radio button unchecked.
-        Select Case Config.Common.PTL_Color_Use
+        Select Case If(Item_Prefix = "PTL", Config.Common.PTL_Color_Use, Config.Common.Visual_Filler_Color_Use)
 
             Case "C"
                 RB_C.Checked = True
@@ -686,6 +700,7 @@ Public Class Qty_Color_Cfg
                 RB_Nothing.Checked = True
         End Select
         Common.Exec_Load_Common_Config(Common_Config, -1)
+        If Item_Prefix <> "PTL" Then Common_Config.Pick_to_Light_Colors = Common_Config.Visual_Filler_Aid_Colors
         If Common_Config.Pick_to_Light_Colors.Count >= 1 Then
             NumericUpDown1.Value = Common_Config.Pick_to_Light_Colors(0).Qty
 

@@ -94,8 +94,6 @@ Partial Public Class Form1
         Form1_Resize(Me, Nothing)
         Clear_Matrix_View("28")
 
-        ' CurPatch_No must be assigned before the form loads, because ToString on Nothing throws
-        ' here.
         Me.Text = "Zentaza Visual Fill Board  v" & My.Application.Info.Version.ToString & "." & CurPatch_No.ToString
     End Sub
 

@@ -370,7 +370,7 @@ Partial Public Class Form1
         Preferences.ShowDialog()
         ' Common config is reloaded before the patient history, so the history uses the new
         ' preferences.
-        Exec_Load_Common_Config(Config.Common)
+        Common.Exec_Load_Common_Config(Config.Common)
         Load_History_Patient()
     End Sub
 

@@ -129,7 +129,7 @@ Partial Public Class Form1
     ''' This String field starts as Nothing, not an empty string. Comparisons made before the first
     ''' assignment must allow for Nothing.
     ''' </summary>
-    Public CurPatch_No As String
+    Public CurPatch_No As String = FileVersionInfo.GetVersionInfo(Application.ExecutablePath).FileMajorPart
 
     'Fonts
     Public Not_connected_Font As Font

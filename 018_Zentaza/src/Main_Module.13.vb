@@ -212,12 +212,11 @@ Partial Module Main_Module
     ''' deleted before the insert so each item keeps one row.
     ''' </summary>
     Public Sub Save_Sorts()
-        Dim params As New ParamAry
         Dim found As Boolean = False
         If Patient_Sort <> Config.Common.PTL_Sort Or
            Patient_Sort_Order <> Config.Common.PTL_Sort_Order Then found = True
         If found = True Then
-            Dim Lcl_SQL As New SQLite_Connectors()
+            Dim Lcl_SQL As New SQLite_Connectors(1)
             Dim IsOk As Boolean = True
             If Common.OpenConnection2(Lcl_SQL.Conn, Common.Local_Config_DataBase, True, True) Then
                 Lcl_SQL.Trx = Lcl_SQL.Conn.BeginTransaction

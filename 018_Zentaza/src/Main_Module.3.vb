@@ -11,7 +11,7 @@ Partial Module Main_Module
     Public Sub Set_Med_Filled_Values(ByVal Pack_Guids As String, Pass_No As Integer)
         'sets Packed value on the DataGrid for each med listed in MLine column on each row for the current Pack_Guid and calls a procedure to set rows's status and color
         Using MyCmd As New Common.SQL_Cls.SQL_Connectors(1)
-            If Common.OpenConnection2(MyCmd.Conn, Common.History_DataBase, is_Scoped:=True, is_Cached:=True) Then
+            If Common.OpenConnection2(MyCmd.Conn, Common.History_DataBase, True, True) Then
                 For R As Integer = 0 To Form1.DGV_Med.RowCount - 1
                     ' One grid row can list several meds, joined by "||".
                     Dim Temp_MLine() As String = Split(Form1.DGV_Med.Rows(R).Cells("Mline").Value, "||")

@@ -232,7 +232,7 @@ Partial Module Main_Module
         Dim MyDate As Date
         Dim Val_Qty As Integer = 0
 
-        Dim Sql_Conn As New Common.SQL_cls.SQL_Connectors(Common.SQL_Cls.That_Database.SQLite_DB)
+        Dim Sql_Conn As New Common.SQL_cls.SQL_Connectors(1)
 
         If Common.OpenConnection2(Sql_Conn.Conn, Common.Stats_DataBase, True, True) Then
             Sql_Conn.Cmd.CommandText = "SELECT AUTO, LAST_TSTMP FROM STATS2 WHERE PRINT_TYPE = @TYPE AND MOIS = @MOIS"

@@ -18,7 +18,7 @@ Public Class Photo_Display
     Private Last_X As Integer
     Private Last_Y As Integer
 
-    Public Photo_DB_to_Use As String = History_DataBase
+    Public Photo_DB_to_Use As String = Common.History_DataBase
 
     Public Sub View_Photos(Optional Photo_No As Integer = -1)
         Dim SQL_Con As Common.SQL_Cls.SQL_Connectors = New Common.SQL_Cls.SQL_Connectors(1)
@@ -37,7 +37,7 @@ Public Class Photo_Display
             Prev_Btn.Visible = True
             Next_Btn.Visible = True
         End If
-        If OpenConnection2(SQL_Con.Conn, Photo_DB_to_Use, True, True) Then
+        If Common.OpenConnection2(SQL_Con.Conn, Photo_DB_to_Use, True, True) Then
             SQL_Con.Cmd.CommandText = "SELECT DISTINCT PHOTO1, PHOTO2, BOARD_SEQ, PACK_GUID, PHOTO1_RES, PHOTO2_RES " +
                                     "FROM HIST_PTL_PHOTO " +
                                     "WHERE MED_GUID IN " + Me.Med_GUIDS
@@ -131,7 +131,7 @@ Public Class Photo_Display
                     Drug_Name.Text = SQL_Con.Rdr(0).ToString
                     Drug_Desc.Text = SQL_Con.Rdr(1).ToString
                     Drug_Instr.Text = SQL_Con.Rdr(2).ToString
-                    Me.Pill_Image.Image = Find_Pill_Image(-1, SQL_Con.Rdr(3).ToString)
+                    Me.Pill_Image.Image = Common.Find_Pill_Image(-1, SQL_Con.Rdr(3).ToString)
                     Date_Range.Text = SQL_Con.Rdr(4).ToString
                 End While
                 SQL_Con.Rdr.Close()
@@ -203,7 +203,7 @@ Public Class Photo_Display
     Private Sub Del_Photo1_Click(sender As Object, e As EventArgs) Handles Del_Photo1.Click
         Dim SQL_Con As Common.SQL_Cls.SQL_Connectors = New Common.SQL_Cls.SQL_Connectors(1)
         Dim Photo_Url As String = ""
-        If OpenConnection2(SQL_Con.Conn, Photo_DB_to_Use, True, True) Then
+        If Common.OpenConnection2(SQL_Con.Conn, Photo_DB_to_Use, True, True) Then
             SQL_Con.Cmd.CommandText = "SELECT PHOTO2 FROM HIST_PTL_PHOTO WHERE MED_GUID IN " + Me.Med_GUIDS
             SQL_Con.Cmd.CommandText += " AND PACK_GUID = @PACK_GUID"
             SQL_Con.Cmd.Parameters.AddWithValue("@PACK_GUID", Me.Pack_GUID)
@@ -230,7 +230,7 @@ Public Class Photo_Display
     Private Sub Del_photo2_Click(sender As Object, e As EventArgs) Handles Del_photo2.Click
         Dim SQL_Con As Common.SQL_Cls.SQL_Connectors = New Common.SQL_Cls.SQL_Connectors(1)
         Dim Photo_Url As String = ""
-        If OpenConnection2(SQL_Con.Conn, Photo_DB_to_Use, True, True) Then
+        If Common.OpenConnection2(SQL_Con.Conn, Photo_DB_to_Use, True, True) Then
             SQL_Con.Cmd.CommandText = "SELECT COALESCE(PHOTO1,'') FROM HIST_PTL_PHOTO WHERE MED_GUID IN " + Me.Med_GUIDS
             SQL_Con.Cmd.CommandText += " AND PACK_GUID = @PACK_GUID"
             SQL_Con.Cmd.Parameters.AddWithValue("@PACK_GUID", Me.Pack_GUID)

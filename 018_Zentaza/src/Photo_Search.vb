@@ -11,7 +11,7 @@ Public Class Photo_Search
     End Sub
     Private DB_To_Use As String
     Public Sub New()
-        DB_To_Use = History_DataBase
+        DB_To_Use = Common.History_DataBase
         InitializeComponent()
     End Sub
     Private Sub Search_Photo()
@@ -19,7 +19,7 @@ Public Class Photo_Search
         ' The grid is cleared before connecting, so a failed open also leaves it empty and leads
         ' to the "No photos found" message.
         DGV_Patient.Rows.Clear()
-        If OpenConnection2(SQL.Conn, DB_To_Use, True, True) = True Then
+        If Common.OpenConnection2(SQL.Conn, DB_To_Use, True, True) = True Then
             If ComboBox1.SelectedIndex = 0 Then
                 ' With a pack filter the pack GUID is selected and grouped on, giving one row per
                 ' med per pack. Without one, PGUID is '' and every pack of a med collapses into a
@@ -152,7 +152,7 @@ Public Class Photo_Search
 
         ' The archive button switches DB_To_Use, so it is reset here to make Search search recent
         ' history again.
-        DB_To_Use = History_DataBase
+        DB_To_Use = Common.History_DataBase
         Search_Photo()
     End Sub
 
@@ -176,7 +176,7 @@ Public Class Photo_Search
     End Sub
 
     Private Sub Search_Archive_Click(sender As Object, e As EventArgs) Handles Search_Archive.Click
-        DB_To_Use = Archive_DataBase
+        DB_To_Use = Common.Archive_DataBase
         Search_Photo()
 
     End Sub

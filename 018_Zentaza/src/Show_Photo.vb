@@ -49,9 +49,9 @@ Public Class Show_Photo
         ' Reads the stored photos for this pack and the drug details into the dialog. For
         ' Board_SEQ 99 it loads the single pack-level row. Otherwise it loads the rows for the
         ' drugs in Med_GUIDS.
-        Dim SQL = New Common.SQL_Cls.SQL_Connectors(SQL_Cls.SQL_Connectors.DB_To_Open.Long_Term)
+        Dim SQL = New Common.SQL_Cls.SQL_Connectors(1)
 
-        If OpenConnection2(SQL.Conn, History_DataBase) = True Then
+        If Common.OpenConnection2(SQL.Conn, Common.History_DataBase) = True Then
 
             If Board_SEQ = 99 Then
                 SQL.Cmd.CommandText = "SELECT PHOTO1 , PHOTO2, BOARD_SEQ FROM HIST_PTL_PHOTO WHERE PACK_GUID = @PACK_GUID AND BOARD_SEQ = 99"
@@ -246,7 +246,7 @@ Close_Photo:
     Public Function Save_PTL_Photo(ByVal Photo_No As Integer) As Boolean
         Save_PTL_Photo = True
         If Photo_Changed = True Then
-            Dim SQL = New Common.SQL_Cls.SQL_Connectors(SQL_Cls.SQL_Connectors.DB_To_Open.Long_Term)
+            Dim SQL = New Common.SQL_Cls.SQL_Connectors(1)
             Dim Rec_affected As Integer = 0
 
             ' Any Camera_Resolution other than 2 or 3 is saved as "H".
@@ -260,7 +260,7 @@ Close_Photo:
                     Res_Saved = "U"
             End Select
 
-            If OpenConnection2(SQL.Conn, History_DataBase) Then
+            If Common.OpenConnection2(SQL.Conn, Common.History_DataBase) Then
                 Try
                     If CropImage Is Nothing = False Then
                         Dim Ph1 As String
@@ -307,7 +307,7 @@ Close_Photo:
                                 Rec_affected = SQL.Cmd.ExecuteNonQuery()
                                 SQL.Trx.Commit()
                             Catch ex As Exception
-                                Send_Error(System.Reflection.MethodInfo.GetCurrentMethod.Name, SQL.Cmd.CommandText, ex.Message)
+                                Common.Send_Error(System.Reflection.MethodInfo.GetCurrentMethod.Name, SQL.Cmd.CommandText, ex.Message)
                                 Save_PTL_Photo = False
                                 ' A failed update skips the insert, so no partial second write
                                 ' follows a rolled-back attempt.
@@ -359,7 +359,7 @@ Close_Photo:
 
                 Catch ex As Exception
                     Dim st2 As New StackTrace(ex, True)
-                    Send_Error(System.Reflection.MethodInfo.GetCurrentMethod.Name, "", ex.Message, st2)
+                    Common.Send_Error(System.Reflection.MethodInfo.GetCurrentMethod.Name, "", ex.Message, st2)
                     Save_PTL_Photo = False
                 End Try
 Connections_Close:

@@ -227,7 +227,7 @@ Partial Public Class Form1
         Set_Med_Tot_Qty()
 
     End Sub
-    Private Sub Form1_FormClosing(sender As Object, e As FormClosingEventArgs)
+    Private Sub Form1_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         ' The robot count is written to the stats only when at least one status change happened in
         ' this session.
         If Packs_Sent_to_Robot > 0 Then Update_Stats(Packs_Sent_to_Robot)

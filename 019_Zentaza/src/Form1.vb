@@ -8,7 +8,7 @@ Imports Common.Non_SQL
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    Public CurPatch_No As String
+    Public CurPatch_No As String = FileVersionInfo.GetVersionInfo(Application.ExecutablePath).FileMajorPart
 
     Friend WithEvents CB_1_1_1 As PictureBox
     Friend WithEvents Clr_Button As Button
@@ -59,7 +59,7 @@ Partial Public Class Form1
     Friend WithEvents FLineMed As DataGridViewTextBoxColumn
     Friend WithEvents Cassette As DataGridViewTextBoxColumn
 
-    Private Sub Form1_Load(sender As Object, e As EventArgs)
+    Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Icon = Common.Get_App_Icon(False)
         ' Forces EN-US formatting and parsing of dates and numbers, whatever the machine culture.
         Dim new_cult As New CultureInfo("EN-US")

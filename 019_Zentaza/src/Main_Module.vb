@@ -65,7 +65,6 @@ Partial Module Main_Module
     Public Const Max_Days As Integer = 128
     Public Const Chapeau As String = "^"
     Public Const Deux_Points As String = ":"
-    Public Const Blink_Qty As Single = 1999
     Public Const Custom_Desc As String = "Custom..."
     ' Common structures used for all VFA files
     Public M_Line As Common.Non_SQL.M_Line_Struc

@@ -1,0 +1,53 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Threading
+Imports Xunit
+Imports Common
+
+Public Class Service_Tests
+
+    ' Timer2's minute tick at Backup_Time runs the backup: the zip lands in Backup_Folder and
+    ' HIST_BACKUP records it.
+    <Fact>
+    Public Sub Minute_Tick_Runs_Backup_At_Backup_Time()
+        Dim Dir As String = TestData.New_DataDir(True)
+        Dim Cmn As New SQL_Cls(Nothing)
+        Cmn.Validate_SQlite_Database(Cmn.History_DataBase)
+        Dim Folder As String = Path.Combine(Dir, "Backups")
+        Directory.CreateDirectory(Folder)
+        ' ProgramDir leads to the built programs, where Take_Scheduled_Backup looks for DispBackup.exe.
+        Dim Build As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
+        Do Until File.Exists(Path.Combine(Build.FullName, "build", "DispBackup.exe"))
+            Build = Build.Parent
+        Loop
+        SQL_Cls.ProgramDir = Path.Combine(Build.FullName, "build")
+        Cmn.Save_Common_Config_Element("BACKUP FOLDER", Folder, 0, "Y", "", False)
+        Do While Now.Second >= 50
+            Thread.Sleep(1000)
+        Loop
+        Cmn.Save_Common_Config_Element("BACKUP TIME", Format(Now, "HH:mm"), 0, "Y", "", False)
+
+        Zentaza.Module1.Load_Tasks()
+        Zentaza.Module1.Timer2.Stop()
+        Dim Tick As MethodInfo = GetType(Zentaza.Module1).GetMethod("Timer2_Tick", BindingFlags.NonPublic Or BindingFlags.Static)
+        Dim Worker As New Thread(Sub() Tick.Invoke(Nothing, {Nothing, EventArgs.Empty})) With {.IsBackground = True}
+        Worker.Start()
+
+        Dim Deadline As Date = Now.AddSeconds(120)
+        Dim History As String = ""
+        Do While Now < Deadline
+            Thread.Sleep(1000)
+            Dim Cnx As New SQL_Cls.SQL_Connectors(1)
+            If Cmn.OpenConnection2(Cnx.Conn, Cmn.History_DataBase, False, True) Then
+                Cnx.Cmd.CommandText = "SELECT group_concat(MSG) FROM HIST_BACKUP"
+                History = Cnx.Cmd.ExecuteScalar().ToString
+                Cnx.Conn.Close()
+            End If
+            Cnx.Dispose()
+            If History.Length > 0 Then Exit Do
+        Loop
+        Assert.Contains("Backup Successful", History)
+        Assert.Single(Directory.GetFiles(Folder, "BACKUP ZENTAZA *-S-V4.zip"))
+    End Sub
+
+End Class
