@@ -183,7 +183,7 @@ Partial Public Class CS_Maker
 
         ' The preview order is AES-encrypted as one block and overwrites CFGPREVIEW.TXT on every
         ' click.
-        Write_Fl = New StreamWriter(Common.DataDir & "\CFGPREVIEW.TXT")
+        Write_Fl = New StreamWriter(Common.DataDir & Non_SQL.CfgPreview)
         Write_Fl.Write(Cmn_Nonsql.AES_Encrypt(Out_String.TrimEnd(Chr(13))))
         Write_Fl.Close()
         Write_Fl.Dispose()

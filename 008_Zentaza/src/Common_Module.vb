@@ -930,7 +930,7 @@ Module Common_Module
             Dim Test_Msg As String = "P" + vbCrLf
             Test_Msg += "FID_12345,BLOW,JOE,,1990/11/16,111 STREET RD.,,THATCITY,CA,12345,,2018-05-08,7,EN,,Preview Facility,,,,M,,,,,,," + vbCrLf
             Test_Msg += "T OFFSETS" + vbCrLf
-            Dim SW As New StreamWriter(SQL_Cls.DataDir + "\CFGPREVIEW.TXT")
+            Dim SW As New StreamWriter(SQL_Cls.DataDir + Non_SQL.CfgPreview)
             SW.Write(Cmn_NonSQL.AES_Encrypt(Test_Msg.TrimEnd(Chr(13))))
             SW.Close()
             SW.Dispose()
@@ -961,7 +961,7 @@ Module Common_Module
             Dim Test_Msg As String = "P" + vbCrLf
             Test_Msg += "FID_12345,BLOW,JOE,,1990/11/16,111 STREET RD.,,THATCITY,CA,12345,,2018-05-08,7,EN,,Preview Facility,,,,M,,,,,,," + vbCrLf
             Test_Msg += "T OFFSETS32" + vbCrLf
-            Dim SW As New StreamWriter(SQL_Cls.DataDir + "\CFGPREVIEW.TXT")
+            Dim SW As New StreamWriter(SQL_Cls.DataDir + Non_SQL.CfgPreview)
             SW.Write(Cmn_NonSQL.AES_Encrypt(Test_Msg.TrimEnd(Chr(13))))
             SW.Close()
             SW.Dispose()
@@ -1352,7 +1352,7 @@ Module Common_Module
     ''' </summary>
     Public Sub Wait_For_Preview_to_Appear(sender As Object, e As EventArgs)
         Form1.Timer2.Enabled = True
-        If Cmn_NonSQL.File_Exists(SQL_Cls.DataDir + "\PREVIEW_ON.TXT", True) Then
+        If Cmn_NonSQL.File_Exists(SQL_Cls.DataDir + Non_SQL.Preview_On, True) Then
             If Generate_Preview.Visible Then Generate_Preview.Hide()
             Form1.Timer2.Enabled = False
             Form1.Timer1.Enabled = True

@@ -1282,7 +1282,7 @@ Partial Class Form1
         Me.PRN_Asis_Desc.Name = "PRN_Asis_Desc"
         Me.PRN_Asis_Desc.Text = "PRN Asis Desc"
         Me.Color_Select.Name = "Color_Select"
-        Me.Color_Select.Text = "Color Select"
+        Me.Color_Select.Text = "Color Sets"
         Me.PRN_STD_Hdr.Name = "PRN_STD_Hdr"
         Me.PRN_STD_Hdr.Text = "PRN STD Hdr"
         Me.Label_Preview.Name = "Label_Preview"
@@ -1316,9 +1316,7 @@ Partial Class Form1
         Me.Fac_Date_Format_Std.Name = "Fac_Date_Format_Std"
         Me.Fac_Date_Format_Std.Text = "Fac Date Format Std"
         Me.Fac_Date_Format.Name = "Fac_Date_Format"
-        Me.Fac_Date_Format.Items.AddRange(New Object() {"MM/dd/yyyy", "M/d/yyyy", "MM/dd/yy", "M/d/yy", "dd/MM/yyyy", "d/M/yyyy", "dd/MM/yy", "yyyy/MM/dd", "yyyy-MM-dd", "dd-MM-yyyy", "MM-dd-yyyy", "MMM dd", "MMM-dd, yyyy", "MMMM dd", "MMMM dd, yyyy", "ddd MMM-dd", "ddd MMM-dd, yyyy", "ddd MMMM dd", "ddd MMMM dd, yyyy", "dddd MMM-dd", "dddd MMM-dd, yyyy", "dddd MMMM dd", "dddd MMMM dd, yyyy", "dd MMM", "dd MMM yyyy", "dd MMMM", "dd MMMM yyyy", "ddd dd MMM", "ddd dd MMM yyyy", "dddd dd MMMM", "ddd MM/dd", "ddd M/d", "dddd MM/dd", "ddd dd/MM", "MM/dd", "M/d", "dd/MM", "d/M", "ddd", "dddd"})
         Me.Date_Format.Name = "Date_Format"
-        Me.Date_Format.Items.AddRange(New Object() {"MM/dd/yyyy", "M/d/yyyy", "MM/dd/yy", "M/d/yy", "dd/MM/yyyy", "d/M/yyyy", "dd/MM/yy", "yyyy/MM/dd", "yyyy-MM-dd", "dd-MM-yyyy", "MM-dd-yyyy", "MMM dd", "MMM-dd, yyyy", "MMMM dd", "MMMM dd, yyyy", "ddd MMM-dd", "ddd MMM-dd, yyyy", "ddd MMMM dd", "ddd MMMM dd, yyyy", "dddd MMM-dd", "dddd MMM-dd, yyyy", "dddd MMMM dd", "dddd MMMM dd, yyyy", "dd MMM", "dd MMM yyyy", "dd MMMM", "dd MMMM yyyy", "ddd dd MMM", "ddd dd MMM yyyy", "dddd dd MMMM", "ddd MM/dd", "ddd M/d", "dddd MM/dd", "ddd dd/MM", "MM/dd", "M/d", "dd/MM", "d/M", "ddd", "dddd"})
         Me.Monthly_Fill.Name = "Monthly_Fill"
         Me.Monthly_Fill.Text = "Monthly Fill"
         Me.Cells_Batch.Name = "Cells_Batch"
@@ -1436,7 +1434,7 @@ Partial Class Form1
         Me.Header_Shading.Name = "Header_Shading"
         Me.Header_Shading.Items.AddRange(New Object() {"None", "Light", "Medium", "Dark"})
         Me.Hdr_Titles_Btn.Name = "Hdr_Titles_Btn"
-        Me.Hdr_Titles_Btn.Text = "Hdr Titles Btn"
+        Me.Hdr_Titles_Btn.Text = "Header Titles"
         Me.Fac_Settings_GB.Name = "Fac_Settings_GB"
         Me.Fac_Settings_GB.Text = "Fac Settings GB"
         Me.QM_Manual_Synchro.Name = "QM_Manual_Synchro"
@@ -1478,7 +1476,7 @@ Partial Class Form1
         Me.Cerner_eMAR.Name = "Cerner_eMAR"
         Me.Cerner_eMAR.Text = "Cerner e MAR"
         Me.DB_Logo_Btn.Name = "DB_Logo_Btn"
-        Me.DB_Logo_Btn.Text = "DB Logo Btn"
+        Me.DB_Logo_Btn.Text = "Logo from Database"
         Me.QM_Include_Logo.Name = "QM_Include_Logo"
         Me.QM_Include_Logo.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.QM_Include_Logo.Cursor = System.Windows.Forms.Cursors.Hand
@@ -1494,7 +1492,7 @@ Partial Class Form1
         Me.PhServ_Dups.Text = "Ph Serv Dups"
         Me.Patient_Photo_Dir.Name = "Patient_Photo_Dir"
         Me.Patient_Photo_Button.Name = "Patient_Photo_Button"
-        Me.Patient_Photo_Button.Text = "Patient Photo Button"
+        Me.Patient_Photo_Button.Text = "Photo Folder ..."
         Me.interface_name.Name = "interface_name"
         Me.interface_name.Items.AddRange(New Object() {"Axys", "Epic HL7", "Liberty", "NewLeaf", "OpusRx", "PDX", "PacMed Generic with NDC", "PharmNet", "PharmacyRx", "Pharmaserv", "PioneerRx", "PrimeRx Cloud", "PrimeRx Enterprise", "QS/1", "QS/1 HL7", "RNA", "RxGenesys", "ScriptPro", "SharpRx", "SpeedScript", "Tag Software", "Win-Rx"})
         Me.Label1.Name = "Label1"
@@ -1502,13 +1500,13 @@ Partial Class Form1
         Me.PharmLogoFileName.Name = "PharmLogoFileName"
         Me.ExtractFileName.Name = "ExtractFileName"
         Me.LogoFiledialog_Button.Name = "LogoFiledialog_Button"
-        Me.LogoFiledialog_Button.Text = "Logo Filedialog Button"
+        Me.LogoFiledialog_Button.Text = "Logo File ..."
         Me.ExtractFileDialog_Button.Name = "ExtractFileDialog_Button"
         Me.ExtractFileDialog_Button.Text = "Extract File Dialog Button"
         Me.Cells_Presc.Name = "Cells_Presc"
         Me.Cells_Presc.Text = "Cells Presc"
         Me.Button1.Name = "Button1"
-        Me.Button1.Text = "Button1"
+        Me.Button1.Text = "Pharmacists ..."
         Me.Pharmacist.Name = "Pharmacist"
         Me.AccuFlow_eMAR.Name = "AccuFlow_eMAR"
         Me.AccuFlow_eMAR.Text = "Accu Flow e MAR"
@@ -1657,13 +1655,13 @@ Partial Class Form1
         Me.Backup_Frequency.Name = "Backup_Frequency"
         Me.Backup_Frequency.AutoSize = True
         Me.Backup_change.Name = "Backup_change"
-        Me.Backup_change.Text = "Backup change"
+        Me.Backup_change.Text = "Change Backup Settings"
         Me.New_Store_Btn.Name = "New_Store_Btn"
-        Me.New_Store_Btn.Text = "New Store Btn"
+        Me.New_Store_Btn.Text = "New Store"
         Me.Dflt_Ph_Name.Name = "Dflt_Ph_Name"
         Me.Dflt_Ph_Name.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.Rm_Store_Btn.Name = "Rm_Store_Btn"
-        Me.Rm_Store_Btn.Text = "Rm Store Btn"
+        Me.Rm_Store_Btn.Text = "Remove Store"
         Me.Abbreviation_DGV.Name = "Abbreviation_DGV"
         Me.DataGridViewTextBoxColumn2.Name = "DataGridViewTextBoxColumn2"
         Me.DataGridViewTextBoxColumn2.HeaderText = "Search Term"
@@ -1775,7 +1773,7 @@ Partial Class Form1
         Me.PictureBox9.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.PictureBox9.Cursor = System.Windows.Forms.Cursors.Hand
         Me.Button49.Name = "Button49"
-        Me.Button49.Text = "Button49"
+        Me.Button49.Text = "Change Store Name"
         Me.ECP_EMAR.Name = "ECP_EMAR"
         Me.ECP_EMAR.Text = "ECP EMAR"
         Me.Video_Abbreviations.Name = "Video_Abbreviations"
@@ -1860,9 +1858,9 @@ Partial Class Form1
         Me.HL7_All_Meds.Name = "HL7_All_Meds"
         Me.HL7_All_Meds.Text = "HL7 All Meds"
         Me.HL7_DashBoard.Name = "HL7_DashBoard"
-        Me.HL7_DashBoard.Text = "HL7 Dash Board"
+        Me.HL7_DashBoard.Text = "HL7 Dashboard"
         Me.Button50.Name = "Button50"
-        Me.Button50.Text = "Button50"
+        Me.Button50.Text = "Paper Adjust"
         Me.Talvoria.Name = "Talvoria"
         Me.Talvoria.Text = "Talvoria"
         Me.Paper_Adj_Video.Name = "Paper_Adj_Video"
@@ -1873,6 +1871,112 @@ Partial Class Form1
         RG_Panel1.Name = "RG_Panel1"
         RG_Panel4.Name = "RG_Panel4"
         RG_Panel12.Name = "RG_Panel12"
+        Dim Cap_Dflt_Ph_Name As New System.Windows.Forms.Label() With {.Text = "Dflt Ph Name", .AutoSize = False, .Size = New System.Drawing.Size(155, 20), .Location = New System.Drawing.Point(8, 10)}
+        Me.TabPage3.Controls.Add(Cap_Dflt_Ph_Name)
+        Me.Dflt_Ph_Name.Location = New System.Drawing.Point(168, 8)
+        Me.Dflt_Ph_Name.Size = New System.Drawing.Size(220, 24)
+        Me.TabPage3.Controls.Add(Me.Dflt_Ph_Name)
+        Dim Cap_Dflt_ph_Zip As New System.Windows.Forms.Label() With {.Text = "Dflt ph Zip", .AutoSize = False, .Size = New System.Drawing.Size(155, 20), .Location = New System.Drawing.Point(398, 10)}
+        Me.TabPage3.Controls.Add(Cap_Dflt_ph_Zip)
+        Me.Dflt_ph_Zip.Location = New System.Drawing.Point(558, 8)
+        Me.Dflt_ph_Zip.Size = New System.Drawing.Size(220, 22)
+        Me.TabPage3.Controls.Add(Me.Dflt_ph_Zip)
+        Dim Cap_Dflt_ph_City As New System.Windows.Forms.Label() With {.Text = "Dflt ph City", .AutoSize = False, .Size = New System.Drawing.Size(155, 20), .Location = New System.Drawing.Point(8, 40)}
+        Me.TabPage3.Controls.Add(Cap_Dflt_ph_City)
+        Me.Dflt_ph_City.Location = New System.Drawing.Point(168, 38)
+        Me.Dflt_ph_City.Size = New System.Drawing.Size(220, 22)
+        Me.TabPage3.Controls.Add(Me.Dflt_ph_City)
+        Dim Cap_Dflt_ph_Adr2 As New System.Windows.Forms.Label() With {.Text = "Dflt ph Adr2", .AutoSize = False, .Size = New System.Drawing.Size(155, 20), .Location = New System.Drawing.Point(398, 40)}
+        Me.TabPage3.Controls.Add(Cap_Dflt_ph_Adr2)
+        Me.Dflt_ph_Adr2.Location = New System.Drawing.Point(558, 38)
+        Me.Dflt_ph_Adr2.Size = New System.Drawing.Size(220, 22)
+        Me.TabPage3.Controls.Add(Me.Dflt_ph_Adr2)
+        Dim Cap_Dflt_Ph_Adr1 As New System.Windows.Forms.Label() With {.Text = "Dflt Ph Adr1", .AutoSize = False, .Size = New System.Drawing.Size(155, 20), .Location = New System.Drawing.Point(8, 68)}
+        Me.TabPage3.Controls.Add(Cap_Dflt_Ph_Adr1)
+        Me.Dflt_Ph_Adr1.Location = New System.Drawing.Point(168, 66)
+        Me.Dflt_Ph_Adr1.Size = New System.Drawing.Size(220, 22)
+        Me.TabPage3.Controls.Add(Me.Dflt_Ph_Adr1)
+        Dim Cap_Dflt_ph_DEA As New System.Windows.Forms.Label() With {.Text = "Dflt ph DEA", .AutoSize = False, .Size = New System.Drawing.Size(155, 20), .Location = New System.Drawing.Point(398, 68)}
+        Me.TabPage3.Controls.Add(Cap_Dflt_ph_DEA)
+        Me.Dflt_ph_DEA.Location = New System.Drawing.Point(558, 66)
+        Me.Dflt_ph_DEA.Size = New System.Drawing.Size(220, 22)
+        Me.TabPage3.Controls.Add(Me.Dflt_ph_DEA)
+        Dim Cap_Dflt_Pharm_Fax As New System.Windows.Forms.Label() With {.Text = "Dflt Pharm Fax", .AutoSize = False, .Size = New System.Drawing.Size(155, 20), .Location = New System.Drawing.Point(8, 96)}
+        Me.TabPage3.Controls.Add(Cap_Dflt_Pharm_Fax)
+        Me.Dflt_Pharm_Fax.Location = New System.Drawing.Point(168, 94)
+        Me.Dflt_Pharm_Fax.Size = New System.Drawing.Size(220, 22)
+        Me.TabPage3.Controls.Add(Me.Dflt_Pharm_Fax)
+        Dim Cap_Dflt_Ph_State As New System.Windows.Forms.Label() With {.Text = "Dflt Ph State", .AutoSize = False, .Size = New System.Drawing.Size(155, 20), .Location = New System.Drawing.Point(398, 96)}
+        Me.TabPage3.Controls.Add(Cap_Dflt_Ph_State)
+        Me.Dflt_Ph_State.Location = New System.Drawing.Point(558, 94)
+        Me.Dflt_Ph_State.Size = New System.Drawing.Size(220, 24)
+        Me.TabPage3.Controls.Add(Me.Dflt_Ph_State)
+        Dim Cap_Dflt_Ph_Email As New System.Windows.Forms.Label() With {.Text = "Dflt Ph Email", .AutoSize = False, .Size = New System.Drawing.Size(155, 20), .Location = New System.Drawing.Point(8, 126)}
+        Me.TabPage3.Controls.Add(Cap_Dflt_Ph_Email)
+        Me.Dflt_Ph_Email.Location = New System.Drawing.Point(168, 124)
+        Me.Dflt_Ph_Email.Size = New System.Drawing.Size(220, 22)
+        Me.TabPage3.Controls.Add(Me.Dflt_Ph_Email)
+        Dim Cap_Dflt_Ph_Phone As New System.Windows.Forms.Label() With {.Text = "Dflt Ph Phone", .AutoSize = False, .Size = New System.Drawing.Size(155, 20), .Location = New System.Drawing.Point(398, 126)}
+        Me.TabPage3.Controls.Add(Cap_Dflt_Ph_Phone)
+        Me.Dflt_Ph_Phone.Location = New System.Drawing.Point(558, 124)
+        Me.Dflt_Ph_Phone.Size = New System.Drawing.Size(220, 22)
+        Me.TabPage3.Controls.Add(Me.Dflt_Ph_Phone)
+        Me.DB_Logo_Btn.Location = New System.Drawing.Point(788, 124)
+        Me.DB_Logo_Btn.Size = New System.Drawing.Size(150, 26)
+        Me.TabPage3.Controls.Add(Me.DB_Logo_Btn)
+        Me.QM_Include_Logo.Location = New System.Drawing.Point(948, 124)
+        Me.QM_Include_Logo.Size = New System.Drawing.Size(20, 20)
+        Me.TabPage3.Controls.Add(Me.QM_Include_Logo)
+        Me.Logo_Header.Location = New System.Drawing.Point(8, 156)
+        Me.Logo_Header.Size = New System.Drawing.Size(260, 22)
+        Me.TabPage3.Controls.Add(Me.Logo_Header)
+        Me.Photo_Clear.Location = New System.Drawing.Point(278, 156)
+        Me.Photo_Clear.Size = New System.Drawing.Size(150, 26)
+        Me.TabPage3.Controls.Add(Me.Photo_Clear)
+        Me.Logo_Clear.Location = New System.Drawing.Point(438, 156)
+        Me.Logo_Clear.Size = New System.Drawing.Size(150, 26)
+        Me.TabPage3.Controls.Add(Me.Logo_Clear)
+        Dim Cap_Patient_Photo_Dir As New System.Windows.Forms.Label() With {.Text = "Patient Photo Dir", .AutoSize = False, .Size = New System.Drawing.Size(155, 20), .Location = New System.Drawing.Point(598, 158)}
+        Me.TabPage3.Controls.Add(Cap_Patient_Photo_Dir)
+        Me.Patient_Photo_Dir.Location = New System.Drawing.Point(758, 156)
+        Me.Patient_Photo_Dir.Size = New System.Drawing.Size(220, 22)
+        Me.TabPage3.Controls.Add(Me.Patient_Photo_Dir)
+        Me.Patient_Photo_Button.Location = New System.Drawing.Point(8, 188)
+        Me.Patient_Photo_Button.Size = New System.Drawing.Size(150, 26)
+        Me.TabPage3.Controls.Add(Me.Patient_Photo_Button)
+        Dim Cap_PharmLogoFileName As New System.Windows.Forms.Label() With {.Text = "Pharm Logo File Name", .AutoSize = False, .Size = New System.Drawing.Size(155, 20), .Location = New System.Drawing.Point(168, 190)}
+        Me.TabPage3.Controls.Add(Cap_PharmLogoFileName)
+        Me.PharmLogoFileName.Location = New System.Drawing.Point(328, 188)
+        Me.PharmLogoFileName.Size = New System.Drawing.Size(220, 22)
+        Me.TabPage3.Controls.Add(Me.PharmLogoFileName)
+        Me.LogoFiledialog_Button.Location = New System.Drawing.Point(558, 188)
+        Me.LogoFiledialog_Button.Size = New System.Drawing.Size(150, 26)
+        Me.TabPage3.Controls.Add(Me.LogoFiledialog_Button)
+        Me.Button1.Location = New System.Drawing.Point(718, 188)
+        Me.Button1.Size = New System.Drawing.Size(150, 26)
+        Me.TabPage3.Controls.Add(Me.Button1)
+        Dim Cap_Pharmacist As New System.Windows.Forms.Label() With {.Text = "Pharmacist", .AutoSize = False, .Size = New System.Drawing.Size(155, 20), .Location = New System.Drawing.Point(8, 222)}
+        Me.TabPage3.Controls.Add(Cap_Pharmacist)
+        Me.Pharmacist.Location = New System.Drawing.Point(168, 220)
+        Me.Pharmacist.Size = New System.Drawing.Size(220, 24)
+        Me.TabPage3.Controls.Add(Me.Pharmacist)
+        Dim Cap_Pharm_NPI As New System.Windows.Forms.Label() With {.Text = "Pharm NPI", .AutoSize = False, .Size = New System.Drawing.Size(155, 20), .Location = New System.Drawing.Point(398, 222)}
+        Me.TabPage3.Controls.Add(Cap_Pharm_NPI)
+        Me.Pharm_NPI.Location = New System.Drawing.Point(558, 220)
+        Me.Pharm_NPI.Size = New System.Drawing.Size(220, 22)
+        Me.TabPage3.Controls.Add(Me.Pharm_NPI)
+        Me.New_Store_Btn.Location = New System.Drawing.Point(788, 220)
+        Me.New_Store_Btn.Size = New System.Drawing.Size(150, 26)
+        Me.TabPage3.Controls.Add(Me.New_Store_Btn)
+        Me.Rm_Store_Btn.Location = New System.Drawing.Point(948, 220)
+        Me.Rm_Store_Btn.Size = New System.Drawing.Size(150, 26)
+        Me.TabPage3.Controls.Add(Me.Rm_Store_Btn)
+        Me.Button49.Location = New System.Drawing.Point(8, 252)
+        Me.Button49.Size = New System.Drawing.Size(150, 26)
+        Me.TabPage3.Controls.Add(Me.Button49)
+        Me.Video_Stores.Location = New System.Drawing.Point(168, 252)
+        Me.Video_Stores.Size = New System.Drawing.Size(20, 20)
+        Me.TabPage3.Controls.Add(Me.Video_Stores)
         Me.Remove_Drug_Form_Btn.Location = New System.Drawing.Point(8, 8)
         Me.Remove_Drug_Form_Btn.Size = New System.Drawing.Size(150, 26)
         Me.TabPage19.Controls.Add(Me.Remove_Drug_Form_Btn)
@@ -2174,112 +2278,6 @@ Partial Class Form1
         Me.Pack_Pharmacist.Location = New System.Drawing.Point(8, 308)
         Me.Pack_Pharmacist.Size = New System.Drawing.Size(260, 22)
         Me.TabPage1.Controls.Add(Me.Pack_Pharmacist)
-        Dim Cap_Dflt_ph_Zip As New System.Windows.Forms.Label() With {.Text = "Dflt ph Zip", .AutoSize = False, .Size = New System.Drawing.Size(155, 20), .Location = New System.Drawing.Point(8, 10)}
-        Me.TabPage3.Controls.Add(Cap_Dflt_ph_Zip)
-        Me.Dflt_ph_Zip.Location = New System.Drawing.Point(168, 8)
-        Me.Dflt_ph_Zip.Size = New System.Drawing.Size(220, 22)
-        Me.TabPage3.Controls.Add(Me.Dflt_ph_Zip)
-        Dim Cap_Dflt_ph_City As New System.Windows.Forms.Label() With {.Text = "Dflt ph City", .AutoSize = False, .Size = New System.Drawing.Size(155, 20), .Location = New System.Drawing.Point(398, 10)}
-        Me.TabPage3.Controls.Add(Cap_Dflt_ph_City)
-        Me.Dflt_ph_City.Location = New System.Drawing.Point(558, 8)
-        Me.Dflt_ph_City.Size = New System.Drawing.Size(220, 22)
-        Me.TabPage3.Controls.Add(Me.Dflt_ph_City)
-        Dim Cap_Dflt_ph_Adr2 As New System.Windows.Forms.Label() With {.Text = "Dflt ph Adr2", .AutoSize = False, .Size = New System.Drawing.Size(155, 20), .Location = New System.Drawing.Point(8, 38)}
-        Me.TabPage3.Controls.Add(Cap_Dflt_ph_Adr2)
-        Me.Dflt_ph_Adr2.Location = New System.Drawing.Point(168, 36)
-        Me.Dflt_ph_Adr2.Size = New System.Drawing.Size(220, 22)
-        Me.TabPage3.Controls.Add(Me.Dflt_ph_Adr2)
-        Dim Cap_Dflt_Ph_Adr1 As New System.Windows.Forms.Label() With {.Text = "Dflt Ph Adr1", .AutoSize = False, .Size = New System.Drawing.Size(155, 20), .Location = New System.Drawing.Point(398, 38)}
-        Me.TabPage3.Controls.Add(Cap_Dflt_Ph_Adr1)
-        Me.Dflt_Ph_Adr1.Location = New System.Drawing.Point(558, 36)
-        Me.Dflt_Ph_Adr1.Size = New System.Drawing.Size(220, 22)
-        Me.TabPage3.Controls.Add(Me.Dflt_Ph_Adr1)
-        Dim Cap_Dflt_ph_DEA As New System.Windows.Forms.Label() With {.Text = "Dflt ph DEA", .AutoSize = False, .Size = New System.Drawing.Size(155, 20), .Location = New System.Drawing.Point(8, 66)}
-        Me.TabPage3.Controls.Add(Cap_Dflt_ph_DEA)
-        Me.Dflt_ph_DEA.Location = New System.Drawing.Point(168, 64)
-        Me.Dflt_ph_DEA.Size = New System.Drawing.Size(220, 22)
-        Me.TabPage3.Controls.Add(Me.Dflt_ph_DEA)
-        Dim Cap_Dflt_Pharm_Fax As New System.Windows.Forms.Label() With {.Text = "Dflt Pharm Fax", .AutoSize = False, .Size = New System.Drawing.Size(155, 20), .Location = New System.Drawing.Point(398, 66)}
-        Me.TabPage3.Controls.Add(Cap_Dflt_Pharm_Fax)
-        Me.Dflt_Pharm_Fax.Location = New System.Drawing.Point(558, 64)
-        Me.Dflt_Pharm_Fax.Size = New System.Drawing.Size(220, 22)
-        Me.TabPage3.Controls.Add(Me.Dflt_Pharm_Fax)
-        Dim Cap_Dflt_Ph_State As New System.Windows.Forms.Label() With {.Text = "Dflt Ph State", .AutoSize = False, .Size = New System.Drawing.Size(155, 20), .Location = New System.Drawing.Point(8, 94)}
-        Me.TabPage3.Controls.Add(Cap_Dflt_Ph_State)
-        Me.Dflt_Ph_State.Location = New System.Drawing.Point(168, 92)
-        Me.Dflt_Ph_State.Size = New System.Drawing.Size(220, 24)
-        Me.TabPage3.Controls.Add(Me.Dflt_Ph_State)
-        Dim Cap_Dflt_Ph_Email As New System.Windows.Forms.Label() With {.Text = "Dflt Ph Email", .AutoSize = False, .Size = New System.Drawing.Size(155, 20), .Location = New System.Drawing.Point(398, 94)}
-        Me.TabPage3.Controls.Add(Cap_Dflt_Ph_Email)
-        Me.Dflt_Ph_Email.Location = New System.Drawing.Point(558, 92)
-        Me.Dflt_Ph_Email.Size = New System.Drawing.Size(220, 22)
-        Me.TabPage3.Controls.Add(Me.Dflt_Ph_Email)
-        Dim Cap_Dflt_Ph_Phone As New System.Windows.Forms.Label() With {.Text = "Dflt Ph Phone", .AutoSize = False, .Size = New System.Drawing.Size(155, 20), .Location = New System.Drawing.Point(8, 124)}
-        Me.TabPage3.Controls.Add(Cap_Dflt_Ph_Phone)
-        Me.Dflt_Ph_Phone.Location = New System.Drawing.Point(168, 122)
-        Me.Dflt_Ph_Phone.Size = New System.Drawing.Size(220, 22)
-        Me.TabPage3.Controls.Add(Me.Dflt_Ph_Phone)
-        Me.DB_Logo_Btn.Location = New System.Drawing.Point(398, 122)
-        Me.DB_Logo_Btn.Size = New System.Drawing.Size(150, 26)
-        Me.TabPage3.Controls.Add(Me.DB_Logo_Btn)
-        Me.QM_Include_Logo.Location = New System.Drawing.Point(558, 122)
-        Me.QM_Include_Logo.Size = New System.Drawing.Size(20, 20)
-        Me.TabPage3.Controls.Add(Me.QM_Include_Logo)
-        Me.Logo_Header.Location = New System.Drawing.Point(588, 122)
-        Me.Logo_Header.Size = New System.Drawing.Size(260, 22)
-        Me.TabPage3.Controls.Add(Me.Logo_Header)
-        Me.Photo_Clear.Location = New System.Drawing.Point(858, 122)
-        Me.Photo_Clear.Size = New System.Drawing.Size(150, 26)
-        Me.TabPage3.Controls.Add(Me.Photo_Clear)
-        Me.Logo_Clear.Location = New System.Drawing.Point(8, 154)
-        Me.Logo_Clear.Size = New System.Drawing.Size(150, 26)
-        Me.TabPage3.Controls.Add(Me.Logo_Clear)
-        Dim Cap_Patient_Photo_Dir As New System.Windows.Forms.Label() With {.Text = "Patient Photo Dir", .AutoSize = False, .Size = New System.Drawing.Size(155, 20), .Location = New System.Drawing.Point(168, 156)}
-        Me.TabPage3.Controls.Add(Cap_Patient_Photo_Dir)
-        Me.Patient_Photo_Dir.Location = New System.Drawing.Point(328, 154)
-        Me.Patient_Photo_Dir.Size = New System.Drawing.Size(220, 22)
-        Me.TabPage3.Controls.Add(Me.Patient_Photo_Dir)
-        Me.Patient_Photo_Button.Location = New System.Drawing.Point(558, 154)
-        Me.Patient_Photo_Button.Size = New System.Drawing.Size(150, 26)
-        Me.TabPage3.Controls.Add(Me.Patient_Photo_Button)
-        Dim Cap_PharmLogoFileName As New System.Windows.Forms.Label() With {.Text = "Pharm Logo File Name", .AutoSize = False, .Size = New System.Drawing.Size(155, 20), .Location = New System.Drawing.Point(718, 156)}
-        Me.TabPage3.Controls.Add(Cap_PharmLogoFileName)
-        Me.PharmLogoFileName.Location = New System.Drawing.Point(878, 154)
-        Me.PharmLogoFileName.Size = New System.Drawing.Size(220, 22)
-        Me.TabPage3.Controls.Add(Me.PharmLogoFileName)
-        Me.LogoFiledialog_Button.Location = New System.Drawing.Point(8, 186)
-        Me.LogoFiledialog_Button.Size = New System.Drawing.Size(150, 26)
-        Me.TabPage3.Controls.Add(Me.LogoFiledialog_Button)
-        Me.Button1.Location = New System.Drawing.Point(168, 186)
-        Me.Button1.Size = New System.Drawing.Size(150, 26)
-        Me.TabPage3.Controls.Add(Me.Button1)
-        Dim Cap_Pharmacist As New System.Windows.Forms.Label() With {.Text = "Pharmacist", .AutoSize = False, .Size = New System.Drawing.Size(155, 20), .Location = New System.Drawing.Point(328, 188)}
-        Me.TabPage3.Controls.Add(Cap_Pharmacist)
-        Me.Pharmacist.Location = New System.Drawing.Point(488, 186)
-        Me.Pharmacist.Size = New System.Drawing.Size(220, 24)
-        Me.TabPage3.Controls.Add(Me.Pharmacist)
-        Dim Cap_Pharm_NPI As New System.Windows.Forms.Label() With {.Text = "Pharm NPI", .AutoSize = False, .Size = New System.Drawing.Size(155, 20), .Location = New System.Drawing.Point(718, 188)}
-        Me.TabPage3.Controls.Add(Cap_Pharm_NPI)
-        Me.Pharm_NPI.Location = New System.Drawing.Point(878, 186)
-        Me.Pharm_NPI.Size = New System.Drawing.Size(220, 22)
-        Me.TabPage3.Controls.Add(Me.Pharm_NPI)
-        Me.New_Store_Btn.Location = New System.Drawing.Point(8, 218)
-        Me.New_Store_Btn.Size = New System.Drawing.Size(150, 26)
-        Me.TabPage3.Controls.Add(Me.New_Store_Btn)
-        Dim Cap_Dflt_Ph_Name As New System.Windows.Forms.Label() With {.Text = "Dflt Ph Name", .AutoSize = False, .Size = New System.Drawing.Size(155, 20), .Location = New System.Drawing.Point(168, 220)}
-        Me.TabPage3.Controls.Add(Cap_Dflt_Ph_Name)
-        Me.Dflt_Ph_Name.Location = New System.Drawing.Point(328, 218)
-        Me.Dflt_Ph_Name.Size = New System.Drawing.Size(220, 24)
-        Me.TabPage3.Controls.Add(Me.Dflt_Ph_Name)
-        Me.Rm_Store_Btn.Location = New System.Drawing.Point(558, 218)
-        Me.Rm_Store_Btn.Size = New System.Drawing.Size(150, 26)
-        Me.TabPage3.Controls.Add(Me.Rm_Store_Btn)
-        Me.Button49.Location = New System.Drawing.Point(718, 218)
-        Me.Button49.Size = New System.Drawing.Size(150, 26)
-        Me.TabPage3.Controls.Add(Me.Button49)
-        Me.Video_Stores.Location = New System.Drawing.Point(878, 218)
-        Me.Video_Stores.Size = New System.Drawing.Size(20, 20)
-        Me.TabPage3.Controls.Add(Me.Video_Stores)
         Me.Prefix_Nothing.Location = New System.Drawing.Point(8, 8)
         Me.Prefix_Nothing.Size = New System.Drawing.Size(200, 22)
         RG_Panel4.Controls.Add(Me.Prefix_Nothing)

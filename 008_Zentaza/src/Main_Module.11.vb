@@ -290,7 +290,7 @@ Partial Module Main_Module
         Form1.Man_Int_Synchro.Checked = CBool(Config.Common.Man_Int_Main_Synchro)
         Form1.Always_Import.Checked = CBool(Config.Common.Always_Import)
         Form1.Abbrev_Always.Checked = CBool(Config.Common.Abbrev_Always)
-        Form1.HL7_All_Meds.Checked = CBool(Full_Cfg.HL7.ALL_MEDS)
+        Form1.HL7_All_Meds.Checked = (Full_Cfg.HL7.ALL_MEDS = "ALL" Or Full_Cfg.HL7.ALL_MEDS = "True")
         Form1.HL7_NewFiles.Text = Full_Cfg.HL7.HL7_Files_Dir
         Form1.HL7_Processed.Text = Full_Cfg.HL7.HL7_Processed_Files
         Form1.HL7_Drug_Name.SelectedIndex = CInt(Full_Cfg.HL7.Drug_Name)

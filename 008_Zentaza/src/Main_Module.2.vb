@@ -376,7 +376,7 @@ Partial Module Main_Module
     ''' re-enabled and the original config restored.
     ''' </summary>
     Public Sub Wait_For_Preview_to_Be_Closed(sender As Object, e As EventArgs)
-        If Not My.Computer.FileSystem.FileExists(SQL_Cls.DataDir & "\PREVIEW_ON.TXT") Then
+        If Not My.Computer.FileSystem.FileExists(SQL_Cls.DataDir & Non_SQL.Preview_On) Then
             Enable_Previews()
             Form1.Timer1.Enabled = False
             Restore_Original_Config()
@@ -439,7 +439,7 @@ Partial Module Main_Module
         End If
         ' StreamWriter replaces any existing CFGPREVIEW.TXT. The content is AES-encrypted first,
         ' so the file is not plain text.
-        Dim objWriter As New System.IO.StreamWriter(SQL_Cls.DataDir & "\CFGPREVIEW.TXT")
+        Dim objWriter As New System.IO.StreamWriter(SQL_Cls.DataDir & Non_SQL.CfgPreview)
         objWriter.Write(Cmn_NonSQL.AES_Encrypt(LayoutString.TrimEnd(vbCrLf)))
         objWriter.Close()
         objWriter.Dispose()
@@ -456,7 +456,7 @@ Partial Module Main_Module
 
         ' The colour is written as "&comma" because a literal comma would split the field.
         LayoutString &= "M2359802398,TYLENOL W/CODEINE TABS NO 3MG,TAB,RED&comma ROUND,28,Take As Needed,,PRN1,551541908,0,1,,,214798237-2,2012/04,,,,,,,,,,,28,,,,,,Morning,Noon,Evening,Bedtime,Acetaminophen & Codeine," & vbCrLf
-        Dim objWriter As New System.IO.StreamWriter(SQL_Cls.DataDir & "\CFGPREVIEW.TXT")
+        Dim objWriter As New System.IO.StreamWriter(SQL_Cls.DataDir & Non_SQL.CfgPreview)
         objWriter.Write(Cmn_NonSQL.AES_Encrypt(LayoutString.TrimEnd(vbCrLf)))
 
         objWriter.Close()

@@ -13,10 +13,10 @@ Partial Module Main_Module
     ''' These lists are not created here. They must be assigned before Save_Intake_Times or the
     ''' Compare methods run, because those methods call Clear and Add on them directly.
     ''' </summary>
-    Public Save_Cfg_Cmds As List(Of Common.Non_SQL.Save_Config_Struc)
-    Public Config_Change_List As List(Of Common.Non_SQL.Config_Change_Struct)
-    Public Int_Times_Change_List As List(Of Common.Non_SQL.Config_Change_Struct)
-    Public Int_Time_Cmds As List(Of Common.Non_SQL.Save_Config_Struc)
+    Public Save_Cfg_Cmds As New List(Of Common.Non_SQL.Save_Config_Struc)
+    Public Config_Change_List As New List(Of Common.Non_SQL.Config_Change_Struct)
+    Public Int_Times_Change_List As New List(Of Common.Non_SQL.Config_Change_Struct)
+    Public Int_Time_Cmds As New List(Of Common.Non_SQL.Save_Config_Struc)
     Public Compare_Count As Integer
 
 

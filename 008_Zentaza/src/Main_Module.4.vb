@@ -5,7 +5,7 @@ Imports Common.Non_SQL
 
 Partial Module Main_Module
 
-    Public Color_Set_Change_List As List(Of Config_Change_Struct)
+    Public Color_Set_Change_List As New List(Of Config_Change_Struct)
 
     ''' <summary>
     ''' The new value comes first here and the old value third; the other Compare_ routines take the

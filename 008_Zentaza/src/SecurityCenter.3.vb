@@ -568,7 +568,7 @@ Partial Public Class SecurityCenter
         Load_UserTab_component()
         Set_Create_Button()
 
-        Exec_Load_Common_Config(Cfg1, -1)
+        Common.Exec_Load_Common_Config(Cfg1, -1)
 
         ' The multiple-logon option is shown only when the application's major version is 10 or
         ' higher.

@@ -9,7 +9,7 @@ Imports System.IO.Ports
 Partial Public Class MedInfo
     Inherits Form
 
-    Private Sub Medinfo_Load(sender As Object, e As EventArgs)
+    Private Sub Medinfo_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' TLS 1.2 is not in the .NET Framework 4.5 default protocol set, so HTTPS calls would fail
         ' to negotiate with servers that require it.
         System.Net.ServicePointManager.SecurityProtocol = System.Net.SecurityProtocolType.Tls12
@@ -594,5 +594,248 @@ Partial Public Class MedInfo
 
     End Sub
 
+
+    Private NDC_Data_Orig_Values As Global.Common.Non_SQL.NDCData_Struc
+
+    Private Sub NDC_Code_TextChanged(sender As Object, e As EventArgs) Handles NDC_Code.TextChanged
+        Set_buttons()
+    End Sub
+
+    ''' <summary>
+    ''' Lists the NDC table rows of the typed code (a 9-digit code lists its whole family) in
+    ''' Med_Combo. An exact hit, or a single row, is chosen at once. A code found nowhere is
+    ''' fetched from RxNav, then looked up again.
+    ''' </summary>
+    Private Sub Lookup_NDC_Click(sender As Object, e As EventArgs, Optional Exact As Boolean = False) Handles Lookup_NDC.Click
+        Dim objConnectors As New SQL_Connectors(1)
+        Dim NDC As String = NDC_Code.Text.Trim
+        Reset_Auto_Logoff_Timer()
+        Med_Combo.Items.Clear()
+        For Each Lst As IList In New IList() {Rx_Name, Rx_NDC, Rx_Description, Rx_Form, Rx_Batch, Rx_Expiry, Rx_Side_Effects, Rx_Mfg, Rx_Brand, RX_Generic, Rx_Spc_Process, Rx_CSA_Schedule, Rx_HD_Group, Rx_Imprint, Rx_Caution, Rx_OTC, Rx_Active, Photo_ID, Manual_Status}
+            Lst.Clear()
+        Next
+        If NDC.Length < 9 Then Exit Sub
+
+        If Common.OpenConnection2(objConnectors.Conn, Common.Drug_DataBase, True, True) Then
+            objConnectors.Cmd.CommandText = "SELECT DRUG_NAME, NDC_NO, DRUG_DESC, DRUG_FORM, DRUG_BATCH, DRUG_EXPIRY, SIDE_EFFECTS, BRAND_NAME, DRUG_MFG, SPC_PROCESS, GENERIC_NAME, CSA_SCHEDULE, IMPRINT, PHOTO_ID, MANUAL_STATUS, CAUTION, MATCH11, ACTIVE, HD_GROUP"
+            If NDC.Length = 9 Then
+                objConnectors.Cmd.CommandText &= " FROM NDC WHERE NDC_NO LIKE @NDC9 ORDER BY NDC_NO"
+                objConnectors.Cmd.Parameters.AddWithValue("@NDC9", NDC & "%")
+            Else
+                objConnectors.Cmd.CommandText &= " FROM NDC WHERE NDC_NO = @NDC OR NDC_NO = @NDC9 ORDER BY NDC_NO DESC"
+                objConnectors.Cmd.Parameters.AddWithValue("@NDC", NDC)
+                objConnectors.Cmd.Parameters.AddWithValue("@NDC9", NDC.Substring(0, 9))
+            End If
+            objConnectors.Rdr = objConnectors.Cmd.ExecuteReader()
+            Do While objConnectors.Rdr.Read()
+                Med_Combo.Items.Add(objConnectors.Rdr.Item(1).ToString.Trim & "-" & objConnectors.Rdr.Item(0).ToString.Trim & "-" & objConnectors.Rdr.Item(2).ToString.Trim)
+                Rx_Name.Add(objConnectors.Rdr.Item(0).ToString)
+                Rx_NDC.Add(objConnectors.Rdr.Item(1).ToString)
+                Rx_Description.Add(If(objConnectors.Rdr.Item(2).ToString.Trim.Length = 0, objConnectors.Rdr.Item(0).ToString, objConnectors.Rdr.Item(2).ToString))
+                Rx_Form.Add(objConnectors.Rdr.Item(3).ToString)
+                Rx_Batch.Add(objConnectors.Rdr.Item(4).ToString)
+                Rx_Expiry.Add(objConnectors.Rdr.Item(5).ToString)
+                Rx_Side_Effects.Add(objConnectors.Rdr.Item(6).ToString)
+                Rx_Brand.Add(objConnectors.Rdr.Item(7).ToString)
+                Rx_Mfg.Add(objConnectors.Rdr.Item(8).ToString)
+                Rx_Spc_Process.Add(objConnectors.Rdr.Item(9).ToString)
+                RX_Generic.Add(objConnectors.Rdr.Item(10).ToString)
+                Rx_CSA_Schedule.Add(objConnectors.Rdr.Item(11).ToString)
+                Rx_Imprint.Add(objConnectors.Rdr.Item(12).ToString)
+                Photo_ID.Add(CInt(objConnectors.Rdr.Item(13)))
+                Manual_Status.Add(objConnectors.Rdr.Item(14).ToString)
+                Rx_Caution.Add(objConnectors.Rdr.Item(15).ToString)
+                Rx_OTC.Add(objConnectors.Rdr.Item(16).ToString)
+                Rx_Active.Add(objConnectors.Rdr.Item(17).ToString)
+                Rx_HD_Group.Add(objConnectors.Rdr.Item(18).ToString)
+            Loop
+            objConnectors.Rdr.Close()
+            objConnectors.Conn.Close()
+        End If
+        objConnectors.Dispose()
+
+        If Med_Combo.Items.Count = 0 Then
+            ' Not in the local table: RxNav adds an 11-digit NDC with its related NDCs when it
+            ' knows it, and the lookup runs again.
+            If NDC.Length = 11 Then
+                RxNav_Search.ndc = NDC
+                RxNav_Search.RxNAvFunction = ""
+                If RxNav_Search.ShowDialog() = DialogResult.OK Then
+                    Lookup_NDC_Click(sender, e, Exact)
+                    Exit Sub
+                End If
+            End If
+            MsgBox("No Medication matches your criteria", MsgBoxStyle.Exclamation, "Lookup Error")
+            Exit Sub
+        End If
+
+        Dim Found As Integer = Rx_NDC.IndexOf(NDC)
+        Med_Combo.SelectedIndex = Math.Max(Found, 0)
+        If Found >= 0 Or Med_Combo.Items.Count = 1 Or Exact Then
+            Choose_Click(sender, e)
+        Else
+            Med_Combo.Visible = True
+            Choose_Button.Visible = True
+            Choose_Button.Enabled = True
+            Lookup_Label.Visible = True
+        End If
+    End Sub
+
+    Private Sub Clear_Button_Click(sender As Object, e As EventArgs) Handles Clear_Button.Click
+        Reset_Auto_Logoff_Timer()
+        Clear_Fields()
+    End Sub
+
+    ''' <summary>
+    ''' Empties every field and starts again from a blank, unloaded record.
+    ''' </summary>
+    Private Sub Clear_Fields()
+        Remove_TextChange_Handlers()
+        For Each Field As TextBox In New TextBox() {NDC_Code, Drug_Name, Drug_Desc, Drug_Batch, Drug_Expiry, Drug_Side_effects, Caution_Statements, Drug_Brand, Drug_Mfg, Drug_Generic, Drug_Imprint, Custom1, Custom2, Custom3, Man_Status}
+            Field.Text = ""
+        Next
+        If Drug_Form.Items.Count > 0 Then Drug_Form.SelectedIndex = 0
+        Spc_Process.SelectedIndex = 0
+        CSA_Schedules.SelectedIndex = 6
+        Hazard_Drug.SelectedIndex = 0
+        OTC.Checked = False
+        Pill_Photo.Image = Nothing
+        Pill_Photo.Tag = "NO_IMAGE"
+        Pill_Photo.Visible = False
+        Med_Combo.Items.Clear()
+        NDC_Data = Nothing
+        NDC_Data_Orig_Values = Nothing
+        NDC_Data_Orig_Values.Form = ""
+        Orig_Man_Status = ""
+        New_In_Progress = False
+        Manual_Image = False
+        Reset_Buttons(True)
+        Set_Fiels_Enabled(True)
+        NDC_Code.Enabled = True
+        Drug_Name.Enabled = True
+        Button_scan.Visible = False
+        Set_TextChanged_Handlers()
+        Set_buttons()
+        NDC_Code.Focus()
+    End Sub
+
+    ''' <summary>
+    ''' Forgets the loaded record (Lookup_NDCNo) and its active state; Hide_Choice also hides the
+    ''' lookup chooser.
+    ''' </summary>
+    Private Sub Reset_Buttons(Hide_Choice As Boolean)
+        Lookup_NDCNo = ""
+        Active_Text.Text = ""
+        If Hide_Choice Then
+            Med_Combo.Visible = False
+            Choose_Button.Visible = False
+            Lookup_Label.Visible = False
+        End If
+    End Sub
+
+    Private Sub Set_Fiels_Enabled(Enable As Boolean)
+        For Each Field As Control In New Control() {Drug_Desc, Drug_Form, Drug_Batch, Drug_Expiry, Drug_Side_effects, Caution_Statements, Drug_Brand, Drug_Mfg, Drug_Generic, Drug_Imprint, Spc_Process, CSA_Schedules, Hazard_Drug, OTC, Custom1, Custom2, Custom3, Button_scan}
+            Field.Enabled = Enable
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' "E": this exact NDC is stored; "W": stored, and other NDCs share its first 9 digits;
+    ''' "F": only NDCs sharing its first 9 digits are stored; "N": none.
+    ''' </summary>
+    Private Function NDC_Already_Exist(NDC As String) As String
+        Dim objConnectors As New SQL_Connectors(1)
+        Dim Exact As Integer = 0
+        Dim Family As Integer = 0
+        If NDC.Length >= 9 AndAlso Common.OpenConnection2(objConnectors.Conn, Common.Drug_DataBase, True, True) Then
+            objConnectors.Cmd.CommandText = "SELECT SUM(CASE WHEN NDC_NO = @NDC THEN 1 ELSE 0 END), SUM(CASE WHEN NDC_NO <> @NDC THEN 1 ELSE 0 END) FROM NDC WHERE NDC_NO LIKE @NDC9"
+            objConnectors.Cmd.Parameters.AddWithValue("@NDC", NDC)
+            objConnectors.Cmd.Parameters.AddWithValue("@NDC9", NDC.Substring(0, 9) & "%")
+            objConnectors.Rdr = objConnectors.Cmd.ExecuteReader()
+            If objConnectors.Rdr.Read() AndAlso Not IsDBNull(objConnectors.Rdr.Item(0)) Then
+                Exact = CInt(objConnectors.Rdr.Item(0))
+                Family = CInt(objConnectors.Rdr.Item(1))
+            End If
+            objConnectors.Rdr.Close()
+            objConnectors.Conn.Close()
+        End If
+        objConnectors.Dispose()
+        If Exact > 0 Then Return If(Family > 0, "W", "E")
+        Return If(Family > 0, "F", "N")
+    End Function
+
+    Private Sub Active_Inactive_Click(sender As Object, e As EventArgs) Handles Active_Inactive.Click
+        Dim objConnectors As New SQL_Connectors(1)
+        Dim Now_Active As Boolean = (Active_Text.Text = "Inactive")
+        Reset_Auto_Logoff_Timer()
+        If Common.OpenConnection2(objConnectors.Conn, Common.Drug_DataBase, True, True) Then
+            objConnectors.Cmd.CommandText = "UPDATE NDC SET ACTIVE = @ACTIVE, LAST_UPDT = @UPDT WHERE NDC_NO = @NDC"
+            objConnectors.Cmd.Parameters.AddWithValue("@ACTIVE", If(Now_Active, "T", "F"))
+            objConnectors.Cmd.Parameters.AddWithValue("@UPDT", Format(Now, "yyyy-MM-dd HH:mm:ss"))
+            objConnectors.Cmd.Parameters.AddWithValue("@NDC", NDC_Code.Text)
+            objConnectors.Cmd.ExecuteNonQuery()
+            objConnectors.Conn.Close()
+        End If
+        objConnectors.Dispose()
+        Common.Update_Config_Chg_Tstmp("D", -1)
+        Active_Text.Text = If(Now_Active, "Active", "Inactive")
+        Active_Text.ForeColor = If(Now_Active, Color.Green, Color.Red)
+        Active_Inactive.Text = If(Now_Active, "Set NDC Inactive", "Set NDC Active")
+        Set_Fiels_Enabled(Now_Active)
+        NDC_Code.Enabled = True
+        Drug_Name.Enabled = True
+        Set_buttons()
+    End Sub
+
+    Private Sub Picture_Btn_Click(sender As Object, e As EventArgs) Handles Picture_Btn.Click
+        Reset_Auto_Logoff_Timer()
+        WebCam.Initial_Image = Pill_Photo.Image
+        WebCam.ShowDialog()
+        Set_buttons()
+    End Sub
+
+    ''' <summary>
+    ''' Import and Change both take a picture file and store it as this NDC's pill photo.
+    ''' </summary>
+    Private Sub Import_Pic_Btn_Click(sender As Object, e As EventArgs) Handles Import_Pic_Btn.Click, Chg_Photo.Click
+        Reset_Auto_Logoff_Timer()
+        If OpenFileDialog1.ShowDialog() = DialogResult.OK Then
+            Manual_Image = True
+            Using Img As Image = Image.FromFile(OpenFileDialog1.FileName)
+                Save_And_Send_Photo(NDC_Code.Text, New Bitmap(Img))
+            End Using
+            Set_buttons()
+        End If
+    End Sub
+
+    Private Sub Clr_Photo_Click(sender As Object, e As EventArgs) Handles Clr_Photo.Click
+        Dim objConnectors As New SQL_Connectors(1)
+        Reset_Auto_Logoff_Timer()
+        If Common.OpenConnection2(objConnectors.Conn, Common.Drug_DataBase, True, True) Then
+            objConnectors.Cmd.CommandText = "UPDATE NDC SET PHOTO_ID = -1, LAST_UPDT = @UPDT WHERE NDC_NO LIKE @NDC9"
+            objConnectors.Cmd.Parameters.AddWithValue("@UPDT", Format(Now, "yyyy-MM-dd HH:mm:ss"))
+            objConnectors.Cmd.Parameters.AddWithValue("@NDC9", NDC_Code.Text.Substring(0, 9) & "%")
+            objConnectors.Cmd.ExecuteNonQuery()
+            objConnectors.Conn.Close()
+        End If
+        objConnectors.Dispose()
+        Pill_Photo.Image = My.Resources.no_image
+        Pill_Photo.Tag = "NO_IMAGE"
+        Set_buttons()
+    End Sub
+
+    Private Sub BatchExpiryReportToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles BatchExpiryReportToolStripMenuItem.Click
+        Reset_Auto_Logoff_Timer()
+        PrintAll_Dialog.ShowDialog()
+    End Sub
+
+    Private Sub PillPhotosDatabaseToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PillPhotosDatabaseToolStripMenuItem.Click
+        Reset_Auto_Logoff_Timer()
+        Try
+            Process.Start(New ProcessStartInfo(ProgramDir & "\Pill_Photos_Updater.exe") With {.WorkingDirectory = ProgramDir})
+        Catch ex As Exception
+            MsgBox("Pill Photos Updater could not Start" & vbCrLf & "Error : " & ex.Message, MsgBoxStyle.OkOnly)
+        End Try
+    End Sub
 
 End Class

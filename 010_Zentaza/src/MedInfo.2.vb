@@ -18,26 +18,26 @@ Partial Public Class MedInfo
 
     ' 5- Launching des Forms par le Menu Principal (Master_Drug_Updater, Import)
 
-    Dim Rx_Name As List(Of String)
-    Dim Rx_Description As List(Of String)
-    Dim Rx_NDC As List(Of String)
-    Dim Rx_Form As List(Of String)
-    Dim Rx_Batch As List(Of String)
-    Dim Rx_Expiry As List(Of String)
-    Dim Rx_Side_Effects As List(Of String)
-    Dim Rx_Caution As List(Of String)
-    Dim Rx_Mfg As List(Of String)
-    Dim Rx_Brand As List(Of String)
-    Dim Rx_Spc_Process As List(Of String)
-    Dim RX_Generic As List(Of String)
-    Dim Rx_CSA_Schedule As List(Of String)
-    Dim Rx_HD_Group As List(Of String)
-    Dim Rx_Imprint As List(Of String)
-    Dim Rx_OTC As List(Of String)
-    Dim Rx_Active As List(Of String)
-    Dim Photo_ID As List(Of Integer)
+    Dim Rx_Name As New List(Of String)
+    Dim Rx_Description As New List(Of String)
+    Dim Rx_NDC As New List(Of String)
+    Dim Rx_Form As New List(Of String)
+    Dim Rx_Batch As New List(Of String)
+    Dim Rx_Expiry As New List(Of String)
+    Dim Rx_Side_Effects As New List(Of String)
+    Dim Rx_Caution As New List(Of String)
+    Dim Rx_Mfg As New List(Of String)
+    Dim Rx_Brand As New List(Of String)
+    Dim Rx_Spc_Process As New List(Of String)
+    Dim RX_Generic As New List(Of String)
+    Dim Rx_CSA_Schedule As New List(Of String)
+    Dim Rx_HD_Group As New List(Of String)
+    Dim Rx_Imprint As New List(Of String)
+    Dim Rx_OTC As New List(Of String)
+    Dim Rx_Active As New List(Of String)
+    Dim Photo_ID As New List(Of Integer)
 
-    Dim Lookup_NDCNo As String
+    Dim Lookup_NDCNo As String = ""
 
     Public Can_Edit As Boolean
 

@@ -1,7 +1,7 @@
 Partial Public Class MedInfo
     Inherits System.Windows.Forms.Form
 
-    Private Manual_Status As List(Of String)
+    Private Manual_Status As New List(Of String)
 
     ''' <summary>
     ''' Holds the row read for NDC_Code at the start of each call. It is compared field by field and

@@ -118,4 +118,16 @@ Module Medinfo_Module
    End Sub
 
 
+   Public CurPatch_No As String = FileVersionInfo.GetVersionInfo(Application.ExecutablePath).FileMajorPart
+
+   ' Fields a user without edit rights may still use: the look-ups and the way out.
+   Public Sub Set_Leave_Open_Fields()
+      Dim Leave_Open As Non_SQL.Visibility_Struc
+      Leave_Open.Form = "MEDINFO"
+      For Each Field As String In {"NDC_Code", "Drug_Name", "Lookup_NDC", "Lookup_Name", "Med_Combo", "Choose_Button", "Clear_Button", "Cancel_Button"}
+         Leave_Open.Field = Field
+         Main_Leave_Open.Add(Leave_Open)
+      Next
+   End Sub
+
 End Module

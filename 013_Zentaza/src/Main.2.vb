@@ -28,11 +28,7 @@ Partial Class Main
                 Dim Row As New DataGridViewRow
                 Row.CreateCells(DataGridView2)
                 For Each Col As DataGridViewColumn In DataGridView2.Columns
-                    If Fields.ContainsKey(Col.DataPropertyName) Then
-                        Row.Cells(Col.Index).Value = Cn.Rdr(Fields(Col.DataPropertyName)).ToString
-                    ElseIf Col.Name = "ADDINFO" Then
-                        Row.Cells(Col.Index).Value = "..."
-                    End If
+                    If Fields.ContainsKey(Col.DataPropertyName) Then Row.Cells(Col.Index).Value = Cn.Rdr(Fields(Col.DataPropertyName)).ToString
                 Next
                 Rows.Add(Row)
             End While

@@ -10,7 +10,7 @@ Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
     Public Not_connected_Font, Connected_Font As Font
-    Public Col_Order() As Integer
+    Public Col_Order() As Integer = Enumerable.Range(0, 48).Select(Function(x) (x \ 3) + (x Mod 3) * 16).ToArray
     ''' <summary>
     ''' This is restored on the selected row after a failed barcode scan.
     ''' </summary>

@@ -28,10 +28,10 @@ Partial Public Class Form1
             LocalSQL.Cmd.Parameters.Clear()
             Dim ValueChar = LocalSQL.Cmd.CreateParameter()
             ValueChar.ParameterName = "@VALUECHAR"
-            ' Pipe-separated fields in this order: NDC, vacuum strength, unit as integer, barcode,
+            ' Pipe-separated fields in this order: NDC, vacuum strength, unit letter, barcode,
             ' batch, expiry as MM/yyyy, pill bottle. Anything that reads this value must split it
             ' in the same order.
-            ValueChar.Value = Rack_Info.NDC & "|" & Rack_Info.Vacuum_Strength.ToString & "|" & CType(Rack_Info.Unit, Integer) & "|" & Rack_Info.Barcode & "|" & Rack_Info.Batch & "|" & Format(Rack_Info.Expiry, "MM/yyyy") & "|" & Rack_Info.Pill_Bottle
+            ValueChar.Value = Rack_Info.NDC & "|" & Rack_Info.Vacuum_Strength.ToString & "|" & Rack_Info.Unit & "|" & Rack_Info.Barcode & "|" & Rack_Info.Batch & "|" & Format(Rack_Info.Expiry, "MM/yyyy") & "|" & Rack_Info.Pill_Bottle
             LocalSQL.Cmd.Parameters.Add(ValueChar)
             LocalSQL.Cmd.ExecuteNonQuery()
             LocalSQL.Conn.Close()

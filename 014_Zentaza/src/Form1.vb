@@ -85,6 +85,6 @@ Partial Public Class Form1
     ''' instance is assigned and detached when the field is replaced or set to Nothing. Until an
     ''' instance is assigned, none of those handlers can run.
     ''' </summary>
-    Private WithEvents BGW As BG_Flash
-    Private WithEvents BG_Rack As Rack_Flash
+    Private WithEvents BGW As New BG_Flash
+    Private WithEvents BG_Rack As New Rack_Flash
 End Class

@@ -8,9 +8,10 @@ Partial Module Main_Module
     ''' <summary>
     ''' Shows Data_Loading and reads the printed patients on BGW. Rows come back through Data_Ready
     ''' (Load_Data) and are put in DGV_Patient by Finished_Loading_Data, which also attaches the
-    ''' selection handler again.
+    ''' selection handler again and sets the fields for the result. Returns True once the load is
+    ''' started.
     ''' </summary>
-    Public Sub Load_History_Patient()
+    Public Function Load_History_Patient() As Boolean
         RemoveHandler Form1.DGV_Patient.SelectionChanged, AddressOf Hist_Patient_Selection_Changed
         Form1.Pack_Set_CB.Items.Clear()
         RemoveHandler Data_Ready, AddressOf Load_Data
@@ -20,7 +21,8 @@ Partial Module Main_Module
         AddHandler BGW.DoWork, Sub(s, e) GetDataAsync()
         AddHandler BGW.RunWorkerCompleted, Sub(s, e) Finished_Loading_Data()
         BGW.RunWorkerAsync()
-    End Sub
+        Return True
+    End Function
 
     Public Sub Sort_Patient_Grid()
 

@@ -14,7 +14,7 @@ Public Class BelviNix_Tests
         Directory.CreateDirectory(Root)
         Log = Path.Combine(Root, "stub.log")
         Environment.SetEnvironmentVariable("MONO_REGISTRY_PATH", Path.Combine(Path.GetTempPath(), "belvinix_registry"))
-        Dim Stubs As String = Path.GetFullPath(Path.Combine(AppContext.BaseDirectory, "../../../../../stubs/012_installer"))
+        Dim Stubs As String = Path.GetFullPath(Path.Combine(AppContext.BaseDirectory, "../../../../stubs/012_installer"))
         Environment.SetEnvironmentVariable("PATH", Stubs & ":" & Environment.GetEnvironmentVariable("PATH"))
         Environment.SetEnvironmentVariable("ZENTAZA_STUB_LOG", Log)
         Module1.ProgramDir = Path.Combine(Root, "Program Files", "Zentaza")
@@ -38,7 +38,7 @@ Public Class BelviNix_Tests
         Registry.LocalMachine.CreateSubKey(Uninstall_Key).SetValue("DisplayVersion", "10.2.0.0")
         F.Validate_Version()                                     ' client-server installed under a standalone installer
         Assert.Equal("CS", Module1.Cur_Installed_Version_Type)
-        Assert.Equal("10.2.0.0 Rev.0 Client-Server", F.Get_Version_from_Register() & " Rev.0 Client-Server")
+        Assert.Equal("10.2.0.0 Client-Server", Global.BelviNix.My.MyProject.Forms.Main.Installed_Version.Text)
         Registry.LocalMachine.CreateSubKey(Uninstall_Key).SetValue("DisplayVersion", "6.1.0.0")
         F.Validate_Version()
         Assert.Equal("SA", Module1.Cur_Installed_Version_Type)
@@ -54,6 +54,7 @@ Public Class BelviNix_Tests
         Dim Killer As New Threading.Thread(Sub()
                                                Threading.Thread.Sleep(1500)
                                                P.Kill()
+                                               P.WaitForExit()
                                            End Sub)
         Killer.Start()
         Dim F As New Form1
@@ -78,7 +79,7 @@ Public Class BelviNix_Tests
         Assert.Contains("sc DELETE Zentaza_Service", Calls)
 
         ' The new package beside the program is installed.
-        Dim Msi As String = Path.Combine(My.Application.Info.DirectoryPath, "Zentaza_Installer_9.0.msi")
+        Dim Msi As String = Path.Combine(Path.GetDirectoryName(GetType(Thread_Start).Assembly.Location), "Zentaza_Installer_9.0.msi")
         File.WriteAllText(Msi, "new")
         Dim Started As New Threading.ManualResetEvent(False)
         Dim Starter As New Thread_Start

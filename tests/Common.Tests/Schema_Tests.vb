@@ -27,7 +27,7 @@ Public Class Schema_Tests
     End Function
 
     ' 017's DB update on an empty DataDir: every database and table DDL_DEF lists is created
-    ' (STDSETS is shipped data that no validation names), patients are mirrored into
+    ' (STDSETS and the downloaded MASTER_DRUG are data no validation names), patients are mirrored into
     ' DISPRESTORE, MEDS gets its key and CFG_MGR its main configuration.
     <Fact>
     Public Sub DB_Update_Creates_Every_Defined_Table()
@@ -40,7 +40,7 @@ Public Class Schema_Tests
         Next
         Assert.Empty(Errors)
 
-        Dim Defined = Query(Cmn, Cmn.DDL_DataBase, "SELECT DISTINCT DB_NAME, TB_NAME FROM DDL_DEF WHERE DB_NAME <> 'STDSETS'")
+        Dim Defined = Query(Cmn, Cmn.DDL_DataBase, "SELECT DISTINCT DB_NAME, TB_NAME FROM DDL_DEF WHERE DB_NAME NOT IN ('STDSETS', 'MASTER_DRUG')")
         Assert.True(Defined.Count > 60)
         Assert.Empty(Defined.Where(Function(T) Not Cmn.SQLite_Table_Exists(T.Split("."c)(0), T.Split("."c)(1))))
         Assert.True(Cmn.SQLite_Table_Exists("DISPRESTORE", "PATIENT"))

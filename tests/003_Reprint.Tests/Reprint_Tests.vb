@@ -1,0 +1,74 @@
+Imports System.IO
+Imports Xunit
+
+Public Class Reprint_Tests
+
+    ' Jobs 1 and 2: a printout in the history is listed, and reprinting it writes the per-workstation
+    ' original-print job file (DispOrig) with its timestamp, paper type, size, label type and config.
+    <Fact>
+    Public Sub History_Is_Listed_And_Reprint_Job_Is_Written()
+        TestData.Start()
+        TestData.Add_Printout("2026-12-10 10:00:00.00", {})
+        Reprint_Module.Timer1_Tick(Nothing, Nothing)
+        Dim Grid = Global.Reprint.My.MyProject.Forms.Reprint.DataGridView2
+        Assert.Equal(1, Grid.Rows.Count)
+        Assert.Equal("SMITH, JOHN", Grid.Rows(0).Cells(0).Value)
+        Assert.Equal("FAC1", Grid.Rows(0).Cells(2).Value)
+        Grid.Rows(0).Selected = True
+
+        Reprint_Module.Printall_Btn_Click(Nothing, Nothing)
+        Dim Lines = TestData.Job_Lines(Global.Common.Non_SQL.DispOrig)
+        Assert.Equal("False", Lines(0))
+        Assert.EndsWith("|Blister|Letter|STD|C1|SMITH, JOHN|ZENTAZAHIST", Lines(1))
+        ' The next request is held back while this job file waits for the printing program.
+        Assert.True(File.Exists(Global.Common.SQL_Cls.DataDir & Global.Common.Non_SQL.DispOrig))
+    End Sub
+
+    ' Job 2, chosen meds: nothing checked leaves OK off; the checked meds go into the reprint job
+    ' file (DispReprint) after the patient line.
+    <Fact>
+    Public Sub Med_Selection_Refuses_Empty_And_Writes_Checked_Meds()
+        TestData.Start()
+        TestData.Add_Printout("2026-12-10 10:00:00.00", {"M1,ASPIRIN,81 MG,WHITE ROUND,,,,,12345678901", "M2,TYLENOL,325 MG,WHITE OVAL,,,,,22345678901"})
+        Reprint_Module.Timer1_Tick(Nothing, Nothing)
+        Global.Reprint.My.MyProject.Forms.Reprint.DataGridView2.Rows(0).Selected = True
+        Global.Reprint.My.MyProject.Forms.Reprint.STD_Select.Checked = True
+        Dim Empty_Refused As Boolean = False
+        Dim Sel = Global.Reprint.My.MyProject.Forms.Med_Selection
+        Dim Choose As EventHandler = Sub()
+                                         Sel.Clear_Meds_Btn.PerformClick()
+                                         Empty_Refused = Not Sel.OK_Button.Enabled
+                                         Sel.TreeView1.Nodes(0).Nodes(1).Checked = True
+                                         Sel.OK_Button.PerformClick()
+                                     End Sub
+        AddHandler Sel.Shown, Choose
+        Reprint_Module.Printall_Btn_Click(Nothing, Nothing)
+        RemoveHandler Sel.Shown, Choose
+
+        Assert.True(Empty_Refused)
+        Dim Lines = TestData.Job_Lines(Global.Common.Non_SQL.DispReprint)
+        Assert.Contains(Lines, Function(L) L.StartsWith("F") AndAlso L.Contains("SMITH"))
+        Assert.Contains(Lines, Function(L) L.Contains("TYLENOL"))
+        Assert.DoesNotContain(Lines, Function(L) L.Contains("ASPIRIN"))
+    End Sub
+
+    ' Job 3: the summary activity report counts the prescriptions packed per patient in the period.
+    <Fact>
+    Public Sub Activity_Summary_Counts_Packed_Prescriptions()
+        TestData.Start()
+        Dim Tstmp As String = Format(Today.AddDays(-1).AddHours(12), "yyyy-MM-dd HH:mm:ss")
+        TestData.Add_Printout(Tstmp, {})
+        TestData.Exec(Reprint_Module.Common.History_DataBase, "INSERT INTO VFA_PAGES (PACK_GUID, TSTAMP, ADD_HDR) VALUES ('P1', '" & Tstmp & "', '0');" &
+            "INSERT INTO VFA_BLISTER (MED_GUID, PACK_GUID) VALUES ('M1', 'P1'); INSERT INTO VFA_BLISTER (MED_GUID, PACK_GUID) VALUES ('M2', 'P1');" &
+            "INSERT INTO HIST_MEDS (GUID, RX_NO, NDC_NO, DRUG_NAME, CALL_TSTMP) VALUES ('M1', 'RX1', '12345678901', 'ASPIRIN', '" & Tstmp & "');" &
+            "INSERT INTO HIST_MEDS (GUID, RX_NO, NDC_NO, DRUG_NAME, CALL_TSTMP) VALUES ('M2', 'RX2', '22345678901', 'TYLENOL', '" & Tstmp & "')")
+        Dim Rpt = Global.Reprint.My.MyProject.Forms.Activity_Rpt
+        Rpt.Show()
+        Rpt.Summary_Rpt.PerformClick()
+        Dim Rows = Global.Reprint.My.MyProject.Forms.Chooser.dgv_List.Rows.Cast(Of DataGridViewRow).Select(Function(R) String.Join("|", R.Cells.Cast(Of DataGridViewCell).Take(3).Select(Function(C) If(C.Value, "").ToString))).ToList
+        Assert.Contains("Facility:FAC1||", Rows)
+        Assert.Contains("|SMITH, JOHN|2", Rows)
+        Assert.Contains("|Total:1|Total:2", Rows)
+        Rpt.Close()
+    End Sub
+End Class

@@ -1,0 +1,56 @@
+Imports System.IO
+Imports Xunit
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+' Each test gets its own DataDir, its databases built through the code's own schema path from the
+' shipped DISPDDL.DB3, and the Public user the program logs on with when security is off.
+Public Module TestData
+    Public Sub New_DataDir()
+        Dim Dir As String = Path.Combine(Path.GetTempPath(), "zentaza003_" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(Dir)
+        Global.Common.SQL_Cls.DataDir = Dir
+        Dim Build As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
+        Do Until File.Exists(Path.Combine(Build.FullName, "build", "DISPDDL.DB3"))
+            Build = Build.Parent
+        Loop
+        File.Copy(Path.Combine(Build.FullName, "build", "DISPDDL.DB3"), Path.Combine(Dir, "DISPDDL.DB3"))
+        Dim Cmn As New Global.Common.SQL_Cls(Nothing)
+        Cmn.Validate_SQlite_Config_DB()
+        Cmn.Validate_SQlite_Database(Cmn.History_DataBase)
+        Exec(Global.Common.SQL_Cls.SECURITY_DB, "INSERT INTO USERS (USER_ID, LOGON_USER_ID, USER_NAME, PASSWORD) VALUES (3,'Public','Public','Public')")
+    End Sub
+
+    ' Data folder ready and the program started as its start form does.
+    Public Sub Start()
+        New_DataDir()
+        Reprint_Module.DB_To_Use = Reprint_Module.Common.History_DataBase
+        Global.Reprint.My.MyProject.Forms.Reprint.Show()
+    End Sub
+
+    ' One printout: its HISTORY row and the label file lines kept in HIST_FILEDATA.
+    Public Sub Add_Printout(Tstmp As String, Meds As String())
+        Exec(Reprint_Module.Common.History_DataBase, "INSERT INTO HISTORY (NAME, DATERANGE, FILENAME, LABEL_TYPE, CALL_TSTMP, CALLER, F_LINE, FACILITY, PAPERTYPE, PAPERSIZE, CONFIG, VERSION, BIRTHDATE) " &
+             "VALUES ('SMITH, JOHN', '12/01 - 12/07', 'F1.PDF', 'STD', '" & Tstmp & "', 'WS1', 'F1,SMITH,JOHN,,1950-02-02', 'FAC1', 'Blister', 'Letter', 'C1', '', '1950-02-02');" &
+             "INSERT INTO HIST_FILEDATA_ROOT (FILE_SEQ, FILENAME) VALUES (1, 'F1.PDF');" &
+             "INSERT INTO HIST_FILEDATA (SEQ, FILE_SEQ, DATA) VALUES (1, 1, 'F1,SMITH,JOHN,,1950-02-02')")
+        For I As Integer = 0 To Meds.Length - 1
+            Exec(Reprint_Module.Common.History_DataBase, "INSERT INTO HIST_FILEDATA (SEQ, FILE_SEQ, DATA) VALUES (" & (I + 2).ToString & ", 1, '" & Meds(I) & "')")
+        Next
+    End Sub
+
+    Public Sub Exec(Db As String, Sql As String)
+        Dim Cn As New Global.Common.SQL_Cls.SQL_Connectors(1)
+        Assert.True(Reprint_Module.Common.OpenConnection2(Cn.Conn, Db, True, True))
+        Cn.Cmd.CommandText = Sql
+        Cn.Cmd.ExecuteNonQuery()
+        Cn.Conn.Close()
+        Cn.Dispose()
+    End Sub
+
+    ' The decrypted lines of a job file the program wrote in DataDir.
+    Public Function Job_Lines(Name As String) As String()
+        Dim Text As String = File.ReadAllText(Global.Common.SQL_Cls.DataDir & Name)
+        Return Reprint_Module.Cmn_Nonsql.AES_Decrypt(Text).Split(New String() {vbCrLf, vbLf}, StringSplitOptions.None)
+    End Function
+End Module

@@ -1,0 +1,128 @@
+Imports Xunit
+Imports Zentaza
+Imports Zentaza.My
+Imports System.Windows.Forms
+
+' Each test starts TelbeTo's own start path (Initialize_Data, as Form1_Load runs it) on a new
+' DataDir whose databases come from the shipped schema, then drives the job through Form1.
+Public Class Config_Tests
+
+    Private Shared ReadOnly Property F As Form1
+        Get
+            Return MyProject.Forms.Form1
+        End Get
+    End Property
+
+    Friend Shared Sub Start()
+        TestData.New_DataDir(True)
+        Dim Cmn As New Common.SQL_Cls(Nothing)
+        For Each DB As String In {"ZENTAZAHIST", "DISPCUST", "DISPSTATS", "DISPERR", "DISPIMG", "STDSETS"}
+            Cmn.Validate_SQlite_Database(DB)
+        Next
+        MyProject.Forms.Form1 = Nothing
+        F.Show()
+        Application.DoEvents()
+    End Sub
+
+    ' Runs Act once, when Dlg is next shown (inside its ShowDialog).
+    Friend Shared Sub On_Shown(ByVal Dlg As Form, ByVal Act As Action)
+        Dim H As EventHandler = Nothing
+        H = Sub(Sender As Object, E As EventArgs)
+                RemoveHandler Dlg.Shown, H
+                Act()
+            End Sub
+        AddHandler Dlg.Shown, H
+    End Sub
+
+    <Fact>
+    Public Sub Load_Config_Fills_The_Window()
+        Start()
+        Assert.Equal("MAIN CONFIG", F.Config_List.Text)
+        Assert.True(F.Printer_List.Items.Count > 0)
+        Assert.Equal(Config.Std.NbDays_Default, CInt(F.NbDays_Default.Value))
+        Assert.False(F.Save_Btn.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub Change_Is_Detected_Saved_And_Read_Back()
+        Start()
+        Dim Days As Integer = CInt(F.Reprint_Retention.Value) + 7
+        F.Reprint_Retention.Value = Days
+        Assert.True(F.Save_Btn.Enabled)
+        Assert.Contains(Config_Change_List, Function(C) C.Field = "RETENTION PERIOD")
+        F.Save_Btn.PerformClick()
+        Assert.Equal(Days, Config.Common.Retention_Period)
+        Assert.False(F.Save_Btn.Enabled)
+        Dim Cfg As Common.Non_SQL.Common_Config_Struc
+        Common_Module.Common.Exec_Load_Common_Config(Cfg, -1)
+        Assert.Equal(Days, Cfg.Retention_Period)
+    End Sub
+
+    <Fact>
+    Public Sub New_Store_Is_Created_And_Shown()
+        Start()
+        Dim Dlg = MyProject.Forms.Basic_Config
+        On_Shown(Dlg, Sub()
+                          Dlg.Dflt_ph_name.Text = "Second Pharmacy"
+                          Dlg.Dflt_Ph_Adr1.Text = "12 Main Street"
+                          Dlg.Dflt_ph_City.Text = "Springfield"
+                          Dlg.Dflt_Ph_State.SelectedIndex = 5
+                          Dlg.Dflt_ph_Zip.Text = "12345"
+                          Dlg.Dflt_Ph_Phone.Text = "5551234567"
+                          Dlg.Dflt_Ph_Email.Text = "rx@second.example"
+                          Dlg.Pharm_NPI.Text = "1234567890"
+                          Dlg.Pharmacist.Text = "Jane Doe"
+                          Dlg.Button1.PerformClick()
+                      End Sub)
+        F.New_Store_Btn.PerformClick()
+        Assert.Contains(Config.Common.Pharm_Info, Function(P) P.Pharm_Name = "Second Pharmacy")
+        Assert.Contains("Second Pharmacy", F.Dflt_Ph_Name.Items.Cast(Of String))
+    End Sub
+
+    <Fact>
+    Public Sub New_SIG_Is_Saved()
+        Start()
+        Dim Dlg = MyProject.Forms.New_SIG
+        On_Shown(Dlg, Sub()
+                          Dlg.SIG_Abbrev.Text = "BIDX"
+                          Dlg.SIG_Instr.Text = "Take twice a day"
+                          Dlg.OK_Button.PerformClick()
+                      End Sub)
+        F.New_SIG_Btn.PerformClick()
+        Assert.True(F.Save_Btn.Enabled)
+        F.Save_Btn.PerformClick()
+        Assert.Contains(Config.Common.SIGS, Function(S) S.SIG = "BIDX" And S.Texte = "Take twice a day")
+    End Sub
+
+    <Fact>
+    Public Sub New_Prescriber_Is_Saved()
+        Start()
+        F.Presc_NewBtn.PerformClick()
+        F.Presc_FN.Text = "Gregory"
+        F.Presc_LN.Text = "House"
+        Assert.True(F.Save_Btn.Enabled)
+        F.Save_Btn.PerformClick()
+        Assert.Contains(Config.Common.Prescribers, Function(P) P.Prescriber_LastName = "House" And P.Prescriber_FirstName = "Gregory")
+        Assert.Contains("Gregory House", F.Presc_FullName.Items.Cast(Of String))
+    End Sub
+
+    <Fact>
+    Public Sub Tray_Test_Page_Goes_To_The_Printing_Program()
+        Start()
+        Dim Job As String = Common.SQL_Cls.DataDir & "\DSPREPRINT.TXT"
+        F.Validate_8_day_Blue.PerformClick()
+        Dim Msg As String = Common_Module.Cmn_NonSQL.AES_Decrypt(IO.File.ReadAllText(Job))
+        Assert.Contains("T TRAYS-" & F.Days8_Blue_Tray.Text & "##8 Days Blue Labels##Letter", Msg)
+    End Sub
+
+    <Fact>
+    Public Sub Label_Preview_Hands_Off_And_Waits()
+        Start()
+        F.Label_Preview.PerformClick()
+        Assert.True(IO.File.Exists(Common.SQL_Cls.DataDir & Common.Non_SQL.CfgPreview))
+        Assert.True(MyProject.Forms.Generate_Preview.Visible)
+        IO.File.WriteAllText(Common.SQL_Cls.DataDir & Common.Non_SQL.Preview_On, "")
+        Common_Module.Wait_For_Preview_to_Appear(F, EventArgs.Empty)
+        Assert.False(MyProject.Forms.Generate_Preview.Visible)
+    End Sub
+End Class
