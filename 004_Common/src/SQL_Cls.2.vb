@@ -24,7 +24,7 @@ Partial Public Class SQL_Cls : Implements IDisposable
                 arr = Split(File.ReadAllText(Filename), vbCrLf)
                 If arr.Length > 0 Then
                     If OpenConnection2(Cmd.Conn, Config_DataBase, True, True) Then
-                        Cmd.Cmd.CommandText = "DELETE FROM CONFIG WHERE ITEM = 'TALVORIA INVENTORY'"
+                        Cmd.Cmd.CommandText = "DELETE FROM CMN_CONFIG WHERE ITEM = 'TALVORIA INVENTORY'"
                         Cmd.Cmd.ExecuteNonQuery()
                         For idx = 0 To arr.Length - 1
                             line = Split(arr(idx), vbTab)

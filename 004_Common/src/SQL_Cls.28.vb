@@ -353,6 +353,9 @@ Partial Public Class SQL_Cls
             End If
             LastResult = 0
             Try
+                ' Off Windows there is no Task Scheduler; a TaskService made there kills the process
+                ' from its finalizer, so none is made.
+                If Environment.OSVersion.Platform <> PlatformID.Win32NT Then Throw New PlatformNotSupportedException("No Windows Task Scheduler")
                 Using ts As New TaskService
                     If ts.RootFolder.Tasks.Exists("Zentaza Backup") Then
                         LastResult = TaskService.Instance.GetTask("Zentaza Backup").LastTaskResult
@@ -399,6 +402,7 @@ Partial Public Class SQL_Cls
     Public Function Schedule_Task(ByVal Backup_Info As Non_SQL.Common_Config_Struc, Optional ByVal Admin_User As String = "", Optional ByVal Admin_PW As String = "") As Boolean
         Dim NewTask As Microsoft.Win32.TaskScheduler.Task = Nothing
         Try
+            If Environment.OSVersion.Platform <> PlatformID.Win32NT Then Throw New PlatformNotSupportedException("No Windows Task Scheduler")
             Using ts As New TaskService
                 ' And binds tighter than Or. Major versions up to 6 always schedule, 11 and up
                 ' schedule only against a local server, and 7 to 10 never do.

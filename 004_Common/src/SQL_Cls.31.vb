@@ -964,6 +964,14 @@ Skip_Sort:
                                 Dim Rect As Rectangle = New Rectangle(CInt(LocInfo(0)), CInt(LocInfo(1)), CInt(LocInfo(2)), CInt(LocInfo(3)))
                                 Config.Camera_Calibration = Rect
                             End If
+                        Case "CAMERA_GUID"
+                            Config.Camera_GUID = CStr(ValueCharStr)
+                        Case "CAMERA_RESOLUTION"
+                            Config.Camera_Resolution = ValueIntInt
+                        Case "YUY_SORT"
+                            Config.Yuy_Sort = CStr(ValueCharStr)
+                        Case "YUY_SORT_ORDER"
+                            Config.Yuy_Sort_Order = CStr(ValueCharStr)
                         Case "PTL_PHOTO"
                             Config.PTL_Photo = CByte(ValueIntInt)
                         Case "PTL_PHOTO_PACK"

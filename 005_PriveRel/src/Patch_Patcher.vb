@@ -42,7 +42,7 @@ Public Class Patch_Patcher
 
             Catch ex3 As Exception
             End Try
-            _Downloader.DownloadFile("https://downloads.example/download/" & Patch_Name & "/" & My.Application.Info.Version.ToString() & "/" & Component & "." & Extension, SQL_Cls.DataDir & "\Patches\" & Component & "_" & PatchNo.ToString & "." & Extension)
+            _Downloader.DownloadFile(Non_SQL.Server_URL("https://downloads.example/download/" & Patch_Name & "/" & My.Application.Info.Version.ToString() & "/" & Component & "." & Extension), SQL_Cls.DataDir & "\Patches\" & Component & "_" & PatchNo.ToString & "." & Extension)
             Exit Sub
         Catch ex As Exception
             Download_Fail(ex, Component & "." & Extension)
@@ -77,7 +77,7 @@ Public Class Patch_Patcher
         Ti1.Start()
         AddHandler _Downloader.FileDownloadFailed, AddressOf Download_Fail
         AddHandler _Downloader.FileDownloadComplete, AddressOf Download_Good
-        Common.Exec_Load_Config(Config, False, False, False, False, -1)
+        Common.Exec_Load_Config(Config, False, True, False, False, -1)
         Try
             If Not My.Computer.FileSystem.DirectoryExists(SQL_Cls.DataDir & "\Patches") Then
                 My.Computer.FileSystem.CreateDirectory(SQL_Cls.DataDir & "\Patches")
@@ -151,7 +151,7 @@ Public Class Patch_Patcher
         'Launch the Updater
         Dim StartInfo As New System.Diagnostics.ProcessStartInfo
         StartInfo.UseShellExecute = True
-        StartInfo.FileName = SQL_Cls.ProgramDir & "\Zentaza_Patcher.exe"
+        StartInfo.FileName = (SQL_Cls.ProgramDir & "\Zentaza_Patcher.exe").Replace("\", IO.Path.DirectorySeparatorChar)
         StartInfo.WindowStyle = ProcessWindowStyle.Normal
         StartInfo.Verb = "runas"
         StartInfo.Arguments = Config.Common.Comm_Method & " " & Config.Common.Comm_Method_Disabled & "| " & Config.Common.Interface_Name.Replace(" ", "_")

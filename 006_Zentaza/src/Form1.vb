@@ -23,7 +23,7 @@ Public Class Form1
     Dim Patch_Name As String = "Patches"
     Dim Download_Successful As Boolean = True 'simplify event handling Download_Good versus Download_Fail
     Public ReadOnly Debug_FileLock As New Object
-    Dim Old_Sqlite_DB_Ext As String = ".db3"
+    Dim Old_Sqlite_DB_Ext As String = ".DB3"
 
     Public Delegate Sub SetMsgCallback(Text_Msg As String, Col As Color)
     Dim dm As New SetMsgCallback(AddressOf SetMsg)
@@ -86,9 +86,9 @@ Public Class Form1
             End Try
             Debug("Downloading from : https://downloads.pharmapatch.example/download/" & Patch_Name & "/" & My.Application.Info.Version.ToString & "/" & Component & "." & Extension)
             Debug("Saving To : " & DataDir & "\Patches\" & Component & "_" & PatchNo.ToString & "." & Extension)
-            _Downloader.DownloadFile("https://downloads.pharmapatch.example/download/" & Patch_Name & "/" & My.Application.Info.Version.ToString & "/" & Component & "." & Extension, DataDir & "\Patches\" & Component & "_" & PatchNo.ToString & "." & Extension)
+            _Downloader.DownloadFile(Common.Non_SQL.Server_URL("https://downloads.pharmapatch.example/download/" & Patch_Name & "/" & My.Application.Info.Version.ToString & "/" & Component & "." & Extension), DataDir & "\Patches\" & Component & "_" & PatchNo.ToString & "." & Extension)
             If Download_Successful = True Then
-                _Downloader.DownloadFile("https://downloads.pharmapatch.example/download/" & Patch_Name & "/" & My.Application.Info.Version.ToString & "/" & Component & ".pdb", DataDir & "\Patches\" & Component & "_" & PatchNo.ToString & ".pdb")
+                _Downloader.DownloadFile(Common.Non_SQL.Server_URL("https://downloads.pharmapatch.example/download/" & Patch_Name & "/" & My.Application.Info.Version.ToString & "/" & Component & ".pdb"), DataDir & "\Patches\" & Component & "_" & PatchNo.ToString & ".pdb")
             End If
 
             If Download_Successful = False Then Me.Invoke(eb, "Error downloading Patch for " & Component)
@@ -111,7 +111,7 @@ Public Class Form1
             Catch ex As Exception
             End Try
             Debug("Downloading from : https://downloads.pharmapatch.example/download/" & Patch_Name & "/" & My.Application.Info.Version.ToString & "/" & File_Name)
-            _Downloader.DownloadFile("https://downloads.pharmapatch.example/download/" & Patch_Name & "/" & My.Application.Info.Version.ToString & "/" & File_Name, DataDir & "\Patches\" & File_Name)
+            _Downloader.DownloadFile(Common.Non_SQL.Server_URL("https://downloads.pharmapatch.example/download/" & Patch_Name & "/" & My.Application.Info.Version.ToString & "/" & File_Name), DataDir & "\Patches\" & File_Name)
             If Download_Successful = False Then Me.Invoke(eb, "Error downloading File " & File_Name) : Debug("Error downloading File " & File_Name) : Return (False)
         Catch ex As Exception
             Debug("Error downloading " & File_Name & ": " & ex.Message)
@@ -133,7 +133,7 @@ Public Class Form1
             End Try
             Debug("Downloading from : https://downloads.pharmapatch.example/download/" & Patch_Name & "/" & My.Application.Info.Version.ToString & "/DISPDDL" & Old_Sqlite_DB_Ext)
             Debug("Saving To : " & DataDir & "\Patches\DISPDDL" & Old_Sqlite_DB_Ext)
-            _Downloader.DownloadFile("https://downloads.pharmapatch.example/download/" & Patch_Name & "/" & My.Application.Info.Version.ToString & "/DISPDDL" & Old_Sqlite_DB_Ext, DataDir & "\Patches\DISPDDL" & Old_Sqlite_DB_Ext)
+            _Downloader.DownloadFile(Common.Non_SQL.Server_URL("https://downloads.pharmapatch.example/download/" & Patch_Name & "/" & My.Application.Info.Version.ToString & "/DISPDDL" & Old_Sqlite_DB_Ext), DataDir & "\Patches\DISPDDL" & Old_Sqlite_DB_Ext)
             If Download_Successful = False Then Debug("Error downloading DISPDDL" & Old_Sqlite_DB_Ext)
         Catch ex As Exception
             Debug("Error downloading DISPDDL.DB3 " & ex.Message)
@@ -495,7 +495,7 @@ Public Class Form1
 
     Sub Run_UAC_DB_Update()
         Dim p As System.Diagnostics.Process = New System.Diagnostics.Process
-        p.StartInfo.FileName = ProgramDir & "\UAC_Zentaza.exe"
+        p.StartInfo.FileName = (ProgramDir & "\UAC_Zentaza.exe").Replace("\", IO.Path.DirectorySeparatorChar)
         p.StartInfo.Arguments = "DB_UPGRADE"
         p.StartInfo.RedirectStandardOutput = True
         p.StartInfo.UseShellExecute = False
@@ -560,7 +560,7 @@ Public Class Form1
     End Function
 
     Sub ReLaunch()
-        If My.Computer.FileSystem.FileExists(ProgramDir & "\DispBatch.exe") Then Shell(ProgramDir & "\DispBatch.exe", AppWinStyle.MinimizedFocus)
+        If My.Computer.FileSystem.FileExists(ProgramDir & "\DispBatch.exe") Then Shell((ProgramDir & "\DispBatch.exe").Replace("\", IO.Path.DirectorySeparatorChar), AppWinStyle.MinimizedFocus)
         Thread.Sleep(100)
     End Sub
 

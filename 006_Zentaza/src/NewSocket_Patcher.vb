@@ -39,7 +39,7 @@ Public Class NewSocket_Patcher
             Return
         End If
         Try
-            Dim addresses As IPAddress() = Dns.GetHostEntry("patchserver.example").AddressList
+            Dim addresses As IPAddress() = Dns.GetHostEntry(Common.NewSocket.Server_Host()).AddressList
             'Connect to the remote endpoint
             Dim remoteEP As New IPEndPoint(addresses(0), port) 'dns lookup here
             ' Create a TCP/IP socket.  

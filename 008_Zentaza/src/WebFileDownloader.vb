@@ -12,7 +12,7 @@ Public Class WebFileDownloader
     Public Event FileDownloadSizeObtained(ByVal iFileSize As Long)
 
     Public Event FileDownloadComplete()
-    Public Event FileDownloadFailed(ByVal ex As Exception)
+    Public Event FileDownloadFailed(ByVal ex As Exception, ByVal File_Name As String)
 
     Public WithEvents WC As New WebClient
     Dim Last_Progress As Int32 = 0
@@ -33,7 +33,7 @@ Public Class WebFileDownloader
             Dim SourceURI As New Uri(URL)
             WC.DownloadFileAsync(SourceURI, Location)
         Catch ex As Exception
-            RaiseEvent FileDownloadFailed(ex)
+            RaiseEvent FileDownloadFailed(ex, URL.Substring(URL.LastIndexOf("/") + 1))
         End Try
     End Sub
 
@@ -52,9 +52,9 @@ Public Class WebFileDownloader
             WC.DownloadFile(URL, Location)
             RaiseEvent FileDownloadComplete()
         Catch wex As WebException
-            RaiseEvent FileDownloadFailed(wex)
+            RaiseEvent FileDownloadFailed(wex, URL.Substring(URL.LastIndexOf("/") + 1))
         Catch ex As Exception
-            RaiseEvent FileDownloadFailed(ex)
+            RaiseEvent FileDownloadFailed(ex, URL.Substring(URL.LastIndexOf("/") + 1))
         End Try
     End Sub
 

@@ -20,6 +20,7 @@ Public Class Restore_Detail
         ClientSize = New Size(600, 400)
         StartPosition = FormStartPosition.CenterScreen
         AcceptButton = OK_Button
+        CancelButton = OK_Button
     End Sub
 
     Private Sub Restore_Detail_Load(sender As Object, e As EventArgs) Handles MyBase.Load

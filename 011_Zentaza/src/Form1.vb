@@ -167,7 +167,7 @@ Public Class Form1
             Try
                 Me.Focus
                 Common.DoEvents
-                _Downloader.DownloadFile("https://www.zentaza-usa.example/download/MASTER_DRUG.zip", DataDir & "\MASTER_DRUG.zip")
+                _Downloader.DownloadFile(Non_SQL.Server_URL("https://www.zentaza-usa.example/download/MASTER_DRUG.zip"), DataDir & "\MASTER_DRUG.zip")
 
             Catch ex As Exception
                 ' A failure while starting the download goes through the same path as the

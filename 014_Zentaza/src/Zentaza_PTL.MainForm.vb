@@ -9,7 +9,7 @@ Partial Public Class Form1
 
     Dim Form_Loaded As Boolean
     Private Port_List() As String
-    Public CurPatch_No As String
+    Public CurPatch_No As String = FileVersionInfo.GetVersionInfo(Application.ExecutablePath).FileMajorPart
 
     ''' <summary>
     ''' A Device_No of 0 or more means the board was found on a port. Negative means it is absent
@@ -44,7 +44,7 @@ Partial Public Class Form1
 
 
     End Sub
-    Private Sub Form1_Load(sender As Object, e As EventArgs)
+    Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim Jour As Integer
         Dim Col As Integer
         Dim Jour_Col As Jour_Col_Struc
@@ -72,6 +72,8 @@ Partial Public Class Form1
 
         PTL28 = New PTL_Class(0)
         PTL32 = New PTL_Class(0)
+        PTL_Rack = New PTL_Class(0)
+        PTL_Pump = New PTL_Class(0)
 
         PhotoRetentionToolStripMenuItem.Visible = False
         PhotoSearchToolStripMenuItem.Visible = False
@@ -699,7 +701,7 @@ Partial Public Class Form1
         End If
 
     End Sub
-    Private Sub Form1_FormClosing(sender As Object, e As FormClosingEventArgs)
+    Private Sub Form1_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         Clear_Devices()
         Save_Sorts()
         ' Statistics are only written when at least one medication was flashed in this session.

@@ -158,7 +158,7 @@ Public Class Form1
                 End Try
 
             End If
-            _Downloader.DownloadFile("https://www.vendor-downloads.example/download/MASTER_DRUG_PHOTOS.zip", Common.DataDir & "\PILL_PHOTOS.zip")
+            _Downloader.DownloadFile(Global.Common.Non_SQL.Server_URL("https://www.vendor-downloads.example/download/MASTER_DRUG_PHOTOS.zip"), Common.DataDir & "\PILL_PHOTOS.zip")
         Catch ex As Exception
             Error_Box.Items.Add("Error Downloading the latest Zentaza Package")
         End Try

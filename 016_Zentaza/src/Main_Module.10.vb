@@ -117,7 +117,7 @@ Partial Module Main_Module
     Sub Copy_Config()
         Dim Cn1 As New SQL_Cls.SQL_Connectors(1)
 
-        If OpenConnection2(Cn1.Conn, SQL_Cls.Config_DataBase) Then
+        If Common.OpenConnection2(Cn1.Conn, Common.Config_DataBase) Then
             Cn1.Cmd.CommandText = "SELECT COUNT(*) FROM PREVIEW"
 
             ' The snapshot is taken only when PREVIEW is empty. A second preview before cleanup
@@ -141,7 +141,7 @@ Partial Module Main_Module
     Sub Restore_Copied_Config()
         Dim Cn1 As New SQL_Cls.SQL_Connectors(1)
 
-        If OpenConnection2(Cn1.Conn, SQL_Cls.Config_DataBase) Then
+        If Common.OpenConnection2(Cn1.Conn, Common.Config_DataBase) Then
             Cn1.Cmd.CommandText = "SELECT COUNT(*) FROM PREVIEW"
 
             If CInt(Cn1.Cmd.ExecuteScalar) > 0 Then
@@ -167,7 +167,7 @@ Partial Module Main_Module
     Sub Delete_Copy_Config()
         Dim Cn1 As New SQL_Cls.SQL_Connectors(1)
 
-        If OpenConnection2(Cn1.Conn, SQL_Cls.Config_DataBase) Then
+        If Common.OpenConnection2(Cn1.Conn, Common.Config_DataBase) Then
             Cn1.Cmd.CommandText = "DELETE FROM PREVIEW"
             Cn1.Cmd.ExecuteNonQuery()
             Cn1.Conn.Close()
@@ -204,7 +204,7 @@ Partial Module Main_Module
 
         Generate_Preview.Show()
         ' Lets the waiting form paint before the database work blocks the UI thread.
-        DoEvents()
+        Common.DoEvents()
         ' Stops the close watcher first. It reacts to a missing flag file, and the flag file does
         ' not exist yet for the new preview. Left running, it would restore the configuration at
         ' once.

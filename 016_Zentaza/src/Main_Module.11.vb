@@ -4,7 +4,6 @@ Imports System.IO
 Imports System.Security.Cryptography
 
 Partial Module Main_Module
-    Public Property Common As SQL_Cls
 
 #Region "Form Objects"
     ''' <summary>

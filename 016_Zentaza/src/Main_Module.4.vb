@@ -2,6 +2,12 @@ Imports Zentaza.Cmn_NonSQL
 Imports Zentaza.Config
 
 Partial Module Main_Module
+    ' Load_Form reads the loaded report settings as Rpt.
+    Private ReadOnly Property Rpt As Global.Common.Non_SQL.Reporting_Config_Struc
+        Get
+            Return Config.Rpt
+        End Get
+    End Property
     ''' <summary>
     ''' Copies every saved report setting from Rpt into Form1, then refreshes dependent controls,
     ''' fonts, handlers and photo visibility. Rpt must be fully loaded before this runs.

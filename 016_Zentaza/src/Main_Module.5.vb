@@ -2,7 +2,6 @@ Imports Common.Non_SQL
 
 Partial Module Main_Module
 
-    Public Property Common As Common.SQL_Cls
 
     Public Sub Set_Photo_Visibility()
 

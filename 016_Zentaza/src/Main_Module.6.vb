@@ -314,11 +314,11 @@ Partial Module Main_Module
             Else
                 For A = 0 To Form1.RxList_In_Fields.RowCount - 1
                     ' Each row becomes "row|col1|col2|...", starting from column 1, so column 0 is
-                    ' left out. Every cell from column 1 onward must hold a value, since
-                    ' Value.ToString throws on an empty (Nothing) cell.
+                    ' left out. An empty (Nothing) cell gives "": under Mono, Rows.Add raises
+                    ' RowsAdded before the new row's values are set.
                     saverFields = A.ToString & "|"
                     For B = 1 To Form1.RxList_In_Fields.ColumnCount - 1
-                        saverFields = saverFields & Form1.RxList_In_Fields.Rows(A).Cells(B).Value.ToString & "|"
+                        saverFields = saverFields & CStr(Form1.RxList_In_Fields.Rows(A).Cells(B).Value) & "|"
                     Next B
                     ' TrimEnd strips every trailing "|", not just one. A row built as
                     ' "0|Name|40|||" ends up as "0|Name|40", so trailing empty cells vanish from
@@ -347,7 +347,7 @@ Partial Module Main_Module
                 For B = 0 To Form1.RxList_In_Fields.RowCount - 1
                     saverFields = B.ToString & "|"
                     For C = 1 To Form1.RxList_In_Fields.ColumnCount - 1                 '28 1/3/25
-                        saverFields = saverFields & Form1.RxList_In_Fields.Rows(B).Cells(C).Value.ToString & "|"
+                        saverFields = saverFields & CStr(Form1.RxList_In_Fields.Rows(B).Cells(C).Value) & "|"
                     Next C
                     saverFields = saverFields.TrimEnd("|")
                     ' Rows past the end of the defaults compare against an empty string, so every
@@ -439,11 +439,11 @@ Partial Module Main_Module
             ORIGFields = ""
             For A = 0 To Form1.MDC_In_Fields.RowCount - 1
                 ' ORIGFields is reused here for the grid's own values, not defaults:
-                ' "row|col1|...", with column 0 left out and trailing "|" trimmed. Every cell from
-                ' column 1 onward must be non-empty, or ToString throws.
+                ' "row|col1|...", with column 0 left out and trailing "|" trimmed. An empty cell
+                ' gives "" (a row just added under Mono has no values yet).
                 ORIGFields = A.ToString & "|"
                 For B = 1 To Form1.MDC_In_Fields.ColumnCount - 1
-                    ORIGFields = ORIGFields & Form1.MDC_In_Fields.Rows(A).Cells(B).Value.ToString & "|"
+                    ORIGFields = ORIGFields & CStr(Form1.MDC_In_Fields.Rows(A).Cells(B).Value) & "|"
                 Next B
                 ORIGFields = ORIGFields.TrimEnd("|")
                 Rebuild_Field_Lists(ORIGFields, "MDC FIELD", A)
@@ -739,6 +739,9 @@ Partial Module Main_Module
         Compare_Config(Config.Rpt.QOH_Sort_Sequence, "QOH SORT SEQUENCE", Form1.QOH_Sort_Sequence.SelectedIndex.ToString, Dflt.QOH_Sort_Sequence, "Qty on Hand")     '2018
         Compare_Config(Config.Rpt.QOH_Split_Month, "QOH SPLIT MONTH", (Form1.QOH_Split_Month.Checked).ToString, Dflt.QOH_Split_Month, "Qty on Hand")
         Compare_Config(Config.Rpt.QOH_Split_Packaging, "QOH SPLIT PACKAGING", (Form1.QOH_Split_Packaging.Checked).ToString, Dflt.QOH_Split_Packaging, "Qty on Hand") '53 10/7/25
+        ' Removed first so that repeated validations keep one handler each, not one more per call.
+        RemoveHandler Form1.QOH_Sort_Sequence.SelectedIndexChanged, AddressOf qoh_Info_Changed
+        RemoveHandler Form1.QOH_Split_Month.CheckedChanged, AddressOf qoh_Info_Changed
         AddHandler Form1.QOH_Sort_Sequence.SelectedIndexChanged, AddressOf qoh_Info_Changed             '51 4/10/24
         AddHandler Form1.QOH_Split_Month.CheckedChanged, AddressOf qoh_Info_Changed                     '51 4/10/24
         '*******************************************************************************************************************

@@ -40,6 +40,16 @@ Partial Module Main_Module
     End Sub
 #End Region
 #Region "Meta data menus"
+    ''' <summary>
+    ''' CellMouseDown of the header and footer text grids: remembers the grid and row that
+    ''' Add_Meta_Data writes into, and opens the placeholder menu on a right click.
+    ''' </summary>
+    Public Sub Report_Text_MouseClick(sender As Object, e As DataGridViewCellMouseEventArgs)
+        If e.RowIndex < 0 Then Exit Sub
+        Cur_DG = sender
+        Cur_Row = e.RowIndex
+        If e.Button = MouseButtons.Right Then Form1.ContextMenu_MetaData.Show(Cursor.Position)
+    End Sub
 
     ''' <summary>
     ''' Shared handler for the placeholder menu items. It appends a %TOKEN% to column 0 of Cur_Row

@@ -103,6 +103,8 @@ Partial Module Main_Module
         Config_Wait.Config_Progress.Value = CInt(Math.Min(Prog, 100))
         ' Lets the wait form repaint while the configuration loads on this thread.
         Common.DoEvents()
+        ' The load ends at 100: the wait form goes.
+        If Prog >= 100 Then Config_Wait.Hide()
     End Sub
 
     'Hanle the check boxes for printing the MED mar on it's own
@@ -124,6 +126,22 @@ Partial Module Main_Module
         AddHandler Form1.MOR_All_PRN_Separate.CheckedChanged, AddressOf PRN_MOR_Separate_Page_CheckedChanged
         AddHandler Form1.MOR_Each_PRN_Separate.CheckedChanged, AddressOf PRN_MOR_Separate_Page_CheckedChanged
         AddHandler Form1.MOR_PRN_With_Others.CheckedChanged, AddressOf PRN_MOR_Separate_Page_CheckedChanged
+    End Sub
+    Public Sub Remove_MAR_Separate_Checkchanged_Handlers()
+        RemoveHandler Form1.MAR_No_PRN.CheckedChanged, AddressOf PRN_MAR_Separate_Page_CheckedChanged
+        RemoveHandler Form1.MAR_All_PRN_Separate_Page.CheckedChanged, AddressOf PRN_MAR_Separate_Page_CheckedChanged
+        RemoveHandler Form1.MAR_Each_PRN_SeparatePage.CheckedChanged, AddressOf PRN_MAR_Separate_Page_CheckedChanged
+        RemoveHandler Form1.MAR_PRN_With_Others.CheckedChanged, AddressOf PRN_MAR_Separate_Page_CheckedChanged
+        RemoveHandler Form1.MAR_Seq_Trt.ValueChanged, AddressOf PRN_MAR_Separate_Page_CheckedChanged
+        RemoveHandler Form1.MAR_Seq_PRN.ValueChanged, AddressOf PRN_MAR_Separate_Page_CheckedChanged
+        RemoveHandler Form1.MAR_Seq_Oth.ValueChanged, AddressOf PRN_MAR_Separate_Page_CheckedChanged
+        RemoveHandler Form1.MAR_Seq_Meds.ValueChanged, AddressOf PRN_MAR_Separate_Page_CheckedChanged
+    End Sub
+    Public Sub Remove_MOR_Separate_Checkchanged_Handlers()
+        RemoveHandler Form1.MOR_No_PRN.CheckedChanged, AddressOf PRN_MOR_Separate_Page_CheckedChanged
+        RemoveHandler Form1.MOR_All_PRN_Separate.CheckedChanged, AddressOf PRN_MOR_Separate_Page_CheckedChanged
+        RemoveHandler Form1.MOR_Each_PRN_Separate.CheckedChanged, AddressOf PRN_MOR_Separate_Page_CheckedChanged
+        RemoveHandler Form1.MOR_PRN_With_Others.CheckedChanged, AddressOf PRN_MOR_Separate_Page_CheckedChanged
 
 
     End Sub

@@ -358,7 +358,8 @@ Public Class Form1
 
         Common.Change_Default_To_Standard_MI()
 
-        Common.Remove_PRNO_Entries()
+        ' Left out of the build: Remove_PRNO_Entries exists nowhere, and no table, item or comment tells what a PRNO entry is.
+        'Common.Remove_PRNO_Entries()
 
         Copy_Manual_Config()
         Xfer_Manual_Config_And_Add_Pharmacist_STDSETS()

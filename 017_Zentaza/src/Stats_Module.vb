@@ -14,7 +14,7 @@ Module Stats_Module
         Dim Diff_Time As Integer = 0
         Dim First_Row As Integer = 0
 
-        If UAC_Module.Common.OpenConnection2(cn.Conn, UAC_Module.Common.Stats_DataBase, False, True) Then
+        If Common.OpenConnection2(cn.Conn, Common.Stats_DataBase, False, True) Then
             cn.Cmd.CommandText = "SELECT LAST_TSTMP,PRINT_TYPE,AUTO,MANUALL,REPRINT, MOIS FROM STATS2"
             cn.Rdr = cn.Cmd.ExecuteReader()
             Last_Tstmp = Now
@@ -23,20 +23,20 @@ Module Stats_Module
                 ' pharmacy entry.
                 If First_Row = 0 Then
 
-                    UAC_Module.Common.Exec_Load_Common_Config(UAC_Module.Config.Common, -1)
-                    Message_Part1 = UAC_Module.Config.Common.Pharm_ID + "$$" + UAC_Module.Config.Common.Pharm_Info(0).Pharm_Name + "$$"
-                    Message_Part1 += UAC_Module.Config.Common.Pharm_Info(0).Pharm_Adr1 + "$$" + UAC_Module.Config.Common.Pharm_Info(0).Pharm_Adr2 + "$$"
-                    Message_Part1 += UAC_Module.Config.Common.Pharm_Info(0).Pharm_City + "$$" + UAC_Module.Config.Common.Pharm_Info(0).Pharm_State + "$$"
-                    Message_Part1 += UAC_Module.Config.Common.Pharm_Info(0).Pharm_Zip + "$$" + UAC_Module.Config.Common.Pharm_Info(0).Pharm_Phone + "$$"
+                    Common.Exec_Load_Common_Config(Config.Common, -1)
+                    Message_Part1 = Config.Common.Pharm_ID + "$$" + Config.Common.Pharm_Info(0).Pharm_Name + "$$"
+                    Message_Part1 += Config.Common.Pharm_Info(0).Pharm_Adr1 + "$$" + Config.Common.Pharm_Info(0).Pharm_Adr2 + "$$"
+                    Message_Part1 += Config.Common.Pharm_Info(0).Pharm_City + "$$" + Config.Common.Pharm_Info(0).Pharm_State + "$$"
+                    Message_Part1 += Config.Common.Pharm_Info(0).Pharm_Zip + "$$" + Config.Common.Pharm_Info(0).Pharm_Phone + "$$"
                     Message_Part1 += Environment.MachineName.ToString + "$$"
                     Message_Part1 += My.Application.Info.Version.ToString + "$$"
-                    Message_Part1 += UAC_Module.Config.Common.Interface_Name + "$$"
-                    Message_Part1 += UAC_Module.Config.Common.Pharm_Info(0).Pharm_DEA.ToString() + "$$"
-                    Message_Part1 += UAC_Module.Config.Common.Pharm_Info(0).Pharm_NPI.ToString() + "&&&"
+                    Message_Part1 += Config.Common.Interface_Name + "$$"
+                    Message_Part1 += Config.Common.Pharm_Info(0).Pharm_DEA.ToString() + "$$"
+                    Message_Part1 += Config.Common.Pharm_Info(0).Pharm_NPI.ToString() + "&&&"
                 End If
                 ' Last_Tstmp starts at Now and ends as the oldest LAST_TSTMP.
-                If UAC_Module.Cmn_NonSQL.Return_Date(cn.Rdr(0)) < Last_Tstmp Then
-                    Last_Tstmp = UAC_Module.Cmn_NonSQL.Return_Date(cn.Rdr(0))
+                If Cmn_NonSQL.Return_Date(cn.Rdr(0)) < Last_Tstmp Then
+                    Last_Tstmp = Cmn_NonSQL.Return_Date(cn.Rdr(0))
                 End If
                 Message_Part1 += cn.Rdr(0).ToString + "," + cn.Rdr(1).ToString + "," + cn.Rdr(2).ToString + "," + cn.Rdr(3).ToString() + "," + cn.Rdr(4).ToString() + "," + cn.Rdr(5).ToString + "***"
                 ' Total sums AUTO, MANUALL and REPRINT over all rows.
@@ -44,7 +44,7 @@ Module Stats_Module
                 First_Row += 1
             End While
             cn.Rdr.Close()
-            Message_Part3 = "%%%%%" + UAC_Module.Config.Common.Pharm_Info(0).Pharm_State + "$$"
+            Message_Part3 = "%%%%%" + Config.Common.Pharm_Info(0).Pharm_State + "$$"
 
             cn.Conn.Close()
         End If
@@ -53,7 +53,7 @@ Module Stats_Module
         ' and Comm_Method is set and not "N". For example, an oldest row 10 hours back gives
         ' Diff_Time 10 and an empty result. A failed connection leaves Total at 0, so the result
         ' is empty as well.
-        If Total = 0 Or Diff_Time < 12 Or UAC_Module.Config.Common.Comm_Method = "N" Or UAC_Module.Config.Common.Comm_Method.Trim.Length = 0 Then
+        If Total = 0 Or Diff_Time < 12 Or Config.Common.Comm_Method = "N" Or Config.Common.Comm_Method.Trim.Length = 0 Then
             Message_Part1 = ""
             Message_Part3 = ""
         End If

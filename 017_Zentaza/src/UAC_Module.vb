@@ -91,7 +91,7 @@ Module UAC_Module
             If cnt < 10000 Then
                 If Refresh_DB.ShowDialog = DialogResult.Yes Then
                     Try
-                        My_Process.StartInfo.FileName = ProgramDir & "\Pill_Photos_Updater.exe"
+                        My_Process.StartInfo.FileName = (ProgramDir & "\Pill_Photos_Updater.exe").Replace("\", IO.Path.DirectorySeparatorChar)
                         My_Process.StartInfo.Arguments = UAC_Port.ToString
                         My_Process.StartInfo.Verb = "runas"
                         My_Process.Start()

@@ -108,6 +108,8 @@ Partial Module Main_Module
     ''' only when the first read returns False.
     ''' </summary>
     Private Sub Pack_Set_CB_SelectedIndexChanged(sender As Object, e As EventArgs)
+        ' Under Mono, removing the selected item (Pack_filled_Click replaces it) raises this with -1.
+        If Form1.Pack_Set_CB.SelectedIndex < 0 Then Exit Sub
         Curr_Pack_Set = Form1.Pack_Set_CB.SelectedIndex
         If Form1.DGV_Patient.SelectedRows(0).Cells("Universal").Value.ToString.Trim.Length > 0 Then
             If Read_FileData_for_PackSet_V6_Based_On_GUID(Form1.DGV_Patient.SelectedRows(0).Cells("F_LINE_Val").Value.ToString) = False Then

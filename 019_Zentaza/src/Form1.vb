@@ -91,7 +91,7 @@ Partial Public Class Form1
             ' An invalid or missing folder throws here, and the catch leaves acknowledgement
             ' watching off for this session.
             Filled_Watcher.Filter = "BLIENT_ACK*.txt"
-            Filled_Watcher.Path = Config.Common.Yuy_In_Loc
+            Filled_Watcher.Path = Config.Common.Yuy_Ack_Loc
             Filled_Watcher.EnableRaisingEvents = True
             AddHandler Filled_Watcher.Changed, AddressOf Filled_File_Trigger
             ' Picks up acknowledgement files that arrived before the watcher was started.

@@ -38,7 +38,7 @@ Public Class BelviNix_Tests
         Registry.LocalMachine.CreateSubKey(Uninstall_Key).SetValue("DisplayVersion", "10.2.0.0")
         F.Validate_Version()                                     ' client-server installed under a standalone installer
         Assert.Equal("CS", Module1.Cur_Installed_Version_Type)
-        Assert.Equal("10.2.0.0 Client-Server", Global.BelviNix.My.MyProject.Forms.Main.Installed_Version.Text)
+        Assert.Equal("10.2.0.0 Rev.0 Client-Server", Global.BelviNix.My.MyProject.Forms.Main.Installed_Version.Text)
         Registry.LocalMachine.CreateSubKey(Uninstall_Key).SetValue("DisplayVersion", "6.1.0.0")
         F.Validate_Version()
         Assert.Equal("SA", Module1.Cur_Installed_Version_Type)

@@ -48,7 +48,7 @@ Public Class Patient_Tests
         Patient_Info_Module.PatientInfo.Med_GridView.Rows.Add(Row)
         With Patient_Info_Module.PatientInfo.Med_GridView.Rows(0)
             .Cells("PILL_NO").Value = "1" : .Cells("STATUS").Value = "NEW" : .Cells("RXNO").Value = "RX100" : .Cells("NDC").Value = "12345678901"
-            .Cells("RXNAME").Value = "ASPIRIN" : .Cells("INTAKE_TIME").Value = "1;0;0;0" : .Cells("REPEATABILITY").Value = "2" : .Cells("PRN_QTY").Value = ""
+            .Cells("RXNAME").Value = "ASPIRIN" : .Cells("INTAKE_TIME").Value = "1;0;0;0" : .Cells("REPEATABILITY").Value = "2" : .Cells("PRN_QTY").Value = "" : .Cells("PRESC_ID").Value = "-1"
         End With
         Patient_Info_Module.PatientInfo.Show()
         Patient_Info_Module.PatientInfo.Set_buttons()

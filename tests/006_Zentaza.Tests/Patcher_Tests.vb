@@ -1,0 +1,59 @@
+Imports System.IO
+Imports Xunit
+
+' The patch list comes from the stand-in web service (task PATCHES) and the files from its download server;
+' the program folder and the data folder are made here.
+Public Class Patcher_Tests
+    Private ReadOnly Srv As New Stub_Server
+    Private ReadOnly Served As String = Path.Combine(Srv.Root, "download", "Patches", "9.0.0.0")
+
+    Public Sub New()
+        Directory.CreateDirectory(Served)
+        Directory.CreateDirectory(Path.Combine(Srv.Root, "tasks"))
+        Module1.DataDir = Path.Combine(Srv.Root, "data")
+        Module1.ProgramDir = Path.Combine(Srv.Root, "program")
+        Directory.CreateDirectory(Module1.ProgramDir)
+        File.WriteAllText(Path.Combine(Module1.ProgramDir, "Drug Database.exe"), "old 1")
+        File.WriteAllText(Path.Combine(Module1.ProgramDir, "RptConfig.exe"), "old 2")
+    End Sub
+
+    ' Serves a patch: its file, its pdb, and its entry in the list (Size_Error makes the listed size wrong).
+    Private Function Serve(Component As String, Content As String, Optional Size_Error As Integer = 0) As String
+        File.WriteAllText(Path.Combine(Served, Component & ".exe"), Content)
+        File.WriteAllText(Path.Combine(Served, Component & ".pdb"), "symbols of " & Content)
+        Return Component & ";exe;5;" & (Content.Length + Size_Error) & ";9.0.0.0"
+    End Function
+
+    Private Function Run_Patcher(Patches As String) As Form1
+        File.WriteAllText(Path.Combine(Srv.Root, "tasks", "PATCHES.txt"), Patches)
+        Dim F As New Form1
+        F.Show()
+        Module1.Comm_Method = "WG1"                 ' the start arguments of a run from PriveRel
+        Module1.Comm_Method_Disabled = "|"
+        Assert.True(Stub_Server.Wait_For(Function() F.ok_Button.Visible))
+        Return F
+    End Function
+
+    <Fact>
+    Public Sub Patch_List_Is_Downloaded_And_Applied()
+        Dim F As Form1 = Run_Patcher(Serve("Drug Database", "new 1") & "|" & Serve("RptConfig", "new 2"))
+        Assert.Equal("new 1", File.ReadAllText(Path.Combine(Module1.ProgramDir, "Drug Database.exe")))
+        Assert.Equal("new 2", File.ReadAllText(Path.Combine(Module1.ProgramDir, "RptConfig.exe")))
+        Assert.Equal("symbols of new 2", File.ReadAllText(Path.Combine(Module1.ProgramDir, "RptConfig.pdb")))
+        Assert.Equal("All Patches Applied Successfully !", F.SuccessFul_Update.Text)
+        Assert.Empty(Directory.GetFiles(Path.Combine(Module1.DataDir, "Patches")))
+        F.Dispose()
+        Srv.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub A_Failed_File_Rolls_Everything_Back()
+        Dim F As Form1 = Run_Patcher(Serve("Drug Database", "new 1") & "|" & Serve("RptConfig", "new 2", 1))
+        Assert.Equal("old 1", File.ReadAllText(Path.Combine(Module1.ProgramDir, "Drug Database.exe")))
+        Assert.Equal("old 2", File.ReadAllText(Path.Combine(Module1.ProgramDir, "RptConfig.exe")))
+        Assert.Contains(F.Error_Box.Items.Cast(Of String), Function(e) e.StartsWith("Download Failed - File wrong Size : RptConfig_5.exe"))
+        Assert.Equal("Error with Patching !  Original Files restored.", F.SuccessFul_Update.Text)
+        F.Dispose()
+        Srv.Dispose()
+    End Sub
+End Class

@@ -1,0 +1,74 @@
+Imports System.IO
+Imports Xunit
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+' Each test gets its own DataDir with the databases RptConfig uses, built through the code's own
+' schema path from the shipped DISPDDL.DB3; Start then opens Form1 as the program does.
+Public Class TestData
+    Public Shared Function New_DataDir() As String
+        Dim Dir As String = Path.Combine(Path.GetTempPath(), "zentaza016_" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(Dir)
+        Global.Common.SQL_Cls.DataDir = Dir
+        Dim Build As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
+        Do Until File.Exists(Path.Combine(Build.FullName, "build", "DISPDDL.DB3"))
+            Build = Build.Parent
+        Loop
+        File.Copy(Path.Combine(Build.FullName, "build", "DISPDDL.DB3"), Path.Combine(Dir, "DISPDDL.DB3"))
+        Dim Cmn As New Global.Common.SQL_Cls(Nothing)
+        Cmn.Validate_SQlite_Config_DB()
+        For Each Db In {Cmn.Drug_DataBase, Cmn.History_DataBase, Cmn.Image_DataBase}
+            Cmn.Validate_SQlite_Database(Db)
+        Next
+        Return Dir
+    End Function
+
+    ' Form1 shown: its Load runs Initialize_Form.
+    Public Shared Sub Start()
+        New_DataDir()
+        If Zentaza.My.MyProject.Forms.Form1.Visible Then Zentaza.My.MyProject.Forms.Form1.Close()
+        Form1.Show()
+        Application.DoEvents()
+    End Sub
+
+    ' Acts on the next modal window (MsgBox, a dialog) once it is open: Act gets that window.
+    Public Shared Sub On_Modal(ByVal Act As Action(Of Form))
+        Dim Tmr As New Timer With {.Interval = 300}
+        AddHandler Tmr.Tick, Sub()
+                                 Dim Modal = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(F) F.Modal)
+                                 If Modal Is Nothing Then Return
+                                 Tmr.Stop()
+                                 Act(Modal)
+                             End Sub
+        Tmr.Start()
+    End Sub
+
+    ' Raises a control's event the way Windows Forms does, through its protected On... method.
+    Public Shared Sub Raise(ByVal Ctl As Control, ByVal On_Method As String, ByVal Args As EventArgs)
+        Ctl.GetType.GetMethod(On_Method, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Ctl, {Args})
+    End Sub
+
+    Public Shared Function Query(ByVal Db As String, ByVal Sql As String) As List(Of String)
+        Dim Cn As New Global.Common.SQL_Cls.SQL_Connectors(1)
+        Dim Rows As New List(Of String)
+        Assert.True(Main_Module.Common.OpenConnection2(Cn.Conn, Db, True, True))
+        Cn.Cmd.CommandText = Sql
+        Cn.Rdr = Cn.Cmd.ExecuteReader
+        While Cn.Rdr.Read
+            Rows.Add(String.Join("|", Enumerable.Range(0, Cn.Rdr.FieldCount).Select(Function(I) Cn.Rdr(I).ToString)))
+        End While
+        Cn.Rdr.Close()
+        Cn.Conn.Close()
+        Cn.Dispose()
+        Return Rows
+    End Function
+End Class
+
+Public Module Forms016
+    ' The program's default instance of its start form.
+    Public ReadOnly Property Form1 As Zentaza.Form1
+        Get
+            Return Zentaza.My.MyProject.Forms.Form1
+        End Get
+    End Property
+End Module

@@ -1,0 +1,103 @@
+Imports System.IO
+Imports Xunit
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+' Shared by the Visual Fill Board (018) and Pick_to_Light (014) tests, which build the same Main_Module.
+' Each test gets its own DataDir with the databases built through the code's own schema path from
+' the shipped DISPDDL.DB3, and one printed patient: a pack (VFA_PAGES) whose blisters (VFA_BLISTER)
+' hold one med (HIST_MEDS).
+Public Module TestData
+    Public Const Tstmp As String = "2026-12-10 10:00:00.00"
+    Public Const NDC As String = "12345678901"
+    Public Dialogs As New List(Of String)
+    Private WithEvents Closer As New Timer With {.Interval = 300}
+
+    Public Sub New_DataDir()
+        Dim Dir As String = Path.Combine(Path.GetTempPath(), "zentaza018_" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(Dir)
+        Global.Common.SQL_Cls.DataDir = Dir
+        Dim Build As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
+        Do Until File.Exists(Path.Combine(Build.FullName, "build", "DISPDDL.DB3"))
+            Build = Build.Parent
+        Loop
+        File.Copy(Path.Combine(Build.FullName, "build", "DISPDDL.DB3"), Path.Combine(Dir, "DISPDDL.DB3"))
+        Dim Cmn As New Global.Common.SQL_Cls(Nothing)
+        Cmn.Validate_SQlite_Config_DB()
+        For Each Db In {Cmn.History_DataBase, Cmn.Stats_DataBase, Cmn.Drug_DataBase, Cmn.Archive_DataBase}
+            Cmn.Validate_SQlite_Database(Db)
+        Next
+        Exec(Global.Common.SQL_Cls.SECURITY_DB, "INSERT INTO USERS (USER_ID, LOGON_USER_ID, USER_NAME, PASSWORD) VALUES (3,'Public','Public','Public')")
+    End Sub
+
+    ' One patient, one pack P1 (pack id 4521) with ASPIRIN: 1 in case 1, 2 in case 2.
+    Public Sub Add_Pack()
+        Exec(Main_Module.Common.History_DataBase,
+             "INSERT INTO HISTORY (NAME, DATERANGE, FILENAME, LABEL_TYPE, CALL_TSTMP, F_LINE, VERSION, BIRTHDATE, PAPERSIZE) VALUES ('SMITH, JOHN', '12/10 - 12/16', '1', 'STD', '" & Tstmp & "', 'F1,SMITH,JOHN,,1950-02-02,1 MAIN ST,,TOWN,ST,12345,,2026-12-10,7', '6.0', '1950-02-02', 'Letter');" &
+             "INSERT INTO VFA_PAGES (FILENO, TSTAMP, PACK_GUID, PACK_ID, PAGENO, PACK_INFO, FILLED, MOT_TIME, PACK_DATES, TP_COLORS) VALUES ('1', '" & Tstmp & "', 'P1', '4521', 1, '', 'N', 1, '12/10/2026', '');" &
+             "INSERT INTO VFA_BLISTER (PACK_GUID, MED_GUID, DATA, BLISTER_DATE, BLISTER_HOA, BLISTER_INTAKE, HEADER_QTY, PACKED) VALUES ('P1', 'M1', '1|1$2|2', '12/10/2026|12/11/2026', '0800|0800', 'AM|AM', '', 'N');" &
+             "INSERT INTO HIST_MEDS (GUID, RX_NO, DRUG_NAME, DRUG_FORM, DRUG_DESC, NDC_NO, INTAKE_CODE, INSTRUCT, CALL_TSTMP) VALUES ('M1', 'RX1', 'ASPIRIN', 'TAB', '81 MG', '" & NDC & "', '1-0-0-0', 'ONE DAILY', '" & Tstmp & "')")
+    End Sub
+
+    ' The program started on that data, the patient and its pack picked as a user does.
+    Public Function Start_With_Pack(Optional Extra_Sql As String = "") As Form1
+        New_DataDir()
+        Add_Pack()
+        If Extra_Sql <> "" Then Exec(Main_Module.Common.Config_DataBase, Extra_Sql)
+        Answer_Dialogs()
+        Dim F = Zentaza.My.MyProject.Forms.Form1
+        If F.Visible Then
+            ' A later test: the config is read again and the list refreshed, as the Refresh button does.
+            Main_Module.Reload_Config()
+            Main_Module.Refresh_Click(Nothing, Nothing)
+        Else
+            F.Show()
+        End If
+        Assert.True(Wait_For(Function() F.DGV_Patient.RowCount = 1 And Not Application.OpenForms.OfType(Of Data_Loading).Any), String.Join(";", Dialogs))
+        F.DGV_Patient.Rows(0).Selected = True
+        Assert.True(Wait_For(Function() F.DGV_Med.RowCount = 1), String.Join(";", Dialogs))
+        Return F
+    End Function
+
+    ' Message boxes are answered (closed) and their texts kept, so no test waits on one.
+    Public Sub Answer_Dialogs()
+        Dialogs.Clear()
+        Closer.Start()
+    End Sub
+
+    Private Sub Closer_Tick(sender As Object, e As EventArgs) Handles Closer.Tick
+        For Each F As Form In Application.OpenForms.Cast(Of Form).ToList
+            If F.GetType.Name.Contains("MessageBox") Then
+                Dim Msg = F.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                Dialogs.Add(If(Msg Is Nothing, F.Text, CStr(Msg.GetValue(F))))
+                F.Close()
+            End If
+        Next
+    End Sub
+
+    ' Pumps the message loop until Done holds, at most Seconds.
+    Public Function Wait_For(Done As Func(Of Boolean), Optional Seconds As Integer = 20) As Boolean
+        Dim Until_T As Date = Now.AddSeconds(Seconds)
+        Do Until Done() OrElse Now > Until_T
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Loop
+        Return Done()
+    End Function
+
+    Public Sub Exec(Db As String, Sql As String)
+        Dim Cn As New Global.Common.SQL_Cls.SQL_Connectors(1)
+        Assert.True(Main_Module.Common.OpenConnection2(Cn.Conn, Db, True, True))
+        Cn.Cmd.CommandText = Sql
+        Cn.Cmd.ExecuteNonQuery()
+        Cn.Dispose()
+    End Sub
+
+    Public Function Query(Db As String, Sql As String) As String
+        Dim Cn As New Global.Common.SQL_Cls.SQL_Connectors(1)
+        Assert.True(Main_Module.Common.OpenConnection2(Cn.Conn, Db, True, True))
+        Cn.Cmd.CommandText = Sql
+        Query = If(Cn.Cmd.ExecuteScalar, "").ToString
+        Cn.Dispose()
+    End Function
+End Module

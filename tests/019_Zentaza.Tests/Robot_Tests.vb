@@ -1,0 +1,97 @@
+Imports System.IO
+Imports Xunit
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+Public Class Robot_Tests
+    Const Tstmp As String = "2026-12-10 10:00:00.00"
+    Shared Drop, Ack As String
+
+    ' A DataDir built through the code's own schema path, the robot folders set in the preferences
+    ' (YUY_IN_LOC, YUY_ACK_LOC), one robot-bound patient with pack P1 (id 04521), and the program started.
+    Shared Function Start() As Form1
+        Dim Dir As String = Path.Combine(Path.GetTempPath(), "zentaza019_" & Guid.NewGuid.ToString("N"))
+        Drop = Path.Combine(Dir, "drop") : Ack = Path.Combine(Dir, "ack")
+        Directory.CreateDirectory(Drop) : Directory.CreateDirectory(Ack)
+        Global.Common.SQL_Cls.DataDir = Dir
+        Dim Build As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
+        Do Until File.Exists(Path.Combine(Build.FullName, "build", "DISPDDL.DB3"))
+            Build = Build.Parent
+        Loop
+        File.Copy(Path.Combine(Build.FullName, "build", "DISPDDL.DB3"), Path.Combine(Dir, "DISPDDL.DB3"))
+        Dim Cmn As New Global.Common.SQL_Cls(Nothing)
+        Cmn.Validate_SQlite_Config_DB()
+        For Each Db In {Cmn.History_DataBase, Cmn.Stats_DataBase, Cmn.Drug_DataBase}
+            Cmn.Validate_SQlite_Database(Db)
+        Next
+        Exec(Cmn.Config_DataBase, "INSERT INTO LCL_CONFIG (ITEM, VALUECHAR, VALUEINT, KEEP, CONFIG_NO) VALUES ('YUY_IN_LOC', '" & Drop & "', -1, 'Y', -1);" &
+             "INSERT INTO LCL_CONFIG (ITEM, VALUECHAR, VALUEINT, KEEP, CONFIG_NO) VALUES ('YUY_ACK_LOC', '" & Ack & "', -1, 'Y', -1)")
+        Try : Exec(Cmn.History_DataBase, "ALTER TABLE VFA_PAGES ADD COLUMN TALVORIA VARCHAR(1)") : Catch : End Try 'TEMP until DISPDDL has it
+        Exec(Cmn.History_DataBase,
+             "INSERT INTO HISTORY (NAME, DATERANGE, FILENAME, LABEL_TYPE, CALL_TSTMP, F_LINE, VERSION, BIRTHDATE, PAPERSIZE) VALUES ('SMITH, JOHN', '12/10 - 12/16', '1', 'STD', '" & Tstmp & "', 'F1,SMITH,JOHN,,1950-02-02,1 MAIN ST,,TOWN,ST,12345,,2026-12-10,7', '6.0', '1950-02-02', 'Letter');" &
+             "INSERT INTO VFA_PAGES (FILENO, TSTAMP, PACK_GUID, PACK_ID, PAGENO, PACK_INFO, FILLED, MOT_TIME, PACK_DATES, TP_COLORS, TALVORIA) VALUES ('1', '" & Tstmp & "', 'P1', '04521', 1, '', 'N', 1, '12/10/2026', '', 'T');" &
+             "INSERT INTO VFA_BLISTER (PACK_GUID, MED_GUID, DATA, BLISTER_DATE, BLISTER_HOA, BLISTER_INTAKE, HEADER_QTY, PACKED) VALUES ('P1', 'M1', '1|1$2|2', '12/10/2026|12/11/2026', '0800|0800', 'AM|AM', '', 'N');" &
+             "INSERT INTO HIST_MEDS (GUID, RX_NO, DRUG_NAME, DRUG_FORM, DRUG_DESC, NDC_NO, INTAKE_CODE, INSTRUCT, CALL_TSTMP) VALUES ('M1', 'RX1', 'ASPIRIN', 'TAB', '81 MG', '12345678901', '1-0-0-0', 'ONE DAILY', '" & Tstmp & "')")
+        Dim F = Zentaza.My.MyProject.Forms.Form1
+        If F.Visible Then F.Dispose()
+        F = Zentaza.My.MyProject.Forms.Form1
+        F.Show()
+        Application.DoEvents()
+        Return F
+    End Function
+
+    Shared Sub Exec(Db As String, Sql As String)
+        Dim Cn As New Global.Common.SQL_Cls.SQL_Connectors(1)
+        Assert.True(Main_Module.Common.OpenConnection2(Cn.Conn, Db, True, True))
+        Cn.Cmd.CommandText = Sql
+        Cn.Cmd.ExecuteNonQuery()
+        Cn.Dispose()
+    End Sub
+
+    Shared Function Query(Db As String, Sql As String) As String
+        Dim Cn As New Global.Common.SQL_Cls.SQL_Connectors(1)
+        Assert.True(Main_Module.Common.OpenConnection2(Cn.Conn, Db, True, True))
+        Cn.Cmd.CommandText = Sql
+        Query = String.Join(";", Enumerable.Range(0, 1).Select(Function(I) If(Cn.Cmd.ExecuteScalar, "").ToString))
+        Cn.Dispose()
+    End Function
+
+    ' Jobs 1 and 2: the robot-bound patient is listed; sending its pack writes the fill script in the
+    ' robot folder (one "~" line per med and blister, fillers up to 28 cells) and marks the pack sent;
+    ' the robot's acknowledgement marks it filled, is logged and removed.
+    <Fact>
+    Public Sub Pack_Is_Sent_And_Acknowledged()
+        Dim F = Start()
+        Assert.Equal(1, F.DGV_Patient.RowCount)
+        F.DGV_Patient.Rows(0).Selected = True
+        Application.DoEvents()
+        Assert.Equal(1, F.DGV_Med.RowCount)
+        F.Pack_filled.PerformClick()
+        Dim Script = Directory.GetFiles(Drop, "Zentaza_04521_*.txt").Single
+        Dim Lines = File.ReadAllLines(Script)
+        Assert.Equal(2, Lines.Count(Function(L) L.Contains("~ASPIRIN~12345678901~")))
+        Assert.Equal(28, Lines.Length)
+        Assert.All(Lines, Sub(L) Assert.Contains("~0000000004521~", L))
+        Assert.Equal("S", Query(Main_Module.Common.History_DataBase, "SELECT FILLED FROM VFA_PAGES WHERE PACK_GUID = 'P1'"))
+
+        Dim Ack_File = Path.Combine(Ack, "BLIENT_ACK_1.txt")
+        File.WriteAllText(Ack_File, "0000000004521" & vbTab & "77" & vbTab & "C")
+        Main_Module.ReProcess_Acknowledgements()
+        Assert.Equal("Y", Query(Main_Module.Common.History_DataBase, "SELECT FILLED FROM VFA_PAGES WHERE PACK_GUID = 'P1'"))
+        Assert.Equal("Completed", Query(Main_Module.Common.History_DataBase, "SELECT STATUS FROM YUY_LOG WHERE YUY_PACK = '77'"))
+        Assert.False(File.Exists(Ack_File))
+    End Sub
+
+    ' Job 3: a cassette list in the ack folder fills the inventory; the next list replaces it.
+    <Fact>
+    Public Sub Cassette_List_Loads_And_Is_Replaced()
+        Start()
+        File.WriteAllText(Path.Combine(Ack, "CassetteList_1.CSV"), "10" & vbTab & "12345678901" & vbTab & "ASPIRIN" & vbCrLf & "5" & vbTab & "22345678901" & vbTab & "TYLENOL")
+        Main_Module.ReProcess_Inventory()
+        Assert.Equal("2", Query(Main_Module.Common.Config_DataBase, "SELECT COUNT(*) FROM CMN_CONFIG WHERE ITEM = 'TALVORIA INVENTORY'"))
+        File.Delete(Path.Combine(Ack, "CassetteList_1.CSV"))
+        File.WriteAllText(Path.Combine(Ack, "CassetteList_2.CSV"), "7" & vbTab & "32345678901" & vbTab & "IBUPROFEN")
+        Main_Module.ReProcess_Inventory()
+        Assert.Equal("323456789|IBUPROFEN", Query(Main_Module.Common.Config_DataBase, "SELECT GROUP_CONCAT(VALUECHAR) FROM CMN_CONFIG WHERE ITEM = 'TALVORIA INVENTORY'"))
+    End Sub
+End Class
