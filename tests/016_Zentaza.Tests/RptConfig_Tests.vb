@@ -60,4 +60,33 @@ Public Class RptConfig_Tests
         Assert.True(Form1.Save_Btn.Enabled)
     End Sub
 
+    ' Job 7: a preview saves the pending change, hands CFGPREVIEW<id>.TXT to the printing program
+    ' (stubs/DispBatch), waits for its PREVIEW_ON<id>.TXT to come and go, then puts the view
+    ' settings back.
+    <Fact>
+    Public Sub Preview_Goes_To_The_Printing_Program_And_Restores_View_Settings()
+        TestData.Start("INSERT INTO REPORTING (ITEM, VALUECHAR, VALUEINT, KEEP, CONFIG_NO) VALUES ('PROFILE AUTOMATIC','True',0,'N',0)")
+        Assert.True(Form1.Profile_Automatic.Checked)
+        Form1.MAR_Patient_Photo.Checked = Not Form1.MAR_Patient_Photo.Checked
+        Dim Printer = Process.Start(New ProcessStartInfo(Path.Combine(TestData.Build_Dir, "DispBatch.exe"), Global.Common.SQL_Cls.DataDir) With {.UseShellExecute = False})
+        Try
+            TestData.Raise(Form1.MAR_Preview, "OnClick", EventArgs.Empty)
+            Assert.False(Form1.MAR_Preview.Enabled)
+            Assert.Equal({"PROFILE AUTOMATIC|False|0"}, Reporting("PROFILE AUTOMATIC"))
+            Dim Limit = Now.AddSeconds(30)
+            Do Until Form1.MAR_Preview.Enabled Or Now > Limit
+                Application.DoEvents()
+                Threading.Thread.Sleep(50)
+            Loop
+        Finally
+            Printer.Kill()
+        End Try
+        Assert.True(Form1.MAR_Preview.Enabled)
+        Assert.False(Zentaza.My.MyProject.Forms.Generate_Preview.Visible)
+        Assert.Contains("=== ", File.ReadAllText(Path.Combine(Global.Common.SQL_Cls.DataDir, "DISPBATCH_PRINTED.LOG")))
+        Assert.Equal({"PROFILE AUTOMATIC|True|0"}, Reporting("PROFILE AUTOMATIC"))
+        Assert.Equal({"PHOTO MAR|" & Form1.MAR_Patient_Photo.Checked.ToString & "|0"}, Reporting("PHOTO MAR"))
+        Assert.Equal(1, TestData.Query(Main_Module.Common.Config_DataBase, "SELECT ITEM FROM PREVIEW").Count)
+    End Sub
+
 End Class
