@@ -9,7 +9,7 @@ Public Class Customizer_Loader
 
     Private Const Insert_Cmd As String = "INSERT INTO CUSTOMSET (SET_NO,SECTION,INFO,FORMAT,FONTNAME,FONTSTYLE,FONTSIZE,LOC_X,LOC_Y,MAX_WIDTH,JUSTIFY,TEXT) VALUES"
     Private WithEvents _Downloader As New WebFileDownloader()
-    Public Sub Download_Fail(ex As Exception) Handles _Downloader.FileDownloadFailed
+    Public Sub Download_Fail(ex As Exception, File_Name As String) Handles _Downloader.FileDownloadFailed
         MsgBox("Error Downloading the Custom Set List." & vbCrLf & "Error:" & ex.Message)
         Me.Close()
     End Sub
