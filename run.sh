@@ -17,7 +17,8 @@ case "${1:-}" in
   test)
     cd "$ROOT"
     dotnet build Zentaza.sln -v q -nologo
-    with_display dotnet test Zentaza.sln --no-build -nologo
+    # Test projects run one after another: several start programs and scan the process list.
+    with_display dotnet test Zentaza.sln --no-build -nologo -m:1
     ;;
   data)
     mkdir -p "$DATADIR"

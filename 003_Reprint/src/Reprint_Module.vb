@@ -1496,7 +1496,8 @@ Module Reprint_Module
             If Not_Post_Labels Then
                 idx = Reprint.DataGridView2.SelectedRows.Item(J).Index
 
-                If Reprint.DataGridView2.Rows(idx).Cells(4).Value.ToString = "MAR" Or Reprint.DataGridView2.Rows(idx).Cells(4).Value.ToString = "POS" Then
+                ' Convert.ToString: Mono adds a row before its values, and SelectionChanged comes between.
+                If Convert.ToString(Reprint.DataGridView2.Rows(idx).Cells(4).Value) = "MAR" Or Convert.ToString(Reprint.DataGridView2.Rows(idx).Cells(4).Value) = "POS" Then
                     All_Sel_Box_Disabled = False
                     Not_Post_Labels = False
                 End If

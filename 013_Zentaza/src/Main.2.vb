@@ -69,7 +69,6 @@ Partial Class Main
     Public Sub Main_Grid_Paint(ByVal Show_All As Boolean, ByVal IDNOS As List(Of String))
         Dim Filter As String = Filter_Box.Text.Trim.ToUpper
         Dim Shown As Integer = 0
-        DataGridView2.CurrentCell = Nothing
         For Each Row As DataGridViewRow In DataGridView2.Rows
             Dim Susp As Boolean = If(Row.Cells("SUSPEND").Value, "").ToString = "Y"
             Row.Cells(1).Style.BackColor = If(Susp, Color.Coral, Color.Empty)
@@ -81,6 +80,8 @@ Partial Class Main
                           If(Row.Cells("PID").Value, "").ToString.ToUpper.Contains(Filter)
             End If
             If Visible And IDNOS IsNot Nothing Then Visible = IDNOS.Contains(If(Row.Cells("IDNO").Value, "").ToString)
+            ' The current cell cannot be hidden, so it is given up first.
+            If Not Visible AndAlso DataGridView2.CurrentRow Is Row Then DataGridView2.CurrentCell = Nothing
             Row.Visible = Visible
             If Visible Then Shown += 1
         Next

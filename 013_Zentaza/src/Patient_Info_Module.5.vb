@@ -263,7 +263,6 @@ Partial Module Patient_Info_Module
     ''' </summary>
     Public Sub Set_Grid_Color()
         PatientInfo.Med_GridView.Columns("PILL_NO").Visible = PatientInfo.Med_No_CB.Checked
-        PatientInfo.Med_GridView.CurrentCell = Nothing
         For Each Row As DataGridViewRow In PatientInfo.Med_GridView.Rows
             Dim Status As String = If(Row.Cells("STATUS").Value, "").ToString.ToUpper
             Dim On_Hold As Boolean = If(Row.Cells("ON_HOLD").Value, "").ToString.ToUpper = "TRUE"
@@ -277,6 +276,7 @@ Partial Module Patient_Info_Module
             End Select
             If PatientInfo.Only_Show_Zentaza_Meds.Checked AndAlso If(Row.Cells("PROFILE_ONLY").Value, "").ToString = "Y" Then Show = False
             If Status.Length > 0 Then Show = True
+            If Not Show AndAlso PatientInfo.Med_GridView.CurrentRow Is Row Then PatientInfo.Med_GridView.CurrentCell = Nothing
             Row.Visible = Show
             If Status.StartsWith("DELETE") Then
                 Row.DefaultCellStyle.BackColor = Color.LightCoral

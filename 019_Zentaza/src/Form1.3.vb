@@ -249,10 +249,10 @@ Partial Public Class Form1
 
         ' All lines are re-sorted as whole strings, so the order in which they were appended is
         ' not kept. They all start with the same patient name, so later fields decide the order.
-        ' Splitting on vbCrLf leaves a trailing empty entry, which is dropped by the length check
-        ' when writing.
+        ' Splitting on the line end AppendLine wrote (Environment.NewLine) leaves a trailing empty
+        ' entry, which is dropped by the length check when writing.
         Printable_Lines = New List(Of String)
-        Printable_Lines.AddRange(Split(ZentazaFile.ToString, vbCrLf))
+        Printable_Lines.AddRange(Split(ZentazaFile.ToString, Environment.NewLine))
         Printable_Lines.Sort()
 
         Try

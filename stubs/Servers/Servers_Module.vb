@@ -1,7 +1,8 @@
 ' STAND-IN for the servers that the suite talks to and that are not in these files. Listens on 127.0.0.1 only:
 '  - the web service (SOAP posts to .../Service1.asmx): stats messages (<Zentaza_Message>) and key/licence
 '    messages (<Key_Message>), read and answered through Common's own message builders and parsers;
-'  - the download server (GET /download/...): files from <root>/download/...;
+'  - the download server (GET /<host>/download/...): files from <root>/download/... (Non_SQL.Server_URL puts the
+'    original host name first in the path; it is dropped here);
 '  - the socket server (TCP, port 51490 unless set) that Common.NewSocket talks to ("{|}" messages ending in
 '    STATS or KEY).
 ' Every request is recorded in <root>/received.log. A stats task is answered with Processed_Ok and, as its
@@ -54,6 +55,8 @@ Module Servers_Module
         Dim Status As Integer = 200
         Try
             Dim Url_Path As String = Uri.UnescapeDataString(Ctx.Request.Url.AbsolutePath)
+            Dim Host_End As Integer = Url_Path.IndexOf("/"c, 1)
+            If Host_End > 0 AndAlso Url_Path.Substring(1, Host_End - 1).Contains(".") Then Url_Path = Url_Path.Substring(Host_End)
             If Ctx.Request.HttpMethod = "POST" Then
                 Dim Body As String = New StreamReader(Ctx.Request.InputStream, Encoding.UTF8).ReadToEnd()
                 Reply = Encoding.UTF8.GetBytes(Soap_Reply(Body))

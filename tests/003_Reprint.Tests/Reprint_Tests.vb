@@ -8,7 +8,7 @@ Public Class Reprint_Tests
     <Fact>
     Public Sub History_Is_Listed_And_Reprint_Job_Is_Written()
         TestData.Start()
-        TestData.Add_Printout("2026-12-10 10:00:00.00", {})
+        TestData.Add_Printout("2026-12-10 10:00:00.00", {}, True)
         Reprint_Module.Timer1_Tick(Nothing, Nothing)
         Dim Grid = Global.Reprint.My.MyProject.Forms.Reprint.DataGridView2
         Assert.Equal(1, Grid.Rows.Count)
@@ -24,15 +24,14 @@ Public Class Reprint_Tests
         Assert.True(File.Exists(Global.Common.SQL_Cls.DataDir & Global.Common.Non_SQL.DispOrig))
     End Sub
 
-    ' Job 2, chosen meds: nothing checked leaves OK off; the checked meds go into the reprint job
-    ' file (DispReprint) after the patient line.
+    ' Job 2, chosen meds (a printout not fully printed only reprints by selection): nothing checked
+    ' leaves OK off; the checked meds go into the reprint job file (DispReprint) after the patient line.
     <Fact>
     Public Sub Med_Selection_Refuses_Empty_And_Writes_Checked_Meds()
         TestData.Start()
         TestData.Add_Printout("2026-12-10 10:00:00.00", {"M1,ASPIRIN,81 MG,WHITE ROUND,,,,,12345678901", "M2,TYLENOL,325 MG,WHITE OVAL,,,,,22345678901"})
         Reprint_Module.Timer1_Tick(Nothing, Nothing)
         Global.Reprint.My.MyProject.Forms.Reprint.DataGridView2.Rows(0).Selected = True
-        Global.Reprint.My.MyProject.Forms.Reprint.STD_Select.Checked = True
         Dim Empty_Refused As Boolean = False
         Dim Sel = Global.Reprint.My.MyProject.Forms.Med_Selection
         Dim Choose As EventHandler = Sub()

@@ -28,12 +28,14 @@ Public Module TestData
         Global.Reprint.My.MyProject.Forms.Reprint.Show()
     End Sub
 
-    ' One printout: its HISTORY row and the label file lines kept in HIST_FILEDATA.
-    Public Sub Add_Printout(Tstmp As String, Meds As String())
+    ' One printout: its HISTORY row, the label file lines kept in HIST_FILEDATA and, once printed,
+    ' its HIST_PRINTOUT row.
+    Public Sub Add_Printout(Tstmp As String, Meds As String(), Optional Printed As Boolean = False)
         Exec(Reprint_Module.Common.History_DataBase, "INSERT INTO HISTORY (NAME, DATERANGE, FILENAME, LABEL_TYPE, CALL_TSTMP, CALLER, F_LINE, FACILITY, PAPERTYPE, PAPERSIZE, CONFIG, VERSION, BIRTHDATE) " &
              "VALUES ('SMITH, JOHN', '12/01 - 12/07', 'F1.PDF', 'STD', '" & Tstmp & "', 'WS1', 'F1,SMITH,JOHN,,1950-02-02', 'FAC1', 'Blister', 'Letter', 'C1', '', '1950-02-02');" &
              "INSERT INTO HIST_FILEDATA_ROOT (FILE_SEQ, FILENAME) VALUES (1, 'F1.PDF');" &
              "INSERT INTO HIST_FILEDATA (SEQ, FILE_SEQ, DATA) VALUES (1, 1, 'F1,SMITH,JOHN,,1950-02-02')")
+        If Printed Then Exec(Reprint_Module.Common.History_DataBase, "INSERT INTO HIST_PRINTOUT (CALL_TSTMP, SEQ, PRINT_TYPE) VALUES ('" & Tstmp & "', 1, 'STD')")
         For I As Integer = 0 To Meds.Length - 1
             Exec(Reprint_Module.Common.History_DataBase, "INSERT INTO HIST_FILEDATA (SEQ, FILE_SEQ, DATA) VALUES (" & (I + 2).ToString & ", 1, '" & Meds(I) & "')")
         Next

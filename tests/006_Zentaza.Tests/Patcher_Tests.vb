@@ -4,6 +4,7 @@ Imports Xunit
 ' The patch list comes from the stand-in web service (task PATCHES) and the files from its download server;
 ' the program folder and the data folder are made here.
 Public Class Patcher_Tests
+    Implements IDisposable
     Private ReadOnly Srv As New Stub_Server
     Private ReadOnly Served As String = Path.Combine(Srv.Root, "download", "Patches", "9.0.0.0")
 
@@ -15,6 +16,10 @@ Public Class Patcher_Tests
         Directory.CreateDirectory(Module1.ProgramDir)
         File.WriteAllText(Path.Combine(Module1.ProgramDir, "Drug Database.exe"), "old 1")
         File.WriteAllText(Path.Combine(Module1.ProgramDir, "RptConfig.exe"), "old 2")
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Srv.Dispose()
     End Sub
 
     ' Serves a patch: its file, its pdb, and its entry in the list (Size_Error makes the listed size wrong).
@@ -43,7 +48,6 @@ Public Class Patcher_Tests
         Assert.Equal("All Patches Applied Successfully !", F.SuccessFul_Update.Text)
         Assert.Empty(Directory.GetFiles(Path.Combine(Module1.DataDir, "Patches")))
         F.Dispose()
-        Srv.Dispose()
     End Sub
 
     <Fact>
@@ -54,6 +58,5 @@ Public Class Patcher_Tests
         Assert.Contains(F.Error_Box.Items.Cast(Of String), Function(e) e.StartsWith("Download Failed - File wrong Size : RptConfig_5.exe"))
         Assert.Equal("Error with Patching !  Original Files restored.", F.SuccessFul_Update.Text)
         F.Dispose()
-        Srv.Dispose()
     End Sub
 End Class

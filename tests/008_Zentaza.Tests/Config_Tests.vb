@@ -34,6 +34,11 @@ Public Class Config_Tests
         AddHandler Dlg.Shown, H
     End Sub
 
+    ' Raises Click as the user would, also for a button on a tab page that is not in front.
+    Friend Shared Sub Click(ByVal Ctrl As Object)
+        Ctrl.GetType().GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Ctrl, {EventArgs.Empty})
+    End Sub
+
     <Fact>
     Public Sub Load_Config_Fills_The_Window()
         Start()
@@ -50,7 +55,7 @@ Public Class Config_Tests
         F.Reprint_Retention.Value = Days
         Assert.True(F.Save_Btn.Enabled)
         Assert.Contains(Config_Change_List, Function(C) C.Field = "RETENTION PERIOD")
-        F.Save_Btn.PerformClick()
+        Click(F.Save_Btn)
         Assert.Equal(Days, Config.Common.Retention_Period)
         Assert.False(F.Save_Btn.Enabled)
         Dim Cfg As Common.Non_SQL.Common_Config_Struc
@@ -72,9 +77,9 @@ Public Class Config_Tests
                           Dlg.Dflt_Ph_Email.Text = "rx@second.example"
                           Dlg.Pharm_NPI.Text = "1234567890"
                           Dlg.Pharmacist.Text = "Jane Doe"
-                          Dlg.Button1.PerformClick()
+                          If Dlg.Button1.Enabled Then Dlg.Button1.PerformClick() Else Dlg.Close()
                       End Sub)
-        F.New_Store_Btn.PerformClick()
+        Click(F.New_Store_Btn)
         Assert.Contains(Config.Common.Pharm_Info, Function(P) P.Pharm_Name = "Second Pharmacy")
         Assert.Contains("Second Pharmacy", F.Dflt_Ph_Name.Items.Cast(Of String))
     End Sub
@@ -86,22 +91,22 @@ Public Class Config_Tests
         On_Shown(Dlg, Sub()
                           Dlg.SIG_Abbrev.Text = "BIDX"
                           Dlg.SIG_Instr.Text = "Take twice a day"
-                          Dlg.OK_Button.PerformClick()
+                          If Dlg.OK_Button.Enabled Then Dlg.OK_Button.PerformClick() Else Dlg.Close()
                       End Sub)
-        F.New_SIG_Btn.PerformClick()
+        Click(F.New_SIG_Btn)
         Assert.True(F.Save_Btn.Enabled)
-        F.Save_Btn.PerformClick()
+        Click(F.Save_Btn)
         Assert.Contains(Config.Common.SIGS, Function(S) S.SIG = "BIDX" And S.Texte = "Take twice a day")
     End Sub
 
     <Fact>
     Public Sub New_Prescriber_Is_Saved()
         Start()
-        F.Presc_NewBtn.PerformClick()
+        Click(F.Presc_NewBtn)
         F.Presc_FN.Text = "Gregory"
         F.Presc_LN.Text = "House"
         Assert.True(F.Save_Btn.Enabled)
-        F.Save_Btn.PerformClick()
+        Click(F.Save_Btn)
         Assert.Contains(Config.Common.Prescribers, Function(P) P.Prescriber_LastName = "House" And P.Prescriber_FirstName = "Gregory")
         Assert.Contains("Gregory House", F.Presc_FullName.Items.Cast(Of String))
     End Sub
@@ -110,7 +115,7 @@ Public Class Config_Tests
     Public Sub Tray_Test_Page_Goes_To_The_Printing_Program()
         Start()
         Dim Job As String = Common.SQL_Cls.DataDir & "\DSPREPRINT.TXT"
-        F.Validate_8_day_Blue.PerformClick()
+        Click(F.Validate_8_day_Blue)
         Dim Msg As String = Common_Module.Cmn_NonSQL.AES_Decrypt(IO.File.ReadAllText(Job))
         Assert.Contains("T TRAYS-" & F.Days8_Blue_Tray.Text & "##8 Days Blue Labels##Letter", Msg)
     End Sub
@@ -118,7 +123,7 @@ Public Class Config_Tests
     <Fact>
     Public Sub Label_Preview_Hands_Off_And_Waits()
         Start()
-        F.Label_Preview.PerformClick()
+        Click(F.Label_Preview)
         Assert.True(IO.File.Exists(Common.SQL_Cls.DataDir & Common.Non_SQL.CfgPreview))
         Assert.True(MyProject.Forms.Generate_Preview.Visible)
         IO.File.WriteAllText(Common.SQL_Cls.DataDir & Common.Non_SQL.Preview_On, "")

@@ -55,7 +55,7 @@ Public Class Master_Drug_Updater_Tests
             Cn.Cmd.CommandText = "SELECT DRUG_NAME FROM NDC WHERE NDC_NO = '00000333344'"
             Assert.Equal("TYLENOL 325MG", Cn.Cmd.ExecuteScalar())
             Cn.Conn.Close()
-            F.Dispose()
+            Assert.True(Stub_Server.Wait_For(Function() F.IsDisposed, 15))     ' closes itself 5 seconds later
 
             File.Delete(Path.Combine(Srv.Root, "download", "MASTER_DRUG.zip"))
             F = Run_Updater()

@@ -6,6 +6,7 @@ Imports BelviNix
 ' The pre-installation steps run on folders, processes and registry entries made here; msiexec and sc are the
 ' stand-ins in stubs/012_installer, put on PATH.
 Public Class BelviNix_Tests
+    Implements IDisposable
     Const Uninstall_Key As String = "SOFTWARE\Microsoft\Windows\CurrentVersion\Uninstall\{61D1DB0C-F121-45A3-973C-5A9AC5BBE5B7}"
     Private ReadOnly Root As String = Path.Combine(Path.GetTempPath(), "belvinix_" & Guid.NewGuid.ToString("N"))
     Private ReadOnly Log As String
@@ -28,6 +29,10 @@ Public Class BelviNix_Tests
         Module1.Running_Apps.Clear()
         Module1.Installer_Version_Type = "SA"
         Registry.LocalMachine.DeleteSubKeyTree(Uninstall_Key, False)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Directory.Delete(Root, True)
     End Sub
 
     <Fact>

@@ -60,8 +60,8 @@ Public Class TestData
     End Function
 
     Public Shared Sub Add_Patient(ByVal IDNO As Integer, ByVal Last As String, ByVal First As String, Optional ByVal Suspend As String = "N")
-        Exec(Main_Module.Common.Manual_Interface_DataBase, "INSERT INTO PATIENT (IDNO, LASTNAME, FIRSTNAME, PID, SUSPEND, LOCKED, FACILITY_ID, SEX) VALUES (" &
-             IDNO.ToString & ",'" & Last & "','" & First & "','F" & IDNO.ToString & "','" & Suspend & "','0','','M')")
+        Exec(Main_Module.Common.Manual_Interface_DataBase, "INSERT INTO PATIENT (IDNO, LASTNAME, FIRSTNAME, PID, SUSPEND, LOCKED, FACILITY_ID, SEX, IMPORT_FREEZE, DEEP_BLIST, PATIENT_DR_ID) VALUES (" &
+             IDNO.ToString & ",'" & Last & "','" & First & "','F" & IDNO.ToString & "','" & Suspend & "','0','','M','False','False',-1)")
     End Sub
 End Class
 

@@ -89,4 +89,91 @@ Public Class RptConfig_Tests
         Assert.Equal(1, TestData.Query(Main_Module.Common.Config_DataBase, "SELECT ITEM FROM PREVIEW").Count)
     End Sub
 
+    ' Job 6: switching to another configuration with a change pending asks; Yes saves it under
+    ' the old one, then the other configuration's settings are loaded.
+    <Fact>
+    Public Sub Change_Of_Configuration_Saves_Then_Loads_The_Other()
+        TestData.Start("INSERT INTO CFG_MGR (CONFIG_NO, NAME, DFLT_CFG) VALUES (1,'SECOND','N')",
+                       "INSERT INTO REPORTING (ITEM, VALUECHAR, VALUEINT, KEEP, CONFIG_NO) VALUES ('PROFILE AUTOMATIC','True',0,'N',1)")
+        Assert.False(Form1.Profile_Automatic.Checked)
+        Form1.MAR_Patient_Photo.Checked = True
+        TestData.On_Modal(Sub(F) F.DialogResult = DialogResult.Yes)
+        Form1.Config_List.SelectedItem = "SECOND"
+        Assert.Equal(1, Main_Module.Curr_Cfg_No)
+        Assert.True(Form1.Profile_Automatic.Checked)
+        Assert.False(Form1.MAR_Patient_Photo.Checked)
+        Assert.Equal({"PHOTO MAR|True|0"}, Reporting("PHOTO MAR"))
+    End Sub
+
+    ' Job 3: a header image picked in the file dialog is stored in DISPIMG IMAGES and named in its
+    ' field; a file over 1,000,000 bytes is refused.
+    <Fact>
+    Public Sub Header_Image_Is_Stored_And_Oversized_One_Refused()
+        TestData.Start()
+        Dim Small As String = Path.Combine(Global.Common.SQL_Cls.DataDir, "logo.png")
+        Dim Big As String = Path.Combine(Global.Common.SQL_Cls.DataDir, "big.png")
+        Zentaza.My.Resources.Resources.info.Save(Small)
+        File.WriteAllBytes(Big, New Byte(1000000) {})
+        For Each Picked In {Small, Big}
+            TestData.On_Modal(Sub(F) TestData.Pick_File(Form1.OpenFileDialog1, Picked))
+            If Picked = Big Then TestData.On_Modal(Sub(F) F.DialogResult = DialogResult.OK, 2)
+            TestData.Raise(Form1.MAr_Top_Image_Choose, "OnClick", EventArgs.Empty)
+            Assert.Equal(If(Picked = Small, Small, ""), Form1.MAR_Top_Image.Text)
+        Next
+        Assert.Equal({Small}, TestData.Query(Main_Module.Common.Image_DataBase, "SELECT FILENAME FROM IMAGES"))
+        Assert.True(Form1.Save_Btn.Enabled)
+    End Sub
+
+    ' Job 2: a right click on a header line opens the field menu; its item appends the %TOKEN% to
+    ' that line.
+    <Fact>
+    Public Sub Field_Menu_Appends_Token_To_The_Clicked_Line()
+        TestData.Start()
+        Form1.MAR_Top_Text.Rows(0).Cells(0).Value = "Name: "
+        TestData.Raise(Form1.MAR_Top_Text, "OnCellMouseDown", New DataGridViewCellMouseEventArgs(0, 0, 1, 1, New MouseEventArgs(MouseButtons.Right, 1, 1, 1, 0)))
+        Assert.True(Form1.ContextMenu_MetaData.Visible)
+        Form1.FIRSTNAMEToolStripMenuItem.PerformClick()
+        Form1.ContextMenu_MetaData.Close()
+        Assert.Equal("Name: %FIRSTNAME%", Form1.MAR_Top_Text.Rows(0).Cells(0).Value)
+        Form1.Save_Btn.PerformClick()
+        Assert.Equal({"MAR TOP|Name: %FIRSTNAME%|0"}, Reporting("MAR TOP"))
+    End Sub
+
+    ' Job 8: a "?" help mark shows its explanation.
+    <Fact>
+    Public Sub Help_Mark_Shows_Its_Text()
+        TestData.Start()
+        Dim Shown As Boolean = False
+        TestData.On_Modal(Sub(F)
+                              Shown = True
+                              F.DialogResult = DialogResult.OK
+                          End Sub)
+        TestData.Raise(Form1.QM_MAR_Facility_Info, "OnClick", EventArgs.Empty)
+        Assert.True(Shown)
+    End Sub
+
+    ' Job 9: with auto log-off at 1, the 30th idle second shows Auto_Logoff; keeping on works
+    ' restarts the timer. An edit starts the count again.
+    <Fact>
+    Public Sub Auto_Logoff_Asks_After_Idle_Limit()
+        TestData.Start("INSERT INTO CMN_CONFIG (ITEM, VALUECHAR, VALUEINT, KEEP) VALUES ('SECURITY AUTO_LOGOFF','',1,'Y')")
+        Main_Module.Auto_Logoff_Timer.Stop()
+        Dim Asked As Integer = 0
+        TestData.On_Modal(Sub(F)
+                              Asked += 1
+                              DirectCast(F, Zentaza.Auto_Logoff).Cancel_Button.PerformClick()
+                          End Sub)
+        For Tick = 1 To 29
+            Main_Module.Auto_Logoff_Timer_Tick(Nothing, EventArgs.Empty)
+        Next
+        Form1.MAR_Patient_Photo.Checked = Not Form1.MAR_Patient_Photo.Checked
+        Assert.Equal(0, Main_Module.Auto_Timer_Count)
+        For Tick = 1 To 30
+            Main_Module.Auto_Logoff_Timer_Tick(Nothing, EventArgs.Empty)
+        Next
+        Assert.Equal(1, Asked)
+        Assert.True(Main_Module.Auto_Logoff_Timer.Enabled)
+        Main_Module.Auto_Logoff_Timer.Stop()
+    End Sub
+
 End Class

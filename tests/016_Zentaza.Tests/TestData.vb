@@ -41,15 +41,24 @@ Public Class TestData
     End Sub
 
     ' Acts on the next modal window (MsgBox, a dialog) once it is open: Act gets that window.
-    Public Shared Sub On_Modal(ByVal Act As Action(Of Form))
+    ' Depth 2 waits for a second modal window on top of the first.
+    Public Shared Sub On_Modal(ByVal Act As Action(Of Form), Optional ByVal Depth As Integer = 1)
         Dim Tmr As New Timer With {.Interval = 300}
         AddHandler Tmr.Tick, Sub()
-                                 Dim Modal = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(F) F.Modal)
-                                 If Modal Is Nothing Then Return
+                                 Dim Modals = Application.OpenForms.Cast(Of Form).Where(Function(F) F.Modal).ToList
+                                 If Modals.Count < Depth Then Return
+                                 Dim Modal = Modals.Last
                                  Tmr.Stop()
                                  Act(Modal)
                              End Sub
         Tmr.Start()
+    End Sub
+
+    ' Types a file name into Mono's open-file window and presses its Open button.
+    Public Shared Sub Pick_File(ByVal Dialog As FileDialog, ByVal File_Name As String)
+        Dim Field = Function(Name As String) GetType(FileDialog).GetField(Name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(Dialog)
+        DirectCast(Field("fileNameComboBox"), ComboBox).Text = File_Name
+        DirectCast(Field("openSaveButton"), Button).PerformClick()
     End Sub
 
     ' Raises a control's event the way Windows Forms does, through its protected On... method.

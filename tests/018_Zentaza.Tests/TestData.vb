@@ -11,6 +11,7 @@ Public Module TestData
     Public Const Tstmp As String = "2026-12-10 10:00:00.00"
     Public Const NDC As String = "12345678901"
     Public Dialogs As New List(Of String)
+    Public Close_Forms As New List(Of String) From {"MessageBox", "Splashbox"}
     Private WithEvents Closer As New Timer With {.Interval = 300}
 
     Public Sub New_DataDir()
@@ -53,7 +54,7 @@ Public Module TestData
         Else
             F.Show()
         End If
-        Assert.True(Wait_For(Function() F.DGV_Patient.RowCount = 1 And Not Application.OpenForms.OfType(Of Data_Loading).Any), String.Join(";", Dialogs))
+        Assert.True(Wait_For(Function() F.DGV_Patient.RowCount = 1 And Not Application.OpenForms.OfType(Of Data_Loading).Any), String.Join(";", Dialogs) & " rows:" & Main_Module.DGV_Rows.Count & " open:" & String.Join(",", Application.OpenForms.Cast(Of Form).Select(Function(W) W.Name)))
         F.DGV_Patient.Rows(0).Selected = True
         Assert.True(Wait_For(Function() F.DGV_Med.RowCount = 1), String.Join(";", Dialogs))
         Return F
@@ -67,9 +68,9 @@ Public Module TestData
 
     Private Sub Closer_Tick(sender As Object, e As EventArgs) Handles Closer.Tick
         For Each F As Form In Application.OpenForms.Cast(Of Form).ToList
-            If F.GetType.Name.Contains("MessageBox") Then
+            If Close_Forms.Exists(Function(N) F.GetType.Name.Contains(N)) Then
                 Dim Msg = F.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                Dialogs.Add(If(Msg Is Nothing, F.Text, CStr(Msg.GetValue(F))))
+                Dialogs.Add(If(Msg Is Nothing, F.Name, CStr(Msg.GetValue(F))))
                 F.Close()
             End If
         Next

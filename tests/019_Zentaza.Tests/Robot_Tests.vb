@@ -6,6 +6,22 @@ Imports Xunit
 Public Class Robot_Tests
     Const Tstmp As String = "2026-12-10 10:00:00.00"
     Shared Drop, Ack As String
+    Shared Dialogs As New List(Of String)
+    Shared WithEvents Closer As New Timer With {.Interval = 300}
+
+    ' Message boxes are answered (closed) and their texts kept, so no test waits on one.
+    Shared Sub Closer_Tick(sender As Object, e As EventArgs) Handles Closer.Tick
+        For Each F As Form In Application.OpenForms.Cast(Of Form).Where(Function(W) W.GetType.Name.Contains("MessageBox")).ToList
+            Dialogs.Add(CStr(F.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(F)))
+            F.Close()
+        Next
+    End Sub
+
+    ' A robot file appears whole in its folder (written aside, then moved in).
+    Shared Sub Robot_Writes(File_Name As String, Text As String)
+        File.WriteAllText(File_Name & ".part", Text)
+        File.Move(File_Name & ".part", File_Name)
+    End Sub
 
     ' A DataDir built through the code's own schema path, the robot folders set in the preferences
     ' (YUY_IN_LOC, YUY_ACK_LOC), one robot-bound patient with pack P1 (id 04521), and the program started.
@@ -32,6 +48,8 @@ Public Class Robot_Tests
              "INSERT INTO VFA_PAGES (FILENO, TSTAMP, PACK_GUID, PACK_ID, PAGENO, PACK_INFO, FILLED, MOT_TIME, PACK_DATES, TP_COLORS, TALVORIA) VALUES ('1', '" & Tstmp & "', 'P1', '04521', 1, '', 'N', 1, '12/10/2026', '', 'T');" &
              "INSERT INTO VFA_BLISTER (PACK_GUID, MED_GUID, DATA, BLISTER_DATE, BLISTER_HOA, BLISTER_INTAKE, HEADER_QTY, PACKED) VALUES ('P1', 'M1', '1|1$2|2', '12/10/2026|12/11/2026', '0800|0800', 'AM|AM', '', 'N');" &
              "INSERT INTO HIST_MEDS (GUID, RX_NO, DRUG_NAME, DRUG_FORM, DRUG_DESC, NDC_NO, INTAKE_CODE, INSTRUCT, CALL_TSTMP) VALUES ('M1', 'RX1', 'ASPIRIN', 'TAB', '81 MG', '12345678901', '1-0-0-0', 'ONE DAILY', '" & Tstmp & "')")
+        Dialogs.Clear()
+        Closer.Start()
         Dim F = Zentaza.My.MyProject.Forms.Form1
         If F.Visible Then F.Dispose()
         F = Zentaza.My.MyProject.Forms.Form1
@@ -63,6 +81,7 @@ Public Class Robot_Tests
     Public Sub Pack_Is_Sent_And_Acknowledged()
         Dim F = Start()
         Assert.Equal(1, F.DGV_Patient.RowCount)
+        Assert.Empty(Dialogs)
         F.DGV_Patient.Rows(0).Selected = True
         Application.DoEvents()
         Assert.Equal(1, F.DGV_Med.RowCount)
@@ -75,7 +94,7 @@ Public Class Robot_Tests
         Assert.Equal("S", Query(Main_Module.Common.History_DataBase, "SELECT FILLED FROM VFA_PAGES WHERE PACK_GUID = 'P1'"))
 
         Dim Ack_File = Path.Combine(Ack, "BLIENT_ACK_1.txt")
-        File.WriteAllText(Ack_File, "0000000004521" & vbTab & "77" & vbTab & "C")
+        Robot_Writes(Ack_File, "0000000004521" & vbTab & "77" & vbTab & "C")
         Main_Module.ReProcess_Acknowledgements()
         Assert.Equal("Y", Query(Main_Module.Common.History_DataBase, "SELECT FILLED FROM VFA_PAGES WHERE PACK_GUID = 'P1'"))
         Assert.Equal("Completed", Query(Main_Module.Common.History_DataBase, "SELECT STATUS FROM YUY_LOG WHERE YUY_PACK = '77'"))
@@ -86,11 +105,10 @@ Public Class Robot_Tests
     <Fact>
     Public Sub Cassette_List_Loads_And_Is_Replaced()
         Start()
-        File.WriteAllText(Path.Combine(Ack, "CassetteList_1.CSV"), "10" & vbTab & "12345678901" & vbTab & "ASPIRIN" & vbCrLf & "5" & vbTab & "22345678901" & vbTab & "TYLENOL")
+        Robot_Writes(Path.Combine(Ack, "CassetteList_1.CSV"), "10" & vbTab & "12345678901" & vbTab & "ASPIRIN" & vbCrLf & "5" & vbTab & "22345678901" & vbTab & "TYLENOL")
         Main_Module.ReProcess_Inventory()
         Assert.Equal("2", Query(Main_Module.Common.Config_DataBase, "SELECT COUNT(*) FROM CMN_CONFIG WHERE ITEM = 'TALVORIA INVENTORY'"))
-        File.Delete(Path.Combine(Ack, "CassetteList_1.CSV"))
-        File.WriteAllText(Path.Combine(Ack, "CassetteList_2.CSV"), "7" & vbTab & "32345678901" & vbTab & "IBUPROFEN")
+        Robot_Writes(Path.Combine(Ack, "CassetteList_2.CSV"), "7" & vbTab & "32345678901" & vbTab & "IBUPROFEN")
         Main_Module.ReProcess_Inventory()
         Assert.Equal("323456789|IBUPROFEN", Query(Main_Module.Common.Config_DataBase, "SELECT GROUP_CONCAT(VALUECHAR) FROM CMN_CONFIG WHERE ITEM = 'TALVORIA INVENTORY'"))
     End Sub
