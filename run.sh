@@ -21,12 +21,13 @@ case "${1:-}" in
     with_display dotnet test Zentaza.sln --no-build -nologo -m:1
     ;;
   data)
-    mkdir -p "$DATADIR"
+    mkdir -p "$DATADIR/Restore"
     [ -f "$DATADIR/DISPDDL.DB3" ] || cp "$ROOT/build/DISPDDL.DB3" "$DATADIR/"
     cd "$ROOT/build" && with_display mono UAC_Zentaza.exe DB_UPGRADE
     ;;
   service)
-    cd "$ROOT/build" && exec mono-service --no-daemon -l:/tmp/DispSrvTask.lock DispSrvTask.exe
+    # The service drives WinForms controls that are never shown, so it needs a display too.
+    cd "$ROOT/build" && with_display mono-service --no-daemon -l:/tmp/DispSrvTask.lock DispSrvTask.exe
     ;;
   "" )
     sed -n '2,7p' "$0"; exit 2

@@ -5,7 +5,8 @@ Partial Public Class SQL_Cls
     Implements IDisposable
 
     Public Shared DataDir As String = Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & "\Zentaza"
-    Public Shared ProgramDir As String = Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles) & "\Zentaza"
+    ' Off Windows (no Program Files folder) the programs run from their one build folder.
+    Public Shared ProgramDir As String = If(Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles) = "", AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c), Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles) & "\Zentaza")
     Public Shared HL7_ProgramDir As String = Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles) & "\Zentaza_HL7"
 
     Public Shared SECURITY_DB As String = "DISPSECU"

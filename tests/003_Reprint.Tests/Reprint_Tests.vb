@@ -70,4 +70,30 @@ Public Class Reprint_Tests
         Assert.Contains("|Total:1|Total:2", Rows)
         Rpt.Close()
     End Sub
+
+    ' Job 5: an unhandled error is sent to the Zentaza web service (here the stand-in server) as an
+    ' UNHANDLED_6.0 task carrying the program, message, method and stack.
+    <Fact>
+    Public Sub Unhandled_Error_Is_Sent_To_The_Server()
+        TestData.New_DataDir()
+        TestData.Exec(Reprint_Module.Common.Config_DataBase, "INSERT INTO LCL_CONFIG (ITEM, VALUECHAR, VALUEINT, CONFIG_NO) VALUES ('COMM METHOD', 'WG1', 0, -1); INSERT INTO LCL_CONFIG (ITEM, VALUECHAR, VALUEINT, CONFIG_NO) VALUES ('DEBUG ACTIVE', 'True', 0, -1)")
+        Dim Root As String = Path.Combine(Global.Common.SQL_Cls.DataDir, "server")
+        Dim Server As Process = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(TestData.Build_Dir(), "Zentaza_Servers.exe") & """ """ & Root & """ " & TestData.Server_Port.ToString & " " & (TestData.Server_Port + 1).ToString) With {.UseShellExecute = False})
+        Try
+            Threading.Thread.Sleep(2000)
+            IO.File.WriteAllText("/tmp/003_dbg.txt", Environment.GetEnvironmentVariable("ZENTAZA_SERVER") & " " & New Global.Common.Non_SQL().URL_Ngrok & " " & Reprint_Module.Common.Cmn_NonSQL.URL_Ngrok)
+            Dim Thr As New Thread_Unhandled
+            Thr.Send_Unhandled("Zentaza Reprint", "Test failure", "", "", "", "Main", "at Reprint.Main")
+            Dim Log As String = ""
+            For i As Integer = 1 To 40
+                Threading.Thread.Sleep(250)
+                If File.Exists(Path.Combine(Root, "received.log")) Then Log = File.ReadAllText(Path.Combine(Root, "received.log"))
+                If Log.Contains("UNHANDLED_6.0") Then Exit For
+            Next
+            Assert.Contains("UNHANDLED_6.0##", Log)
+            Assert.Contains("Zentaza Reprint|Test failure|| ||Main|at Reprint.Main|", Log)
+        Finally
+            Server.Kill()
+        End Try
+    End Sub
 End Class

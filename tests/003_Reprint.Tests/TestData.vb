@@ -6,15 +6,15 @@ Imports Xunit
 ' Each test gets its own DataDir, its databases built through the code's own schema path from the
 ' shipped DISPDDL.DB3, and the Public user the program logs on with when security is off.
 Public Module TestData
+    ' The suite's server setting points at the stand-in server (stubs/Servers) on this machine.
+    Public Const Server_Port As Integer = 18003
+
     Public Sub New_DataDir()
+        Environment.SetEnvironmentVariable("ZENTAZA_SERVER", "http://127.0.0.1:" & Server_Port.ToString)
         Dim Dir As String = Path.Combine(Path.GetTempPath(), "zentaza003_" & Guid.NewGuid.ToString("N"))
         Directory.CreateDirectory(Dir)
         Global.Common.SQL_Cls.DataDir = Dir
-        Dim Build As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
-        Do Until File.Exists(Path.Combine(Build.FullName, "build", "DISPDDL.DB3"))
-            Build = Build.Parent
-        Loop
-        File.Copy(Path.Combine(Build.FullName, "build", "DISPDDL.DB3"), Path.Combine(Dir, "DISPDDL.DB3"))
+        File.Copy(Path.Combine(Build_Dir(), "DISPDDL.DB3"), Path.Combine(Dir, "DISPDDL.DB3"))
         Dim Cmn As New Global.Common.SQL_Cls(Nothing)
         Cmn.Validate_SQlite_Config_DB()
         Cmn.Validate_SQlite_Database(Cmn.History_DataBase)
@@ -40,6 +40,14 @@ Public Module TestData
             Exec(Reprint_Module.Common.History_DataBase, "INSERT INTO HIST_FILEDATA (SEQ, FILE_SEQ, DATA) VALUES (" & (I + 2).ToString & ", 1, '" & Meds(I) & "')")
         Next
     End Sub
+
+    Public Function Build_Dir() As String
+        Dim Build As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
+        Do Until File.Exists(Path.Combine(Build.FullName, "build", "DISPDDL.DB3"))
+            Build = Build.Parent
+        Loop
+        Return Path.Combine(Build.FullName, "build")
+    End Function
 
     Public Sub Exec(Db As String, Sql As String)
         Dim Cn As New Global.Common.SQL_Cls.SQL_Connectors(1)

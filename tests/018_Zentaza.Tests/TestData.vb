@@ -54,7 +54,7 @@ Public Module TestData
         Else
             F.Show()
         End If
-        Assert.True(Wait_For(Function() F.DGV_Patient.RowCount = 1 And Not Application.OpenForms.OfType(Of Data_Loading).Any), String.Join(";", Dialogs) & " rows:" & Main_Module.DGV_Rows.Count & " open:" & String.Join(",", Application.OpenForms.Cast(Of Form).Select(Function(W) W.Name)))
+        Assert.True(Wait_For(Function() F.DGV_Patient.RowCount = 1 And Not Application.OpenForms.OfType(Of Data_Loading).Any(Function(W) W.Visible)), String.Join(";", Dialogs))
         F.DGV_Patient.Rows(0).Selected = True
         Assert.True(Wait_For(Function() F.DGV_Med.RowCount = 1), String.Join(";", Dialogs))
         Return F

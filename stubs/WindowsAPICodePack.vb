@@ -1,6 +1,6 @@
 ' STAND-IN for Microsoft.WindowsAPICodePack.Dialogs (Windows shell dialogs, not served by a package
-' registry). Compiled into 013 Zentaza Patient Profile (Import_A, Merge): the file picker is the
-' WinForms OpenFileDialog, a folder picker (IsFolderPicker) the FolderBrowserDialog.
+' registry). Compiled into 013 Zentaza Patient Profile (Import_A, Merge) and 017 UAC_Zentaza (Backup_Setup):
+' the file picker is the WinForms OpenFileDialog, a folder picker (IsFolderPicker) the FolderBrowserDialog.
 Namespace Global.Microsoft.WindowsAPICodePack.Dialogs
 
     Public Enum CommonFileDialogResult
@@ -27,6 +27,10 @@ Namespace Global.Microsoft.WindowsAPICodePack.Dialogs
         Public Property Multiselect As Boolean
         Public Property Title As String = ""
         Public Property InitialDirectory As String = ""
+        Public Property DefaultDirectory As String = ""
+        Public Property AllowNonFileSystemItems As Boolean
+        Public Property EnsureFileExists As Boolean
+        Public Property EnsurePathExists As Boolean
         Public Property DefaultFileName As String = ""
         Public Property FileName As String = ""
 
