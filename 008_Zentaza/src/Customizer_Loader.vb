@@ -174,7 +174,7 @@ Exit2: 'And finally the commit
     Public Function Retrieve_Custom_File() As Boolean
         CustomSets.Clear()
         Try
-            _Downloader.DownloadFile("https://www.customization-server.example/Customization/CustomList.txt", Global.Common.SQL_Cls.DataDir & "\CustomList.txt")
+            _Downloader.DownloadFile(Non_SQL.Server_URL("https://www.customization-server.example/Customization/CustomList.txt"), Global.Common.SQL_Cls.DataDir & "\CustomList.txt")
             If My.Computer.FileSystem.FileExists(Global.Common.SQL_Cls.DataDir & "\CUSTOMLIST.TXT") Then
                 Dim File As New Microsoft.VisualBasic.FileIO.TextFieldParser(Global.Common.SQL_Cls.DataDir & "\CUSTOMLIST.TXT")
                 File.TextFieldType = FileIO.FieldType.Delimited
@@ -250,7 +250,7 @@ Exit2: 'And finally the commit
             Select_Button.Visible = False
 
 
-            DL.DownloadFile("https://www.customization-server.example/Customization/" & Custom_File, Global.Common.SQL_Cls.DataDir & "\CustomInstr.txt")
+            DL.DownloadFile(Non_SQL.Server_URL("https://www.customization-server.example/Customization/" & Custom_File), Global.Common.SQL_Cls.DataDir & "\CustomInstr.txt")
             Config_DB_Txt.Visible = True
             Refresh()
             System.Threading.Thread.Sleep(500)

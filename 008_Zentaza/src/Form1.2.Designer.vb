@@ -1868,6 +1868,22 @@ Partial Class Form1
         Me.Paper_Adj_Video.Cursor = System.Windows.Forms.Cursors.Hand
         Me.Abbrev_Always.Name = "Abbrev_Always"
         Me.Abbrev_Always.Text = "Abbrev Always"
+        Me.GroupBox4.Name = "GroupBox4"
+        Me.GroupBox4.Text = "Group Box4"
+        Me.Expiry_GroupBox.Name = "Expiry_GroupBox"
+        Me.Expiry_GroupBox.Text = "Expiry Group Box"
+        Me.Expiry_GroupBox2.Name = "Expiry_GroupBox2"
+        Me.Expiry_GroupBox2.Text = "Expiry Group Box2"
+        Me.Compress_GroupBox.Name = "Compress_GroupBox"
+        Me.Compress_GroupBox.Text = "Compress Group Box"
+        Me.GroupBox10.Name = "GroupBox10"
+        Me.GroupBox10.Text = "Group Box10"
+        Me.Serial_GroupBox1.Name = "Serial_GroupBox1"
+        Me.Serial_GroupBox1.Text = "Serial Group Box1"
+        Me.Serial_GroupBox2.Name = "Serial_GroupBox2"
+        Me.Serial_GroupBox2.Text = "Serial Group Box2"
+        Me.GroupBox39.Name = "GroupBox39"
+        Me.GroupBox39.Text = "Group Box39"
         RG_Panel1.Name = "RG_Panel1"
         RG_Panel4.Name = "RG_Panel4"
         RG_Panel12.Name = "RG_Panel12"
@@ -2278,6 +2294,21 @@ Partial Class Form1
         Me.Pack_Pharmacist.Location = New System.Drawing.Point(8, 308)
         Me.Pack_Pharmacist.Size = New System.Drawing.Size(260, 22)
         Me.TabPage1.Controls.Add(Me.Pack_Pharmacist)
+        Me.GroupBox4.Location = New System.Drawing.Point(278, 308)
+        Me.GroupBox4.Size = New System.Drawing.Size(220, 98)
+        Me.TabPage1.Controls.Add(Me.GroupBox4)
+        Me.Compress_GroupBox.Location = New System.Drawing.Point(508, 308)
+        Me.Compress_GroupBox.Size = New System.Drawing.Size(220, 74)
+        Me.TabPage1.Controls.Add(Me.Compress_GroupBox)
+        Me.GroupBox10.Location = New System.Drawing.Point(738, 308)
+        Me.GroupBox10.Size = New System.Drawing.Size(220, 98)
+        Me.TabPage1.Controls.Add(Me.GroupBox10)
+        Me.Serial_GroupBox1.Location = New System.Drawing.Point(8, 412)
+        Me.Serial_GroupBox1.Size = New System.Drawing.Size(220, 74)
+        Me.TabPage1.Controls.Add(Me.Serial_GroupBox1)
+        Me.Serial_GroupBox2.Location = New System.Drawing.Point(238, 412)
+        Me.Serial_GroupBox2.Size = New System.Drawing.Size(220, 74)
+        Me.TabPage1.Controls.Add(Me.Serial_GroupBox2)
         Me.Prefix_Nothing.Location = New System.Drawing.Point(8, 8)
         Me.Prefix_Nothing.Size = New System.Drawing.Size(200, 22)
         RG_Panel4.Controls.Add(Me.Prefix_Nothing)
@@ -2401,10 +2432,16 @@ Partial Class Form1
         Me.Video_Font_Width.Location = New System.Drawing.Point(428, 188)
         Me.Video_Font_Width.Size = New System.Drawing.Size(20, 20)
         Me.TabPage7.Controls.Add(Me.Video_Font_Width)
-        RG_Panel1.Location = New System.Drawing.Point(458, 188)
+        Me.Expiry_GroupBox.Location = New System.Drawing.Point(458, 188)
+        Me.Expiry_GroupBox.Size = New System.Drawing.Size(220, 122)
+        Me.TabPage7.Controls.Add(Me.Expiry_GroupBox)
+        Me.Expiry_GroupBox2.Location = New System.Drawing.Point(688, 188)
+        Me.Expiry_GroupBox2.Size = New System.Drawing.Size(220, 122)
+        Me.TabPage7.Controls.Add(Me.Expiry_GroupBox2)
+        RG_Panel1.Location = New System.Drawing.Point(8, 316)
         RG_Panel1.Size = New System.Drawing.Size(220, 98)
         Me.TabPage7.Controls.Add(RG_Panel1)
-        RG_Panel4.Location = New System.Drawing.Point(688, 188)
+        RG_Panel4.Location = New System.Drawing.Point(238, 316)
         RG_Panel4.Size = New System.Drawing.Size(220, 98)
         Me.TabPage7.Controls.Add(RG_Panel4)
         Me.Force_Opt.Location = New System.Drawing.Point(8, 20)
@@ -2458,6 +2495,9 @@ Partial Class Form1
         Me.Video_PRN.Location = New System.Drawing.Point(708, 88)
         Me.Video_PRN.Size = New System.Drawing.Size(20, 20)
         Me.TabPage18.Controls.Add(Me.Video_PRN)
+        Me.GroupBox39.Location = New System.Drawing.Point(738, 88)
+        Me.GroupBox39.Size = New System.Drawing.Size(220, 218)
+        Me.TabPage18.Controls.Add(Me.GroupBox39)
         Dim Cap_Reprint_Retention As New System.Windows.Forms.Label() With {.Text = "Reprint Retention", .AutoSize = False, .Size = New System.Drawing.Size(155, 20), .Location = New System.Drawing.Point(8, 10)}
         Me.TabPage34.Controls.Add(Cap_Reprint_Retention)
         Me.Reprint_Retention.Location = New System.Drawing.Point(168, 8)

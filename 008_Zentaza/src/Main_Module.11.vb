@@ -220,6 +220,10 @@ Partial Module Main_Module
         If Ctrl_Name.ToUpper.StartsWith("QM_") Or Ctrl_Name.ToUpper.StartsWith("VIDEO_") Then Exit Sub
         If Ctrl_Name.ToUpper = "CONFIG_LIST" Then Exit Sub
         If In_Ignore_List(Ctrl_Name, Config_Ignore_List) Then Exit Sub
+        ' Under Mono, Rows.Add raises CellValueChanged for each cell it fills; the row is compared
+        ' once its last cell is set.
+        If TypeOf sender Is DataGridView AndAlso CType(sender, DataGridView).Rows.Cast(Of DataGridViewRow).Any(
+            Function(R) R.Cells.Cast(Of DataGridViewCell).Any(Function(C) C.Value Is Nothing)) Then Exit Sub
         Language_Changed = True : Drug_Form_Changed = True : SIGS_Changed = True : Abbrevs_Changed = True
         Blisters_Changed = True : Dosette_Changed = True : FileXfer_Changed = True : PRN_Changed = True
         PharmacyInfo_Changed = True : Prescribers_Changed = True : Facilities_Changes = True
@@ -394,10 +398,6 @@ Partial Module Main_Module
         Form1.HL7_Desc.SelectedIndex = If(CBool(Full_Cfg.HL7.Use_DB_Desc), 1, 0)
 
         ' Stores and pharmacists
-        Form1.Dflt_Ph_Name.Items.Clear()
-        For Each Pharm As Pharmacy_Struc In Config.Common.Pharm_Info
-            Form1.Dflt_Ph_Name.Items.Add(Pharm.Pharm_Name)
-        Next
         If Curr_Store_Ix >= Config.Common.Pharm_Info.Count Then Curr_Store_Ix = 0
         Load_Store_Info(Curr_Store_Ix)
 
@@ -463,11 +463,13 @@ Partial Module Main_Module
         SetExample_logo()
     End Sub
 
-    ' Checks the radio button named Prefix & Value, or Prefix & Fallback when there is none.
+    ' Checks the radio button named Prefix & Value (any letter case), or Prefix & Fallback when there is none.
     Private Sub Check_Radio(ByVal Prefix As String, ByVal Value As String, ByVal Fallback As String)
-        Dim Found() As Control = Form1.Controls.Find(Prefix & If(Value, "").Trim, True)
-        If Found.Length = 0 Then Found = Form1.Controls.Find(Prefix & Fallback, True)
-        If Found.Length > 0 Then CType(Found(0), RadioButton).Checked = True
+        Dim Radios As New List(Of Control)
+        Cmn_NonSQL.FindControlRecursive(Radios, Form1, GetType(RadioButton))
+        Dim Found As Control = Radios.Find(Function(R) R.Name.ToUpper = (Prefix & If(Value, "").Trim).ToUpper)
+        If Found Is Nothing Then Found = Radios.Find(Function(R) R.Name.ToUpper = (Prefix & Fallback).ToUpper)
+        If Found IsNot Nothing Then CType(Found, RadioButton).Checked = True
     End Sub
 
     ''' <summary>
@@ -479,7 +481,11 @@ Partial Module Main_Module
         Remove_Pharm_Info_Handlers()
         Curr_Store_Ix = Ix
         Dim P As Pharmacy_Struc = Config.Common.Pharm_Info(Ix)
-        If Ix < Form1.Dflt_Ph_Name.Items.Count Then Form1.Dflt_Ph_Name.SelectedIndex = Ix
+        Form1.Dflt_Ph_Name.Items.Clear()
+        For Each Pharm As Pharmacy_Struc In Config.Common.Pharm_Info
+            Form1.Dflt_Ph_Name.Items.Add(Pharm.Pharm_Name)
+        Next
+        Form1.Dflt_Ph_Name.SelectedIndex = Ix
         Form1.Dflt_Ph_Adr1.Text = P.Pharm_Adr1
         Form1.Dflt_ph_Adr2.Text = P.Pharm_Adr2
         Form1.Dflt_ph_City.Text = P.Pharm_City
@@ -677,6 +683,9 @@ Partial Module Main_Module
         P.Prescriber_Fax = Form1.Presc_Fax.Text
         P.Prescriber_eMail = Form1.Presc_eMail.Text
         Prescribers(Ix) = P
+        RemoveHandler Form1.Presc_FullName.SelectedIndexChanged, AddressOf Presc_FullName_SelectedIndexChanged
+        Form1.Presc_FullName.Items(Ix) = Presc_Display_Name(P)
+        AddHandler Form1.Presc_FullName.SelectedIndexChanged, AddressOf Presc_FullName_SelectedIndexChanged
         Prescribers_Changed = True
         Validate_Change_In_Config(True)
         Set_Buttons()

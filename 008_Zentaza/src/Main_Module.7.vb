@@ -154,9 +154,9 @@ Partial Module Main_Module
 
         If HL7_Changed Then
 
-            ' The default is a Boolean converted with ToString so that it matches the
-            ' "True"/"False" text from Checked.ToString.
-            Compare_Cmn_Config(Full_Cfg.HL7.ALL_MEDS, "HL7_ALL_MEDS", Form1.HL7_All_Meds.Checked.ToString, Default_Config.HL7.ALL_MEDS.ToString, -99, "")
+            ' The loader turns a stored "True" into "ALL", so a ticked box is compared, and saved,
+            ' as "ALL".
+            Compare_Cmn_Config(Full_Cfg.HL7.ALL_MEDS, "HL7_ALL_MEDS", If(Form1.HL7_All_Meds.Checked, "ALL", "False"), Default_Config.HL7.ALL_MEDS.ToString, -99, "")
             Compare_Cmn_Config(Full_Cfg.HL7.HL7_Files_Dir, "HL7_FILES", Form1.HL7_NewFiles.Text, Default_Config.HL7.HL7_Files_Dir, -99, "")
             Compare_Cmn_Config(Full_Cfg.HL7.HL7_Processed_Files, "HL7_PROCESSED_FILES", Form1.HL7_Processed.Text, Default_Config.HL7.HL7_Processed_Files, -99, "")
             Compare_Cmn_Config(Full_Cfg.HL7.Drug_Name, "HL7_DRUG_NAME", Form1.HL7_Drug_Name.SelectedIndex, Default_Config.HL7.Drug_Name, -99, "")

@@ -126,6 +126,7 @@ Public Class Import_A
                 '-- Abort
                 MsgBox("CSV File not in a Valid Format, Import Aborted")
             Else
+                Import_Parms.Import_File = Import_File.Text
                 Import_Dialog.ShowDialog()
             End If
         Else

@@ -617,7 +617,7 @@ Next_Record:
 
     ''' <summary>
     ''' The form is shown before importing so the counters can be watched. The import runs on the UI
-    ''' thread inside Load, and Common.DoEvents lets the form repaint between lines.
+    ''' thread inside Load, and DoEvents lets the form repaint between lines.
     ''' </summary>
     Private Sub Import_Dialog_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Icon = Common.Get_App_Icon(False)

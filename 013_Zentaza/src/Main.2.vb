@@ -270,6 +270,41 @@ Partial Class Main
         View_Logs.ShowDialog()
     End Sub
 
+    ''' <summary>Next-due calendar: the options of Calendar_Print and the listed patients, as a print job.</summary>
+    Private Sub CalendarToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CalendarToolStripMenuItem.Click
+        Reset_Auto_Logoff_Timer()
+        If Calendar_Print.ShowDialog <> DialogResult.OK Then Exit Sub
+        Dim Lines As New List(Of String)
+        With Calendar_Print
+            Lines.Add("T CALENDAR|" & Format(.Start_Date.Value, "yyyy-MM-dd") & "|" & Format(.End_Date.Value, "yyyy-MM-dd") & "|" & .ComboBox1.SelectedIndex.ToString & "|" &
+                      String.Join("|", { .Cal_Facility.Checked.ToString, .Cal_Facility_Page.Checked.ToString, .Cal_Suspend.Checked.ToString, .Cal_Comments.Checked.ToString, .Other_Info_CB.Checked.ToString}))
+            For Each Row As DataGridViewRow In DataGridView2.Rows
+                If Row.Visible Or .Cal_Suspend.Checked Then Lines.Add("P|" & Row.Cells("IDNO").Value.ToString)
+            Next
+        End With
+        Write_Print_Job(Non_SQL.DispCalendar, Lines)
+    End Sub
+
+    ''' <summary>Patient list: the chosen facilities of Print_Suspended, as a print job.</summary>
+    Private Sub PrintPatientListToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles PrintPatientListToolStripMenuItem1.Click
+        Reset_Auto_Logoff_Timer()
+        If Print_Suspended.ShowDialog <> DialogResult.OK Then Exit Sub
+        Dim Lines As New List(Of String) From {"T PATIENTLIST|" & Print_Suspended.ComboBox1.SelectedIndex.ToString & "|" & Print_Suspended.Include_Comments.Checked.ToString}
+        For Each Item In Print_Suspended.FacilityCListBox.CheckedItems
+            Lines.Add("F|" & Item.ToString)
+        Next
+        Write_Print_Job(Non_SQL.Disp_SNList, Lines)
+    End Sub
+
+    Private Sub Write_Print_Job(ByVal Job_File As String, ByVal Lines As List(Of String))
+        If Common.Print_In_Progress() Then Exit Sub
+        Try
+            IO.File.WriteAllText(Global.Common.SQL_Cls.DataDir & Job_File, Cmn_NonSQL.AES_Encrypt(String.Join(ControlChars.CrLf, Lines)))
+        Catch ex As Exception
+            MsgBox("Unable To write the print file - " & ex.Message)
+        End Try
+    End Sub
+
     Private Sub eMAR_Pending_Timer_Tick(sender As Object, e As EventArgs) Handles eMAR_Pending_Timer.Tick
         Set_HL7_Error_Button()
     End Sub

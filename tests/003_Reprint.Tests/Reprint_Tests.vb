@@ -3,6 +3,12 @@ Imports Xunit
 
 Public Class Reprint_Tests
 
+    ' Set before any test method is compiled: the runtime may build Reprint_Module (and its
+    ' server addresses) as soon as a method that uses it is compiled.
+    Public Sub New()
+        Environment.SetEnvironmentVariable("ZENTAZA_SERVER", "http://127.0.0.1:" & TestData.Server_Port.ToString)
+    End Sub
+
     ' Jobs 1 and 2: a printout in the history is listed, and reprinting it writes the per-workstation
     ' original-print job file (DispOrig) with its timestamp, paper type, size, label type and config.
     <Fact>
@@ -76,12 +82,11 @@ Public Class Reprint_Tests
     <Fact>
     Public Sub Unhandled_Error_Is_Sent_To_The_Server()
         TestData.New_DataDir()
-        TestData.Exec(Reprint_Module.Common.Config_DataBase, "INSERT INTO LCL_CONFIG (ITEM, VALUECHAR, VALUEINT, CONFIG_NO) VALUES ('COMM METHOD', 'WG1', 0, -1); INSERT INTO LCL_CONFIG (ITEM, VALUECHAR, VALUEINT, CONFIG_NO) VALUES ('DEBUG ACTIVE', 'True', 0, -1)")
+        TestData.Exec(Reprint_Module.Common.Config_DataBase, "INSERT INTO LCL_CONFIG (ITEM, VALUECHAR, VALUEINT, CONFIG_NO) VALUES ('COMM METHOD', 'WG1', 0, -1)")
         Dim Root As String = Path.Combine(Global.Common.SQL_Cls.DataDir, "server")
         Dim Server As Process = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(TestData.Build_Dir(), "Zentaza_Servers.exe") & """ """ & Root & """ " & TestData.Server_Port.ToString & " " & (TestData.Server_Port + 1).ToString) With {.UseShellExecute = False})
         Try
             Threading.Thread.Sleep(2000)
-            IO.File.WriteAllText("/tmp/003_dbg.txt", Environment.GetEnvironmentVariable("ZENTAZA_SERVER") & " " & New Global.Common.Non_SQL().URL_Ngrok & " " & Reprint_Module.Common.Cmn_NonSQL.URL_Ngrok)
             Dim Thr As New Thread_Unhandled
             Thr.Send_Unhandled("Zentaza Reprint", "Test failure", "", "", "", "Main", "at Reprint.Main")
             Dim Log As String = ""

@@ -10,7 +10,6 @@ Public Module TestData
     Public Const Server_Port As Integer = 18003
 
     Public Sub New_DataDir()
-        Environment.SetEnvironmentVariable("ZENTAZA_SERVER", "http://127.0.0.1:" & Server_Port.ToString)
         Dim Dir As String = Path.Combine(Path.GetTempPath(), "zentaza003_" & Guid.NewGuid.ToString("N"))
         Directory.CreateDirectory(Dir)
         Global.Common.SQL_Cls.DataDir = Dir

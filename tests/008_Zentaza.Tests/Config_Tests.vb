@@ -39,6 +39,32 @@ Public Class Config_Tests
         Ctrl.GetType().GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Ctrl, {EventArgs.Empty})
     End Sub
 
+    ' Answers the message and input boxes that the code opens while Act runs: an input box gets
+    ' Input, a message box its Yes or OK button. Returns how many boxes were answered.
+    Friend Shared Function Answering(ByVal Input As String, ByVal Act As Action) As Integer
+        Dim Seen As Integer = 0
+        Dim T As New Timer With {.Interval = 100}
+        AddHandler T.Tick, Sub()
+                               For Each Frm As Form In Application.OpenForms.Cast(Of Form).ToList
+                                   If Not Frm.Modal OrElse Frm Is F Then Continue For
+                                   Dim Ctrls = Frm.Controls.Cast(Of Control).ToList
+                                   Dim Box = Ctrls.OfType(Of TextBox).FirstOrDefault
+                                   Dim Btn = Ctrls.OfType(Of Button).FirstOrDefault(Function(B) B.Text.Replace("&", "") = "Yes" Or B.Text.Replace("&", "") = "OK")
+                                   If Btn Is Nothing Then Continue For
+                                   If Box IsNot Nothing Then Box.Text = Input
+                                   Seen += 1
+                                   Btn.PerformClick()
+                               Next
+                           End Sub
+        T.Start()
+        Try
+            Act()
+        Finally
+            T.Stop()
+        End Try
+        Return Seen
+    End Function
+
     <Fact>
     Public Sub Load_Config_Fills_The_Window()
         Start()
@@ -108,7 +134,7 @@ Public Class Config_Tests
         Assert.True(F.Save_Btn.Enabled)
         Click(F.Save_Btn)
         Assert.Contains(Config.Common.Prescribers, Function(P) P.Prescriber_LastName = "House" And P.Prescriber_FirstName = "Gregory")
-        Assert.Contains("Gregory House", F.Presc_FullName.Items.Cast(Of String))
+        Assert.Contains("House, Gregory", F.Presc_FullName.Items.Cast(Of String))
     End Sub
 
     <Fact>
@@ -129,5 +155,18 @@ Public Class Config_Tests
         IO.File.WriteAllText(Common.SQL_Cls.DataDir & Common.Non_SQL.Preview_On, "")
         Common_Module.Wait_For_Preview_to_Appear(F, EventArgs.Empty)
         Assert.False(MyProject.Forms.Generate_Preview.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub Configuration_Manager_Creates_A_Configuration()
+        Start()
+        Dim Mgr = MyProject.Forms.Config_Mgr
+        On_Shown(Mgr, Sub()
+                          Answering("WEEKLY", Sub() Click(Mgr.New_Facility_Btn))
+                          Mgr.Close()
+                      End Sub)
+        Click(F.ManageConfigurationsToolStripMenuItem)
+        Assert.Contains(Common_Module.Common.Get_Config_List(), Function(C) C.Cfg_Name = "WEEKLY")
+        Assert.Contains("WEEKLY", F.Config_List.Items.Cast(Of String))
     End Sub
 End Class

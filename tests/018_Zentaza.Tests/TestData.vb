@@ -37,7 +37,7 @@ Public Module TestData
              "INSERT INTO HISTORY (NAME, DATERANGE, FILENAME, LABEL_TYPE, CALL_TSTMP, F_LINE, VERSION, BIRTHDATE, PAPERSIZE) VALUES ('SMITH, JOHN', '12/10 - 12/16', '1', 'STD', '" & Tstmp & "', 'F1,SMITH,JOHN,,1950-02-02,1 MAIN ST,,TOWN,ST,12345,,2026-12-10,7', '6.0', '1950-02-02', 'Letter');" &
              "INSERT INTO VFA_PAGES (FILENO, TSTAMP, PACK_GUID, PACK_ID, PAGENO, PACK_INFO, FILLED, MOT_TIME, PACK_DATES, TP_COLORS) VALUES ('1', '" & Tstmp & "', 'P1', '4521', 1, '', 'N', 1, '12/10/2026', '');" &
              "INSERT INTO VFA_BLISTER (PACK_GUID, MED_GUID, DATA, BLISTER_DATE, BLISTER_HOA, BLISTER_INTAKE, HEADER_QTY, PACKED) VALUES ('P1', 'M1', '1|1$2|2', '12/10/2026|12/11/2026', '0800|0800', 'AM|AM', '', 'N');" &
-             "INSERT INTO HIST_MEDS (GUID, RX_NO, DRUG_NAME, DRUG_FORM, DRUG_DESC, NDC_NO, INTAKE_CODE, INSTRUCT, CALL_TSTMP) VALUES ('M1', 'RX1', 'ASPIRIN', 'TAB', '81 MG', '" & NDC & "', '1-0-0-0', 'ONE DAILY', '" & Tstmp & "')")
+             "INSERT INTO HIST_MEDS (GUID, RX_NO, DRUG_NAME, DRUG_FORM, DRUG_DESC, NDC_NO, INTAKE_CODE, INSTRUCT, RX_START, RX_END, HOLD_DATE, CALL_TSTMP) VALUES ('M1', 'RX1', 'ASPIRIN', 'TAB', '81 MG', '" & NDC & "', '1;0;0;0', 'ONE DAILY', '2026-12-01', '2027-12-31', '2000-01-01', '" & Tstmp & "')")
     End Sub
 
     ' The program started on that data, the patient and its pack picked as a user does.
@@ -48,13 +48,13 @@ Public Module TestData
         Answer_Dialogs()
         Dim F = Zentaza.My.MyProject.Forms.Form1
         If F.Visible Then
-            ' A later test: the config is read again and the list refreshed, as the Refresh button does.
-            Main_Module.Reload_Config()
-            Main_Module.Refresh_Click(Nothing, Nothing)
-        Else
-            F.Show()
+            ' A later test starts a new window, as a new run of the program does.
+            F.DGV_Patient.Rows.Clear()
+            F.Dispose()
+            F = Zentaza.My.MyProject.Forms.Form1
         End If
-        Assert.True(Wait_For(Function() F.DGV_Patient.RowCount = 1 And Not Application.OpenForms.OfType(Of Data_Loading).Any(Function(W) W.Visible)), String.Join(";", Dialogs))
+        F.Show()
+        Assert.True(Wait_For(Function() F.DGV_Patient.RowCount = 1), String.Join(";", Dialogs))
         F.DGV_Patient.Rows(0).Selected = True
         Assert.True(Wait_For(Function() F.DGV_Med.RowCount = 1), String.Join(";", Dialogs))
         Return F

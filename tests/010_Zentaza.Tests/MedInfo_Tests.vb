@@ -1,0 +1,101 @@
+Imports Xunit
+
+Public Class MedInfo_Tests
+
+    ' Set before any test method is compiled: the runtime may build Medinfo_Module (and the server
+    ' addresses) as soon as a method that uses it is compiled.
+    Public Sub New()
+        Environment.SetEnvironmentVariable("ZENTAZA_SERVER", "http://127.0.0.1:" & TestData.Server_Port.ToString)
+    End Sub
+
+    ' The RxNav answers for one 11-digit NDC (tablet, schedule II, round white "LILLY").
+    Private Function RxNav_Drug() As Dictionary(Of String, String)
+        Return New Dictionary(Of String, String) From {
+            {"relatedndc.xml", "<rxnormdata><ndcInfoList><ndcInfo><ndc11>00002014101</ndc11><rxcui>1049621</rxcui><conceptName>Oxycodone 5 MG Oral Tablet</conceptName><tty>SCD</tty><status>active</status></ndcInfo></ndcInfoList></rxnormdata>"},
+            {"rxcui/1049621/property", "<rxnormdata><propConceptGroup><propConcept><propName>SCHEDULE</propName><propValue>CII</propValue></propConcept></propConceptGroup></rxnormdata>"},
+            {"rxcui", "<rxnormdata><idGroup><rxnormId>1049621</rxnormId></idGroup></rxnormdata>"},
+            {"rxcui/1049621/related", "<rxnormdata><relatedGroup><conceptGroup><conceptProperties><rxcui>1049621</rxcui><name>Oxycodone 5 MG Oral Tablet</name><synonym></synonym><tty>SCD</tty></conceptProperties></conceptGroup><conceptGroup><conceptProperties><rxcui>2</rxcui><name>Oral Tablet</name><synonym></synonym><tty>DF</tty></conceptProperties></conceptGroup></relatedGroup></rxnormdata>"},
+            {"ndcproperties", "<ndcPropertiesList><ndcProperties><propertyConceptList><propertyConcept><propName>COLOR</propName><propValue>C48325</propValue></propertyConcept><propertyConcept><propName>SHAPE</propName><propValue>C48348</propValue></propertyConcept><propertyConcept><propName>IMPRINT_CODE</propName><propValue>LILLY</propValue></propertyConcept><propertyConcept><propName>LABELER</propName><propValue>Eli Lilly</propValue></propertyConcept></propertyConceptList></ndcProperties></ndcPropertiesList>"}}
+    End Function
+
+    ' Job 1: an NDC typed and looked up shows its fields, custom fields and active state.
+    <Fact>
+    Public Sub Lookup_Of_An_NDC_Fills_The_Form()
+        TestData.Start()
+        TestData.Add_NDC("12345678901", "ASPIRIN", "81 MG WHITE ROUND", "SHELF 4")
+        TestData.Form.NDC_Code.Text = "12345678901"
+        TestData.Form.Lookup_NDC.PerformClick()
+        Assert.Equal("ASPIRIN", TestData.Form.Drug_Name.Text)
+        Assert.Equal("81 MG WHITE ROUND", TestData.Form.Drug_Desc.Text)
+        Assert.Equal("BRAND", TestData.Form.Drug_Brand.Text)
+        Assert.Equal("SHELF 4", TestData.Form.Custom1.Text)
+        Assert.StartsWith("2", TestData.Form.CSA_Schedules.Text)
+        Assert.Equal("Active", TestData.Form.Active_Text.Text)
+    End Sub
+
+    ' Job 2: a new drug is saved as a manual entry, stamps the drug configuration change, and a
+    ' lookup finds it again.
+    <Fact>
+    Public Sub New_Drug_Is_Saved_And_Found_Again()
+        TestData.Start()
+        TestData.Form.NDC_Code.Text = "55555555501"
+        TestData.Form.NewMEd_Btn.PerformClick()
+        TestData.Form.Drug_Name.Text = "NEWDRUG"
+        TestData.Form.Drug_Desc.Text = "BLUE OVAL"
+        Using Boxes = TestData.Answer_Boxes()
+            TestData.Form.OK_Button.PerformClick()
+        End Using
+        Assert.Equal({"Update Successfull !"}, TestData.Boxes)
+        Assert.Equal("", TestData.Form.NDC_Code.Text)
+        Assert.Contains("55555555501|NEWDRUG|BLUE OVAL|M|T", TestData.Query(Medinfo_Module.Common.Drug_DataBase, "SELECT NDC_NO, DRUG_NAME, DRUG_DESC, SOURCE, ACTIVE FROM NDC"))
+        Assert.Contains("D", TestData.Query("CFGUPDT", "SELECT COMPONENT FROM CONFIG_UPDT"))
+
+        TestData.Form.NDC_Code.Text = "55555555501"
+        TestData.Form.Lookup_NDC.PerformClick()
+        Assert.Equal("NEWDRUG", TestData.Form.Drug_Name.Text)
+    End Sub
+
+    ' Job 3: setting an NDC inactive stores it and locks its fields.
+    <Fact>
+    Public Sub Inactive_NDC_Is_Stored_And_Locked()
+        TestData.Start()
+        TestData.Add_NDC("12345678901", "ASPIRIN", "81 MG WHITE ROUND")
+        TestData.Form.NDC_Code.Text = "12345678901"
+        TestData.Form.Lookup_NDC.PerformClick()
+        TestData.Form.Active_Inactive.PerformClick()
+        Assert.Equal("Inactive", TestData.Form.Active_Text.Text)
+        Assert.False(TestData.Form.Drug_Desc.Enabled)
+        Assert.False(TestData.Form.OK_Button.Enabled)
+        Assert.Equal({"F"}, TestData.Query(Medinfo_Module.Common.Drug_DataBase, "SELECT ACTIVE FROM NDC WHERE NDC_NO = '12345678901'"))
+    End Sub
+
+    ' Job 5: an NDC found nowhere locally is fetched from RxNav (name, form, schedule, description
+    ' from shape, colour and imprint, labeler), stored with its 9-digit family copy and shown.
+    <Fact>
+    Public Sub Unknown_NDC_Is_Fetched_From_RxNav()
+        TestData.Start()
+        TestData.RxNav_Answers(RxNav_Drug())
+        TestData.Form.NDC_Code.Text = "00002014101"
+        TestData.Form.Lookup_NDC.PerformClick()
+        Assert.Equal("Round, White Txt: LILLY", TestData.Form.Drug_Desc.Text)
+        Assert.StartsWith("2", TestData.Form.CSA_Schedules.Text)
+        Dim Rows = TestData.Query(Medinfo_Module.Common.Drug_DataBase, "SELECT NDC_NO, DRUG_FORM, CSA_SCHEDULE, SOURCE FROM NDC ORDER BY NDC_NO")
+        Assert.Equal({"000020141|TAB|2|F", "00002014101|TAB|2|F"}, Rows)
+        Assert.Contains("Oxycodone", TestData.Form.Drug_Name.Text, StringComparison.OrdinalIgnoreCase)
+    End Sub
+
+    ' An NDC that RxNav does not know either is reported ("No Medication matches your criteria")
+    ' and nothing is stored.
+    <Fact>
+    Public Sub NDC_Unknown_To_RxNav_Is_Reported()
+        TestData.Start()
+        TestData.RxNav_Answers(New Dictionary(Of String, String))
+        Using Boxes = TestData.Answer_Boxes()
+            TestData.Form.NDC_Code.Text = "99999999999"
+            TestData.Form.Lookup_NDC.PerformClick()
+        End Using
+        Assert.Equal({"No Medication matches your criteria"}, TestData.Boxes)
+        Assert.Equal("", TestData.Form.Drug_Name.Text)
+        Assert.Empty(TestData.Query(Medinfo_Module.Common.Drug_DataBase, "SELECT NDC_NO FROM NDC"))
+    End Sub
+End Class
