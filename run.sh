@@ -18,7 +18,7 @@ case "${1:-}" in
     cd "$ROOT"
     dotnet build Zentaza.sln -v q -nologo
     # Test projects run one after another: several start programs and scan the process list.
-    with_display dotnet test Zentaza.sln --no-build -nologo -m:1
+    with_display dotnet test Zentaza.sln --no-build -nologo -m:1 --blame-hang-timeout 8m
     ;;
   data)
     mkdir -p "$DATADIR/Restore"

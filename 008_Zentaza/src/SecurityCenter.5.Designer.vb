@@ -133,27 +133,53 @@ Partial Public Class SecurityCenter
         Me.Main_TabContol.TabPages.Add(Me.LOGS)
         Me.LOGS.Name = "LOGS"
         Me.LOGS.Text = "Logs"
+        Me.GroupBox1.Name = "GroupBox1"
+        Me.GroupBox1.Text = "Group Box1"
         Me.Reprint_CB.Name = "Reprint_CB"
         Me.Reprint_CB.Text = "Reprint CB"
         Me.Security_CB.Name = "Security_CB"
         Me.Security_CB.Text = "Security CB"
+        Me.GroupBox2.Name = "GroupBox2"
+        Me.GroupBox2.Text = "Group Box2"
         Me.Role_LB.Name = "Role_LB"
         Me.Remove_Role_Btn.Name = "Remove_Role_Btn"
         Me.Remove_Role_Btn.Text = "Remove Role"
         Me.New_Role_Btn.Name = "New_Role_Btn"
         Me.New_Role_Btn.Text = "New Role"
         Me.New_Role_TB.Name = "New_Role_TB"
+        Me.Label1.Name = "Label1"
+        Me.Label1.AutoSize = True
+        Me.GroupBox3.Name = "GroupBox3"
+        Me.GroupBox3.Text = "Group Box3"
+        Me.Label2.Name = "Label2"
+        Me.Label2.AutoSize = True
         Me.Reset_Pw_BTN.Name = "Reset_Pw_BTN"
         Me.Reset_Pw_BTN.Text = "Reset Password"
+        Me.Label5.Name = "Label5"
+        Me.Label5.AutoSize = True
         Me.Create_User_Btn.Name = "Create_User_Btn"
         Me.Create_User_Btn.Text = "Create User"
         Me.Email_TB.Name = "Email_TB"
+        Me.Label3.Name = "Label3"
+        Me.Label3.AutoSize = True
         Me.Delete_User_BTN.Name = "Delete_User_BTN"
         Me.Delete_User_BTN.Text = "Delete User"
         Me.ComboBox1.Name = "ComboBox1"
+        Me.Label6.Name = "Label6"
+        Me.Label6.AutoSize = True
         Me.UserName_TB.Name = "UserName_TB"
         Me.Msg_TB.Name = "Msg_TB"
         Me.Msg_TB.ReadOnly = True
+        Me.Label9.Name = "Label9"
+        Me.Label9.AutoSize = True
+        Me.Label4.Name = "Label4"
+        Me.Label4.AutoSize = True
+        Me.GroupBox5.Name = "GroupBox5"
+        Me.GroupBox5.Text = "Group Box5"
+        Me.Label8.Name = "Label8"
+        Me.Label8.AutoSize = True
+        Me.Label7.Name = "Label7"
+        Me.Label7.AutoSize = True
         Me.Remove_BTN.Name = "Remove_BTN"
         Me.Remove_BTN.Text = "Remove Role"
         Me.Add_Role_Btn.Name = "Add_Role_Btn"
@@ -164,25 +190,47 @@ Partial Public Class SecurityCenter
         Me.Mod_User_Btn.Text = "Modify User"
         Me.Role_Mod_Btn.Name = "Role_Mod_Btn"
         Me.Role_Mod_Btn.Text = "Save Role"
+        Me.Label10.Name = "Label10"
+        Me.Label10.AutoSize = True
         Me.Userid2_TB.Name = "Userid2_TB"
         Me.Auto_Logoff_GB.Name = "Auto_Logoff_GB"
         Me.Auto_Logoff_GB.Text = "Auto Logoff GB"
+        Me.Label12.Name = "Label12"
+        Me.Label12.AutoSize = True
+        Me.Label11.Name = "Label11"
+        Me.Label11.AutoSize = True
         Me.Auto_Logoff_Delay.Name = "Auto_Logoff_Delay"
         Me.Auto_Logoff_Delay.Maximum = New Decimal(New Integer() {9999, 0, 0, 0})
         Me.Use_Security.Name = "Use_Security"
         Me.Use_Security.Text = "Use Security"
+        Me.Label13.Name = "Label13"
+        Me.Label13.AutoSize = True
+        Me.PW_Rules_Lbl.Name = "PW_Rules_Lbl"
+        Me.PW_Rules_Lbl.AutoSize = True
         Me.PW_GroupBox.Name = "PW_GroupBox"
         Me.PW_GroupBox.Text = "PW Group Box"
         Me.Req_Special.Name = "Req_Special"
         Me.Req_Special.Text = "Req Special"
         Me.Req_Upper.Name = "Req_Upper"
         Me.Req_Upper.Text = "Req Upper"
+        Me.Label16.Name = "Label16"
+        Me.Label16.AutoSize = True
+        Me.Label17.Name = "Label17"
+        Me.Label17.AutoSize = True
         Me.Num_Lock_Fail.Name = "Num_Lock_Fail"
         Me.Num_Lock_Fail.Maximum = New Decimal(New Integer() {9999, 0, 0, 0})
+        Me.Label15.Name = "Label15"
+        Me.Label15.AutoSize = True
+        Me.Label14.Name = "Label14"
+        Me.Label14.AutoSize = True
         Me.Num_Previous.Name = "Num_Previous"
         Me.Num_Previous.Maximum = New Decimal(New Integer() {9999, 0, 0, 0})
         Me.Num_Chars.Name = "Num_Chars"
         Me.Num_Chars.Maximum = New Decimal(New Integer() {9999, 0, 0, 0})
+        Me.Label18.Name = "Label18"
+        Me.Label18.AutoSize = True
+        Me.Label19.Name = "Label19"
+        Me.Label19.AutoSize = True
         Me.Num_Change.Name = "Num_Change"
         Me.Num_Change.Maximum = New Decimal(New Integer() {9999, 0, 0, 0})
         Me.Req_Number.Name = "Req_Number"
@@ -273,6 +321,123 @@ Partial Public Class SecurityCenter
         Me.Rpt_Show_Btn.Name = "Rpt_Show_Btn"
         Me.Rpt_Show_Btn.Text = "Show"
         Me.ComboBox2.Name = "ComboBox2"
+        Me.GroupBox1.Location = New System.Drawing.Point(8, 8)
+        Me.GroupBox1.Size = New System.Drawing.Size(300, 120)
+        Me.USERS.Controls.Add(Me.GroupBox1)
+        Me.GroupBox2.Location = New System.Drawing.Point(318, 8)
+        Me.GroupBox2.Size = New System.Drawing.Size(300, 120)
+        Me.USERS.Controls.Add(Me.GroupBox2)
+        Me.Label1.Location = New System.Drawing.Point(628, 8)
+        Me.Label1.Size = New System.Drawing.Size(170, 20)
+        Me.USERS.Controls.Add(Me.Label1)
+        Me.GroupBox3.Location = New System.Drawing.Point(8, 134)
+        Me.GroupBox3.Size = New System.Drawing.Size(300, 120)
+        Me.USERS.Controls.Add(Me.GroupBox3)
+        Me.Label2.Location = New System.Drawing.Point(318, 134)
+        Me.Label2.Size = New System.Drawing.Size(170, 20)
+        Me.USERS.Controls.Add(Me.Label2)
+        Me.Reset_Pw_BTN.Location = New System.Drawing.Point(498, 134)
+        Me.Reset_Pw_BTN.Size = New System.Drawing.Size(130, 26)
+        Me.USERS.Controls.Add(Me.Reset_Pw_BTN)
+        Me.Label5.Location = New System.Drawing.Point(638, 134)
+        Me.Label5.Size = New System.Drawing.Size(170, 20)
+        Me.USERS.Controls.Add(Me.Label5)
+        Me.Create_User_Btn.Location = New System.Drawing.Point(8, 260)
+        Me.Create_User_Btn.Size = New System.Drawing.Size(130, 26)
+        Me.USERS.Controls.Add(Me.Create_User_Btn)
+        Me.Email_TB.Location = New System.Drawing.Point(148, 260)
+        Me.Email_TB.Size = New System.Drawing.Size(220, 22)
+        Me.USERS.Controls.Add(Me.Email_TB)
+        Me.Label3.Location = New System.Drawing.Point(378, 260)
+        Me.Label3.Size = New System.Drawing.Size(170, 20)
+        Me.USERS.Controls.Add(Me.Label3)
+        Me.Delete_User_BTN.Location = New System.Drawing.Point(558, 260)
+        Me.Delete_User_BTN.Size = New System.Drawing.Size(130, 26)
+        Me.USERS.Controls.Add(Me.Delete_User_BTN)
+        Me.ComboBox1.Location = New System.Drawing.Point(8, 292)
+        Me.ComboBox1.Size = New System.Drawing.Size(220, 24)
+        Me.USERS.Controls.Add(Me.ComboBox1)
+        Me.Label6.Location = New System.Drawing.Point(238, 292)
+        Me.Label6.Size = New System.Drawing.Size(170, 20)
+        Me.USERS.Controls.Add(Me.Label6)
+        Me.UserName_TB.Location = New System.Drawing.Point(418, 292)
+        Me.UserName_TB.Size = New System.Drawing.Size(220, 22)
+        Me.USERS.Controls.Add(Me.UserName_TB)
+        Me.Msg_TB.Location = New System.Drawing.Point(8, 322)
+        Me.Msg_TB.Size = New System.Drawing.Size(220, 22)
+        Me.USERS.Controls.Add(Me.Msg_TB)
+        Me.Label9.Location = New System.Drawing.Point(238, 322)
+        Me.Label9.Size = New System.Drawing.Size(170, 20)
+        Me.USERS.Controls.Add(Me.Label9)
+        Me.Label4.Location = New System.Drawing.Point(418, 322)
+        Me.Label4.Size = New System.Drawing.Size(170, 20)
+        Me.USERS.Controls.Add(Me.Label4)
+        Me.GroupBox5.Location = New System.Drawing.Point(8, 350)
+        Me.GroupBox5.Size = New System.Drawing.Size(300, 120)
+        Me.USERS.Controls.Add(Me.GroupBox5)
+        Me.Label8.Location = New System.Drawing.Point(318, 350)
+        Me.Label8.Size = New System.Drawing.Size(170, 20)
+        Me.USERS.Controls.Add(Me.Label8)
+        Me.Label7.Location = New System.Drawing.Point(498, 350)
+        Me.Label7.Size = New System.Drawing.Size(170, 20)
+        Me.USERS.Controls.Add(Me.Label7)
+        Me.Mod_User_Btn.Location = New System.Drawing.Point(678, 350)
+        Me.Mod_User_Btn.Size = New System.Drawing.Size(130, 26)
+        Me.USERS.Controls.Add(Me.Mod_User_Btn)
+        Me.Label10.Location = New System.Drawing.Point(8, 476)
+        Me.Label10.Size = New System.Drawing.Size(170, 20)
+        Me.USERS.Controls.Add(Me.Label10)
+        Me.Label12.Location = New System.Drawing.Point(188, 476)
+        Me.Label12.Size = New System.Drawing.Size(170, 20)
+        Me.USERS.Controls.Add(Me.Label12)
+        Me.Label11.Location = New System.Drawing.Point(368, 476)
+        Me.Label11.Size = New System.Drawing.Size(170, 20)
+        Me.USERS.Controls.Add(Me.Label11)
+        Me.Label13.Location = New System.Drawing.Point(548, 476)
+        Me.Label13.Size = New System.Drawing.Size(170, 20)
+        Me.USERS.Controls.Add(Me.Label13)
+        Me.Label16.Location = New System.Drawing.Point(8, 502)
+        Me.Label16.Size = New System.Drawing.Size(170, 20)
+        Me.USERS.Controls.Add(Me.Label16)
+        Me.Label17.Location = New System.Drawing.Point(188, 502)
+        Me.Label17.Size = New System.Drawing.Size(170, 20)
+        Me.USERS.Controls.Add(Me.Label17)
+        Me.Label15.Location = New System.Drawing.Point(368, 502)
+        Me.Label15.Size = New System.Drawing.Size(170, 20)
+        Me.USERS.Controls.Add(Me.Label15)
+        Me.Label14.Location = New System.Drawing.Point(548, 502)
+        Me.Label14.Size = New System.Drawing.Size(170, 20)
+        Me.USERS.Controls.Add(Me.Label14)
+        Me.Label18.Location = New System.Drawing.Point(8, 528)
+        Me.Label18.Size = New System.Drawing.Size(170, 20)
+        Me.USERS.Controls.Add(Me.Label18)
+        Me.Label19.Location = New System.Drawing.Point(188, 528)
+        Me.Label19.Size = New System.Drawing.Size(170, 20)
+        Me.USERS.Controls.Add(Me.Label19)
+        Me.Label20.Location = New System.Drawing.Point(368, 528)
+        Me.Label20.Size = New System.Drawing.Size(170, 20)
+        Me.USERS.Controls.Add(Me.Label20)
+        Me.Label21.Location = New System.Drawing.Point(548, 528)
+        Me.Label21.Size = New System.Drawing.Size(170, 20)
+        Me.USERS.Controls.Add(Me.Label21)
+        Me.Label24.Location = New System.Drawing.Point(8, 554)
+        Me.Label24.Size = New System.Drawing.Size(170, 20)
+        Me.USERS.Controls.Add(Me.Label24)
+        Me.Label22.Location = New System.Drawing.Point(188, 554)
+        Me.Label22.Size = New System.Drawing.Size(170, 20)
+        Me.USERS.Controls.Add(Me.Label22)
+        Me.GroupBox4.Location = New System.Drawing.Point(368, 554)
+        Me.GroupBox4.Size = New System.Drawing.Size(300, 120)
+        Me.USERS.Controls.Add(Me.GroupBox4)
+        Me.Label23.Location = New System.Drawing.Point(8, 680)
+        Me.Label23.Size = New System.Drawing.Size(170, 20)
+        Me.USERS.Controls.Add(Me.Label23)
+        Me.Label103.Location = New System.Drawing.Point(188, 680)
+        Me.Label103.Size = New System.Drawing.Size(170, 20)
+        Me.USERS.Controls.Add(Me.Label103)
+        Me.Label102.Location = New System.Drawing.Point(368, 680)
+        Me.Label102.Size = New System.Drawing.Size(170, 20)
+        Me.USERS.Controls.Add(Me.Label102)
         Me.Reprint_CB.Location = New System.Drawing.Point(8, 8)
         Me.Reprint_CB.Size = New System.Drawing.Size(240, 22)
         Me.ROLES.Controls.Add(Me.Reprint_CB)
@@ -321,54 +486,6 @@ Partial Public Class SecurityCenter
         Me.DrugDB_GB.Location = New System.Drawing.Point(508, 372)
         Me.DrugDB_GB.Size = New System.Drawing.Size(260, 106)
         Me.ROLES.Controls.Add(Me.DrugDB_GB)
-        Me.Reset_Pw_BTN.Location = New System.Drawing.Point(8, 8)
-        Me.Reset_Pw_BTN.Size = New System.Drawing.Size(130, 26)
-        Me.USERS.Controls.Add(Me.Reset_Pw_BTN)
-        Me.Create_User_Btn.Location = New System.Drawing.Point(148, 8)
-        Me.Create_User_Btn.Size = New System.Drawing.Size(130, 26)
-        Me.USERS.Controls.Add(Me.Create_User_Btn)
-        Me.Email_TB.Location = New System.Drawing.Point(288, 8)
-        Me.Email_TB.Size = New System.Drawing.Size(220, 22)
-        Me.USERS.Controls.Add(Me.Email_TB)
-        Me.Delete_User_BTN.Location = New System.Drawing.Point(518, 8)
-        Me.Delete_User_BTN.Size = New System.Drawing.Size(130, 26)
-        Me.USERS.Controls.Add(Me.Delete_User_BTN)
-        Me.ComboBox1.Location = New System.Drawing.Point(8, 40)
-        Me.ComboBox1.Size = New System.Drawing.Size(220, 24)
-        Me.USERS.Controls.Add(Me.ComboBox1)
-        Me.UserName_TB.Location = New System.Drawing.Point(238, 40)
-        Me.UserName_TB.Size = New System.Drawing.Size(220, 22)
-        Me.USERS.Controls.Add(Me.UserName_TB)
-        Me.Msg_TB.Location = New System.Drawing.Point(468, 40)
-        Me.Msg_TB.Size = New System.Drawing.Size(220, 22)
-        Me.USERS.Controls.Add(Me.Msg_TB)
-        Me.Mod_User_Btn.Location = New System.Drawing.Point(698, 40)
-        Me.Mod_User_Btn.Size = New System.Drawing.Size(130, 26)
-        Me.USERS.Controls.Add(Me.Mod_User_Btn)
-        Me.Label20.Location = New System.Drawing.Point(8, 72)
-        Me.Label20.Size = New System.Drawing.Size(170, 20)
-        Me.USERS.Controls.Add(Me.Label20)
-        Me.Label21.Location = New System.Drawing.Point(188, 72)
-        Me.Label21.Size = New System.Drawing.Size(170, 20)
-        Me.USERS.Controls.Add(Me.Label21)
-        Me.Label24.Location = New System.Drawing.Point(368, 72)
-        Me.Label24.Size = New System.Drawing.Size(170, 20)
-        Me.USERS.Controls.Add(Me.Label24)
-        Me.Label22.Location = New System.Drawing.Point(548, 72)
-        Me.Label22.Size = New System.Drawing.Size(170, 20)
-        Me.USERS.Controls.Add(Me.Label22)
-        Me.GroupBox4.Location = New System.Drawing.Point(8, 98)
-        Me.GroupBox4.Size = New System.Drawing.Size(300, 120)
-        Me.USERS.Controls.Add(Me.GroupBox4)
-        Me.Label23.Location = New System.Drawing.Point(318, 98)
-        Me.Label23.Size = New System.Drawing.Size(170, 20)
-        Me.USERS.Controls.Add(Me.Label23)
-        Me.Label103.Location = New System.Drawing.Point(498, 98)
-        Me.Label103.Size = New System.Drawing.Size(170, 20)
-        Me.USERS.Controls.Add(Me.Label103)
-        Me.Label102.Location = New System.Drawing.Point(8, 224)
-        Me.Label102.Size = New System.Drawing.Size(170, 20)
-        Me.USERS.Controls.Add(Me.Label102)
         Me.Remove_BTN.Location = New System.Drawing.Point(8, 8)
         Me.Remove_BTN.Size = New System.Drawing.Size(130, 26)
         Me.USER_ROLE.Controls.Add(Me.Remove_BTN)
@@ -390,16 +507,19 @@ Partial Public Class SecurityCenter
         Me.Use_Security.Location = New System.Drawing.Point(278, 8)
         Me.Use_Security.Size = New System.Drawing.Size(240, 22)
         Me.OPTIONS.Controls.Add(Me.Use_Security)
-        Me.PW_GroupBox.Location = New System.Drawing.Point(528, 8)
+        Me.PW_Rules_Lbl.Location = New System.Drawing.Point(528, 8)
+        Me.PW_Rules_Lbl.Size = New System.Drawing.Size(170, 20)
+        Me.OPTIONS.Controls.Add(Me.PW_Rules_Lbl)
+        Me.PW_GroupBox.Location = New System.Drawing.Point(8, 68)
         Me.PW_GroupBox.Size = New System.Drawing.Size(260, 236)
         Me.OPTIONS.Controls.Add(Me.PW_GroupBox)
-        Me.Allow_Multiple_Logon.Location = New System.Drawing.Point(8, 250)
+        Me.Allow_Multiple_Logon.Location = New System.Drawing.Point(278, 68)
         Me.Allow_Multiple_Logon.Size = New System.Drawing.Size(240, 22)
         Me.OPTIONS.Controls.Add(Me.Allow_Multiple_Logon)
-        Me.Video_Security.Location = New System.Drawing.Point(258, 250)
+        Me.Video_Security.Location = New System.Drawing.Point(528, 68)
         Me.Video_Security.Size = New System.Drawing.Size(20, 20)
         Me.OPTIONS.Controls.Add(Me.Video_Security)
-        Me.use_tv_cb.Location = New System.Drawing.Point(288, 250)
+        Me.use_tv_cb.Location = New System.Drawing.Point(558, 68)
         Me.use_tv_cb.Size = New System.Drawing.Size(240, 22)
         Me.OPTIONS.Controls.Add(Me.use_tv_cb)
         Me.Auto_Logoff_Delay.Location = New System.Drawing.Point(10, 20)
@@ -508,6 +628,8 @@ Partial Public Class SecurityCenter
         Me.ClientSize = New System.Drawing.Size(876, 572)
         Me.Controls.Add(Me.Main_TabContol)
         Me.Controls.Add(Me.Close_Btn)
+        AddHandler Me.Load, AddressOf Me.SecurityCenter_Load
+        AddHandler Me.FormClosing, AddressOf Me.SecurityCenter_FormClosing
         Me.Name = "SecurityCenter"
         Me.Text = "Security Center"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen

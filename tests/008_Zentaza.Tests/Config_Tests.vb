@@ -65,6 +65,26 @@ Public Class Config_Tests
         Return Seen
     End Function
 
+    ' Runs Act once on the first open form of type T (a dialog the code creates itself).
+    Friend Shared Sub On_Open(Of T As Form)(ByVal Act As Action(Of T))
+        Dim Tmr As New Timer With {.Interval = 100}
+        AddHandler Tmr.Tick, Sub()
+                                 Dim Frm = Application.OpenForms.OfType(Of T).FirstOrDefault
+                                 If Frm Is Nothing OrElse Not Frm.Visible Then Exit Sub
+                                 Tmr.Stop()
+                                 Act(Frm)
+                             End Sub
+        Tmr.Start()
+    End Sub
+
+    Friend Shared Function Query(ByVal DB As String, ByVal Sql As String) As Object
+        Dim Cnx As New Common.SQL_Cls.SQL_Connectors(1)
+        Common_Module.Common.OpenConnection2(Cnx.Conn, DB, True, True)
+        Cnx.Cmd.CommandText = Sql
+        Query = Cnx.Cmd.ExecuteScalar
+        Cnx.Dispose()
+    End Function
+
     <Fact>
     Public Sub Load_Config_Fills_The_Window()
         Start()
@@ -168,5 +188,21 @@ Public Class Config_Tests
         Click(F.ManageConfigurationsToolStripMenuItem)
         Assert.Contains(Common_Module.Common.Get_Config_List(), Function(C) C.Cfg_Name = "WEEKLY")
         Assert.Contains("WEEKLY", F.Config_List.Items.Cast(Of String))
+    End Sub
+
+    <Fact>
+    Public Sub Security_Center_Creates_A_User()
+        Start()
+        On_Open(Of SecurityCenter)(Sub(Sec)
+                                       Sec.Userid2_TB.Text = "jdoe"
+                                       Sec.UserName_TB.Text = "John Doe"
+                                       Sec.Email_TB.Text = "jdoe@pharmacy.example"
+                                       Answering("", Sub()
+                                                         Click(Sec.Create_User_Btn)
+                                                         Sec.Close()
+                                                     End Sub)
+                                   End Sub)
+        Click(F.Security_Menu)
+        Assert.Equal("John Doe", Query("DISPSECU", "SELECT USER_NAME FROM USERS WHERE LOGON_USER_ID = 'jdoe'"))
     End Sub
 End Class
