@@ -175,8 +175,8 @@ Exit2: 'And finally the commit
         CustomSets.Clear()
         Try
             _Downloader.DownloadFile(Non_SQL.Server_URL("https://www.customization-server.example/Customization/CustomList.txt"), Global.Common.SQL_Cls.DataDir & "\CustomList.txt")
-            If My.Computer.FileSystem.FileExists(Global.Common.SQL_Cls.DataDir & "\CUSTOMLIST.TXT") Then
-                Dim File As New Microsoft.VisualBasic.FileIO.TextFieldParser(Global.Common.SQL_Cls.DataDir & "\CUSTOMLIST.TXT")
+            If My.Computer.FileSystem.FileExists(Global.Common.SQL_Cls.DataDir & "\CustomList.txt") Then
+                Dim File As New Microsoft.VisualBasic.FileIO.TextFieldParser(Global.Common.SQL_Cls.DataDir & "\CustomList.txt")
                 File.TextFieldType = FileIO.FieldType.Delimited
                 File.Delimiters = New String() {","}
 

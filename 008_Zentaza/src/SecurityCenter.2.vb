@@ -3,8 +3,8 @@ Imports Common.SQL_Cls
 Partial Public Class SecurityCenter
     Inherits System.Windows.Forms.Form
 
-    Dim Roles_lst As List(Of Roles_Struc)
-    Dim User_Roles_lst As List(Of User_By_Roles_Struc)
+    Dim Roles_lst As New List(Of Roles_Struc)
+    Dim User_Roles_lst As New List(Of User_By_Roles_Struc)
 
     Private Sub Delete_User_BTN_Click(sender As System.Object, e As System.EventArgs) Handles Delete_User_BTN.Click
 

@@ -53,8 +53,8 @@ Partial Public Class SecurityCenter
     Friend WithEvents Rpt_Show_Btn As System.Windows.Forms.Button
     Friend WithEvents ComboBox2 As System.Windows.Forms.ComboBox
 
-    Private Users_lst As List(Of Users_Struc)
-    Private PP As Common.UserProfile
+    Private Users_lst As New List(Of Users_Struc)
+    Private PP As New Common.UserProfile
     Public ADMIN_USER As Integer
 
     Private Sub Add_Role_Btn_Click(sender As Object, e As EventArgs) Handles Add_Role_Btn.Click

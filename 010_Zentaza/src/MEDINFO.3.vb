@@ -607,25 +607,60 @@ Partial Public Class MedInfo
     ''' fetched from RxNav, then looked up again.
     ''' </summary>
     Private Sub Lookup_NDC_Click(sender As Object, e As EventArgs, Optional Exact As Boolean = False) Handles Lookup_NDC.Click
-        Dim objConnectors As New SQL_Connectors(1)
         Dim NDC As String = NDC_Code.Text.Trim
         Reset_Auto_Logoff_Timer()
+        If NDC.Length < 9 Then Exit Sub
+        If NDC.Length = 9 Then
+            Fill_Med_Combo(" WHERE NDC_NO LIKE @NDC9 ORDER BY NDC_NO", NDC, NDC & "%")
+        Else
+            Fill_Med_Combo(" WHERE NDC_NO = @NDC OR NDC_NO = @NDC9 ORDER BY NDC_NO DESC", NDC, NDC.Substring(0, 9))
+        End If
+
+        If Med_Combo.Items.Count = 0 Then
+            ' Not in the local table: RxNav adds an 11-digit NDC with its related NDCs when it
+            ' knows it, and the lookup runs again. A new search form each time: its work runs on
+            ' Shown, which a form raises only once.
+            If NDC.Length = 11 Then
+                Using Search As New RxNav_Search With {.ndc = NDC}
+                    If Search.ShowDialog() = DialogResult.OK Then
+                        Lookup_NDC_Click(sender, e, Exact)
+                        Exit Sub
+                    End If
+                End Using
+            End If
+            MsgBox("No Medication matches your criteria", MsgBoxStyle.Exclamation, "Lookup Error")
+            Exit Sub
+        End If
+
+        Dim Found As Integer = Rx_NDC.IndexOf(NDC)
+        Med_Combo.SelectedIndex = Math.Max(Found, 0)
+        If Found >= 0 Or Med_Combo.Items.Count = 1 Or Exact Then
+            Choose_Click(sender, e)
+        Else
+            Show_Choice()
+        End If
+    End Sub
+
+    Private Sub Show_Choice()
+        Med_Combo.Visible = True
+        Choose_Button.Visible = True
+        Choose_Button.Enabled = True
+        Lookup_Label.Visible = True
+    End Sub
+
+    ''' <summary>
+    ''' Fills Med_Combo and the Rx_ lists (in step) with the NDC rows that Where selects.
+    ''' </summary>
+    Private Sub Fill_Med_Combo(Where As String, NDC As String, NDC9 As String)
+        Dim objConnectors As New SQL_Connectors(1)
         Med_Combo.Items.Clear()
         For Each Lst As IList In New IList() {Rx_Name, Rx_NDC, Rx_Description, Rx_Form, Rx_Batch, Rx_Expiry, Rx_Side_Effects, Rx_Mfg, Rx_Brand, RX_Generic, Rx_Spc_Process, Rx_CSA_Schedule, Rx_HD_Group, Rx_Imprint, Rx_Caution, Rx_OTC, Rx_Active, Photo_ID, Manual_Status}
             Lst.Clear()
         Next
-        If NDC.Length < 9 Then Exit Sub
-
         If Common.OpenConnection2(objConnectors.Conn, Common.Drug_DataBase, True, True) Then
-            objConnectors.Cmd.CommandText = "SELECT DRUG_NAME, NDC_NO, DRUG_DESC, DRUG_FORM, DRUG_BATCH, DRUG_EXPIRY, SIDE_EFFECTS, BRAND_NAME, DRUG_MFG, SPC_PROCESS, GENERIC_NAME, CSA_SCHEDULE, IMPRINT, PHOTO_ID, MANUAL_STATUS, CAUTION, MATCH11, ACTIVE, HD_GROUP"
-            If NDC.Length = 9 Then
-                objConnectors.Cmd.CommandText &= " FROM NDC WHERE NDC_NO LIKE @NDC9 ORDER BY NDC_NO"
-                objConnectors.Cmd.Parameters.AddWithValue("@NDC9", NDC & "%")
-            Else
-                objConnectors.Cmd.CommandText &= " FROM NDC WHERE NDC_NO = @NDC OR NDC_NO = @NDC9 ORDER BY NDC_NO DESC"
-                objConnectors.Cmd.Parameters.AddWithValue("@NDC", NDC)
-                objConnectors.Cmd.Parameters.AddWithValue("@NDC9", NDC.Substring(0, 9))
-            End If
+            objConnectors.Cmd.CommandText = "SELECT DRUG_NAME, NDC_NO, DRUG_DESC, DRUG_FORM, DRUG_BATCH, DRUG_EXPIRY, SIDE_EFFECTS, BRAND_NAME, DRUG_MFG, SPC_PROCESS, GENERIC_NAME, CSA_SCHEDULE, IMPRINT, PHOTO_ID, MANUAL_STATUS, CAUTION, MATCH11, ACTIVE, HD_GROUP FROM NDC" & Where
+            objConnectors.Cmd.Parameters.AddWithValue("@NDC", NDC)
+            objConnectors.Cmd.Parameters.AddWithValue("@NDC9", NDC9)
             objConnectors.Rdr = objConnectors.Cmd.ExecuteReader()
             Do While objConnectors.Rdr.Read()
                 Med_Combo.Items.Add(objConnectors.Rdr.Item(1).ToString.Trim & "-" & objConnectors.Rdr.Item(0).ToString.Trim & "-" & objConnectors.Rdr.Item(2).ToString.Trim)
@@ -653,32 +688,63 @@ Partial Public Class MedInfo
             objConnectors.Conn.Close()
         End If
         objConnectors.Dispose()
+    End Sub
 
+    ''' <summary>
+    ''' The search dialog's criteria (name, schedule, processing) list the matching NDCs to choose
+    ''' from.
+    ''' </summary>
+    Private Sub SearchToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SearchToolStripMenuItem.Click
+        Reset_Auto_Logoff_Timer()
+        If Search_Dlg.ShowDialog() <> DialogResult.OK OrElse Search_Dlg.Res.Trim = "WHERE" Then Exit Sub
+        Fill_Med_Combo(Search_Dlg.Res & " ORDER BY NDC_NO", "", "")
         If Med_Combo.Items.Count = 0 Then
-            ' Not in the local table: RxNav adds an 11-digit NDC with its related NDCs when it
-            ' knows it, and the lookup runs again.
-            If NDC.Length = 11 Then
-                RxNav_Search.ndc = NDC
-                RxNav_Search.RxNAvFunction = ""
-                If RxNav_Search.ShowDialog() = DialogResult.OK Then
-                    Lookup_NDC_Click(sender, e, Exact)
-                    Exit Sub
-                End If
-            End If
             MsgBox("No Medication matches your criteria", MsgBoxStyle.Exclamation, "Lookup Error")
+        Else
+            Med_Combo.SelectedIndex = 0
+            Show_Choice()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Compares the loaded 11-digit NDC with RxNav and copies the chosen RxNav values (the
+    ''' RxNav_Changes letters) into the fields, to be saved with OK.
+    ''' </summary>
+    Private Sub RxNavChangesToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles RxNavChangesToolStripMenuItem.Click
+        Dim Res As Global.Common.Non_SQL.RxNav_NDCData_Struc
+        Reset_Auto_Logoff_Timer()
+        If Lookup_NDCNo.Length <> 11 Then
+            MsgBox("Lookup an 11-digit NDC first", MsgBoxStyle.Exclamation)
             Exit Sub
         End If
-
-        Dim Found As Integer = Rx_NDC.IndexOf(NDC)
-        Med_Combo.SelectedIndex = Math.Max(Found, 0)
-        If Found >= 0 Or Med_Combo.Items.Count = 1 Or Exact Then
-            Choose_Click(sender, e)
-        Else
-            Med_Combo.Visible = True
-            Choose_Button.Visible = True
-            Choose_Button.Enabled = True
-            Lookup_Label.Visible = True
+        Using Search As New RxNav_Search With {.ndc = Lookup_NDCNo, .RxNAvFunction = "REVAL"}
+            Search.ShowDialog()
+            Res = Search.NDCRes
+        End Using
+        If String.IsNullOrEmpty(Res.Name) Then
+            MsgBox("No RxNav information for this NDC", MsgBoxStyle.Exclamation)
+            Exit Sub
         End If
+        Using Chg As New RxNav_Changes
+            Chg.Drug_Name.Text = Drug_Name.Text : Chg.New_Drug_Name.Text = Res.Name
+            Chg.Drug_Desc.Text = Drug_Desc.Text : Chg.New_Drug_Desc.Text = Res.Desc
+            Chg.Drug_Form.Text = Drug_Form.Text : Chg.New_Drug_Form.Text = Res.Form
+            Chg.Drug_Brand.Text = Drug_Brand.Text : Chg.New_Brand.Text = Res.Brand
+            Chg.Drug_Generic.Text = Drug_Generic.Text : Chg.New_Generic.Text = Res.Generic
+            Chg.Drug_Mfg.Text = Drug_Mfg.Text : Chg.New_Mfg.Text = Res.Mfg
+            Chg.Drug_Imprint.Text = Drug_Imprint.Text : Chg.New_Imprimt.Text = Res.Imprint
+            Chg.csa_schedule.Text = CSA_Schedules.Text : Chg.New_CSA.SelectedIndex = Return_Schedule(Res.CSA_Schedule)
+            If Chg.ShowDialog() <> DialogResult.OK Then Exit Sub
+            If Chg.To_Apply.Contains("N") Then Drug_Name.Text = Chg.New_Drug_Name.Text
+            If Chg.To_Apply.Contains("D") Then Drug_Desc.Text = Chg.New_Drug_Desc.Text
+            If Chg.To_Apply.Contains("F") AndAlso Drug_Form.Items.Contains(Chg.New_Drug_Form.Text) Then Drug_Form.SelectedItem = Chg.New_Drug_Form.Text
+            If Chg.To_Apply.Contains("B") Then Drug_Brand.Text = Chg.New_Brand.Text
+            If Chg.To_Apply.Contains("G") Then Drug_Generic.Text = Chg.New_Generic.Text
+            If Chg.To_Apply.Contains("M") Then Drug_Mfg.Text = Chg.New_Mfg.Text
+            If Chg.To_Apply.Contains("I") Then Drug_Imprint.Text = Chg.New_Imprimt.Text
+            If Chg.To_Apply.Contains("C") Then CSA_Schedules.SelectedIndex = Chg.New_CSA.SelectedIndex
+        End Using
+        Set_buttons()
     End Sub
 
     Private Sub Clear_Button_Click(sender As Object, e As EventArgs) Handles Clear_Button.Click
@@ -809,18 +875,11 @@ Partial Public Class MedInfo
     End Sub
 
     Private Sub Clr_Photo_Click(sender As Object, e As EventArgs) Handles Clr_Photo.Click
-        Dim objConnectors As New SQL_Connectors(1)
         Reset_Auto_Logoff_Timer()
-        If Common.OpenConnection2(objConnectors.Conn, Common.Drug_DataBase, True, True) Then
-            objConnectors.Cmd.CommandText = "UPDATE NDC SET PHOTO_ID = -1, LAST_UPDT = @UPDT WHERE NDC_NO LIKE @NDC9"
-            objConnectors.Cmd.Parameters.AddWithValue("@UPDT", Format(Now, "yyyy-MM-dd HH:mm:ss"))
-            objConnectors.Cmd.Parameters.AddWithValue("@NDC9", NDC_Code.Text.Substring(0, 9) & "%")
-            objConnectors.Cmd.ExecuteNonQuery()
-            objConnectors.Conn.Close()
+        If Common.Clear_Pill_Photo(NDC_Code.Text) Then
+            Pill_Photo.Image = My.Resources.no_image
+            Pill_Photo.Tag = "NO_IMAGE"
         End If
-        objConnectors.Dispose()
-        Pill_Photo.Image = My.Resources.no_image
-        Pill_Photo.Tag = "NO_IMAGE"
         Set_buttons()
     End Sub
 

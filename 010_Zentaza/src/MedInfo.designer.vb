@@ -28,6 +28,8 @@ Partial Class MedInfo
         Me.DrugDatabaseToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
         Me.PillPhotosDatabaseToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ImportMedsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.SearchToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.RxNavChangesToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.Label1 = New System.Windows.Forms.Label()
         Me.NDC_Code = New System.Windows.Forms.TextBox()
         Me.Lookup_NDC = New System.Windows.Forms.Button()
@@ -107,7 +109,7 @@ Partial Class MedInfo
         '
         'MenuStrip1
         '
-        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MassiveUpdateOfSpecialProcessingToolStripMenuItem, Me.ReportsToolStripMenuItem, Me.MasterDrugRefreshToolStripMenuItem1, Me.ImportMedsToolStripMenuItem})
+        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MassiveUpdateOfSpecialProcessingToolStripMenuItem, Me.ReportsToolStripMenuItem, Me.MasterDrugRefreshToolStripMenuItem1, Me.ImportMedsToolStripMenuItem, Me.SearchToolStripMenuItem, Me.RxNavChangesToolStripMenuItem})
         Me.MenuStrip1.Name = "MenuStrip1"
         Me.MassiveUpdateOfSpecialProcessingToolStripMenuItem.Name = "MassiveUpdateOfSpecialProcessingToolStripMenuItem"
         Me.MassiveUpdateOfSpecialProcessingToolStripMenuItem.Text = "Massive Update of Special Processing"
@@ -125,6 +127,10 @@ Partial Class MedInfo
         Me.PillPhotosDatabaseToolStripMenuItem.Text = "Pill Photos Database"
         Me.ImportMedsToolStripMenuItem.Name = "ImportMedsToolStripMenuItem"
         Me.ImportMedsToolStripMenuItem.Text = "Import Meds"
+        Me.SearchToolStripMenuItem.Name = "SearchToolStripMenuItem"
+        Me.SearchToolStripMenuItem.Text = "Search"
+        Me.RxNavChangesToolStripMenuItem.Name = "RxNavChangesToolStripMenuItem"
+        Me.RxNavChangesToolStripMenuItem.Text = "RxNav Changes"
         '
         'Label1
         '
@@ -155,7 +161,7 @@ Partial Class MedInfo
         '
         'GroupBox1
         '
-        Me.GroupBox1.Location = New System.Drawing.Point(470, 23)
+        Me.GroupBox1.Location = New System.Drawing.Point(470, 27)
         Me.GroupBox1.Name = "GroupBox1"
         Me.GroupBox1.Size = New System.Drawing.Size(200, 42)
         Me.GroupBox1.Text = ""
@@ -795,4 +801,6 @@ Partial Class MedInfo
     Friend WithEvents PillPhotosDatabaseToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ImportMedsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Video_Drug_DB As System.Windows.Forms.PictureBox
+    Friend WithEvents SearchToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RxNavChangesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
 End Class

@@ -83,7 +83,7 @@ Public Class DrugInfo
     Private Sub Med_Edit_Click(sender As Object, e As EventArgs) Handles Med_Edit.Click
         Dim autho_OK As Boolean = False
 
-        Dim PgmLocation As String = System.Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles) & "\Zentaza\Drug Database.exe"
+        Dim PgmLocation As String = (Global.Common.SQL_Cls.ProgramDir & "\Drug Database.exe").Replace("\", IO.Path.DirectorySeparatorChar)
 
         ' When security is off, no user check is made.
         If Config.Common.Security Then

@@ -13,11 +13,14 @@ Public Class Config_Tests
         End Get
     End Property
 
-    Friend Shared Sub Start()
+    Friend Shared Sub Start(ParamArray ByVal Seed() As String)
         TestData.New_DataDir(True)
         Dim Cmn As New Common.SQL_Cls(Nothing)
         For Each DB As String In {"ZENTAZAHIST", "DISPCUST", "DISPSTATS", "DISPERR", "DISPIMG", "STDSETS"}
             Cmn.Validate_SQlite_Database(DB)
+        Next
+        For Each Sql As String In Seed
+            Query("DISPCFG", Sql)
         Next
         MyProject.Forms.Form1 = Nothing
         F.Show()
@@ -75,6 +78,11 @@ Public Class Config_Tests
                                  Act(Frm)
                              End Sub
         Tmr.Start()
+    End Sub
+
+    ' Raises a protected event method such as OnLeave, as the user's action would.
+    Friend Shared Sub Raise(ByVal Ctrl As Control, ByVal Method As String)
+        Ctrl.GetType().GetMethod(Method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Ctrl, {EventArgs.Empty})
     End Sub
 
     Friend Shared Function Query(ByVal DB As String, ByVal Sql As String) As Object
@@ -202,7 +210,121 @@ Public Class Config_Tests
                                                          Sec.Close()
                                                      End Sub)
                                    End Sub)
-        Click(F.Security_Menu)
+        Answering("", Sub() Click(F.Security_Menu))
         Assert.Equal("John Doe", Query("DISPSECU", "SELECT USER_NAME FROM USERS WHERE LOGON_USER_ID = 'jdoe'"))
+    End Sub
+
+    <Fact>
+    Public Sub Backup_Settings_Are_Saved()
+        Start()
+        Dim Dlg = MyProject.Forms.Backup_Setup
+        Dim Folder As String = IO.Path.Combine(Common.SQL_Cls.DataDir, "backups")
+        IO.Directory.CreateDirectory(Folder)
+        On_Shown(Dlg, Sub()
+                          Dlg.Backup_Check.Checked = True
+                          Dlg.Backup_Frequency.Text = "Every Week"
+                          Dlg.Backup_Day.Text = "Monday"
+                          Dlg.Backup_Copies.Value = 5
+                          Dlg.Backup_Folder.Text = Folder
+                          If Dlg.OK_Button.Enabled Then Answering("", Sub() Dlg.OK_Button.PerformClick()) Else Dlg.Close()
+                      End Sub)
+        Click(F.Backup_change)
+        Assert.Equal("Monday", Backup_Config.Backup_Day)
+        Assert.Equal(5, Backup_Config.Backup_Copies)
+        Assert.Equal(Folder, F.Backup_Folder.Text)
+    End Sub
+
+    <Fact>
+    Public Sub HL7_Facility_Is_Added_And_Saved()
+        Start()
+        Dim Dlg = MyProject.Forms.HL7_Facility
+        On_Shown(Dlg, Sub()
+                          Dlg.Facility_ID.Text = "NORTHWING"
+                          Dlg.Server_Name.Text = "hl7.pharmacy.example"
+                          Dlg.Port_No.Text = "6903"
+                          Dlg.OK_Button.PerformClick()
+                      End Sub)
+        Click(F.HL7_New_Fac)
+        Assert.Equal("NORTHWING", F.HL7_Fac_DG.Rows(0).Cells(0).Value)
+        Click(F.Save_Btn)
+        Assert.Contains(Full_Cfg.HL7.Facilities, Function(H) H.Facility_Id = "NORTHWING" And H.Port = "6903")
+    End Sub
+
+    ' The agreement is asked for again after the pharmacy's contact changes, only when it was
+    ' signed before and not by fax.
+    <Fact>
+    Public Sub BAA_Is_Asked_Again_Only_When_Signed_By_A_Person()
+        For Each Case_ As String In {"John", "Fax"}
+            Start("INSERT INTO STORES (ITEM, VALUECHAR, VALUEINT, STORE_NO) VALUES ('PHARMNAME','Main Pharmacy',0,1)",
+                  "INSERT INTO STORES (ITEM, VALUECHAR, VALUEINT, STORE_NO) VALUES ('PHARMPHONE','5551112222',0,1)")
+            Common_Module.Common.Save_BAA("WS1", Case_, "Doe", "john@pharmacy.example", Format(Now, "yyyy-MM-dd HH:mm:ss"))
+            Dim Asked As Boolean = False
+            On_Shown(MyProject.Forms.BAA_Reval, Sub()
+                                                    Asked = True
+                                                    MyProject.Forms.BAA_Reval.Close()
+                                                End Sub)
+            F.Dflt_Ph_Phone.Text = "5559998888"
+            Answering("", Sub() Click(F.Save_Btn))
+            Assert.Equal(Case_ = "John", Asked)
+        Next
+    End Sub
+
+    ' The admin menu stays closed without the administrator password.
+    <Fact>
+    Public Sub Admin_Functions_Stay_Behind_The_Password()
+        Start()
+        Dim Gate = MyProject.Forms.Secure_Access
+        Dim OK_Enabled As Boolean = True
+        On_Shown(Gate, Sub()
+                           Gate.PasswordTextBox.Text = "admin"
+                           OK_Enabled = Gate.OK.Enabled
+                           Gate.Close()
+                       End Sub)
+        Dim Boxes As Integer = Answering("", Sub() Click(F.AdjustCustomSetToolStripMenuItem))
+        Assert.False(OK_Enabled)
+        Assert.Equal(1, Boxes)
+        Assert.False(Application.OpenForms.OfType(Of CS_Maker).Any)
+    End Sub
+
+    <Fact>
+    Public Sub New_Facility_Is_Saved()
+        Start()
+        Answering("NORTH", Sub() Click(F.New_Facility_Btn))
+        F.Facility_Name.Text = "North Wing Care Home"
+        Raise(F.Facility_Name, "OnLeave")
+        Assert.True(F.Save_Btn.Enabled)
+        Click(F.Save_Btn)
+        Assert.Contains(Config.Common.Facilities, Function(Fac) Fac.Facility_ID = "NORTH" And Fac.Facility_name = "North Wing Care Home")
+    End Sub
+    ' The list and the set come from the download server (the stand-in, build/Zentaza_Servers.exe).
+    <Fact>
+    Public Sub Custom_Set_Is_Downloaded_And_Offered()
+        Dim Root As String = IO.Path.Combine(IO.Path.GetTempPath(), "zentaza_srv_" & Guid.NewGuid.ToString("N"))
+        IO.Directory.CreateDirectory(IO.Path.Combine(Root, "Customization"))
+        IO.File.WriteAllText(IO.Path.Combine(Root, "Customization", "CustomList.txt"), "Hilltop Pharmacy,Springfield,IL,HILLTOP.TXT" & vbCrLf)
+        IO.File.WriteAllText(IO.Path.Combine(Root, "Customization", "HILLTOP.TXT"), "1,""HDR"",""PHARMNAME"","""",""Arial"",""Bold"",10,5,5,200,""L"",""Hilltop"")" & vbCrLf)
+        Dim L As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        L.Start()
+        Dim Port As Integer = CType(L.LocalEndpoint, Net.IPEndPoint).Port
+        L.Stop()
+        Dim Build As String = IO.Path.GetFullPath(IO.Path.Combine(AppContext.BaseDirectory, "../../../../build"))
+        Dim Srv As Process = Process.Start(New ProcessStartInfo("mono", String.Format("""{0}"" ""{1}"" {2} {3}", IO.Path.Combine(Build, "Zentaza_Servers.exe"), Root, Port, Port + 1)) With {.UseShellExecute = False})
+        Environment.SetEnvironmentVariable("ZENTAZA_SERVER", "http://127.0.0.1:" & Port)
+        Try
+            Threading.Thread.Sleep(2000)
+            Start()
+            Dim Dlg = MyProject.Forms.Customizer_Loader
+            On_Shown(Dlg, Sub()
+                              Dlg.DGV1.Rows(0).Selected = True
+                              Answering("", Sub() Click(Dlg.Select_Button))
+                              Dlg.Close()
+                          End Sub)
+            Click(F.Customizer_MenuItem)
+            Assert.Equal(1L, Query("DISPCUST", "SELECT COUNT(*) FROM SETS WHERE SET_NAME = 'Hilltop Pharmacy, Springfield, IL'"))
+            Assert.Equal("Hilltop Pharmacy, Springfield, IL", F.Custom_SetName.Text)
+        Finally
+            Environment.SetEnvironmentVariable("ZENTAZA_SERVER", Nothing)
+            Srv.Kill()
+        End Try
     End Sub
 End Class

@@ -98,4 +98,57 @@ Public Class MedInfo_Tests
         Assert.Equal("", TestData.Form.Drug_Name.Text)
         Assert.Empty(TestData.Query(Medinfo_Module.Common.Drug_DataBase, "SELECT NDC_NO FROM NDC"))
     End Sub
+    ' Job 4: a webcam picture (the stand-in camera's frame) becomes the NDC's pill photo, stored in
+    ' PILL_PHOTOS and flagged "P" in the NDC's manual status.
+    <Fact>
+    Public Sub Webcam_Picture_Is_Stored_As_Pill_Photo()
+        TestData.Start()
+        TestData.Add_NDC("12345678901", "ASPIRIN", "81 MG WHITE ROUND")
+        TestData.Form.NDC_Code.Text = "12345678901"
+        TestData.Form.Lookup_NDC.PerformClick()
+        Dim Cam = Global.Zentaza.My.MyProject.Forms.WebCam
+        Cam.Show()
+        Cam.Take_Picture.PerformClick()
+        Assert.NotNull(Cam.PictureBox1.Image)
+        Cam.Save_Photo_Btn.PerformClick()
+        Assert.NotNull(TestData.Form.Pill_Photo.Image)
+        Assert.Equal(1, TestData.Query(Medinfo_Module.Common.Pill_Photo_DataBase, "SELECT COUNT(*) FROM PILL_PHOTOS").Count)
+        Assert.Contains("P", TestData.Query(Medinfo_Module.Common.Drug_DataBase, "SELECT MANUAL_STATUS FROM NDC WHERE NDC_NO = '12345678901'")(0))
+    End Sub
+
+    ' Job 7: the batch/expiry report of the chosen patients is written as the DISPMANUAL job file.
+    <Fact>
+    Public Sub Batch_Expiry_Report_Writes_The_Manual_Job_File()
+        TestData.Start()
+        Dim Tstmp As String = Format(Today.AddDays(-3), "yyyy-MM-dd HH:mm:ss")
+        TestData.Exec(Medinfo_Module.Common.History_DataBase, "INSERT INTO HISTORY (NAME, DATERANGE, FILENAME, LABEL_TYPE, CALL_TSTMP, F_LINE, FACILITY) VALUES ('SMITH, JOHN', 'D1', 'F1.PDF', 'STD', '" & Tstmp & "', 'F1,SMITH,JOHN,,1950-02-02', 'FAC1');" &
+            "INSERT INTO HIST_MEDS (CALL_TSTMP, RX_NO, BATCH, EXPIRY, DRUG_MFG, DRUG_NAME, NDC_NO, DRUG_DESC, GUID) VALUES ('" & Tstmp & "', 'RX1', 'B123', '12/2027', 'MFG', 'ASPIRIN', '12345678901', 'WHITE', 'G1')")
+        Dim Dlg = Global.Zentaza.My.MyProject.Forms.PrintAll_Dialog
+        Dlg.Show()
+        Dlg.SelectAll_Btn.PerformClick()
+        Dlg.OK_Button.PerformClick()
+        Dim Lines = Medinfo_Module.Cmn_NonSQL.AES_Decrypt(IO.File.ReadAllText(Global.Common.SQL_Cls.DataDir & Global.Common.Non_SQL.DispManual)).Split(New String() {vbCrLf}, StringSplitOptions.RemoveEmptyEntries)
+        Assert.Equal("T BTCHEXP", Lines(0))
+        Assert.StartsWith("F|JOHN|SMITH|", Lines(1))
+        Assert.Equal("D|RX1|B123|12/2027|MFG|STD|D1|ASPIRIN|12345678901|WHITE", Lines(2))
+    End Sub
+
+    ' Job 8: a scanned GS1 bottle code (GTIN, batch, expiry, serial) fills batch and expiry.
+    <Fact>
+    Public Sub Bottle_Scan_Fills_Batch_And_Expiry()
+        TestData.Start()
+        TestData.Add_NDC("12345678901", "ASPIRIN", "81 MG WHITE ROUND")
+        TestData.Form.NDC_Code.Text = "12345678901"
+        TestData.Form.Lookup_NDC.PerformClick()
+        Dim Scan = Global.Zentaza.My.MyProject.Forms.QR_Scan
+        Dim Type_Code As EventHandler = Sub()
+                                            Scan.Pill_Bottle.Text = "0100312345678906" & "10LOT42" & "17271231" & "21SN9"
+                                            Scan.OK_Button.PerformClick()
+                                        End Sub
+        AddHandler Scan.Shown, Type_Code
+        TestData.Form.Button_scan.PerformClick()
+        RemoveHandler Scan.Shown, Type_Code
+        Assert.Equal("LOT42", TestData.Form.Drug_Batch.Text)
+        Assert.Equal("12/31/2027", TestData.Form.Drug_Expiry.Text)
+    End Sub
 End Class

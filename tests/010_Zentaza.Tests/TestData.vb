@@ -29,6 +29,7 @@ Public Module TestData
         Cmn.Validate_SQlite_Config_DB()
         Cmn.Validate_SQlite_Database(Cmn.Drug_DataBase)
         Cmn.Validate_SQlite_Database(Cmn.History_DataBase)
+        Cmn.Validate_SQlite_Database(Cmn.Pill_Photo_DataBase)
         Exec(Global.Common.SQL_Cls.SECURITY_DB, "INSERT INTO USERS (USER_ID, LOGON_USER_ID, USER_NAME, PASSWORD) VALUES (3,'Public','Public','Public')")
     End Sub
 
