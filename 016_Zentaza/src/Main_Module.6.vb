@@ -8,7 +8,13 @@ Partial Module Main_Module
     ''' and with its default in Dflt. Fonts are compared against Initial_Config instead. The Sub can
     ''' be called repeatedly, and every call starts from empty lists.
     ''' </summary>
+    ' Set while Validate_Change_In_Config runs: the time slots it blanks raise Config_Changed,
+    ' which would otherwise empty the lists and validate again half way through, queuing the
+    ' later items twice.
+    Private Validating As Boolean
     Public Sub Validate_Change_In_Config()
+        Validating = True
+        Try
 
         ' Both buttons are switched off before any comparison. If a later step throws, for example
         ' on an empty grid cell, they stay off rather than keeping the state from the previous
@@ -758,6 +764,9 @@ Partial Module Main_Module
             Form1.Save_Btn.Enabled = False
             Form1.OK_Button.Enabled = False
         End If
+        Finally
+            Validating = False
+        End Try
 
     End Sub
 

@@ -232,6 +232,7 @@ Partial Module Main_Module
         Config_Change_List.Clear()
     End Sub
     Private Sub Config_Changed(sender As Object, e As System.EventArgs)
+        If Validating Then Exit Sub
         ' Any tracked edit counts as activity and restarts the auto logoff countdown.
         Reset_Auto_Logoff_Timer()
         ' The name is read late bound, so every control wired to this handler needs a Name

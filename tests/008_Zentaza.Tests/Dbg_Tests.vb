@@ -21,6 +21,7 @@ Public Class Dbg_Tests
             Try
                 Dim Frm = Mk()
                 Name = Frm.GetType.Name
+                IO.File.AppendAllText("/tmp/008gen/mark.txt", Name & vbLf)
                 Dim T As New Timer With {.Interval = 1500}
                 AddHandler T.Tick, Sub()
                                        T.Stop()

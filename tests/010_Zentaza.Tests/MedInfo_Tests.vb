@@ -151,4 +151,48 @@ Public Class MedInfo_Tests
         Assert.Equal("LOT42", TestData.Form.Drug_Batch.Text)
         Assert.Equal("12/31/2027", TestData.Form.Drug_Expiry.Text)
     End Sub
+    ' Job 9: a pill photo is sent to the Zentaza web service as a PILL_PHOTO task carrying the NDC
+    ' and the picture's hex text.
+    <Fact>
+    Public Sub Pill_Photo_Is_Sent_To_The_Web_Service()
+        TestData.New_DataDir()
+        TestData.Exec(Medinfo_Module.Common.Config_DataBase, "INSERT INTO LCL_CONFIG (ITEM, VALUECHAR, VALUEINT, CONFIG_NO) VALUES ('COMM METHOD', 'WG1', 0, -1)")
+        TestData.Start(False)
+        TestData.RxNav_Answers(New Dictionary(Of String, String))
+        TestData.Posted.Clear()
+        Dim Thr As New Thread_Pill_Photo
+        Thr.Send_Photo_in_Thread("12345678901", "FFD8FFE0")
+        For i As Integer = 1 To 40
+            If TestData.Posted.Count > 0 Then Exit For
+            Threading.Thread.Sleep(250)
+        Next
+        Dim Body As String = TestData.Posted.Single
+        Dim Msg As String = Body.Substring(Body.IndexOf("<Msg>") + 5, Body.IndexOf("</Msg>") - Body.IndexOf("<Msg>") - 5).Replace("&amp;", "&")
+        Assert.StartsWith("PILL_PHOTO##12345678901|FFD8FFE0##", Medinfo_Module.Cmn_NonSQL.AES_Decrypt(Msg))
+    End Sub
+    ' Job 10: the unhandled-error window writes UNHANDLED.TXT and reports the error to the web
+    ' service as an UNHANDLED_6.0 task.
+    <Fact>
+    Public Sub Unhandled_Error_Is_Filed_And_Sent()
+        TestData.New_DataDir()
+        TestData.Exec(Medinfo_Module.Common.Config_DataBase, "INSERT INTO LCL_CONFIG (ITEM, VALUECHAR, VALUEINT, CONFIG_NO) VALUES ('COMM METHOD', 'WG1', 0, -1)")
+        TestData.Start(False)
+        TestData.RxNav_Answers(New Dictionary(Of String, String))
+        TestData.Posted.Clear()
+        Dim Win = Global.Zentaza.My.MyProject.Forms.Unhandled
+        Win.Ex = New InvalidOperationException("Test failure")
+        Win.Show()
+        For i As Integer = 1 To 80
+            Application.DoEvents()
+            If TestData.Posted.Count > 0 Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+        Win.Close()
+        Assert.True(IO.File.Exists(IO.Path.Combine(Global.Common.SQL_Cls.DataDir, "UNHANDLED.TXT")))
+        Dim Body As String = TestData.Posted.Single
+        Dim Msg As String = Body.Substring(Body.IndexOf("<Msg>") + 5, Body.IndexOf("</Msg>") - Body.IndexOf("<Msg>") - 5).Replace("&amp;", "&")
+        Dim Text As String = Medinfo_Module.Cmn_NonSQL.AES_Decrypt(Msg)
+        Assert.StartsWith("UNHANDLED_6.0##", Text)
+        Assert.Contains("Test failure", Text)
+    End Sub
 End Class

@@ -34,8 +34,8 @@ Public Module TestData
     End Sub
 
     ' Data folder ready and the program's start form opened.
-    Public Sub Start()
-        New_DataDir()
+    Public Sub Start(Optional New_Data As Boolean = True)
+        If New_Data Then New_DataDir()
         If Form.Visible Then Form.Close()
         Form.Show()
     End Sub
@@ -89,7 +89,9 @@ Public Module TestData
     End Function
 
     ' Answers RxNav requests on this machine with the XML of Answers (keyed by path after the host
-    ' name); any other path gets 404. One listener serves the whole run.
+    ' name); any other path gets 404. Posts (the web service's messages) are kept in Posted. One
+    ' listener serves the whole run.
+    Public Posted As New List(Of String)
     Private Listener As HttpListener
     Private Current_Answers As New Dictionary(Of String, String)
     Public Sub RxNav_Answers(Answers As Dictionary(Of String, String))
@@ -102,7 +104,11 @@ Public Module TestData
                                           Do
                                               Dim Ctx = Listener.GetContext()
                                               Dim Key As String = Ctx.Request.Url.AbsolutePath.Replace("/rxnav.nlm.nih.gov/REST/", "")
-                                              If Current_Answers.ContainsKey(Key) Then
+                                              If Ctx.Request.HttpMethod = "POST" Then
+                                                  SyncLock Posted
+                                                      Posted.Add(New IO.StreamReader(Ctx.Request.InputStream).ReadToEnd())
+                                                  End SyncLock
+                                              ElseIf Current_Answers.ContainsKey(Key) Then
                                                   Dim Body As Byte() = Encoding.UTF8.GetBytes(Current_Answers(Key))
                                                   Ctx.Response.ContentType = "application/xml"
                                                   Ctx.Response.OutputStream.Write(Body, 0, Body.Length)

@@ -115,8 +115,8 @@ Public Class RptConfig_Tests
         Zentaza.My.Resources.Resources.info.Save(Small)
         File.WriteAllBytes(Big, New Byte(1000000) {})
         For Each Picked In {Small, Big}
-            TestData.On_Modal(Sub(F) TestData.Pick_File(Form1.OpenFileDialog1, Picked))
-            If Picked = Big Then TestData.On_Modal(Sub(F) F.DialogResult = DialogResult.OK, 2)
+            TestData.On_Modal(Sub(F) TestData.Pick_File(Form1.OpenFileDialog1, Picked), "DialogForm")
+            If Picked = Big Then TestData.On_Modal(Sub(F) F.DialogResult = DialogResult.OK, "MessageBoxForm")
             TestData.Raise(Form1.MAr_Top_Image_Choose, "OnClick", EventArgs.Empty)
             Assert.Equal(If(Picked = Small, Small, ""), Form1.MAR_Top_Image.Text)
         Next
@@ -128,15 +128,26 @@ Public Class RptConfig_Tests
     ' that line.
     <Fact>
     Public Sub Field_Menu_Appends_Token_To_The_Clicked_Line()
-        TestData.Start()
-        Form1.MAR_Top_Text.Rows(0).Cells(0).Value = "Name: "
+        TestData.Start("INSERT INTO REPORTING (ITEM, VALUECHAR, VALUEINT, KEEP, CONFIG_NO) VALUES ('MAR TOP1 1','Name: ',0,'N',0)")
         TestData.Raise(Form1.MAR_Top_Text, "OnCellMouseDown", New DataGridViewCellMouseEventArgs(0, 0, 1, 1, New MouseEventArgs(MouseButtons.Right, 1, 1, 1, 0)))
         Assert.True(Form1.ContextMenu_MetaData.Visible)
         Form1.FIRSTNAMEToolStripMenuItem.PerformClick()
         Form1.ContextMenu_MetaData.Close()
         Assert.Equal("Name: %FIRSTNAME%", Form1.MAR_Top_Text.Rows(0).Cells(0).Value)
         Form1.Save_Btn.PerformClick()
-        Assert.Equal({"MAR TOP|Name: %FIRSTNAME%|0"}, Reporting("MAR TOP"))
+        Assert.Equal({"MAR TOP1 1|Name: %FIRSTNAME%|0"}, Reporting("MAR TOP1 1"))
+    End Sub
+
+    ' Job 2: a font chosen in the font window is kept as "Name##Size##Style" and saved.
+    <Fact>
+    Public Sub Chosen_Font_Is_Saved()
+        TestData.Start()
+        TestData.On_Modal(Sub(F) TestData.Pick_Font_Size(Form1.FontDialog1, "12"))
+        TestData.Raise(Form1.QOH_BOT_FONT, "OnClick", EventArgs.Empty)
+        Assert.EndsWith("##12##0", Main_Module.Config.Rpt.QOH_Bot_Font)
+        Assert.Contains("Size: 12", Form1.QOH_BOT_TEXT.Columns(0).HeaderText)
+        Form1.Save_Btn.PerformClick()
+        Assert.Equal({"QOH FONT BOT|" & Main_Module.Config.Rpt.QOH_Bot_Font & "|0"}, Reporting("QOH FONT BOT"))
     End Sub
 
     ' Job 8: a "?" help mark shows its explanation.

@@ -41,13 +41,12 @@ Public Class TestData
     End Sub
 
     ' Acts on the next modal window (MsgBox, a dialog) once it is open: Act gets that window.
-    ' Depth 2 waits for a second modal window on top of the first.
-    Public Shared Sub On_Modal(ByVal Act As Action(Of Form), Optional ByVal Depth As Integer = 1)
+    ' Kind names the window's class, to wait for one kind only (MessageBoxForm is Mono's MsgBox).
+    Public Shared Sub On_Modal(ByVal Act As Action(Of Form), Optional ByVal Kind As String = Nothing)
         Dim Tmr As New Timer With {.Interval = 300}
         AddHandler Tmr.Tick, Sub()
-                                 Dim Modals = Application.OpenForms.Cast(Of Form).Where(Function(F) F.Modal).ToList
-                                 If Modals.Count < Depth Then Return
-                                 Dim Modal = Modals.Last
+                                 Dim Modal = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(F) F.Modal AndAlso (Kind Is Nothing OrElse F.GetType.Name = Kind))
+                                 If Modal Is Nothing Then Return
                                  Tmr.Stop()
                                  Act(Modal)
                              End Sub
@@ -59,6 +58,14 @@ Public Class TestData
         Dim Field = Function(Name As String) GetType(FileDialog).GetField(Name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(Dialog)
         DirectCast(Field("fileNameComboBox"), ComboBox).Text = File_Name
         DirectCast(Field("openSaveButton"), Button).PerformClick()
+    End Sub
+
+    ' Picks a size in Mono's font window and presses its OK button.
+    Public Shared Sub Pick_Font_Size(ByVal Dialog As FontDialog, ByVal Size As String)
+        Dim Field = Function(Name As String) GetType(FontDialog).GetField(Name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(Dialog)
+        Dim Sizes = DirectCast(Field("fontsizeListBox"), ListBox)
+        Sizes.SelectedIndex = Sizes.FindStringExact(Size)
+        DirectCast(Field("okButton"), Button).PerformClick()
     End Sub
 
     ' Raises a control's event the way Windows Forms does, through its protected On... method.

@@ -11,7 +11,7 @@ Public Module TestData
     Public Const Tstmp As String = "2026-12-10 10:00:00.00"
     Public Const NDC As String = "12345678901"
     Public Dialogs As New List(Of String)
-    Public Close_Forms As New List(Of String) From {"MessageBox", "Splashbox"}
+    Public Close_Forms As New List(Of String) From {"MessageBox", "Splashbox", "ThreadExceptionDialog"}
     Private WithEvents Closer As New Timer With {.Interval = 300}
 
     Public Sub New_DataDir()
@@ -70,7 +70,7 @@ Public Module TestData
         For Each F As Form In Application.OpenForms.Cast(Of Form).ToList
             If Close_Forms.Exists(Function(N) F.GetType.Name.Contains(N)) Then
                 Dim Msg = F.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                Dialogs.Add(If(Msg Is Nothing, F.Name, CStr(Msg.GetValue(F))))
+                Dialogs.Add(If(Msg Is Nothing, F.Name & ":" & String.Join("|", F.Controls.Cast(Of Control).Select(Function(C) C.Text)), CStr(Msg.GetValue(F))))
                 F.Close()
             End If
         Next
