@@ -305,10 +305,6 @@ Partial Class Main
         End Try
     End Sub
 
-    Private Sub eMAR_Pending_Timer_Tick(sender As Object, e As EventArgs) Handles eMAR_Pending_Timer.Tick
-        Set_HL7_Error_Button()
-    End Sub
-
 #End Region
 
 End Class

@@ -148,7 +148,7 @@ Partial Class PrintAll_Dialog
         Me.LastName.DataPropertyName = "LASTNAME"
         Me.LastName.Frozen = True
         Me.LastName.HeaderText = "Last Name"
-        Me.LastName.Name = "LastName"
+        Me.LastName.Name = "LASTNAME"
         Me.LastName.ReadOnly = True
         Me.LastName.Width = 83
         '
@@ -158,7 +158,7 @@ Partial Class PrintAll_Dialog
         Me.FirstName.DataPropertyName = "FIRSTNAME"
         Me.FirstName.Frozen = True
         Me.FirstName.HeaderText = "First Name"
-        Me.FirstName.Name = "FirstName"
+        Me.FirstName.Name = "FIRSTNAME"
         Me.FirstName.ReadOnly = True
         Me.FirstName.Width = 82
         '
@@ -178,7 +178,7 @@ Partial Class PrintAll_Dialog
         Me.BirthDate.DataPropertyName = "BIRTHDATE"
         Me.BirthDate.Frozen = True
         Me.BirthDate.HeaderText = "Birth Dt"
-        Me.BirthDate.Name = "BirthDate"
+        Me.BirthDate.Name = "BIRTHDATE"
         Me.BirthDate.ReadOnly = True
         Me.BirthDate.Width = 67
         '
@@ -319,7 +319,7 @@ Partial Class PrintAll_Dialog
         '
         Me.RxList.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.AllCells
         Me.RxList.HeaderText = "RxList"
-        Me.RxList.Name = "RxList"
+        Me.RxList.Name = "RXLIST"
         Me.RxList.ReadOnly = True
         Me.RxList.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
         Me.RxList.Width = 42
@@ -328,7 +328,7 @@ Partial Class PrintAll_Dialog
         '
         Me.Profile.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.AllCells
         Me.Profile.HeaderText = "Profile"
-        Me.Profile.Name = "Profile"
+        Me.Profile.Name = "PROFILE"
         Me.Profile.ReadOnly = True
         Me.Profile.Width = 42
         '

@@ -65,18 +65,18 @@ Partial Class Form1
         '
         'Device status labels
         '
-        Me.ToolStripStatusLabel2.Text = "32:"
+        Me.ToolStripStatusLabel2.Text = "|"
         Me.Status_32.Name = "Status_32"
-        Me.Status_32.Text = "Not Connected"
-        Me.ToolStripStatusLabel3.Text = "28:"
+        Me.Status_32.Text = "32 Cells"
+        Me.ToolStripStatusLabel3.Text = "|"
         Me.Status_28.Name = "Status_28"
-        Me.Status_28.Text = "Not Connected"
-        Me.ToolStripStatusLabel7.Text = "Rack:"
+        Me.Status_28.Text = "28 Cells"
+        Me.ToolStripStatusLabel7.Text = "|"
         Me.Status_Rack.Name = "Status_Rack"
-        Me.Status_Rack.Text = "Not Connected"
-        Me.ToolStripStatusLabel9.Text = "Pump:"
+        Me.Status_Rack.Text = "Pill Rack"
+        Me.ToolStripStatusLabel9.Text = "|"
         Me.Status_Pump.Name = "Status_Pump"
-        Me.Status_Pump.Text = "Not Connected"
+        Me.Status_Pump.Text = "Pump"
         Me.StatusStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripStatusLabel2, Me.Status_32, Me.ToolStripStatusLabel3, Me.Status_28, Me.ToolStripStatusLabel7, Me.Status_Rack, Me.ToolStripStatusLabel9, Me.Status_Pump})
         Me.StatusStrip1.AutoSize = True
         Me.StatusStrip1.Location = New System.Drawing.Point(560, 790)

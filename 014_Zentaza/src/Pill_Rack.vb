@@ -613,7 +613,8 @@ Public Class Pill_Rack
 
     Private Sub DataGridView1_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataGridView1.SelectionChanged
         Med_Photo.Visible = False
-        If Me.DataGridView1.SelectedRows.Count = 1 Then
+        ' Under Mono, Rows.Add selects the new row before its values are set (Fill_Grid).
+        If Me.DataGridView1.SelectedRows.Count = 1 AndAlso Me.DataGridView1.SelectedRows(0).Cells(0).Value IsNot Nothing Then
             ' Selecting a row loads its vacuum strength. This fires Vacuum_ValueChanged, which
             ' writes the same value back.
             If CType(Me.DataGridView1.SelectedRows(0).Cells(0).Value.ToString, Double) >= 9 Then

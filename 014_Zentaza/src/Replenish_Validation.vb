@@ -6,11 +6,12 @@ Public Class Replenish_Validation
 
 
     ''' <summary>
-    ''' Both lookups must be set, even if empty, before the form loads, because every handler calls
-    ''' Trim on them. An empty value skips that check.
+    ''' Every handler calls Trim on both lookups, also while the form is made (setting the Mask raises
+    ''' TextChanged), so they start empty; the caller sets them before ShowDialog. An empty value
+    ''' skips that check.
     ''' </summary>
-    Public Lookup_Barcode As String
-    Public Lookup_Pill_Bottle As String
+    Public Lookup_Barcode As String = ""
+    Public Lookup_Pill_Bottle As String = ""
 
     Private Valid_Barcode As Boolean = False
     Private Valid_Bottle As Boolean = False

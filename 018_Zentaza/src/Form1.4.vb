@@ -322,6 +322,7 @@ Partial Public Class Form1
 
     Private Sub Form1_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         Clear_Devices()
+        Save_Sorts()
         ' Statistics are written only when at least one medication was flashed.
         If Meds_Flashed > 0 Then
             Update_Stats(Meds_Flashed)

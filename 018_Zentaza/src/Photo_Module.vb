@@ -27,8 +27,8 @@ Module Photo_Module
         ' photos.
         Show_Photo.Med_GUIDS = ""
         For Pack_Num = 0 To VFA_DATA.Count - 1
-            Show_Photo.Drug_Instr.Text = (Show_Photo.Pack_GUID = VFA_DATA(Flash_Pass_Number - 1).Pack_Guid)
-            Show_Photo.Pack_ID = VFA_DATA(Flash_Pass_Number - 1).PACK_ID
+            Show_Photo.Pack_GUID = VFA_DATA(Pack_Num).Pack_Guid
+            Show_Photo.Pack_ID = VFA_DATA(Pack_Num).PACK_ID
             Show_Photo.Call_TSTMP = Form1.DGV_Patient.SelectedRows(0).Cells("Prt_Date").Value
             Show_Photo.Label1.Text = "Final Photo for Pack #" & (Pack_Num + 1).ToString
             Form1.View_Photo.Visible = False

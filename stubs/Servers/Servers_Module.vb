@@ -3,6 +3,7 @@
 '    messages (<Key_Message>), read and answered through Common's own message builders and parsers;
 '  - the download server (GET /<host>/download/...): files from <root>/download/... (Non_SQL.Server_URL puts the
 '    original host name first in the path; it is dropped here);
+'  - the RxNav REST service (GET /REST/..., see RxNav.vb);
 '  - the socket server (TCP, port 51490 unless set) that Common.NewSocket talks to ("{|}" messages ending in
 '    STATS or KEY).
 ' Every request is recorded in <root>/received.log. A stats task is answered with Processed_Ok and, as its
@@ -60,6 +61,11 @@ Module Servers_Module
             If Ctx.Request.HttpMethod = "POST" Then
                 Dim Body As String = New StreamReader(Ctx.Request.InputStream, Encoding.UTF8).ReadToEnd()
                 Reply = Encoding.UTF8.GetBytes(Soap_Reply(Body))
+                Ctx.Response.ContentType = "text/xml; charset=utf-8"
+            ElseIf Url_Path.StartsWith("/REST/") Then
+                Record("GET", Url_Path & Ctx.Request.Url.Query)
+                Dim Rx As String = RxNav.Answer(Root, Url_Path, Ctx.Request.QueryString)
+                If Rx Is Nothing Then Status = 404 Else Reply = Encoding.UTF8.GetBytes(Rx)
                 Ctx.Response.ContentType = "text/xml; charset=utf-8"
             Else
                 Record("GET", Url_Path)

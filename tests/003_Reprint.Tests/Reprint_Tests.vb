@@ -101,4 +101,91 @@ Public Class Reprint_Tests
             Server.Kill()
         End Try
     End Sub
+    ' Job 1, QR search: a scanned 32-character pack code lists its pack (patient, pack id) for the
+    ' MDC/MVR reprint.
+    <Fact>
+    Public Sub Scanned_Pack_Is_Listed()
+        TestData.Start()
+        Dim Tstmp As String = "2026-12-10 10:00:00.00"
+        Dim Pack As String = New String("A"c, 32)
+        TestData.Add_Printout(Tstmp, {}, True)
+        TestData.Exec(Reprint_Module.Common.History_DataBase, "INSERT INTO VFA_PAGES (FILENO, PACK_GUID, PACK_ID, PACK_DATES, TSTAMP, ADD_HDR) VALUES ('F1.PDF', '" & Pack & "', 'K0001', 'Dec 01 - Dec 07', '" & Tstmp & "', '0')")
+        Dim QR = Global.Reprint.My.MyProject.Forms.QR_Search
+        QR.Show()
+        QR.TextBox1.Text = Pack
+        Assert.Equal(1, QR.DataGridView1.Rows.Count)
+        Assert.Equal("SMITH, JOHN", QR.DataGridView1.Rows(0).Cells(2).Value)
+        Assert.Equal("K0001", QR.DataGridView1.Rows(0).Cells(6).Value)
+        QR.Close()
+    End Sub
+    ' Job 1, archive: the search dialog's patient criterion is checked against the archive and the
+    ' list is then loaded from the archive.
+    <Fact>
+    Public Sub Archive_Search_Lists_Matching_Patients()
+        TestData.Start()
+        For Each Name As String In {"SMITH, JOHN", "BROWN, ANNA"}
+            TestData.Exec(Reprint_Module.Common.Archive_DataBase, "INSERT INTO HISTORY (NAME, DATERANGE, FILENAME, LABEL_TYPE, CALL_TSTMP, F_LINE, FACILITY, BIRTHDATE) " &
+                "VALUES ('" & Name & "', '2025/01/01 - 2025/01/07', 'A_" & Name.Substring(0, 1) & ".PDF', 'STD', '2025-01-01 10:00:00.00', 'F1', 'FAC1', '1950-02-02')")
+        Next
+        Dim Dlg = Global.Reprint.My.MyProject.Forms.Search_Dlg
+        Dim Found As String = ""
+        Dim Fill As EventHandler = Sub()
+                                       Dlg.PAtient.Text = "smith"
+                                       Dlg.Validate_Button.PerformClick()
+                                       Found = Dlg.Err_Label.Text
+                                       Dlg.OK_Button.PerformClick()
+                                   End Sub
+        AddHandler Dlg.Shown, Fill
+        Global.Reprint.My.MyProject.Forms.Reprint.ConsultArchiveToolStripMenuItem.PerformClick()
+        RemoveHandler Dlg.Shown, Fill
+        Assert.Contains("1 Records found", Found)
+        Dim Grid = Global.Reprint.My.MyProject.Forms.Reprint.DataGridView2
+        Assert.Equal(1, Grid.Rows.Count)
+        Assert.Equal("SMITH, JOHN", Grid.Rows(0).Cells(0).Value)
+    End Sub
+    ' Job 4: after the idle time the log-off warning opens; keeping on working restarts the count.
+    <Fact>
+    Public Sub Idle_Time_Opens_The_Logoff_Warning()
+        TestData.Start()
+        Reprint_Module.Config.Common.Security_Auto_Logoff = 1
+        Reprint_Module.Auto_Timer_Count = 28
+        Dim Warn = Global.Reprint.My.MyProject.Forms.Auto_Logoff
+        Dim Shown As Boolean = False
+        Dim Keep_On As EventHandler = Sub()
+                                          Shown = True
+                                          Warn.Cancel_Button.PerformClick()
+                                      End Sub
+        AddHandler Warn.Shown, Keep_On
+        Reprint_Module.Auto_Logoff_Timer_Tick()
+        Assert.False(Shown)
+        Reprint_Module.Auto_Logoff_Timer_Tick()
+        RemoveHandler Warn.Shown, Keep_On
+        Assert.True(Shown)
+        Assert.True(Global.Reprint.My.MyProject.Forms.Reprint.Auto_Logoff_Timer.Enabled)
+        Reprint_Module.Config.Common.Security_Auto_Logoff = 0
+    End Sub
+    ' Job 4, security gate: with security on and no Zentaza user logged on here, the program
+    ' refuses to open.
+    <Fact>
+    Public Sub Security_On_Without_Logged_On_User_Refuses()
+        TestData.New_DataDir()
+        TestData.Exec(Reprint_Module.Common.Config_DataBase, "INSERT INTO CMN_CONFIG (ITEM, VALUECHAR, VALUEINT) VALUES ('SECURITY USE', 'True', 0)")
+        Dim Boxes As New List(Of String)
+        Dim Tmr As New Timer With {.Interval = 100}
+        AddHandler Tmr.Tick, Sub()
+                                 For Each F As Form In Application.OpenForms.Cast(Of Form).Where(Function(X) X.GetType.Name = "MessageBoxForm").ToList
+                                     Boxes.Add(CStr(F.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(F)))
+                                     F.DialogResult = DialogResult.OK
+                                 Next
+                             End Sub
+        Tmr.Start()
+        TestData.Close_Start_Form()
+        Global.Reprint.My.MyProject.Forms.Reprint.Show()
+        Tmr.Dispose()
+        Reprint_Module.Config.Common.Security = False
+        Assert.Equal(2, Boxes.Count)
+        Assert.StartsWith("Please Logon in Zentaza", Boxes(0))
+        Assert.Equal("You are not authorized to this function. Please Logon with a valid userid.", Boxes(1))
+        Assert.False(Reprint_Module.pUserProfile.Function_Authorized)
+    End Sub
 End Class

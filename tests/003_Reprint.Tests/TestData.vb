@@ -17,6 +17,7 @@ Public Module TestData
         Dim Cmn As New Global.Common.SQL_Cls(Nothing)
         Cmn.Validate_SQlite_Config_DB()
         Cmn.Validate_SQlite_Database(Cmn.History_DataBase)
+        Cmn.Validate_SQlite_Database(Cmn.Archive_DataBase)
         Exec(Global.Common.SQL_Cls.SECURITY_DB, "INSERT INTO USERS (USER_ID, LOGON_USER_ID, USER_NAME, PASSWORD) VALUES (3,'Public','Public','Public')")
     End Sub
 
@@ -24,7 +25,13 @@ Public Module TestData
     Public Sub Start()
         New_DataDir()
         Reprint_Module.DB_To_Use = Reprint_Module.Common.History_DataBase
+        Close_Start_Form()
         Global.Reprint.My.MyProject.Forms.Reprint.Show()
+    End Sub
+
+    ' Each start opens a new start form, so its Load runs again.
+    Public Sub Close_Start_Form()
+        If Global.Reprint.My.MyProject.Forms.Reprint.Visible Then Global.Reprint.My.MyProject.Forms.Reprint.Close()
     End Sub
 
     ' One printout: its HISTORY row, the label file lines kept in HIST_FILEDATA and, once printed,

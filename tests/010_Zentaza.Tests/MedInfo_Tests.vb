@@ -195,4 +195,42 @@ Public Class MedInfo_Tests
         Assert.StartsWith("UNHANDLED_6.0##", Text)
         Assert.Contains("Test failure", Text)
     End Sub
+    ' Job 5, changes: RxNav's values for a loaded NDC are shown beside the stored ones, and only
+    ' the ones applied (here the name) are copied into the fields.
+    <Fact>
+    Public Sub RxNav_Changes_Apply_Chosen_Values()
+        TestData.Start()
+        TestData.Add_NDC("00002014101", "OLD NAME", "OLD DESC")
+        TestData.RxNav_Answers(RxNav_Drug())
+        TestData.Form.NDC_Code.Text = "00002014101"
+        TestData.Form.Lookup_NDC.PerformClick()
+        Dim Shown_Desc As String = ""
+        Using Choose = TestData.On_Form(Of RxNav_Changes)(Sub(Chg)
+                                                              Shown_Desc = Chg.New_Drug_Desc.Text
+                                                              Chg.Apply_Name.PerformClick()
+                                                              Chg.OK_Button.PerformClick()
+                                                          End Sub)
+            TestData.Form.RxNavChangesToolStripMenuItem.PerformClick()
+        End Using
+        Assert.Equal("Round, White Txt: LILLY", Shown_Desc)
+        Assert.Contains("Oxycodone", TestData.Form.Drug_Name.Text, StringComparison.OrdinalIgnoreCase)
+        Assert.Equal("OLD DESC", TestData.Form.Drug_Desc.Text)
+    End Sub
+    ' Job 6: the search dialog's name and schedule criteria list the matching NDCs to choose from.
+    <Fact>
+    Public Sub Search_Dialog_Lists_Matching_NDCs()
+        TestData.Start()
+        TestData.Add_NDC("12345678901", "ASPIRIN", "81 MG WHITE ROUND")
+        TestData.Add_NDC("22345678901", "TYLENOL", "325 MG")
+        Using Fill = TestData.On_Form(Of Search_Dlg)(Sub(Dlg)
+                                                        Dlg.Drug_Name.Text = "asp"
+                                                        Dlg.CSA_Level.SelectedIndex = 3
+                                                        Dlg.OK_Button.PerformClick()
+                                                    End Sub)
+            TestData.Form.SearchToolStripMenuItem.PerformClick()
+        End Using
+        Assert.True(TestData.Form.Choose_Button.Visible)
+        Dim Combo = DirectCast(TestData.Form.Controls("Med_Combo"), ComboBox)
+        Assert.Equal({"12345678901-ASPIRIN-81 MG WHITE ROUND"}, Combo.Items.Cast(Of Object).Select(Function(I) I.ToString).ToArray)
+    End Sub
 End Class

@@ -64,6 +64,20 @@ Public Module TestData
         Return T
     End Function
 
+    ' Runs Act once on the first open form of type T (a dialog the program creates and shows
+    ' modally); the timer ticks inside the dialog's modal loop.
+    Public Function On_Form(Of T As Form)(Act As Action(Of T)) As Timer
+        Dim Tmr As New Timer With {.Interval = 100}
+        AddHandler Tmr.Tick, Sub()
+                                 Dim F = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(X) X.Visible)
+                                 If F Is Nothing Then Exit Sub
+                                 Tmr.Stop()
+                                 Act(F)
+                             End Sub
+        Tmr.Start()
+        Return Tmr
+    End Function
+
     Public Sub Exec(Db As String, Sql As String)
         Dim Cn As New Global.Common.SQL_Cls.SQL_Connectors(1)
         Assert.True(Medinfo_Module.Common.OpenConnection2(Cn.Conn, Db, True, True))

@@ -18,11 +18,11 @@ Public Class PTL_Tests
         Dev.Make_Devices("B,C,R,P")
         Dim F = TestData.Start_With_Pack(Rack_Setup)
         Dim V = Zentaza.My.MyProject.Forms.Barcode_Validation
-        Dim Scan As EventHandler = Sub() V.Drawer_Barcode.Text = "12345678901$-$"
-        AddHandler V.Shown, Scan
+        Dim Scan As EventHandler = Sub() If V.Visible Then V.Drawer_Barcode.Text = "12345678901$-$"
+        AddHandler V.VisibleChanged, Scan
         F.DGV_Med.Rows(0).Selected = True
         Application.DoEvents()
-        RemoveHandler V.Shown, Scan
+        RemoveHandler V.VisibleChanged, Scan
         Assert.Equal(45, Dev.Devices(2).Lit_Drawer)
         Dim Frame = Board().Frames.Last
         Assert.Equal(49, Frame.Length)
@@ -41,14 +41,15 @@ Public Class PTL_Tests
         Dim V = Zentaza.My.MyProject.Forms.Barcode_Validation
         Dim Refused As String = ""
         Dim Scan As EventHandler = Sub()
+                                       If Not V.Visible Then Return
                                        V.Drawer_Barcode.Text = "99999999999$-$"
                                        Refused = V.MSg.Text
                                        V.Cancel_Button.PerformClick()
                                    End Sub
-        AddHandler V.Shown, Scan
+        AddHandler V.VisibleChanged, Scan
         F.DGV_Med.Rows(0).Selected = True
         Application.DoEvents()
-        RemoveHandler V.Shown, Scan
+        RemoveHandler V.VisibleChanged, Scan
         Assert.Contains("Invalid", Refused)
         Assert.Contains(TestData.Dialogs, Function(D) D.StartsWith("Invalid Barcode Scanning"))
         Assert.Equal(0, Dev.Devices(2).Lit_Drawer)

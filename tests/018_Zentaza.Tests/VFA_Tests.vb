@@ -24,15 +24,34 @@ Public Class VFA_Tests
         Dim Refused As String = ""
         Dim V = Zentaza.My.MyProject.Forms.NDC_Validation
         Dim Scan As EventHandler = Sub()
+                                       If Not V.Visible Then Return
                                        V.Pill_Bottle.Text = "0100399999999996" & "10AB1" & "17271231"
                                        Refused = V.Msg2.Text
                                        V.Pill_Bottle.Text = "0100312345678906" & "10AB1" & "17271231"
                                    End Sub
-        AddHandler V.Shown, Scan
+        AddHandler V.VisibleChanged, Scan
         F.DGV_Med.Rows(0).Selected = True
         Application.DoEvents()
-        RemoveHandler V.Shown, Scan
+        RemoveHandler V.VisibleChanged, Scan
         Assert.Contains("Invalid", Refused)
         Assert.Equal("Y", F.DGV_Med.Rows(0).Cells("Packed").Value)
+    End Sub
+
+    ' Job 6: the quantity colours saved from the shared Qty_Color_Cfg dialog are the VFA_ items
+    ' this program reads back (Visual_Filler_Color_Use / Visual_Filler_Aid_Colors), not the PTL_ ones.
+    <Fact>
+    Public Sub Qty_Colors_Are_Saved_Where_The_Board_Reads_Them()
+        TestData.Start_With_Pack()
+        Dim D = Zentaza.My.MyProject.Forms.Qty_Color_Cfg
+        D.Show()
+        D.RB_QC.Checked = True
+        D.ComboBox1.SelectedIndex = 4
+        D.Save_Config()
+        Dim Cfg As Global.Common.Non_SQL.Common_Config_Struc
+        Main_Module.Common.Exec_Load_Common_Config(Cfg, -1)
+        Assert.Equal("QC", Cfg.Visual_Filler_Color_Use)
+        Assert.Equal(6, Cfg.Visual_Filler_Aid_Colors.Count)
+        Assert.Equal("Yellow", Cfg.Visual_Filler_Aid_Colors(0).Color)
+        Assert.Equal("0", TestData.Query(Main_Module.Common.Config_DataBase, "SELECT COUNT(*) FROM LCL_CONFIG WHERE ITEM LIKE 'PTL_%COLOR%'"))
     End Sub
 End Class
