@@ -20,6 +20,7 @@ Public Class BG_Flash
     Public Sub Flash_Them(ByVal Mode As String, ByVal Device_No As Integer, ByVal Board As String)
         The_Mode = Mode
         The_Device = Device_No
+        PTL.Device_No = Device_No
         The_Board = Board
         Flashing = True
         Thread.RunWorkerAsync()

@@ -327,4 +327,16 @@ Public Class Config_Tests
             Srv.Kill()
         End Try
     End Sub
+    <Fact>
+    Public Sub New_Intake_Times_Are_Saved()
+        Start()
+        Dim Dlg = MyProject.Forms.Int_Time
+        On_Shown(Dlg, Sub()
+                          Dlg.New_Intake_Name.Text = "Care Home"
+                          If Dlg.OK_Button.Enabled Then Answering("", Sub() Dlg.OK_Button.PerformClick()) Else Dlg.Close()
+                      End Sub)
+        Click(F.New_Intake_Button)
+        Assert.Contains("Care Home", F.Intake_Name.Items.Cast(Of String))
+        Assert.Equal(1L, Query("DISPCFG", "SELECT COUNT(*) FROM INT_TIMES WHERE ITEM = 'INTAKE NAME' AND VALUECHAR = 'Care Home'"))
+    End Sub
 End Class

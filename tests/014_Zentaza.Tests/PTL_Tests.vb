@@ -74,4 +74,21 @@ Public Class PTL_Tests
         Assert.Equal("72°F", D.Temperature_Lbl.Text)
         D.Close()
     End Sub
+    ' Job 5: the 32-cell board tester's "one by one" lights one cell per frame, moving on each
+    ' frame, until it is stopped.
+    <Fact>
+    Public Sub Tester_Lights_Cells_One_By_One()
+        Dev.Make_Devices("B,C,R,P")
+        TestData.Start_With_Pack()
+        Dim T = Zentaza.My.MyProject.Forms.Tester_8
+        T.Show()
+        Dim Before = Dev.Devices(0).Frames.Count
+        T.Button1.PerformClick()
+        Assert.True(TestData.Wait_For(Function() Dev.Devices(0).Frames.Count >= Before + 3, 10))
+        T.Clear_Btn.PerformClick()
+        Dim Sent = Dev.Devices(0).Frames.Skip(Before).Take(3).ToList
+        Assert.All(Sent, Sub(Fr) Assert.Equal(3, Fr.Take(48).Count(Function(B) B <> 0)))
+        Assert.NotEqual(Sent(0).Take(48), Sent(1).Take(48))
+        T.Close()
+    End Sub
 End Class

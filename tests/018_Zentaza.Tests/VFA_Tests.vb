@@ -37,6 +37,26 @@ Public Class VFA_Tests
         Assert.Equal("Y", F.DGV_Med.Rows(0).Cells("Packed").Value)
     End Sub
 
+    ' Job 7: "View Details" on the picked med shows its drug information.
+    <Fact>
+    Public Sub Med_Details_Are_Shown()
+        Dim F = TestData.Start_With_Pack()
+        F.DGV_Med.Rows(0).Selected = True
+        Application.DoEvents()
+        Dim D = Zentaza.My.MyProject.Forms.DrugInfo
+        Dim Shown As String = ""
+        Dim Look As EventHandler = Sub()
+                                       If Not D.Visible Then Return
+                                       Shown = D.Drug_Name.Text & "|" & D.Details.Text
+                                       D.OK_Button.PerformClick()
+                                   End Sub
+        AddHandler D.VisibleChanged, Look
+        F.Hist_View_Med.PerformClick()
+        RemoveHandler D.VisibleChanged, Look
+        Assert.StartsWith("ASPIRIN|NDC: " & TestData.NDC, Shown)
+        Assert.Contains("Description: 81 MG", Shown)
+    End Sub
+
     ' Job 6: the quantity colours saved from the shared Qty_Color_Cfg dialog are the VFA_ items
     ' this program reads back (Visual_Filler_Color_Use / Visual_Filler_Aid_Colors), not the PTL_ ones.
     <Fact>

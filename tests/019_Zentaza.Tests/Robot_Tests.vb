@@ -42,7 +42,6 @@ Public Class Robot_Tests
         Next
         Exec(Cmn.Config_DataBase, "INSERT INTO LCL_CONFIG (ITEM, VALUECHAR, VALUEINT, KEEP, CONFIG_NO) VALUES ('YUY_IN_LOC', '" & Drop & "', -1, 'Y', -1);" &
              "INSERT INTO LCL_CONFIG (ITEM, VALUECHAR, VALUEINT, KEEP, CONFIG_NO) VALUES ('YUY_ACK_LOC', '" & Ack & "', -1, 'Y', -1)")
-        Try : Exec(Cmn.History_DataBase, "ALTER TABLE VFA_PAGES ADD COLUMN TALVORIA VARCHAR(1)") : Catch : End Try 'TEMP until DISPDDL has it
         Exec(Cmn.History_DataBase,
              "INSERT INTO HISTORY (NAME, DATERANGE, FILENAME, LABEL_TYPE, CALL_TSTMP, F_LINE, VERSION, BIRTHDATE, PAPERSIZE) VALUES ('SMITH, JOHN', '12/10 - 12/16', '1', 'STD', '" & Tstmp & "', 'F1,SMITH,JOHN,,1950-02-02,1 MAIN ST,,TOWN,ST,12345,,2026-12-10,7', '6.0', '1950-02-02', 'Letter');" &
              "INSERT INTO VFA_PAGES (FILENO, TSTAMP, PACK_GUID, PACK_ID, PAGENO, PACK_INFO, FILLED, MOT_TIME, PACK_DATES, TP_COLORS, TALVORIA) VALUES ('1', '" & Tstmp & "', 'P1', '04521', 1, '', 'N', 1, '12/10/2026', '', 'T');" &
@@ -111,5 +110,22 @@ Public Class Robot_Tests
         Robot_Writes(Path.Combine(Ack, "CassetteList_2.CSV"), "7" & vbTab & "32345678901" & vbTab & "IBUPROFEN")
         Main_Module.ReProcess_Inventory()
         Assert.Equal("323456789|IBUPROFEN", Query(Main_Module.Common.Config_DataBase, "SELECT GROUP_CONCAT(VALUECHAR) FROM CMN_CONFIG WHERE ITEM = 'TALVORIA INVENTORY'"))
+    End Sub
+    ' Job 4: the preferences save the robot folders and the filled-pack display where the program
+    ' reads them back.
+    <Fact>
+    Public Sub Preferences_Are_Saved()
+        Start()
+        Dim P = Zentaza.My.MyProject.Forms.Preferences
+        P.Show()
+        P.LocationBox.Text = Ack
+        P.AckBox.Text = Drop
+        P.ComboBox1.SelectedIndex = 3
+        P.Save_Config()
+        Dim Cfg As Global.Common.Non_SQL.Common_Config_Struc
+        Main_Module.Common.Exec_Load_Common_Config(Cfg, -1)
+        Assert.Equal(Ack, Cfg.Yuy_In_Loc)
+        Assert.Equal(Drop, Cfg.Yuy_Ack_Loc)
+        Assert.Equal(3, Cfg.PTL_Filled)
     End Sub
 End Class
