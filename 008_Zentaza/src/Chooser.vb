@@ -15,10 +15,7 @@ Public Class Chooser
             Dim convert As New Rpt_to_HTML
             message.Body = convert.DataTableToHTMLTable(dgv_List)
 
-            Dim smtp As New Net.Mail.SmtpClient("smtp.gmail.com", 587)
-            ' Setting this to True fills Credentials with the default network credentials, so the
-            ' explicit account assigned below must come after it to take effect.
-            smtp.UseDefaultCredentials = True
+            Dim smtp As New Net.Mail.SmtpClient(Non_SQL.Smtp_Host("smtp.gmail.com"), Non_SQL.Smtp_Port(587))
             smtp.EnableSsl = True
             message.Subject = "Zentaza : " & Report_Name.Text
             smtp.Credentials = New Net.NetworkCredential(Config.Common.MAil_Userid, Config.Common.Mail_password)

@@ -1180,14 +1180,14 @@ Module Common_Module
         Dim Str_AM As String, Str_PM As String, Str_SP As String, Str_HS As String, Str_PRN As String
 
         For i = 0 To Color_Sets.Count - 1
-            ' This builds the form that is compared with the saved copy: "Name|AM|PM|SP|HS|PRN|"
-            ' with a trailing pipe. For example, a set named Std gives
-            ' "Std|<AM>|<PM>|<SP>|<HS>|<PRN>|".
+            ' This builds the form that is compared with the saved copy: "Name|AM|PM|SP|HS|PRN",
+            ' the six parts that the loader reads back. For example, a set named Std gives
+            ' "Std|<AM>|<PM>|<SP>|<HS>|<PRN>".
             Str_AM = Color_Sets(i).Color_Set_Name + "|" + Color_Sets(i).Color_AM.ToString + "|"
             Str_PM = Color_Sets(i).Color_PM.ToString + "|"
             Str_SP = Color_Sets(i).Color_SP.ToString + "|"
             Str_HS = Color_Sets(i).Color_HS.ToString + "|"
-            Str_PRN = Color_Sets(i).Color_PRN.ToString + "|"
+            Str_PRN = Color_Sets(i).Color_PRN.ToString
 
             Dim Final_Str_PRN As String = Str_AM + Str_PM + Str_SP + Str_HS + Str_PRN
 
@@ -1200,7 +1200,7 @@ Module Common_Module
                     Str_PM = Config.Common.Color_Sets(ix).Color_PM.ToString + "|"
                     Str_SP = Config.Common.Color_Sets(ix).Color_SP.ToString + "|"
                     Str_HS = Config.Common.Color_Sets(ix).Color_HS.ToString + "|"
-                    Str_PRN = Config.Common.Color_Sets(ix).Color_PRN.ToString + "|"
+                    Str_PRN = Config.Common.Color_Sets(ix).Color_PRN.ToString
 
                     Dflt_Colorset = Str_AM + Str_PM + Str_SP + Str_HS + Str_PRN
                     Compare_Color_Set_Change(Color_Sets(i), Config.Common.Color_Sets(ix))

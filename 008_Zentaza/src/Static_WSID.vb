@@ -73,8 +73,7 @@ Partial Public Class Static_WSID
 		' Repaint and pump messages so "Sending Information" shows before the SMTP setup runs.
 		Me.Refresh()
 		Common.DoEvents()
-		Dim smtp = New SmtpClient("smtp.gmail.com", Cmn_NonSQL.Port_eMail)
-		smtp.UseDefaultCredentials = True
+		Dim smtp = New SmtpClient(Non_SQL.Smtp_Host("smtp.gmail.com"), Non_SQL.Smtp_Port(Cmn_NonSQL.Port_eMail))
 		smtp.EnableSsl = True
 		message.Subject = "WorkStation ID : " & Config.Common.Pharm_Info(0).Pharm_Name
 		smtp.Credentials = New System.Net.NetworkCredential(Config.Common.MAil_Userid, Config.Common.Mail_password)

@@ -58,12 +58,15 @@ Public Class Replenish_Validation
         ' The flag is reset on every edit, so altered text must validate again.
         Valid_Barcode = False
 
+        ' The typed text is read from the mask: under Mono, Text gives the PasswordChar stars during
+        ' TextChanged.
+        Dim Scan As String = Drawer_Barcode.MaskedTextProvider.ToString(False, False)
         If Lookup_Barcode.Trim.Length > 0 Then
             ' The scan must end in "$-$", which is stripped before it is compared with
             ' Lookup_Barcode.
-            If ((Drawer_Barcode.Text.Trim.Length = 12) Or (Drawer_Barcode.Text.Trim.Length = 14)) And Drawer_Barcode.Text.EndsWith("$-$") Then
+            If ((Scan.Trim.Length = 12) Or (Scan.Trim.Length = 14)) And Scan.EndsWith("$-$") Then
 
-                If Drawer_Barcode.Text.Substring(0, Drawer_Barcode.Text.Length - 3) = Lookup_Barcode Then
+                If Scan.Substring(0, Scan.Length - 3) = Lookup_Barcode Then
 
                     Valid_Barcode = True
 
@@ -239,6 +242,9 @@ Public Class Replenish_Validation
         Pill_Bottle.Text = ""
         MSg.Text = ""
         Msg2.Text = ""
+        ' An empty lookup skips its check: its field is disabled, so no scan would set the flag.
+        Valid_Barcode = (Lookup_Barcode.Trim.Length = 0)
+        Valid_Bottle = (Lookup_Pill_Bottle.Trim.Length = 0)
 
         If Lookup_Barcode.Trim.Length = 0 Then
             Drawer_Barcode.Enabled = False

@@ -9,7 +9,7 @@
 ' Every request is recorded in <root>/received.log. A stats task is answered with Processed_Ok and, as its
 ' Parameters, the text of <root>/tasks/<TASK>.txt when a test or a run put one there (else empty). A key or
 ' licence request is always refused (Valid_Call False, status "I"): this stand-in grants nothing.
-' Usage: Zentaza_Servers.exe <root folder> [http port, default 8080] [socket port, default 51490]
+' Usage: Zentaza_Servers.exe <root folder> [http port, default 8080] [socket port, default 51490] [smtp port, default 2525]
 ' Point the programs at it with ZENTAZA_SERVER=http://127.0.0.1:<http port> (see Non_SQL.Server_URL).
 Imports System.IO
 Imports System.Net
@@ -34,6 +34,7 @@ Module Servers_Module
         Sock.Start()
         Dim Sock_Thread As New Thread(Sub() Socket_Loop(Sock)) With {.IsBackground = True}
         Sock_Thread.Start()
+        Smtp_Server.Start(Root, If(Args.Length > 3, CInt(Args(3)), 2525), AddressOf Record) ' the mail server, Smtp.vb
 
         Dim Listener As New HttpListener
         Listener.Prefixes.Add("http://127.0.0.1:" & Http_Port & "/")

@@ -85,6 +85,18 @@ Public Class Config_Tests
         Ctrl.GetType().GetMethod(Method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Ctrl, {EventArgs.Empty})
     End Sub
 
+    ' Starts the servers' stand-in (build/Zentaza_Servers.exe) on free ports and points the program at it.
+    Friend Shared Function Start_Servers(ByVal Root As String) As Process
+        Dim L As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        L.Start()
+        Dim Port As Integer = CType(L.LocalEndpoint, Net.IPEndPoint).Port
+        L.Stop()
+        Dim Build As String = IO.Path.GetFullPath(IO.Path.Combine(AppContext.BaseDirectory, "../../../../build"))
+        Start_Servers = Process.Start(New ProcessStartInfo("mono", String.Format("""{0}"" ""{1}"" {2} {3} {4}", IO.Path.Combine(Build, "Zentaza_Servers.exe"), Root, Port, Port + 1, Port + 2)) With {.UseShellExecute = False})
+        Environment.SetEnvironmentVariable("ZENTAZA_SERVER", "http://127.0.0.1:" & Port)
+        Threading.Thread.Sleep(2000)
+    End Function
+
     Friend Shared Function Query(ByVal DB As String, ByVal Sql As String) As Object
         Dim Cnx As New Common.SQL_Cls.SQL_Connectors(1)
         Common_Module.Common.OpenConnection2(Cnx.Conn, DB, True, True)
@@ -246,6 +258,9 @@ Public Class Config_Tests
                       End Sub)
         Click(F.HL7_New_Fac)
         Assert.Equal("NORTHWING", F.HL7_Fac_DG.Rows(0).Cells(0).Value)
+        On_Shown(MyProject.Forms.HL7_Monitor, Sub() MyProject.Forms.HL7_Monitor.Close())
+        Click(F.HL7_DashBoard)
+        Assert.Equal(6, MyProject.Forms.HL7_Monitor.ImageList1.Images.Count)
         Click(F.Save_Btn)
         Assert.Contains(Full_Cfg.HL7.Facilities, Function(H) H.Facility_Id = "NORTHWING" And H.Port = "6903")
     End Sub
@@ -303,15 +318,8 @@ Public Class Config_Tests
         IO.Directory.CreateDirectory(IO.Path.Combine(Root, "Customization"))
         IO.File.WriteAllText(IO.Path.Combine(Root, "Customization", "CustomList.txt"), "Hilltop Pharmacy,Springfield,IL,HILLTOP.TXT" & vbCrLf)
         IO.File.WriteAllText(IO.Path.Combine(Root, "Customization", "HILLTOP.TXT"), "1,""HDR"",""PHARMNAME"","""",""Arial"",""Bold"",10,5,5,200,""L"",""Hilltop"")" & vbCrLf)
-        Dim L As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-        L.Start()
-        Dim Port As Integer = CType(L.LocalEndpoint, Net.IPEndPoint).Port
-        L.Stop()
-        Dim Build As String = IO.Path.GetFullPath(IO.Path.Combine(AppContext.BaseDirectory, "../../../../build"))
-        Dim Srv As Process = Process.Start(New ProcessStartInfo("mono", String.Format("""{0}"" ""{1}"" {2} {3}", IO.Path.Combine(Build, "Zentaza_Servers.exe"), Root, Port, Port + 1)) With {.UseShellExecute = False})
-        Environment.SetEnvironmentVariable("ZENTAZA_SERVER", "http://127.0.0.1:" & Port)
+        Dim Srv As Process = Start_Servers(Root)
         Try
-            Threading.Thread.Sleep(2000)
             Start()
             Dim Dlg = MyProject.Forms.Customizer_Loader
             On_Shown(Dlg, Sub()
@@ -338,5 +346,133 @@ Public Class Config_Tests
         Click(F.New_Intake_Button)
         Assert.Contains("Care Home", F.Intake_Name.Items.Cast(Of String))
         Assert.Equal(1L, Query("DISPCFG", "SELECT COUNT(*) FROM INT_TIMES WHERE ITEM = 'INTAKE NAME' AND VALUECHAR = 'Care Home'"))
+    End Sub
+    <Fact>
+    Public Sub New_Language_Is_Saved()
+        Start()
+        Dim Dlg = MyProject.Forms.New_Language
+        On_Shown(Dlg, Sub()
+                          Dlg.Lang.SelectedIndex = Dlg.Lang.Items.Count - 1
+                          Dlg.Lng_Name.Text = "Esperanto"
+                          Dlg.Abbrev_Name.Text = "eo"
+                          Dlg.AM.Text = "Mateno" : Dlg.PM.Text = "Tagmezo" : Dlg.SP.Text = "Vespero" : Dlg.HS.Text = "Nokto"
+                          Dlg.unused.Text = "Neuzata" : Dlg.PRN.Text = "Laubezone"
+                          If Dlg.OK_Button.Enabled Then Dlg.OK_Button.PerformClick() Else Dlg.Close()
+                      End Sub)
+        Click(F.Add_Language)
+        Assert.True(F.Save_Btn.Enabled)
+        Click(F.Save_Btn)
+        Assert.Contains(Config.Common.Languages, Function(L) L.Full = "Esperanto" And L.Abbrev = "EO" And L.AM_Long = "Mateno")
+    End Sub
+
+    ' The installer's conversion stores the default set first; both sets must load back after the save.
+    <Fact>
+    Public Sub Colour_Set_Is_Saved_And_Read_Back()
+        Start()
+        Common_Module.Common.Convert_MAR_To_MOR_and_Color_Sets_in_Config()
+        Dim Dlg = MyProject.Forms.Color_Sel
+        On_Shown(Dlg, Sub()
+                          Dlg.New_Set_Name.Text = "Night Shift"
+                          Answering("", Sub() Dlg.New_Set_Btn.PerformClick())
+                          Dlg.OK_Button.PerformClick()
+                      End Sub)
+        Click(F.Color_Select)
+        Assert.Equal({"Zentaza", "Night Shift"}, Config.Common.Color_Sets.Select(Function(C) C.Color_Set_Name).OrderByDescending(Function(N) N = "Zentaza").ToArray)
+    End Sub
+
+    <Fact>
+    Public Sub Header_Title_Is_Saved()
+        Start()
+        Dim Dlg = MyProject.Forms.Hdr_Titles
+        Dim Field As String = ""
+        On_Shown(Dlg, Sub()
+                          Field = Dlg.ListBox1.Text
+                          Dlg.Lbl_Title.Text = "Resident"
+                          Raise(Dlg.Lbl_Title, "OnLeave")
+                          Dlg.OK_Button.PerformClick()
+                      End Sub)
+        Click(F.Hdr_Titles_Btn)
+        Click(F.Save_Btn)
+        Assert.Equal("Resident", Config.Std.Field_Titles.First(Function(T) T.Field_Name = Field).Label_Title)
+    End Sub
+
+    <Fact>
+    Public Sub Logo_From_Image_Database_Is_Saved()
+        Start()
+        Dim Png As String = IO.Path.Combine(Common.SQL_Cls.DataDir, "Logo.png")
+        Using B As New Drawing.Bitmap(40, 20)
+            B.Save(Png, Drawing.Imaging.ImageFormat.Png)
+        End Using
+        Common_Module.Common.Insert_Config_Image_in_DB(Png, 50, True, -1)
+        Dim Dlg = MyProject.Forms.Choose_DB_Image
+        On_Shown(Dlg, Sub() Raise(Dlg.PictureBox1, "OnDoubleClick"))
+        Click(F.DB_Logo_Btn)
+        Click(F.Save_Btn)
+        Assert.Equal(Png, Config.Common.LogoFileName)
+    End Sub
+
+    <Fact>
+    Public Sub Interface_Settings_Are_Saved()
+        Start()
+        F.interface_name.Text = "QS/1 HL7"
+        F.Auto_Capture.Checked = True
+        Assert.True(F.TabControl1.TabPages.Contains(F.QS1_HL7))
+        Click(F.Save_Btn)
+        Assert.Equal("QS/1 HL7", Config.Common.Interface_Name)
+        Assert.Equal("AUTO", Config.Common.Extract_Manual_Pick)
+    End Sub
+
+    ' The designer opens behind the administrator password (Secure_Access), so the test starts it directly.
+    <Fact>
+    Public Sub Custom_Set_Designer_Saves_A_New_Set()
+        Start()
+        Dim Cs = MyProject.Forms.CS_Maker
+        Cs.Show()
+        Cs.cbo_Info.SelectedIndex = 1
+        Cs.tb_Text.Text = "Night"
+        Click(Cs.but_Add)
+        Dim Info As String = Cs.cbo_Info.Text
+        Answering("Night Labels", Sub() Click(Cs.Save_Btn))
+        Cs.Close()
+        Assert.Equal("TOPHD/" & Info & "/Night", Query("DISPCUST", "SELECT C.SECTION || '/' || C.INFO || '/' || C.TEXT FROM CUSTOMSET C JOIN SETS S ON S.SET_NO = C.SET_NO WHERE S.SET_NAME = 'Night Labels'"))
+    End Sub
+
+    <Fact>
+    Public Sub Comm_Method_Is_Tried_And_Set()
+        Dim Srv As Process = Start_Servers(IO.Path.Combine(IO.Path.GetTempPath(), "zentaza_srv_" & Guid.NewGuid.ToString("N")))
+        Try
+            Start()
+            Dim Dlg = MyProject.Forms.Comm_Method
+            On_Shown(Dlg, Sub()
+                              Click(Dlg.Try_Ngrok)
+                              Dim Limit As Date = Now.AddSeconds(20)
+                              While Not Dlg.Set_NGrok.Visible AndAlso Now < Limit
+                                  Application.DoEvents()
+                              End While
+                              Click(Dlg.Set_NGrok)
+                              Dlg.Close()
+                          End Sub)
+            Click(F.SwitchWebServiceProviderToolStripMenuItem)
+            Assert.Equal("WG1", Query("DISPCFG", "SELECT VALUECHAR FROM LCL_CONFIG WHERE ITEM = 'COMM METHOD'"))
+        Finally
+            Environment.SetEnvironmentVariable("ZENTAZA_SERVER", Nothing)
+            Srv.Kill()
+        End Try
+    End Sub
+    ' Admin menu: the multi-user setting (behind Secure_Access, so started directly) lets a second copy run
+    ' while its folder exists, also after the configuration is read again.
+    <Fact>
+    Public Sub Multi_User_Setting_Allows_A_Second_Copy()
+        Start()
+        Dim Dlg = MyProject.Forms.MultiUser
+        On_Shown(Dlg, Sub()
+                          Dlg.Kind.Text = "DIRECTORY"
+                          Dlg.Path_Txt.Text = Common.SQL_Cls.DataDir
+                          Dlg.OK_Button.PerformClick()
+                      End Sub)
+        Dlg.ShowDialog()
+        Dim Cfg As Common.Non_SQL.Common_Config_Struc
+        Common_Module.Common.Exec_Load_Common_Config(Cfg, -1)
+        Assert.True(Common_Module.Cmn_NonSQL.Check_Multi_User_Allowed(Cfg.Multi_User))
     End Sub
 End Class

@@ -91,4 +91,44 @@ Public Class PTL_Tests
         Assert.NotEqual(Sent(0).Take(48), Sent(1).Take(48))
         T.Close()
     End Sub
+
+    ' Job 3: replenishing drawer 45 asks for its drawer label; the scanned label lets the refill
+    ' be recorded in HIST_PTL_RACK with its batch.
+    <Fact>
+    Public Sub Replenish_Records_The_Refill()
+        Dev.Make_Devices("B,C,R,P")
+        Dim F = TestData.Start_With_Pack(Rack_Setup)
+        Dim P = Zentaza.My.MyProject.Forms.Pill_Rack
+        Dim V = Zentaza.My.MyProject.Forms.Replenish_Validation
+        Dim R = Zentaza.My.MyProject.Forms.Replenish
+        Dim Scan As EventHandler = Sub()
+                                       If Not V.Visible Then Return
+                                       V.Drawer_Barcode.Text = "12345678901$-$"
+                                       System.IO.File.AppendAllText("/tmp/014_dbg.log", "msg=" & V.MSg.Text & " msg2=" & V.Msg2.Text & " dr=" & V.DialogResult.ToString & " vis=" & V.Visible & vbLf)
+                                       If V.Visible Then V.Cancel_Button.PerformClick()
+                                   End Sub
+        Dim Refill As EventHandler = Sub()
+                                         If Not R.Visible Then Return
+                                         R.Batch.Text = "LOT7"
+                                         System.IO.File.AppendAllText("/tmp/014_dbg.log", "refill" & vbLf)
+                                         R.OK_Button.PerformClick()
+                                         System.IO.File.AppendAllText("/tmp/014_dbg.log", "refill ok vis=" & R.Visible & vbLf)
+                                     End Sub
+        Dim Open As EventHandler = Sub()
+                                       If Not P.Visible Then Return
+                                       P.Drawer_No.SelectedIndex = 44
+                                       P.Replenish_Button.PerformClick()
+                                       System.IO.File.AppendAllText("/tmp/014_dbg.log", "rack back " & TestData.Dialogs.Count & vbLf)
+                                       P.Cancel_Button.PerformClick()
+                                       System.IO.File.AppendAllText("/tmp/014_dbg.log", "rack closed " & P.Visible & vbLf)
+                                   End Sub
+        AddHandler V.VisibleChanged, Scan
+        AddHandler R.VisibleChanged, Refill
+        AddHandler P.VisibleChanged, Open
+        F.PillRackToolStripMenuItem.PerformClick()
+        RemoveHandler P.VisibleChanged, Open
+        RemoveHandler R.VisibleChanged, Refill
+        RemoveHandler V.VisibleChanged, Scan
+        Assert.Equal("45|12345678901|LOT7", TestData.Query(Main_Module.Common.History_DataBase, "SELECT DRAWER_NO || '|' || NDC || '|' || BATCH FROM HIST_PTL_RACK"))
+    End Sub
 End Class

@@ -114,6 +114,8 @@ Public Class RptConfig_Tests
         Dim Big As String = Path.Combine(Global.Common.SQL_Cls.DataDir, "big.png")
         Zentaza.My.Resources.Resources.info.Save(Small)
         File.WriteAllBytes(Big, New Byte(1000000) {})
+        ' Mono's file window otherwise opens on the folder it last used (or the Desktop), which may not exist.
+        Form1.OpenFileDialog1.InitialDirectory = Global.Common.SQL_Cls.DataDir
         For Each Picked In {Small, Big}
             TestData.On_Modal(Sub(F) TestData.Pick_File(Form1.OpenFileDialog1, Picked), "DialogForm")
             If Picked = Big Then TestData.On_Modal(Sub(F) F.DialogResult = DialogResult.OK, "MessageBoxForm")

@@ -74,4 +74,34 @@ Public Class VFA_Tests
         Assert.Equal("Yellow", Cfg.Visual_Filler_Aid_Colors(0).Color)
         Assert.Equal("0", TestData.Query(Main_Module.Common.Config_DataBase, "SELECT COUNT(*) FROM LCL_CONFIG WHERE ITEM LIKE 'PTL_%COLOR%'"))
     End Sub
+
+    ' Job 4: with photos on and the camera calibrated, a photo taken for the picked med is stored
+    ' in HIST_PTL_PHOTO and Photo Search finds it again.
+    <Fact>
+    Public Sub Photo_Is_Stored_And_Found_By_Search()
+        Dim F = TestData.Start_With_Pack("INSERT INTO LCL_CONFIG (ITEM, VALUECHAR, VALUEINT) VALUES ('PTL_PHOTO', '', 1), ('CAMERA_GUID', '@device:stand-in#camera0', 0), ('CAMERA_CALIBRATION', '10|10|200|100', 0)")
+        F.DGV_Med.Rows(0).Selected = True
+        Application.DoEvents()
+        Dim P = Zentaza.My.MyProject.Forms.Show_Photo
+        Dim S = Zentaza.My.MyProject.Forms.Photo_Search
+        Dim Found As String = ""
+        Dim Driver As New Timer With {.Interval = 200}
+        AddHandler Driver.Tick, Sub()
+                                    If P.Visible AndAlso P.Validate_Btn.Visible Then P.Validate_Btn.PerformClick()
+                                    If S.Visible Then
+                                        S.PAtient_NAme.Text = "SMITH"
+                                        S.Search_Btn.PerformClick()
+                                        Found = String.Join(";", S.DGV_Patient.Rows.Cast(Of DataGridViewRow).Select(Function(R) R.Cells("DrugName").Value & "|" & R.Cells("MED_GUID").Value))
+                                        S.Close()
+                                    End If
+                                End Sub
+        Driver.Start()
+        Assert.True(F.Take_Photo_Btn.Visible And F.Take_Photo_Btn.Enabled, String.Join(";", TestData.Dialogs))
+        F.Take_Photo_Btn.PerformClick()
+        Assert.NotEqual("", TestData.Query(Main_Module.Common.History_DataBase, "SELECT PHOTO1 FROM HIST_PTL_PHOTO WHERE PACK_GUID = 'P1' AND MED_GUID = 'M1'"))
+        Assert.Equal("1", F.DGV_Med.Rows(0).Cells(3).Tag)
+        F.PhotoSearchToolStripMenuItem.PerformClick()
+        Driver.Dispose()
+        Assert.Equal("ASPIRIN|('M1')", Found)
+    End Sub
 End Class
