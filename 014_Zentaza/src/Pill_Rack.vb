@@ -934,9 +934,9 @@ Public Class Pill_Rack
                     If Replenish.ShowDialog = DialogResult.OK Then
                         Rack_Info = PTL_Rack.Item(i)
                         Rack_Info.Batch = Replenish.Batch.Text
-                        ' Converts from the picker text. Save_Config then keeps only month and
-                        ' year.
-                        Rack_Info.Expiry = Replenish.Expiry.Text
+                        ' The picker's date (its Text is empty under Mono once the dialog has
+                        ' closed). Save_Config then keeps only month and year.
+                        Rack_Info.Expiry = Replenish.Expiry.Value
                         Rack_Info.Pill_Bottle = Replenish.Pill_Bottle.Text
                         PTL_Rack.RemoveAt(i)
                         PTL_Rack.Insert(i, Rack_Info)

@@ -94,7 +94,15 @@ Public Class Config_Tests
         Dim Build As String = IO.Path.GetFullPath(IO.Path.Combine(AppContext.BaseDirectory, "../../../../build"))
         Start_Servers = Process.Start(New ProcessStartInfo("mono", String.Format("""{0}"" ""{1}"" {2} {3} {4}", IO.Path.Combine(Build, "Zentaza_Servers.exe"), Root, Port, Port + 1, Port + 2)) With {.UseShellExecute = False})
         Environment.SetEnvironmentVariable("ZENTAZA_SERVER", "http://127.0.0.1:" & Port)
-        Threading.Thread.Sleep(2000)
+        For Try_No As Integer = 1 To 100 ' until it listens
+            Threading.Thread.Sleep(200)
+            Try
+                Using C As New Net.Sockets.TcpClient("127.0.0.1", Port)
+                End Using
+                Exit For
+            Catch ex As Net.Sockets.SocketException
+            End Try
+        Next
     End Function
 
     Friend Shared Function Query(ByVal DB As String, ByVal Sql As String) As Object
@@ -443,16 +451,19 @@ Public Class Config_Tests
         Try
             Start()
             Dim Dlg = MyProject.Forms.Comm_Method
+            Dim Result As String = ""
             On_Shown(Dlg, Sub()
                               Click(Dlg.Try_Ngrok)
                               Dim Limit As Date = Now.AddSeconds(20)
                               While Not Dlg.Set_NGrok.Visible AndAlso Now < Limit
                                   Application.DoEvents()
                               End While
+                              Result = Dlg.Ngrok_Result.Text
                               Click(Dlg.Set_NGrok)
                               Dlg.Close()
                           End Sub)
             Click(F.SwitchWebServiceProviderToolStripMenuItem)
+            Assert.StartsWith("Valid Connection", Result)
             Assert.Equal("WG1", Query("DISPCFG", "SELECT VALUECHAR FROM LCL_CONFIG WHERE ITEM = 'COMM METHOD'"))
         Finally
             Environment.SetEnvironmentVariable("ZENTAZA_SERVER", Nothing)

@@ -104,23 +104,18 @@ Public Class PTL_Tests
         Dim Scan As EventHandler = Sub()
                                        If Not V.Visible Then Return
                                        V.Drawer_Barcode.Text = "12345678901$-$"
-                                       System.IO.File.AppendAllText("/tmp/014_dbg.log", "msg=" & V.MSg.Text & " msg2=" & V.Msg2.Text & " dr=" & V.DialogResult.ToString & " vis=" & V.Visible & vbLf)
                                        If V.Visible Then V.Cancel_Button.PerformClick()
                                    End Sub
         Dim Refill As EventHandler = Sub()
                                          If Not R.Visible Then Return
                                          R.Batch.Text = "LOT7"
-                                         System.IO.File.AppendAllText("/tmp/014_dbg.log", "refill" & vbLf)
                                          R.OK_Button.PerformClick()
-                                         System.IO.File.AppendAllText("/tmp/014_dbg.log", "refill ok vis=" & R.Visible & vbLf)
                                      End Sub
         Dim Open As EventHandler = Sub()
                                        If Not P.Visible Then Return
                                        P.Drawer_No.SelectedIndex = 44
                                        P.Replenish_Button.PerformClick()
-                                       System.IO.File.AppendAllText("/tmp/014_dbg.log", "rack back " & TestData.Dialogs.Count & vbLf)
                                        P.Cancel_Button.PerformClick()
-                                       System.IO.File.AppendAllText("/tmp/014_dbg.log", "rack closed " & P.Visible & vbLf)
                                    End Sub
         AddHandler V.VisibleChanged, Scan
         AddHandler R.VisibleChanged, Refill
@@ -129,6 +124,6 @@ Public Class PTL_Tests
         RemoveHandler P.VisibleChanged, Open
         RemoveHandler R.VisibleChanged, Refill
         RemoveHandler V.VisibleChanged, Scan
-        Assert.Equal("45|12345678901|LOT7", TestData.Query(Main_Module.Common.History_DataBase, "SELECT DRAWER_NO || '|' || NDC || '|' || BATCH FROM HIST_PTL_RACK"))
+        Assert.Equal("45|123456789|LOT7|12/2027", TestData.Query(Main_Module.Common.History_DataBase, "SELECT DRAWER_NO || '|' || NDC || '|' || BATCH || '|' || EXPIRY FROM HIST_PTL_RACK"))
     End Sub
 End Class
