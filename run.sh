@@ -34,6 +34,8 @@ case "${1:-}" in
     ;;
   *)
     name="$1"; shift
+    # BelviNix starts msiexec and sc.exe by name: their stand-ins come first on PATH.
+    export PATH="$ROOT/stubs/012_installer:$PATH"
     cd "$ROOT/build" && with_display mono "$name.exe" "$@"
     ;;
 esac

@@ -99,6 +99,27 @@ Public Class BelviNix_Tests
         File.Delete(Msi)
     End Sub
 
+    ' A client-server install under a standalone installer opens Invalid_Version; "Continue Anyway" goes on
+    ' (Close ends the program, checked by hand).
+    <Fact>
+    Public Sub Wrong_Edition_Asks_Before_Going_On()
+        Environment.SetEnvironmentVariable("ZENTAZA_INSTALL_DIR", Module1.ProgramDir)
+        Module1.Cur_Installed_Version_Type = "CS"
+        Dim Shown As String = ""
+        Dim T As New Windows.Forms.Timer With {.Interval = 100}
+        AddHandler T.Tick, Sub()
+                               Dim Dlg = Windows.Forms.Application.OpenForms.OfType(Of Invalid_Version).FirstOrDefault(Function(d) d.Visible)
+                               If Dlg Is Nothing Then Exit Sub
+                               T.Stop()
+                               Shown = Dlg.Controls.Find("Cur_Version", True)(0).Text & "/" & Dlg.Controls.Find("Installer_Version", True)(0).Text
+                               CType(Dlg.Controls.Find("OK_Button", True)(0), Windows.Forms.Button).PerformClick()
+                           End Sub
+        T.Start()
+        Call New Form1().Do_Tasks()
+        Assert.Equal("Client Server/Standalone", Shown)
+        Assert.False(Directory.Exists(Module1.ProgramDir))
+    End Sub
+
     <Fact>
     Public Sub Install_Sequence_Fails_When_The_Old_Files_Stay()
         Environment.SetEnvironmentVariable("ZENTAZA_INSTALL_DIR", Path.Combine(Root, "elsewhere"))

@@ -54,6 +54,7 @@ Public Class UAC_Tests
     Public Sub Installation_Tasks_Run_On_An_Empty_Data_Folder()
         Srv.New_DataDir()
         File.Delete(Path.Combine(Global.Common.SQL_Cls.DataDir, "DISPCFG.DB3"))
+        UAC_Module.Cmn_NonSQL = New Global.Common.Non_SQL                         ' relay addresses of this test's stand-in, as at a start
         Answer.Start()
         Dim F As New Form1
         F.Show()
@@ -65,6 +66,9 @@ Public Class UAC_Tests
         Assert.Equal("Main Street Pharmacy", Query("DISPCFG", "SELECT VALUECHAR FROM STORES WHERE ITEM = 'PHARMNAME'"))
         Assert.Equal(3L, Query("DISPSECU", "SELECT COUNT(*) FROM USERS WHERE USER_ID <= 3"))
         Assert.Contains("Can't add Full Control to Data Dir", F.Error_Box.Items.Cast(Of String))   ' Windows ACLs fail into the list
+        Dim Log As String = Path.Combine(Srv.Root, "received.log")               ' the comm-method probe posts POKE to the stand-in
+        Assert.True(Stub_Server.Wait_For(Function() File.Exists(Log) AndAlso File.ReadAllText(Log).Contains("POKE") AndAlso Query("DISPCFG", "SELECT VALUECHAR FROM LCL_CONFIG WHERE ITEM = 'COMM METHOD'") IsNot Nothing, 30))
+        Assert.Contains(Query("DISPCFG", "SELECT VALUECHAR FROM LCL_CONFIG WHERE ITEM = 'COMM METHOD'"), {"WG1", "WG2", "WP1"})
         F.Dispose()
     End Sub
 
