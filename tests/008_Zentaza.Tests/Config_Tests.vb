@@ -450,6 +450,8 @@ Public Class Config_Tests
         Dim Srv As Process = Start_Servers(IO.Path.Combine(IO.Path.GetTempPath(), "zentaza_srv_" & Guid.NewGuid.ToString("N")))
         Try
             Start()
+            ' The relay addresses are made when Non_SQL is made: remake it as a program started now would.
+            Common_Module.Cmn_NonSQL = New Global.Common.Non_SQL
             Dim Dlg = MyProject.Forms.Comm_Method
             Dim Result As String = ""
             On_Shown(Dlg, Sub()
