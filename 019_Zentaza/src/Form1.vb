@@ -72,7 +72,6 @@ Partial Public Class Form1
         ' Init Robot Port
         AddHandler Port_Timer.Tick, AddressOf Port_Timer_Tick
         Port_Timer.Enabled = True
-        Set_PTL_Status()
 
         ' Set Time range for printing
         Set_Handlers()
@@ -82,6 +81,8 @@ Partial Public Class Form1
 
         ' Reload Configurations if needed
         Reload_Config()
+        ' The robot status reads Yuy_In_Loc, so it is set once the configuration is loaded.
+        Set_PTL_Status()
         ' Colours come from the configuration just reloaded. Clearing first keeps a reload from
         ' appending a second copy.
         Qty_To_Color.Clear()

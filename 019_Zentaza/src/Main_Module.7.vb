@@ -66,6 +66,9 @@ Partial Module Main_Module
     End Sub
 
     Private Sub Pack_Set_CB_SelectedIndexChanged(sender As Object, e As EventArgs)
+        ' Mono raises this with -1 when the selected item is removed (Set_Robot_Filled_Status
+        ' removes and reinserts it); Windows does not, so that pass is skipped.
+        If Form1.Pack_Set_CB.SelectedIndex < 0 Then Exit Sub
         Curr_Pack_Set = Form1.Pack_Set_CB.SelectedIndex
         ' Pack_Set_Guids and Pack_Set_IDs must be in the same order as the combo items, because
         ' the selected index picks from both lists.
@@ -77,6 +80,8 @@ Partial Module Main_Module
             Read_FileData_for_PackSet_V6_Based_On_GUID2()
         End If
         Form1.Send_All_Packs.Visible = True
+        ' The status log (View_Logs) is of the selected pack.
+        Form1.Log_Status.Visible = True
         ' Sending all packs is offered only when no pack-set entry contains "(".
         For i As Integer = 0 To Form1.Pack_Set_CB.Items.Count - 1
             If Form1.Pack_Set_CB.Items.Item(i).ToString.Contains("(") Then

@@ -63,7 +63,7 @@ Public Class Reprint_Tests
         TestData.Start()
         Dim Tstmp As String = Format(Today.AddDays(-1).AddHours(12), "yyyy-MM-dd HH:mm:ss")
         TestData.Add_Printout(Tstmp, {})
-        TestData.Exec(Reprint_Module.Common.History_DataBase, "INSERT INTO VFA_PAGES (PACK_GUID, TSTAMP, ADD_HDR) VALUES ('P1', '" & Tstmp & "', '0');" &
+        Test_DB.Exec(Reprint_Module.Common.History_DataBase, "INSERT INTO VFA_PAGES (PACK_GUID, TSTAMP, ADD_HDR) VALUES ('P1', '" & Tstmp & "', '0');" &
             "INSERT INTO VFA_BLISTER (MED_GUID, PACK_GUID) VALUES ('M1', 'P1'); INSERT INTO VFA_BLISTER (MED_GUID, PACK_GUID) VALUES ('M2', 'P1');" &
             "INSERT INTO HIST_MEDS (GUID, RX_NO, NDC_NO, DRUG_NAME, CALL_TSTMP) VALUES ('M1', 'RX1', '12345678901', 'ASPIRIN', '" & Tstmp & "');" &
             "INSERT INTO HIST_MEDS (GUID, RX_NO, NDC_NO, DRUG_NAME, CALL_TSTMP) VALUES ('M2', 'RX2', '22345678901', 'TYLENOL', '" & Tstmp & "')")
@@ -82,9 +82,9 @@ Public Class Reprint_Tests
     <Fact>
     Public Sub Unhandled_Error_Is_Sent_To_The_Server()
         TestData.New_DataDir()
-        TestData.Exec(Reprint_Module.Common.Config_DataBase, "INSERT INTO LCL_CONFIG (ITEM, VALUECHAR, VALUEINT, CONFIG_NO) VALUES ('COMM METHOD', 'WG1', 0, -1)")
+        Test_DB.Exec(Reprint_Module.Common.Config_DataBase, "INSERT INTO LCL_CONFIG (ITEM, VALUECHAR, VALUEINT, CONFIG_NO) VALUES ('COMM METHOD', 'WG1', 0, -1)")
         Dim Root As String = Path.Combine(Global.Common.SQL_Cls.DataDir, "server")
-        Dim Server As Process = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(TestData.Build_Dir(), "Zentaza_Servers.exe") & """ """ & Root & """ " & TestData.Server_Port.ToString & " " & (TestData.Server_Port + 1).ToString) With {.UseShellExecute = False})
+        Dim Server As Process = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(Test_DB.Build_Dir(), "Zentaza_Servers.exe") & """ """ & Root & """ " & TestData.Server_Port.ToString & " " & (TestData.Server_Port + 1).ToString & " " & (TestData.Server_Port + 2).ToString) With {.UseShellExecute = False})
         Try
             Threading.Thread.Sleep(2000)
             Dim Thr As New Thread_Unhandled
@@ -109,7 +109,7 @@ Public Class Reprint_Tests
         Dim Tstmp As String = "2026-12-10 10:00:00.00"
         Dim Pack As String = New String("A"c, 32)
         TestData.Add_Printout(Tstmp, {}, True)
-        TestData.Exec(Reprint_Module.Common.History_DataBase, "INSERT INTO VFA_PAGES (FILENO, PACK_GUID, PACK_ID, PACK_DATES, TSTAMP, ADD_HDR) VALUES ('F1.PDF', '" & Pack & "', 'K0001', 'Dec 01 - Dec 07', '" & Tstmp & "', '0')")
+        Test_DB.Exec(Reprint_Module.Common.History_DataBase, "INSERT INTO VFA_PAGES (FILENO, PACK_GUID, PACK_ID, PACK_DATES, TSTAMP, ADD_HDR) VALUES ('F1.PDF', '" & Pack & "', 'K0001', 'Dec 01 - Dec 07', '" & Tstmp & "', '0')")
         Dim QR = Global.Reprint.My.MyProject.Forms.QR_Search
         QR.Show()
         QR.TextBox1.Text = Pack
@@ -124,7 +124,7 @@ Public Class Reprint_Tests
     Public Sub Archive_Search_Lists_Matching_Patients()
         TestData.Start()
         For Each Name As String In {"SMITH, JOHN", "BROWN, ANNA"}
-            TestData.Exec(Reprint_Module.Common.Archive_DataBase, "INSERT INTO HISTORY (NAME, DATERANGE, FILENAME, LABEL_TYPE, CALL_TSTMP, F_LINE, FACILITY, BIRTHDATE) " &
+            Test_DB.Exec(Reprint_Module.Common.Archive_DataBase, "INSERT INTO HISTORY (NAME, DATERANGE, FILENAME, LABEL_TYPE, CALL_TSTMP, F_LINE, FACILITY, BIRTHDATE) " &
                 "VALUES ('" & Name & "', '2025/01/01 - 2025/01/07', 'A_" & Name.Substring(0, 1) & ".PDF', 'STD', '2025-01-01 10:00:00.00', 'F1', 'FAC1', '1950-02-02')")
         Next
         Dim Dlg = Global.Reprint.My.MyProject.Forms.Search_Dlg
@@ -169,7 +169,7 @@ Public Class Reprint_Tests
     <Fact>
     Public Sub Security_On_Without_Logged_On_User_Refuses()
         TestData.New_DataDir()
-        TestData.Exec(Reprint_Module.Common.Config_DataBase, "INSERT INTO CMN_CONFIG (ITEM, VALUECHAR, VALUEINT) VALUES ('SECURITY USE', 'True', 0)")
+        Test_DB.Exec(Reprint_Module.Common.Config_DataBase, "INSERT INTO CMN_CONFIG (ITEM, VALUECHAR, VALUEINT) VALUES ('SECURITY USE', 'True', 0)")
         Dim Boxes As New List(Of String)
         Dim Tmr As New Timer With {.Interval = 100}
         AddHandler Tmr.Tick, Sub()

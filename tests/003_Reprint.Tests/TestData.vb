@@ -10,14 +10,7 @@ Public Module TestData
     Public Const Server_Port As Integer = 18003
 
     Public Sub New_DataDir()
-        Dim Dir As String = Path.Combine(Path.GetTempPath(), "zentaza003_" & Guid.NewGuid.ToString("N"))
-        Directory.CreateDirectory(Dir)
-        Global.Common.SQL_Cls.DataDir = Dir
-        File.Copy(Path.Combine(Build_Dir(), "DISPDDL.DB3"), Path.Combine(Dir, "DISPDDL.DB3"))
-        Dim Cmn As New Global.Common.SQL_Cls(Nothing)
-        Cmn.Validate_SQlite_Config_DB()
-        Cmn.Validate_SQlite_Database(Cmn.History_DataBase)
-        Cmn.Validate_SQlite_Database(Cmn.Archive_DataBase)
+        Test_DB.New_DataDir("zentaza003_", Reprint_Module.Common.History_DataBase, Reprint_Module.Common.Archive_DataBase)
         Exec(Global.Common.SQL_Cls.SECURITY_DB, "INSERT INTO USERS (USER_ID, LOGON_USER_ID, USER_NAME, PASSWORD) VALUES (3,'Public','Public','Public')")
     End Sub
 
@@ -45,23 +38,6 @@ Public Module TestData
         For I As Integer = 0 To Meds.Length - 1
             Exec(Reprint_Module.Common.History_DataBase, "INSERT INTO HIST_FILEDATA (SEQ, FILE_SEQ, DATA) VALUES (" & (I + 2).ToString & ", 1, '" & Meds(I) & "')")
         Next
-    End Sub
-
-    Public Function Build_Dir() As String
-        Dim Build As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
-        Do Until File.Exists(Path.Combine(Build.FullName, "build", "DISPDDL.DB3"))
-            Build = Build.Parent
-        Loop
-        Return Path.Combine(Build.FullName, "build")
-    End Function
-
-    Public Sub Exec(Db As String, Sql As String)
-        Dim Cn As New Global.Common.SQL_Cls.SQL_Connectors(1)
-        Assert.True(Reprint_Module.Common.OpenConnection2(Cn.Conn, Db, True, True))
-        Cn.Cmd.CommandText = Sql
-        Cn.Cmd.ExecuteNonQuery()
-        Cn.Conn.Close()
-        Cn.Dispose()
     End Sub
 
     ' The decrypted lines of a job file the program wrote in DataDir.

@@ -1,6 +1,7 @@
 Imports Xunit
 
 Public Class MedInfo_Tests
+    Implements IClassFixture(Of Server_Fixture)
 
     ' Set before any test method is compiled: the runtime may build Medinfo_Module (and the server
     ' addresses) as soon as a method that uses it is compiled.
@@ -8,15 +9,8 @@ Public Class MedInfo_Tests
         Environment.SetEnvironmentVariable("ZENTAZA_SERVER", "http://127.0.0.1:" & TestData.Server_Port.ToString)
     End Sub
 
-    ' The RxNav answers for one 11-digit NDC (tablet, schedule II, round white "LILLY").
-    Private Function RxNav_Drug() As Dictionary(Of String, String)
-        Return New Dictionary(Of String, String) From {
-            {"relatedndc.xml", "<rxnormdata><ndcInfoList><ndcInfo><ndc11>00002014101</ndc11><rxcui>1049621</rxcui><conceptName>Oxycodone 5 MG Oral Tablet</conceptName><tty>SCD</tty><status>active</status></ndcInfo></ndcInfoList></rxnormdata>"},
-            {"rxcui/1049621/property", "<rxnormdata><propConceptGroup><propConcept><propName>SCHEDULE</propName><propValue>CII</propValue></propConcept></propConceptGroup></rxnormdata>"},
-            {"rxcui", "<rxnormdata><idGroup><rxnormId>1049621</rxnormId></idGroup></rxnormdata>"},
-            {"rxcui/1049621/related", "<rxnormdata><relatedGroup><conceptGroup><conceptProperties><rxcui>1049621</rxcui><name>Oxycodone 5 MG Oral Tablet</name><synonym></synonym><tty>SCD</tty></conceptProperties></conceptGroup><conceptGroup><conceptProperties><rxcui>2</rxcui><name>Oral Tablet</name><synonym></synonym><tty>DF</tty></conceptProperties></conceptGroup></relatedGroup></rxnormdata>"},
-            {"ndcproperties", "<ndcPropertiesList><ndcProperties><propertyConceptList><propertyConcept><propName>COLOR</propName><propValue>C48325</propValue></propertyConcept><propertyConcept><propName>SHAPE</propName><propValue>C48348</propValue></propertyConcept><propertyConcept><propName>IMPRINT_CODE</propName><propValue>LILLY</propValue></propertyConcept><propertyConcept><propName>LABELER</propName><propValue>Eli Lilly</propValue></propertyConcept></propertyConceptList></ndcProperties></ndcPropertiesList>"}}
-    End Function
+    ' RxNav's product line for one 11-digit NDC (tablet, schedule II, round white "LILLY").
+    Private Const RxNav_Drug As String = "00002014101" & vbTab & "1049621" & vbTab & "Oxycodone 5 MG Oral Tablet" & vbTab & "SCD" & vbTab & "CII" & vbTab & "Oral Tablet" & vbTab & "C48325" & vbTab & "C48348" & vbTab & "LILLY" & vbTab & "Eli Lilly"
 
     ' Job 1: an NDC typed and looked up shows its fields, custom fields and active state.
     <Fact>
@@ -47,8 +41,8 @@ Public Class MedInfo_Tests
         End Using
         Assert.Equal({"Update Successfull !"}, TestData.Boxes)
         Assert.Equal("", TestData.Form.NDC_Code.Text)
-        Assert.Contains("55555555501|NEWDRUG|BLUE OVAL|M|T", TestData.Query(Medinfo_Module.Common.Drug_DataBase, "SELECT NDC_NO, DRUG_NAME, DRUG_DESC, SOURCE, ACTIVE FROM NDC"))
-        Assert.Contains("D", TestData.Query("CFGUPDT", "SELECT COMPONENT FROM CONFIG_UPDT"))
+        Assert.Contains("55555555501|NEWDRUG|BLUE OVAL|M|T", Test_DB.Query(Medinfo_Module.Common.Drug_DataBase, "SELECT NDC_NO, DRUG_NAME, DRUG_DESC, SOURCE, ACTIVE FROM NDC"))
+        Assert.Contains("D", Test_DB.Query("CFGUPDT", "SELECT COMPONENT FROM CONFIG_UPDT"))
 
         TestData.Form.NDC_Code.Text = "55555555501"
         TestData.Form.Lookup_NDC.PerformClick()
@@ -66,7 +60,7 @@ Public Class MedInfo_Tests
         Assert.Equal("Inactive", TestData.Form.Active_Text.Text)
         Assert.False(TestData.Form.Drug_Desc.Enabled)
         Assert.False(TestData.Form.OK_Button.Enabled)
-        Assert.Equal({"F"}, TestData.Query(Medinfo_Module.Common.Drug_DataBase, "SELECT ACTIVE FROM NDC WHERE NDC_NO = '12345678901'"))
+        Assert.Equal({"F"}, Test_DB.Query(Medinfo_Module.Common.Drug_DataBase, "SELECT ACTIVE FROM NDC WHERE NDC_NO = '12345678901'"))
     End Sub
 
     ' Job 5: an NDC found nowhere locally is fetched from RxNav (name, form, schedule, description
@@ -74,12 +68,12 @@ Public Class MedInfo_Tests
     <Fact>
     Public Sub Unknown_NDC_Is_Fetched_From_RxNav()
         TestData.Start()
-        TestData.RxNav_Answers(RxNav_Drug())
+        TestData.RxNav_Products(RxNav_Drug)
         TestData.Form.NDC_Code.Text = "00002014101"
         TestData.Form.Lookup_NDC.PerformClick()
         Assert.Equal("Round, White Txt: LILLY", TestData.Form.Drug_Desc.Text)
         Assert.StartsWith("2", TestData.Form.CSA_Schedules.Text)
-        Dim Rows = TestData.Query(Medinfo_Module.Common.Drug_DataBase, "SELECT NDC_NO, DRUG_FORM, CSA_SCHEDULE, SOURCE FROM NDC ORDER BY NDC_NO")
+        Dim Rows = Test_DB.Query(Medinfo_Module.Common.Drug_DataBase, "SELECT NDC_NO, DRUG_FORM, CSA_SCHEDULE, SOURCE FROM NDC ORDER BY NDC_NO")
         Assert.Equal({"000020141|TAB|2|F", "00002014101|TAB|2|F"}, Rows)
         Assert.Contains("Oxycodone", TestData.Form.Drug_Name.Text, StringComparison.OrdinalIgnoreCase)
     End Sub
@@ -89,14 +83,14 @@ Public Class MedInfo_Tests
     <Fact>
     Public Sub NDC_Unknown_To_RxNav_Is_Reported()
         TestData.Start()
-        TestData.RxNav_Answers(New Dictionary(Of String, String))
+        TestData.RxNav_Products()
         Using Boxes = TestData.Answer_Boxes()
             TestData.Form.NDC_Code.Text = "99999999999"
             TestData.Form.Lookup_NDC.PerformClick()
         End Using
         Assert.Equal({"No Medication matches your criteria"}, TestData.Boxes)
         Assert.Equal("", TestData.Form.Drug_Name.Text)
-        Assert.Empty(TestData.Query(Medinfo_Module.Common.Drug_DataBase, "SELECT NDC_NO FROM NDC"))
+        Assert.Empty(Test_DB.Query(Medinfo_Module.Common.Drug_DataBase, "SELECT NDC_NO FROM NDC"))
     End Sub
     ' Job 4: a webcam picture (the stand-in camera's frame) becomes the NDC's pill photo, stored in
     ' PILL_PHOTOS and flagged "P" in the NDC's manual status.
@@ -112,8 +106,8 @@ Public Class MedInfo_Tests
         Assert.NotNull(Cam.PictureBox1.Image)
         Cam.Save_Photo_Btn.PerformClick()
         Assert.NotNull(TestData.Form.Pill_Photo.Image)
-        Assert.Equal(1, TestData.Query(Medinfo_Module.Common.Pill_Photo_DataBase, "SELECT COUNT(*) FROM PILL_PHOTOS").Count)
-        Assert.Contains("P", TestData.Query(Medinfo_Module.Common.Drug_DataBase, "SELECT MANUAL_STATUS FROM NDC WHERE NDC_NO = '12345678901'")(0))
+        Assert.Equal(1, Test_DB.Query(Medinfo_Module.Common.Pill_Photo_DataBase, "SELECT COUNT(*) FROM PILL_PHOTOS").Count)
+        Assert.Contains("P", Test_DB.Query(Medinfo_Module.Common.Drug_DataBase, "SELECT MANUAL_STATUS FROM NDC WHERE NDC_NO = '12345678901'")(0))
     End Sub
 
     ' Job 7: the batch/expiry report of the chosen patients is written as the DISPMANUAL job file.
@@ -121,7 +115,7 @@ Public Class MedInfo_Tests
     Public Sub Batch_Expiry_Report_Writes_The_Manual_Job_File()
         TestData.Start()
         Dim Tstmp As String = Format(Today.AddDays(-3), "yyyy-MM-dd HH:mm:ss")
-        TestData.Exec(Medinfo_Module.Common.History_DataBase, "INSERT INTO HISTORY (NAME, DATERANGE, FILENAME, LABEL_TYPE, CALL_TSTMP, F_LINE, FACILITY) VALUES ('SMITH, JOHN', 'D1', 'F1.PDF', 'STD', '" & Tstmp & "', 'F1,SMITH,JOHN,,1950-02-02', 'FAC1');" &
+        Test_DB.Exec(Medinfo_Module.Common.History_DataBase, "INSERT INTO HISTORY (NAME, DATERANGE, FILENAME, LABEL_TYPE, CALL_TSTMP, F_LINE, FACILITY) VALUES ('SMITH, JOHN', 'D1', 'F1.PDF', 'STD', '" & Tstmp & "', 'F1,SMITH,JOHN,,1950-02-02', 'FAC1');" &
             "INSERT INTO HIST_MEDS (CALL_TSTMP, RX_NO, BATCH, EXPIRY, DRUG_MFG, DRUG_NAME, NDC_NO, DRUG_DESC, GUID) VALUES ('" & Tstmp & "', 'RX1', 'B123', '12/2027', 'MFG', 'ASPIRIN', '12345678901', 'WHITE', 'G1')")
         Dim Dlg = Global.Zentaza.My.MyProject.Forms.PrintAll_Dialog
         Dlg.Show()
@@ -156,29 +150,25 @@ Public Class MedInfo_Tests
     <Fact>
     Public Sub Pill_Photo_Is_Sent_To_The_Web_Service()
         TestData.New_DataDir()
-        TestData.Exec(Medinfo_Module.Common.Config_DataBase, "INSERT INTO LCL_CONFIG (ITEM, VALUECHAR, VALUEINT, CONFIG_NO) VALUES ('COMM METHOD', 'WG1', 0, -1)")
+        Test_DB.Exec(Medinfo_Module.Common.Config_DataBase, "INSERT INTO LCL_CONFIG (ITEM, VALUECHAR, VALUEINT, CONFIG_NO) VALUES ('COMM METHOD', 'WG1', 0, -1)")
         TestData.Start(False)
-        TestData.RxNav_Answers(New Dictionary(Of String, String))
-        TestData.Posted.Clear()
+        TestData.RxNav_Products()
         Dim Thr As New Thread_Pill_Photo
         Thr.Send_Photo_in_Thread("12345678901", "FFD8FFE0")
         For i As Integer = 1 To 40
             If TestData.Posted.Count > 0 Then Exit For
             Threading.Thread.Sleep(250)
         Next
-        Dim Body As String = TestData.Posted.Single
-        Dim Msg As String = Body.Substring(Body.IndexOf("<Msg>") + 5, Body.IndexOf("</Msg>") - Body.IndexOf("<Msg>") - 5).Replace("&amp;", "&")
-        Assert.StartsWith("PILL_PHOTO##12345678901|FFD8FFE0##", Medinfo_Module.Cmn_NonSQL.AES_Decrypt(Msg))
+        Assert.StartsWith("PILL_PHOTO##12345678901|FFD8FFE0##", TestData.Posted.Single)
     End Sub
     ' Job 10: the unhandled-error window writes UNHANDLED.TXT and reports the error to the web
     ' service as an UNHANDLED_6.0 task.
     <Fact>
     Public Sub Unhandled_Error_Is_Filed_And_Sent()
         TestData.New_DataDir()
-        TestData.Exec(Medinfo_Module.Common.Config_DataBase, "INSERT INTO LCL_CONFIG (ITEM, VALUECHAR, VALUEINT, CONFIG_NO) VALUES ('COMM METHOD', 'WG1', 0, -1)")
+        Test_DB.Exec(Medinfo_Module.Common.Config_DataBase, "INSERT INTO LCL_CONFIG (ITEM, VALUECHAR, VALUEINT, CONFIG_NO) VALUES ('COMM METHOD', 'WG1', 0, -1)")
         TestData.Start(False)
-        TestData.RxNav_Answers(New Dictionary(Of String, String))
-        TestData.Posted.Clear()
+        TestData.RxNav_Products()
         Dim Win = Global.Zentaza.My.MyProject.Forms.Unhandled
         Win.Ex = New InvalidOperationException("Test failure")
         Win.Show()
@@ -189,9 +179,7 @@ Public Class MedInfo_Tests
         Next
         Win.Close()
         Assert.True(IO.File.Exists(IO.Path.Combine(Global.Common.SQL_Cls.DataDir, "UNHANDLED.TXT")))
-        Dim Body As String = TestData.Posted.Single
-        Dim Msg As String = Body.Substring(Body.IndexOf("<Msg>") + 5, Body.IndexOf("</Msg>") - Body.IndexOf("<Msg>") - 5).Replace("&amp;", "&")
-        Dim Text As String = Medinfo_Module.Cmn_NonSQL.AES_Decrypt(Msg)
+        Dim Text As String = TestData.Posted.Single
         Assert.StartsWith("UNHANDLED_6.0##", Text)
         Assert.Contains("Test failure", Text)
     End Sub
@@ -201,7 +189,7 @@ Public Class MedInfo_Tests
     Public Sub RxNav_Changes_Apply_Chosen_Values()
         TestData.Start()
         TestData.Add_NDC("00002014101", "OLD NAME", "OLD DESC")
-        TestData.RxNav_Answers(RxNav_Drug())
+        TestData.RxNav_Products(RxNav_Drug)
         TestData.Form.NDC_Code.Text = "00002014101"
         TestData.Form.Lookup_NDC.PerformClick()
         Dim Shown_Desc As String = ""

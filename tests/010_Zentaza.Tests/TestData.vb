@@ -1,6 +1,4 @@
 Imports System.IO
-Imports System.Net
-Imports System.Text
 Imports Xunit
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
@@ -17,19 +15,7 @@ Public Module TestData
     End Property
 
     Public Sub New_DataDir()
-        Dim Dir As String = Path.Combine(Path.GetTempPath(), "zentaza010_" & Guid.NewGuid.ToString("N"))
-        Directory.CreateDirectory(Dir)
-        Global.Common.SQL_Cls.DataDir = Dir
-        Dim Build As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
-        Do Until File.Exists(Path.Combine(Build.FullName, "build", "DISPDDL.DB3"))
-            Build = Build.Parent
-        Loop
-        File.Copy(Path.Combine(Build.FullName, "build", "DISPDDL.DB3"), Path.Combine(Dir, "DISPDDL.DB3"))
-        Dim Cmn As New Global.Common.SQL_Cls(Nothing)
-        Cmn.Validate_SQlite_Config_DB()
-        Cmn.Validate_SQlite_Database(Cmn.Drug_DataBase)
-        Cmn.Validate_SQlite_Database(Cmn.History_DataBase)
-        Cmn.Validate_SQlite_Database(Cmn.Pill_Photo_DataBase)
+        Test_DB.New_DataDir("zentaza010_", Medinfo_Module.Common.Drug_DataBase, Medinfo_Module.Common.History_DataBase, Medinfo_Module.Common.Pill_Photo_DataBase)
         Exec(Global.Common.SQL_Cls.SECURITY_DB, "INSERT INTO USERS (USER_ID, LOGON_USER_ID, USER_NAME, PASSWORD) VALUES (3,'Public','Public','Public')")
     End Sub
 
@@ -78,60 +64,47 @@ Public Module TestData
         Return Tmr
     End Function
 
-    Public Sub Exec(Db As String, Sql As String)
-        Dim Cn As New Global.Common.SQL_Cls.SQL_Connectors(1)
-        Assert.True(Medinfo_Module.Common.OpenConnection2(Cn.Conn, Db, True, True))
-        Cn.Cmd.CommandText = Sql
-        Cn.Cmd.ExecuteNonQuery()
-        Cn.Conn.Close()
-        Cn.Dispose()
+    ' The stand-in servers (build/Zentaza_Servers.exe, stubs/Servers) on Server_Port: RxNav answers come from
+    ' Server_Root\rxnav_ndc.tsv and the web service's messages are kept, decrypted, in Server_Root\received.log.
+    ' One server serves the whole test class; Server_Fixture stops it.
+    Public ReadOnly Server_Root As String = Path.Combine(Path.GetTempPath(), "zentaza010_srv_" & Guid.NewGuid.ToString("N"))
+    Private Server As Process
+    Public Sub RxNav_Products(ParamArray Lines As String())
+        Directory.CreateDirectory(Server_Root)
+        File.WriteAllLines(Path.Combine(Server_Root, "rxnav_ndc.tsv"), Lines)
+        File.Delete(Path.Combine(Server_Root, "received.log"))
+        If Server IsNot Nothing Then Exit Sub
+        Server = Process.Start(New ProcessStartInfo("mono", String.Format("""{0}"" ""{1}"" {2} {3} {4}", Path.Combine(Test_DB.Build_Dir(), "Zentaza_Servers.exe"), Server_Root, Server_Port, Server_Port + 1, Server_Port + 2)) With {.UseShellExecute = False})
+        For i As Integer = 1 To 100
+            Try
+                Using C As New Net.Sockets.TcpClient("127.0.0.1", Server_Port)
+                End Using
+                Exit For
+            Catch ex As Net.Sockets.SocketException
+                Threading.Thread.Sleep(100)
+            End Try
+        Next
     End Sub
 
-    Public Function Query(Db As String, Sql As String) As List(Of String)
-        Dim Cn As New Global.Common.SQL_Cls.SQL_Connectors(1)
-        Dim Rows As New List(Of String)
-        Assert.True(Medinfo_Module.Common.OpenConnection2(Cn.Conn, Db, True, True))
-        Cn.Cmd.CommandText = Sql
-        Cn.Rdr = Cn.Cmd.ExecuteReader
-        While Cn.Rdr.Read
-            Rows.Add(String.Join("|", Enumerable.Range(0, Cn.Rdr.FieldCount).Select(Function(I) Cn.Rdr(I).ToString)))
-        End While
-        Cn.Rdr.Close()
-        Cn.Conn.Close()
-        Cn.Dispose()
-        Return Rows
+    Public Sub Stop_Server()
+        If Server Is Nothing Then Exit Sub
+        If Not Server.HasExited Then Server.Kill()
+        Server.WaitForExit()
+        Server = Nothing
+    End Sub
+
+    ' The web service messages the server took since the last RxNav_Products (fields joined by "##").
+    Public Function Posted() As List(Of String)
+        Dim Log As String = Path.Combine(Server_Root, "received.log")
+        If Not File.Exists(Log) Then Return New List(Of String)
+        Dim Records As String() = Text.RegularExpressions.Regex.Split(File.ReadAllText(Log), "(?m)^\d{4}-\d\d-\d\d \d\d:\d\d:\d\d ")
+        Return Records.Where(Function(R) R.StartsWith("STATS ")).Select(Function(R) R.Substring(6).TrimEnd()).ToList
     End Function
-
-    ' Answers RxNav requests on this machine with the XML of Answers (keyed by path after the host
-    ' name); any other path gets 404. Posts (the web service's messages) are kept in Posted. One
-    ' listener serves the whole run.
-    Public Posted As New List(Of String)
-    Private Listener As HttpListener
-    Private Current_Answers As New Dictionary(Of String, String)
-    Public Sub RxNav_Answers(Answers As Dictionary(Of String, String))
-        Current_Answers = Answers
-        If Listener IsNot Nothing Then Exit Sub
-        Listener = New HttpListener
-        Listener.Prefixes.Add("http://127.0.0.1:" & Server_Port.ToString & "/")
-        Listener.Start()
-        Dim T As New Threading.Thread(Sub()
-                                          Do
-                                              Dim Ctx = Listener.GetContext()
-                                              Dim Key As String = Ctx.Request.Url.AbsolutePath.Replace("/rxnav.nlm.nih.gov/REST/", "")
-                                              If Ctx.Request.HttpMethod = "POST" Then
-                                                  SyncLock Posted
-                                                      Posted.Add(New IO.StreamReader(Ctx.Request.InputStream).ReadToEnd())
-                                                  End SyncLock
-                                              ElseIf Current_Answers.ContainsKey(Key) Then
-                                                  Dim Body As Byte() = Encoding.UTF8.GetBytes(Current_Answers(Key))
-                                                  Ctx.Response.ContentType = "application/xml"
-                                                  Ctx.Response.OutputStream.Write(Body, 0, Body.Length)
-                                              Else
-                                                  Ctx.Response.StatusCode = 404
-                                              End If
-                                              Ctx.Response.Close()
-                                          Loop
-                                      End Sub) With {.IsBackground = True}
-        T.Start()
-    End Sub
 End Module
+
+Public Class Server_Fixture
+    Implements IDisposable
+    Public Sub Dispose() Implements IDisposable.Dispose
+        TestData.Stop_Server()
+    End Sub
+End Class

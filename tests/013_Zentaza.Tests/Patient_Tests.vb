@@ -55,11 +55,11 @@ Public Class Patient_Tests
         Assert.True(Patient_Info_Module.PatientInfo.OK_Button.Enabled)
         Patient_Info_Module.PatientInfo.OK_Button.PerformClick()
 
-        Dim Pat = TestData.Query(Main_Module.Common.Manual_Interface_DataBase, "SELECT IDNO, FIRSTNAME, LASTNAME, SEX FROM PATIENT")
+        Dim Pat = Test_DB.Query(Main_Module.Common.Manual_Interface_DataBase, "SELECT IDNO, FIRSTNAME, LASTNAME, SEX FROM PATIENT")
         Assert.Equal({Patient_Info_Module.IDNO.ToString & "|Mary|Jones|F"}, Pat)
-        Dim Meds = TestData.Query(Main_Module.Common.Manual_Interface_DataBase, "SELECT IDNO, PILL_NO, RXNO, NAME, REPEATABILITY FROM MEDS")
+        Dim Meds = Test_DB.Query(Main_Module.Common.Manual_Interface_DataBase, "SELECT IDNO, PILL_NO, RXNO, NAME, REPEATABILITY FROM MEDS")
         Assert.Equal({Patient_Info_Module.IDNO.ToString & "|1|RX100|ASPIRIN|2"}, Meds)
-        Dim Log = TestData.Query(Main_Module.Common.History_DataBase, "SELECT FIELD, NEW_VALUE FROM MANUAL_LOG_DETAILS")
+        Dim Log = Test_DB.Query(Main_Module.Common.History_DataBase, "SELECT FIELD, NEW_VALUE FROM MANUAL_LOG_DETAILS")
         Assert.Contains("NEW PATIENT|Jones, Mary", Log)
     End Sub
 

@@ -4,7 +4,7 @@ Imports Xunit
 Public Class RptConfig_Tests
 
     Private Shared Function Reporting(ByVal Item As String) As List(Of String)
-        Return TestData.Query(Main_Module.Common.Config_DataBase, "SELECT ITEM, VALUECHAR, CONFIG_NO FROM REPORTING WHERE ITEM = '" & Item & "'")
+        Return Test_DB.Query(Main_Module.Common.Config_DataBase, "SELECT ITEM, VALUECHAR, CONFIG_NO FROM REPORTING WHERE ITEM = '" & Item & "'")
     End Function
 
     ' Jobs 1 and 4: a setting changed in Form1 is saved to REPORTING by Save and loads back.
@@ -17,7 +17,7 @@ Public Class RptConfig_Tests
         Assert.True(Form1.Save_Btn.Enabled)
         Form1.Save_Btn.PerformClick()
         Assert.Equal({"PHOTO MAR|" & Wanted & "|0"}, Reporting("PHOTO MAR"))
-        Assert.Equal(1, TestData.Query(Main_Module.Common.History_DataBase, "SELECT CONFIG_NAME FROM CFG_LOG").Count)
+        Assert.Equal(1, Test_DB.Query(Main_Module.Common.History_DataBase, "SELECT CONFIG_NAME FROM CFG_LOG").Count)
         Form1.MAR_Patient_Photo.Checked = Not Form1.MAR_Patient_Photo.Checked
         Main_Module.Load_Config(0)
         Assert.Equal(Wanted, Form1.MAR_Patient_Photo.Checked.ToString)
@@ -27,12 +27,12 @@ Public Class RptConfig_Tests
     <Fact>
     Public Sub Cancel_Answered_No_Leaves_Reporting_Unchanged()
         TestData.Start()
-        Dim Before = TestData.Query(Main_Module.Common.Config_DataBase, "SELECT ITEM, VALUECHAR FROM REPORTING ORDER BY ITEM")
+        Dim Before = Test_DB.Query(Main_Module.Common.Config_DataBase, "SELECT ITEM, VALUECHAR FROM REPORTING ORDER BY ITEM")
         Form1.MAR_Patient_Photo.Checked = Not Form1.MAR_Patient_Photo.Checked
         TestData.On_Modal(Sub(F) F.DialogResult = DialogResult.No)
         Form1.Cancel_Button.PerformClick()
         Assert.False(Form1.Visible)
-        Assert.Equal(Before, TestData.Query(Main_Module.Common.Config_DataBase, "SELECT ITEM, VALUECHAR FROM REPORTING ORDER BY ITEM"))
+        Assert.Equal(Before, Test_DB.Query(Main_Module.Common.Config_DataBase, "SELECT ITEM, VALUECHAR FROM REPORTING ORDER BY ITEM"))
     End Sub
 
     ' Job 2: two RxList fields are chosen; the field-change dialog on the second row changes that
@@ -68,7 +68,7 @@ Public Class RptConfig_Tests
         TestData.Start("INSERT INTO REPORTING (ITEM, VALUECHAR, VALUEINT, KEEP, CONFIG_NO) VALUES ('PROFILE AUTOMATIC','True',0,'N',0)")
         Assert.True(Form1.Profile_Automatic.Checked)
         Form1.MAR_Patient_Photo.Checked = Not Form1.MAR_Patient_Photo.Checked
-        Dim Printer = Process.Start(New ProcessStartInfo(Path.Combine(TestData.Build_Dir, "DispBatch.exe"), Global.Common.SQL_Cls.DataDir) With {.UseShellExecute = False})
+        Dim Printer = Process.Start(New ProcessStartInfo(Path.Combine(Test_DB.Build_Dir, "DispBatch.exe"), Global.Common.SQL_Cls.DataDir) With {.UseShellExecute = False})
         Try
             TestData.Raise(Form1.MAR_Preview, "OnClick", EventArgs.Empty)
             Assert.False(Form1.MAR_Preview.Enabled)
@@ -86,7 +86,7 @@ Public Class RptConfig_Tests
         Assert.Contains("=== ", File.ReadAllText(Path.Combine(Global.Common.SQL_Cls.DataDir, "DISPBATCH_PRINTED.LOG")))
         Assert.Equal({"PROFILE AUTOMATIC|True|0"}, Reporting("PROFILE AUTOMATIC"))
         Assert.Equal({"PHOTO MAR|" & Form1.MAR_Patient_Photo.Checked.ToString & "|0"}, Reporting("PHOTO MAR"))
-        Assert.Equal(1, TestData.Query(Main_Module.Common.Config_DataBase, "SELECT ITEM FROM PREVIEW").Count)
+        Assert.Equal(1, Test_DB.Query(Main_Module.Common.Config_DataBase, "SELECT ITEM FROM PREVIEW").Count)
     End Sub
 
     ' Job 6: switching to another configuration with a change pending asks; Yes saves it under
@@ -122,7 +122,7 @@ Public Class RptConfig_Tests
             TestData.Raise(Form1.MAr_Top_Image_Choose, "OnClick", EventArgs.Empty)
             Assert.Equal(If(Picked = Small, Small, ""), Form1.MAR_Top_Image.Text)
         Next
-        Assert.Equal({Small}, TestData.Query(Main_Module.Common.Image_DataBase, "SELECT FILENAME FROM IMAGES"))
+        Assert.Equal({Small}, Test_DB.Query(Main_Module.Common.Image_DataBase, "SELECT FILENAME FROM IMAGES"))
         Assert.True(Form1.Save_Btn.Enabled)
     End Sub
 

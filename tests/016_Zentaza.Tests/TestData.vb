@@ -6,27 +6,9 @@ Imports Xunit
 ' Each test gets its own DataDir with the databases RptConfig uses, built through the code's own
 ' schema path from the shipped DISPDDL.DB3; Start then opens Form1 as the program does.
 Public Class TestData
-    Public Shared ReadOnly Property Build_Dir As String
-        Get
-            Dim Build As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
-            Do Until File.Exists(Path.Combine(Build.FullName, "build", "DISPDDL.DB3"))
-                Build = Build.Parent
-            Loop
-            Return Path.Combine(Build.FullName, "build")
-        End Get
-    End Property
-
     Public Shared Function New_DataDir() As String
-        Dim Dir As String = Path.Combine(Path.GetTempPath(), "zentaza016_" & Guid.NewGuid.ToString("N"))
-        Directory.CreateDirectory(Dir)
-        Global.Common.SQL_Cls.DataDir = Dir
-        File.Copy(Path.Combine(Build_Dir, "DISPDDL.DB3"), Path.Combine(Dir, "DISPDDL.DB3"))
-        Dim Cmn As New Global.Common.SQL_Cls(Nothing)
-        Cmn.Validate_SQlite_Config_DB()
-        For Each Db In {Cmn.Drug_DataBase, Cmn.History_DataBase, Cmn.Image_DataBase}
-            Cmn.Validate_SQlite_Database(Db)
-        Next
-        Return Dir
+        Dim Cmn = Main_Module.Common
+        Return Test_DB.New_DataDir("zentaza016_", Cmn.Drug_DataBase, Cmn.History_DataBase, Cmn.Image_DataBase)
     End Function
 
     ' Form1 shown: its Load runs Initialize_Form.
@@ -72,30 +54,6 @@ Public Class TestData
     Public Shared Sub Raise(ByVal Ctl As Control, ByVal On_Method As String, ByVal Args As EventArgs)
         Ctl.GetType.GetMethod(On_Method, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Ctl, {Args})
     End Sub
-
-    Public Shared Sub Exec(ByVal Db As String, ByVal Sql As String)
-        Dim Cn As New Global.Common.SQL_Cls.SQL_Connectors(1)
-        Assert.True(Main_Module.Common.OpenConnection2(Cn.Conn, Db, True, True))
-        Cn.Cmd.CommandText = Sql
-        Cn.Cmd.ExecuteNonQuery()
-        Cn.Conn.Close()
-        Cn.Dispose()
-    End Sub
-
-    Public Shared Function Query(ByVal Db As String, ByVal Sql As String) As List(Of String)
-        Dim Cn As New Global.Common.SQL_Cls.SQL_Connectors(1)
-        Dim Rows As New List(Of String)
-        Assert.True(Main_Module.Common.OpenConnection2(Cn.Conn, Db, True, True))
-        Cn.Cmd.CommandText = Sql
-        Cn.Rdr = Cn.Cmd.ExecuteReader
-        While Cn.Rdr.Read
-            Rows.Add(String.Join("|", Enumerable.Range(0, Cn.Rdr.FieldCount).Select(Function(I) Cn.Rdr(I).ToString)))
-        End While
-        Cn.Rdr.Close()
-        Cn.Conn.Close()
-        Cn.Dispose()
-        Return Rows
-    End Function
 End Class
 
 Public Module Forms016

@@ -50,7 +50,10 @@ Public Class Robot_Tests
         Dialogs.Clear()
         Closer.Start()
         Dim F = Zentaza.My.MyProject.Forms.Form1
-        If F.Visible Then F.Dispose()
+        If F.Visible Then
+            F.DGV_Patient.ClearSelection()
+            F.Dispose()
+        End If
         F = Zentaza.My.MyProject.Forms.Form1
         F.Show()
         Application.DoEvents()
@@ -91,6 +94,7 @@ Public Class Robot_Tests
         Assert.Equal(28, Lines.Length)
         Assert.All(Lines, Sub(L) Assert.Contains("~0000000004521~", L))
         Assert.Equal("S", Query(Main_Module.Common.History_DataBase, "SELECT FILLED FROM VFA_PAGES WHERE PACK_GUID = 'P1'"))
+        Assert.Equal({"Pack Sent To Robot !"}, Dialogs)
 
         Dim Ack_File = Path.Combine(Ack, "BLIENT_ACK_1.txt")
         Robot_Writes(Ack_File, "0000000004521" & vbTab & "77" & vbTab & "C")
@@ -100,10 +104,72 @@ Public Class Robot_Tests
         Assert.False(File.Exists(Ack_File))
     End Sub
 
-    ' Job 3: a cassette list in the ack folder fills the inventory; the next list replaces it.
+    ' Job 5: the status log button of the selected pack opens View_Logs, listing that pack's
+    ' YUY_LOG rows (here the robot's acknowledgement).
+    <Fact>
+    Public Sub Status_Log_Lists_The_Pack_Log()
+        Dim F = Start()
+        Robot_Writes(Path.Combine(Ack, "BLIENT_ACK_1.txt"), "0000000004521" & vbTab & "77" & vbTab & "C")
+        Main_Module.ReProcess_Acknowledgements()
+        F.DGV_Patient.Rows(0).Selected = True
+        Application.DoEvents()
+        Assert.True(F.Log_Status.Visible)
+        Dim Logs = Zentaza.My.MyProject.Forms.View_Logs
+        Dim Rows As New List(Of String)
+        Dim Read As EventHandler = Sub()
+                                       For Each R As DataGridViewRow In Logs.DataGridView2.Rows
+                                           Rows.Add(R.Cells(2).Value & "|" & R.Cells(3).Value & "|" & R.Cells(4).Value)
+                                       Next
+                                       Logs.OK_Button.PerformClick()
+                                   End Sub
+        AddHandler Logs.Shown, Read
+        F.Log_Status.PerformClick()
+        RemoveHandler Logs.Shown, Read
+        Assert.Equal({"04521|77|Completed"}, Rows)
+    End Sub
+
+    ' Job 6: loading the configuration shows Config_Wait with its progress, then hides it; after
+    ' the idle time the log-off warning opens, and any activity restarts the count.
+    <Fact>
+    Public Sub Config_Wait_And_Auto_Logoff()
+        Dim F = Start()
+        Dim Wait = Zentaza.My.MyProject.Forms.Config_Wait
+        Dim Seen As New List(Of Boolean)
+        Dim Note As EventHandler = Sub() Seen.Add(Wait.Visible)
+        AddHandler Wait.VisibleChanged, Note
+        Main_Module.Reload_Config()
+        RemoveHandler Wait.VisibleChanged, Note
+        Assert.Equal({True, False}, Seen)
+        Assert.InRange(Wait.Config_Progress.Value, 40, 99)
+
+        Main_Module.Config.Common.Security_Auto_Logoff = 1
+        Dim Warn = Zentaza.My.MyProject.Forms.Auto_Logoff
+        Dim Asked As Integer = 0
+        Dim Keep_On As EventHandler = Sub()
+                                          Asked += 1
+                                          Warn.Cancel_Button.PerformClick()
+                                      End Sub
+        AddHandler Warn.Shown, Keep_On
+        For Tick = 1 To 29
+            Main_Module.Auto_Logoff_Timer_Tick(Nothing, EventArgs.Empty)
+        Next
+        F.Refresh_Btn.PerformClick()
+        Assert.Equal(0, Main_Module.Auto_Timer_Count)
+        For Tick = 1 To 30
+            Main_Module.Auto_Logoff_Timer_Tick(Nothing, EventArgs.Empty)
+        Next
+        RemoveHandler Warn.Shown, Keep_On
+        Main_Module.Config.Common.Security_Auto_Logoff = 0
+        Main_Module.Auto_Logoff_Timer.Stop()
+        Assert.Equal(1, Asked)
+    End Sub
+
+    ' Job 3: the start asks the robot for its cassettes; a cassette list in the ack folder fills
+    ' the inventory; the next list replaces it.
     <Fact>
     Public Sub Cassette_List_Loads_And_Is_Replaced()
         Start()
+        Assert.Equal("Request", File.ReadAllText(Directory.GetFiles(Drop, "CassetteReq_*.txt").Single).Trim)
         Robot_Writes(Path.Combine(Ack, "CassetteList_1.CSV"), "10" & vbTab & "12345678901" & vbTab & "ASPIRIN" & vbCrLf & "5" & vbTab & "22345678901" & vbTab & "TYLENOL")
         Main_Module.ReProcess_Inventory()
         Assert.Equal("2", Query(Main_Module.Common.Config_DataBase, "SELECT COUNT(*) FROM CMN_CONFIG WHERE ITEM = 'TALVORIA INVENTORY'"))
