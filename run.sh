@@ -23,6 +23,7 @@ case "${1:-}" in
   data)
     mkdir -p "$DATADIR/Restore"
     [ -f "$DATADIR/DISPDDL.DB3" ] || cp "$ROOT/build/DISPDDL.DB3" "$DATADIR/"
+    [ -f "$DATADIR/Translate2.txt" ] || cp "$ROOT/build/Translate2.txt" "$DATADIR/"
     cd "$ROOT/build" && with_display mono UAC_Zentaza.exe DB_UPGRADE
     ;;
   service)

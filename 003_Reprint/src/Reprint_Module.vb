@@ -61,6 +61,7 @@ Module Reprint_Module
                     usrProfile.Log_Security_Event(usrProfile.Log_Auto_Logoff, pUserProfile.User_Id, "REPRINTS", "")
                     End
                 End If
+                Reset_Auto_Logoff_Timer()
                 Reprint.Auto_Logoff_Timer.Start()
             End If
         End If

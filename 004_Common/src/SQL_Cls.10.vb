@@ -468,7 +468,7 @@ Trt:
             ' stays "V1".
             If Files(i).ToString.Trim.ToUpper > File Then
                 File = Files(i).ToString.Trim.ToUpper
-                Mx_File = Files(i).ToString.Trim.ToUpper
+                Mx_File = Files(i).ToString.Trim
             End If
         Next
 
@@ -490,7 +490,7 @@ Trt:
 
         If File_Prefix <> "" Then
             ' For example prefix "X_" turns "C:\DATA\EULA AGREEMENT - V3.RTF" into "C:\DATA\X_EULA
-            ' AGREEMENT - V3.RTF". The path stays upper case.
+            ' AGREEMENT - V3.RTF". The path keeps the file's own case.
             Mx_File = inf.DirectoryName & "\" & File_Prefix & inf.Name
         End If
         ' Extension must include its dot, for example ".PDF". Every ".RTF" in the path is

@@ -106,12 +106,14 @@ Module Medinfo_Module
             ' Stop the timer so ticks do not pile up while the dialog is open.
             MedInfo.Auto_Logoff_Timer.Stop()
 
-            ' Abort logs the event and ends the process. Any other result resumes the timer.
+            ' Abort logs the event and ends the process. Any other result starts the idle count
+            ' again and resumes the timer.
             If Auto_Logoff.ShowDialog() = DialogResult.Abort Then
                usrProfile.Log_Security_Event(usrProfile.Log_Auto_Logoff, pUserProfile.User_Id, "MED_INFO", "")
 
                End
             End If
+            Reset_Auto_Logoff_Timer()
             MedInfo.Auto_Logoff_Timer.Start()
          End If
       End If

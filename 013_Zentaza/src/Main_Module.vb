@@ -74,6 +74,7 @@ Module Main_Module
                     usrProfile.Log_Security_Event(usrProfile.Log_Auto_Logoff, pUserProfile.User_Id, "MANUAL_INTERFACE", "")
                     End
                 End If
+                Reset_Auto_Logoff_Timer()
                 Main.Auto_Logoff_Timer.Start()
             End If
         End If

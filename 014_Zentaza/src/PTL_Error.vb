@@ -16,7 +16,6 @@ Public Class PTL_Error
         ' Cancel, through Ignore and Continue or the close box.
         OK_Button.Enabled = False
         Retry.Visible = True
-        Status_Error.Text = ""
         Detail_Lbl.Visible = True
 
         ' if Device index = PTL_32 index

@@ -58,8 +58,8 @@ Partial Module Main_Module
                 usrProfile.Log_Security_Event(usrProfile.Log_Auto_Logoff, pUserProfile.User_Id, "REPORT SETTINGS", "")
                 End        'Terminate the application
             End If
-            ' The count is not reset here, so unless Reset_Auto_Logoff_Timer has run, the next
-            ' tick is still past the limit and shows the dialog again.
+            ' Keep working: the idle count starts again.
+            Reset_Auto_Logoff_Timer()
             Auto_Logoff_Timer.Start()
         End If
     End Sub

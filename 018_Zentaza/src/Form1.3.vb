@@ -56,10 +56,6 @@ Partial Public Class Form1
         Patient_Sort = Config.Common.PTL_Sort
         Patient_Sort_Order = Config.Common.PTL_Sort_Order
 
-        Load_History_Patient()
-        DGV_Med.Rows.Clear()
-        DGV_Patient.ClearSelection()
-
         Port_Timer.Enabled = True
 
         Dim j As Integer = 0
@@ -82,6 +78,8 @@ Partial Public Class Form1
         ' Zero or a negative value disables auto logoff, and then the elapsed handler is never
         ' attached.
         If Config.Common.Security_Auto_Logoff > 0 Then
+            ' Elapsed is raised on this window's thread, so Auto_Logoff is made and shown there.
+            Auto_Logoff_Timer.SynchronizingObject = Me
             Auto_Logoff_Timer.Enabled = True
             AddHandler Auto_Logoff_Timer.Elapsed, AddressOf Auto_Logoff_Timer_Tick
             pUserProfile = usrProfile.Validate_Authentification("LOGON")
@@ -91,6 +89,11 @@ Partial Public Class Form1
         Else
             Auto_Logoff_Timer.Enabled = False
         End If
+        ' The patient list is read in the background once the logon check above, which may ask with a
+        ' message box, is done: the reader's end fills the list and closes Data_Loading on the shown window.
+        Load_History_Patient()
+        DGV_Med.Rows.Clear()
+        DGV_Patient.ClearSelection()
         Form1_Resize(Me, Nothing)
         Clear_Matrix_View("28")
 

@@ -184,6 +184,9 @@ Partial Module Main_Module
                     Dim Groups_Filled As Integer = CInt(SQL.Cmd.ExecuteScalar)
                     SQL.Conn.Close()
                 End If
+                ' Selecting the pack set again below reloads DGV_Med without its quantities, so the
+                ' quantities for the rack stats are kept first.
+                Dim Med_Qtys As List(Of String) = Form1.DGV_Med.Rows.Cast(Of DataGridViewRow).Select(Function(R) R.Cells(2).Value.ToString).ToList
                 ' Result2 is the number of pages set to FILLED. Zero means no page matched the
                 ' pack GUIDs, or the database did not open.
                 If Result2 > 0 Then
@@ -228,7 +231,7 @@ Partial Module Main_Module
                         ' The quantity cell holds per-slot amounts separated by "|", and they are
                         ' summed; "1|0.5|1" gives 2.5. CSng uses the current culture and throws on
                         ' non-numeric text.
-                        Dim Qty_Bits() As String = Split(Form1.DGV_Med.Rows(x).Cells(2).Value.ToString, "|")
+                        Dim Qty_Bits() As String = Split(Med_Qtys(x), "|")
                         For Y1 As Integer = 0 To Qty_Bits.Length - 1
                             QTY += CSng(Qty_Bits(Y1))
                         Next

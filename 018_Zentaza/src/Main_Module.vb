@@ -208,7 +208,8 @@ Partial Module Main_Module
                 Auto_Logoff_Timer.Stop()
                 Dim Result As DialogResult = Auto_Logoff.ShowDialog
                 ' Abort logs the logoff under the board's name (VFA or pick-to-light) and then
-                ' ends the whole process with End. Any other result restarts the timer.
+                ' ends the whole process with End. Any other result (keep working) starts the idle
+                ' count again and restarts the timer.
                 If (Result = DialogResult.Abort) Then
                     If (Stats_Abbrev = "VFA") Then
                         usrProfile.Log_Security_Event(usrProfile.Log_Auto_Logoff, pUserProfile.User_Id, "VISUAL FILL BOARD", "")
@@ -217,6 +218,7 @@ Partial Module Main_Module
                     End If
                     End
                 End If
+                Reset_Auto_Logoff_Timer()
                 Auto_Logoff_Timer.Start()
 
             End If

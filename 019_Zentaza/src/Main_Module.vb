@@ -219,6 +219,7 @@ Partial Module Main_Module
                     usrProfile.Log_Security_Event(usrProfile.Log_Auto_Logoff, pUserProfile.User_Id, "DORREVIK", "")
                     End
                 End If
+                Reset_Auto_Logoff_Timer()
                 Auto_Logoff_Timer.Start()
             End If
         End If

@@ -111,13 +111,24 @@ Module Servers_Module
         Return Answer
     End Function
 
+    ' Common's key message builders always send Valid_Call (the 7th field) as True; a refusal carries False there.
+    Private Function Refuse(ByVal Payload As String, ByVal Del As String) As String
+        Dim Fields As String() = Split(Payload, Del)
+        Fields(6) = False.ToString
+        Return String.Join(Del, Fields)
+    End Function
+
     Private Function Soap_Reply(ByVal Body As String) As String
         Dim Start As Integer = Body.IndexOf("<Msg>") + 5
         Dim Payload As String = Body.Substring(Start, Body.IndexOf("</Msg>") - Start).Replace("&amp;", "&")
         Dim Fields As String() = Split(Cmn_NonSQL.AES_Decrypt(Payload).Replace("&lt;", "<").Replace("&gt;", ">"), "##")
         If Body.Contains("<Key_Message") Then
             Record("KEY", String.Join("##", Fields))
-            Return Cmn_NonSQL.Return_HTTP_Key_Msg(Key_Refusal(Fields(0)))
+            Dim Key_Reply As String = Cmn_NonSQL.Return_HTTP_Key_Msg(Key_Refusal(Fields(0)))
+            Dim Enc_At As Integer = Key_Reply.IndexOf("<Msg>") + 5
+            Dim Enc_Len As Integer = Key_Reply.IndexOf("</Msg>") - Enc_At
+            Dim Refused As String = Refuse(Cmn_NonSQL.AES_Decrypt(Key_Reply.Substring(Enc_At, Enc_Len).Replace("&amp;", "&")), "##")
+            Return Key_Reply.Substring(0, Enc_At) & Cmn_NonSQL.AES_Encrypt(Refused).Replace("&", "&amp;") & Key_Reply.Substring(Enc_At + Enc_Len)
         End If
         Record("STATS", String.Join("##", Fields))
         ' Common's builder makes the encrypted payload; the parser reads it inside <Zentaza_MessageResult>.
@@ -152,7 +163,7 @@ Module Servers_Module
                 Dim Fields As String() = Split(Msg, "{|}")
                 Dim Answer As String
                 If Msg.EndsWith("{|}KEY") Then
-                    Answer = Cmn_NonSQL.Return_Socket_Msg(Key_Refusal(Fields(0)))
+                    Answer = Cmn_NonSQL.AES_Encrypt(Refuse(Cmn_NonSQL.AES_Decrypt(Cmn_NonSQL.Return_Socket_Msg(Key_Refusal(Fields(0)))), "{|}"))
                 Else
                     Answer = Cmn_NonSQL.Return_Socket_Msg(Stats_Answer(Fields(0)))
                 End If

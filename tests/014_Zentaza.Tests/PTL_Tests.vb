@@ -126,4 +126,139 @@ Public Class PTL_Tests
         RemoveHandler V.VisibleChanged, Scan
         Assert.Equal("45|123456789|LOT7|12/2027", TestData.Query(Main_Module.Common.History_DataBase, "SELECT DRAWER_NO || '|' || NDC || '|' || BATCH || '|' || EXPIRY FROM HIST_PTL_RACK"))
     End Sub
+
+    ' Picks the pack's med as a user does, scanning drawer 45's label when asked.
+    Shared Sub Pick_Med(F As Form1)
+        Dim V = Zentaza.My.MyProject.Forms.Barcode_Validation
+        Dim Scan As EventHandler = Sub() If V.Visible Then V.Drawer_Barcode.Text = "12345678901$-$"
+        AddHandler V.VisibleChanged, Scan
+        F.DGV_Med.Rows(0).Selected = True
+        Application.DoEvents()
+        RemoveHandler V.VisibleChanged, Scan
+    End Sub
+
+    ' Job 6: swapping the colours of quantities 1 and 2 in the quantity colour dialog (menu) lights
+    ' the pack's cells in the new colours: quantity 1 (cell column 0) red, quantity 2 blue.
+    <Fact>
+    Public Sub Qty_Colours_Light_The_Board()
+        Dev.Make_Devices("B,C,R,P")
+        Dim F = TestData.Start_With_Pack()
+        Dim D = Zentaza.My.MyProject.Forms.Qty_Color_Cfg
+        Dim Swap As EventHandler = Sub()
+                                       If Not D.Visible Then Return
+                                       Dim One = D.ComboBox1.SelectedIndex
+                                       D.ComboBox1.SelectedIndex = D.ComboBox2.SelectedIndex
+                                       D.ComboBox2.SelectedIndex = One
+                                       D.OK_Button.PerformClick()
+                                   End Sub
+        AddHandler D.VisibleChanged, Swap
+        F.QtyToColorConfigToolStripMenuItem.PerformClick()
+        RemoveHandler D.VisibleChanged, Swap
+        F.DGV_Med.Rows(0).Selected = True
+        Application.DoEvents()
+        Assert.Equal({1, 0, 0, 0, 0, 1}, Board().Frames.Last.Take(6).Select(Function(B) CInt(B)))
+    End Sub
+
+    ' Jobs 9 and 7: marking the picked pack filled sets its pages filled and counts its 3 pills
+    ' against drawer 45, which the NDC usage report (Reporting menu) lists.
+    <Fact>
+    Public Sub Filled_Pack_Is_Counted_In_The_NDC_Usage_Report()
+        Dev.Make_Devices("B,C,R,P")
+        Dim F = TestData.Start_With_Pack(Rack_Setup)
+        Pick_Med(F)
+        F.Pack_filled.PerformClick()
+        Assert.Equal("Y", TestData.Query(Main_Module.Common.History_DataBase, "SELECT FILLED FROM VFA_PAGES WHERE PACK_GUID = 'P1'"))
+        Dim R = Zentaza.My.MyProject.Forms.Reports_PTL
+        Dim Lines As New List(Of String)
+        ' The page the preview shows, drawn without a printer.
+        Dim Report As EventHandler = Sub()
+                                         If Not R.Visible Then Return
+                                         R.Rpt_NDC_Usage.Checked = True
+                                         Try
+                                             If R.Check_NDC_Usage() Then
+                                                 Using Bmp As New Bitmap(850, 1100), G = Graphics.FromImage(Bmp)
+                                                     R.pd_PrintPage(Nothing, New Drawing.Printing.PrintPageEventArgs(G, New Rectangle(0, 0, 850, 1100), New Rectangle(0, 0, 850, 1100), New Drawing.Printing.PageSettings))
+                                                 End Using
+                                                 For Each I In CType(GetType(Reports_PTL).GetField("Report_Info_List", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(R), IList)
+                                                     Lines.Add(CStr(I.GetType.GetField("Line_Info").GetValue(I)))
+                                                 Next
+                                             End If
+                                         Finally
+                                             R.Close()
+                                         End Try
+                                     End Sub
+        AddHandler R.VisibleChanged, Report
+        F.ReportingToolStripMenuItem.PerformClick()
+        RemoveHandler R.VisibleChanged, Report
+        Assert.Contains("45|12345678901|ASPIRIN|3", String.Join("|", Lines))
+    End Sub
+
+    ' Job 3: associating a barcode with drawer 45 asks for the label text (from the drug's name),
+    ' prints a label whose QR code is the drawer's NDC with "$-$" (what scanning it gives), and
+    ' saves the barcode with the drawer.
+    <Fact>
+    Public Sub Drawer_Label_Carries_Its_QR_Code()
+        Dev.Make_Devices("B,C,R,P")
+        Dim F = TestData.Start_With_Pack(Rack_Setup.Replace("|12345678901|", "||"))
+        TestData.Exec(Main_Module.Common.Drug_DataBase, "INSERT INTO NDC (NDC_NO, DRUG_NAME, DRUG_DESC) VALUES ('123456789', 'ASPIRIN 81 MG', '81 MG TAB')")
+        Dim P = Zentaza.My.MyProject.Forms.Pill_Rack
+        Dim Q = Zentaza.My.MyProject.Forms.Ask_Barcode_Sub_Info
+        Dim Label_Text As String = "", QR As ZXing.Result = Nothing
+        Dim Ask As EventHandler = Sub()
+                                      If Not Q.Visible Then Return
+                                      Label_Text = Q.Drug_Name.Text & "|" & Q.Drug_Strength.Text
+                                      Q.OK_Button.PerformClick()
+                                  End Sub
+        Dim Associate As EventHandler = Sub()
+                                            If Not P.Visible Then Return
+                                            P.Drawer_No.SelectedIndex = 44
+                                            P.Barcode_Btn.PerformClick()
+                                            Using Bmp As New Bitmap(100, 100), G = Graphics.FromImage(Bmp)
+                                                G.Clear(Color.White)
+                                                P.Print_Drawer_Barcode(Nothing, New Drawing.Printing.PrintPageEventArgs(G, New Rectangle(0, 0, 100, 100), New Rectangle(0, 0, 100, 100), New Drawing.Printing.PageSettings))
+                                                QR = New ZXing.BarcodeReader().Decode(Bmp)
+                                            End Using
+                                            P.OK_Button.PerformClick()
+                                        End Sub
+        ' The printer choice is closed unanswered.
+        TestData.Close_Forms.Add("DialogForm")
+        AddHandler Q.VisibleChanged, Ask
+        AddHandler P.VisibleChanged, Associate
+        Try
+            F.PillRackToolStripMenuItem.PerformClick()
+        Finally
+            RemoveHandler P.VisibleChanged, Associate
+            RemoveHandler Q.VisibleChanged, Ask
+            TestData.Close_Forms.Remove("DialogForm")
+        End Try
+        Assert.Equal("ASPIRIN|81MG", Label_Text)
+        Assert.Equal("123456789$-$", QR?.Text)
+        Assert.Equal("123456789|2|F|123456789||12/2027|", TestData.Query(Main_Module.Common.Config_DataBase, "SELECT VALUECHAR FROM LCL_CONFIG WHERE ITEM = 'PTL_RACK_NDC' AND VALUEINT = 45"))
+    End Sub
+
+    ' Job 10: the rack unplugged, picking the med opens the device error dialog naming the rack and
+    ' the failure; with the rack back, Retry reconnects and OK goes on with the pick.
+    <Fact>
+    Public Sub Device_Error_Names_The_Device_And_Retry_Reconnects()
+        Dev.Make_Devices("B,C,R,P")
+        Dim F = TestData.Start_With_Pack(Rack_Setup)
+        Dim E = Zentaza.My.MyProject.Forms.PTL_Error
+        Dim Shown As String = "", Retried As String = ""
+        Dim Retry As EventHandler = Sub()
+                                        If Not E.Visible Then Return
+                                        Shown = E.Label1.Text & "|" & E.Error_Msg.Text & "|" & E.Status_Error.Text
+                                        Dev.Make_Devices("B,C,R,P")
+                                        E.Retry.PerformClick()
+                                        Retried = E.Error_Msg.Text
+                                        E.OK_Button.PerformClick()
+                                    End Sub
+        AddHandler E.VisibleChanged, Retry
+        Dev.Make_Devices("B,C")
+        Pick_Med(F)
+        RemoveHandler E.VisibleChanged, Retry
+        Assert.Equal("Pick-To-Light Rack Device Error|Cannot Open Device|DEVICE_NOT_FOUND", Shown)
+        Assert.Equal("Device Working Properly", Retried)
+        Assert.Equal(2, F.PTL_Rack.Device_No)
+        Assert.NotEmpty(Board().Frames)
+    End Sub
 End Class

@@ -166,7 +166,7 @@ Public Class RptConfig_Tests
     End Sub
 
     ' Job 9: with auto log-off at 1, the 30th idle second shows Auto_Logoff; keeping on works
-    ' restarts the timer. An edit starts the count again.
+    ' restarts the idle count and the timer. An edit starts the count again.
     <Fact>
     Public Sub Auto_Logoff_Asks_After_Idle_Limit()
         TestData.Start("INSERT INTO CMN_CONFIG (ITEM, VALUECHAR, VALUEINT, KEEP) VALUES ('SECURITY AUTO_LOGOFF','',1,'Y')")
@@ -185,6 +185,7 @@ Public Class RptConfig_Tests
             Main_Module.Auto_Logoff_Timer_Tick(Nothing, EventArgs.Empty)
         Next
         Assert.Equal(1, Asked)
+        Assert.Equal(0, Main_Module.Auto_Timer_Count)
         Assert.True(Main_Module.Auto_Logoff_Timer.Enabled)
         Main_Module.Auto_Logoff_Timer.Stop()
     End Sub

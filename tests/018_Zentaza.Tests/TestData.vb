@@ -18,11 +18,7 @@ Public Module TestData
         Dim Dir As String = Path.Combine(Path.GetTempPath(), "zentaza018_" & Guid.NewGuid.ToString("N"))
         Directory.CreateDirectory(Dir)
         Global.Common.SQL_Cls.DataDir = Dir
-        Dim Build As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
-        Do Until File.Exists(Path.Combine(Build.FullName, "build", "DISPDDL.DB3"))
-            Build = Build.Parent
-        Loop
-        File.Copy(Path.Combine(Build.FullName, "build", "DISPDDL.DB3"), Path.Combine(Dir, "DISPDDL.DB3"))
+        File.Copy(Path.Combine(Build_Dir(), "DISPDDL.DB3"), Path.Combine(Dir, "DISPDDL.DB3"))
         Dim Cmn As New Global.Common.SQL_Cls(Nothing)
         Cmn.Validate_SQlite_Config_DB()
         For Each Db In {Cmn.History_DataBase, Cmn.Stats_DataBase, Cmn.Drug_DataBase, Cmn.Archive_DataBase}
@@ -30,6 +26,14 @@ Public Module TestData
         Next
         Exec(Global.Common.SQL_Cls.SECURITY_DB, "INSERT INTO USERS (USER_ID, LOGON_USER_ID, USER_NAME, PASSWORD) VALUES (3,'Public','Public','Public')")
     End Sub
+
+    Public Function Build_Dir() As String
+        Dim Build As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
+        Do Until File.Exists(Path.Combine(Build.FullName, "build", "DISPDDL.DB3"))
+            Build = Build.Parent
+        Loop
+        Return Path.Combine(Build.FullName, "build")
+    End Function
 
     ' One patient, one pack P1 (pack id 4521) with ASPIRIN: 1 in case 1, 2 in case 2.
     Public Sub Add_Pack()

@@ -1,6 +1,14 @@
+Imports System.IO
 Imports Xunit
 
 Public Class VFA_Tests
+
+    Const Server_Port As Integer = 18180
+
+    ' Set before Main_Module is made: its Common names the web service from ZENTAZA_SERVER.
+    Public Sub New()
+        Environment.SetEnvironmentVariable("ZENTAZA_SERVER", "http://127.0.0.1:" & Server_Port.ToString)
+    End Sub
 
     ' Jobs 1, 2 and 5: at start the printed patient is listed; picking it loads its pack and med,
     ' picking the med shows the day grid; "Mark Packs as filled" writes VFA_PAGES.
@@ -103,5 +111,91 @@ Public Class VFA_Tests
         F.PhotoSearchToolStripMenuItem.PerformClick()
         Driver.Dispose()
         Assert.Equal("ASPIRIN|('M1')", Found)
+    End Sub
+
+    ' Job 8, config wait and auto log-off: the start loads the configuration behind Config_Wait (shown,
+    ' progress, hidden); with auto log-off at 1 minute the 30th idle second opens Auto_Logoff, keeping on
+    ' restarts the timer and the idle count, and activity on the window starts the idle count again.
+    <Fact>
+    Public Sub Config_Wait_At_Start_And_Auto_Logoff_After_Idle()
+        Dim Wait = Zentaza.My.MyProject.Forms.Config_Wait
+        Dim Seen As New List(Of Boolean)
+        Dim Note As EventHandler = Sub() Seen.Add(Wait.Visible)
+        AddHandler Wait.VisibleChanged, Note
+        Dim F = TestData.Start_With_Pack("INSERT INTO CMN_CONFIG (ITEM, VALUECHAR, VALUEINT, KEEP) VALUES ('SECURITY AUTO_LOGOFF', '', 1, 'Y')")
+        RemoveHandler Wait.VisibleChanged, Note
+        Assert.Equal({True, False}, Seen.Take(2))
+        Assert.Equal(99, Wait.Config_Progress.Value)
+
+        Assert.True(Main_Module.Auto_Logoff_Timer.Enabled)
+        Main_Module.Auto_Logoff_Timer.Stop()
+        Dim Warn = Zentaza.My.MyProject.Forms.Auto_Logoff
+        Dim Asked As Integer = 0
+        Dim Keep_On As EventHandler = Sub()
+                                          Asked += 1
+                                          Warn.Cancel_Button.PerformClick()
+                                      End Sub
+        AddHandler Warn.Shown, Keep_On
+        Try
+            F.Clr_Button.PerformClick()
+            For Tick = 1 To 29
+                Main_Module.Auto_Logoff_Timer_Tick(Nothing, EventArgs.Empty)
+            Next
+            Assert.Equal(0, Asked)
+            F.Clr_Button.PerformClick()
+            Assert.Equal(0, Main_Module.Auto_Timer_Count)
+            For Tick = 1 To 30
+                Main_Module.Auto_Logoff_Timer_Tick(Nothing, EventArgs.Empty)
+            Next
+            Assert.Equal(1, Asked)
+            Assert.True(Main_Module.Auto_Logoff_Timer.Enabled)
+            ' Keeping on starts the idle count again, so the next second does not ask again.
+            Assert.Equal(0, Main_Module.Auto_Timer_Count)
+        Finally
+            RemoveHandler Warn.Shown, Keep_On
+            Main_Module.Auto_Logoff_Timer.Stop()
+            Main_Module.Config.Common.Security_Auto_Logoff = 0
+        End Try
+    End Sub
+
+    ' Job 8, error reporting: an error that leaves a handler of the window (picking a patient in a damaged
+    ' history database) goes, as the message loop hands it on, to the program's UnhandledException handler,
+    ' which sends an UNHANDLED_6.0 report through Thread_Unhandled to the Zentaza web service (the stand-in
+    ' server). The window stays open.
+    <Fact>
+    Public Sub Unhandled_Error_Is_Reported_To_The_Server()
+        Dim F = TestData.Start_With_Pack("INSERT INTO LCL_CONFIG (ITEM, VALUECHAR, VALUEINT, CONFIG_NO) VALUES ('COMM METHOD', 'WG1', 0, -1)")
+        ' The program's application object: once made, its UnhandledException handler (My/ApplicationEvents.vb)
+        ' takes the errors the window's message loop hands on (Mono wires it to Application.ThreadException).
+        Dim App As New Zentaza.My.MyApplication
+        Dim Root As String = Path.Combine(Global.Common.SQL_Cls.DataDir, "server")
+        Dim Server As Process = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(TestData.Build_Dir(), "Zentaza_Servers.exe") & """ """ & Root & """ " & Server_Port & " " & (Server_Port + 1) & " " & (Server_Port + 2)) With {.UseShellExecute = False})
+        Try
+            TestData.Wait_For(Function()
+                                  Try
+                                      Using Probe As New Net.Sockets.TcpClient("127.0.0.1", Server_Port)
+                                          Return True
+                                      End Using
+                                  Catch
+                                      Return False
+                                  End Try
+                              End Function, 15)
+            TestData.Exec(Main_Module.Common.History_DataBase, "ALTER TABLE VFA_PAGES RENAME TO VFA_PAGES_DAMAGED")
+            F.DGV_Patient.ClearSelection()
+            Dim Err As Exception = Record.Exception(Sub() F.DGV_Patient.Rows(0).Selected = True)
+            Assert.NotNull(Err)
+            Application.OnThreadException(Err)
+            Dim Log As String = ""
+            TestData.Wait_For(Function()
+                                  If File.Exists(Path.Combine(Root, "received.log")) Then Log = File.ReadAllText(Path.Combine(Root, "received.log"))
+                                  Return Log.Contains("UNHANDLED_6.0")
+                              End Function, 10)
+            Assert.Contains("UNHANDLED_6.0##", Log)
+            Assert.Contains("{/}Visual Fill Board|SQL logic error", Log)
+            Assert.Contains("Read_VFA_Pack_Data", Log)
+            Assert.True(F.Visible)
+        Finally
+            Server.Kill()
+        End Try
     End Sub
 End Class
