@@ -10,7 +10,7 @@ Public Module TestData
     Public Const Server_Port As Integer = 18003
 
     Public Sub New_DataDir()
-        Test_DB.New_DataDir("zentaza003_", Reprint_Module.Common.History_DataBase, Reprint_Module.Common.Archive_DataBase)
+        Test_DB.New_DataDir("zentaza003_", Function(Cmn) {Cmn.History_DataBase, Cmn.Archive_DataBase})
         Exec(Global.Common.SQL_Cls.SECURITY_DB, "INSERT INTO USERS (USER_ID, LOGON_USER_ID, USER_NAME, PASSWORD) VALUES (3,'Public','Public','Public')")
     End Sub
 

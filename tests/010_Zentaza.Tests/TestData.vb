@@ -15,7 +15,7 @@ Public Module TestData
     End Property
 
     Public Sub New_DataDir()
-        Test_DB.New_DataDir("zentaza010_", Medinfo_Module.Common.Drug_DataBase, Medinfo_Module.Common.History_DataBase, Medinfo_Module.Common.Pill_Photo_DataBase)
+        Test_DB.New_DataDir("zentaza010_", Function(Cmn) {Cmn.Drug_DataBase, Cmn.History_DataBase, Cmn.Pill_Photo_DataBase})
         Exec(Global.Common.SQL_Cls.SECURITY_DB, "INSERT INTO USERS (USER_ID, LOGON_USER_ID, USER_NAME, PASSWORD) VALUES (3,'Public','Public','Public')")
     End Sub
 

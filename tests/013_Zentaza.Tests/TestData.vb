@@ -7,8 +7,7 @@ Imports Xunit
 ' the shipped DISPDDL.DB3, plus the Public user holding the MANUAL_INTERFACE function.
 Public Class TestData
     Public Shared Function New_DataDir() As String
-        Dim Cmn = Main_Module.Common
-        Dim Dir As String = Test_DB.New_DataDir("zentaza013_", Cmn.Manual_Interface_DataBase, Cmn.Drug_DataBase, Cmn.History_DataBase)
+        Dim Dir As String = Test_DB.New_DataDir("zentaza013_", Function(Cmn) {Cmn.Manual_Interface_DataBase, Cmn.Drug_DataBase, Cmn.History_DataBase})
         Exec(Global.Common.SQL_Cls.SECURITY_DB, "INSERT INTO USERS (USER_ID, LOGON_USER_ID, USER_NAME, PASSWORD) VALUES (3,'Public','Public','Public');" &
              "INSERT INTO USER_BY_ROLES (USER_ID, ROLE_ID) VALUES (3,3); INSERT INTO FUNCTIONS (FUNC_ID, FUNC_NAME) VALUES (10,'MANUAL_INTERFACE');" &
              "INSERT INTO FUNCTION_BY_ROLES (ROLE_ID, FUNC_ID) VALUES (3,10)")

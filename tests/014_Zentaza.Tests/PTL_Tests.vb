@@ -124,7 +124,7 @@ Public Class PTL_Tests
         RemoveHandler P.VisibleChanged, Open
         RemoveHandler R.VisibleChanged, Refill
         RemoveHandler V.VisibleChanged, Scan
-        Assert.Equal("45|123456789|LOT7|12/2027", TestData.Query(Main_Module.Common.History_DataBase, "SELECT DRAWER_NO || '|' || NDC || '|' || BATCH || '|' || EXPIRY FROM HIST_PTL_RACK"))
+        Assert.Equal("45|123456789|LOT7|12/2027", Test_DB.Query(Main_Module.Common.History_DataBase, "SELECT DRAWER_NO || '|' || NDC || '|' || BATCH || '|' || EXPIRY FROM HIST_PTL_RACK").Single)
     End Sub
 
     ' Picks the pack's med as a user does, scanning drawer 45's label when asked.
@@ -167,7 +167,7 @@ Public Class PTL_Tests
         Dim F = TestData.Start_With_Pack(Rack_Setup)
         Pick_Med(F)
         F.Pack_filled.PerformClick()
-        Assert.Equal("Y", TestData.Query(Main_Module.Common.History_DataBase, "SELECT FILLED FROM VFA_PAGES WHERE PACK_GUID = 'P1'"))
+        Assert.Equal("Y", Test_DB.Query(Main_Module.Common.History_DataBase, "SELECT FILLED FROM VFA_PAGES WHERE PACK_GUID = 'P1'").Single)
         Dim R = Zentaza.My.MyProject.Forms.Reports_PTL
         Dim Lines As New List(Of String)
         ' The page the preview shows, drawn without a printer.
@@ -200,7 +200,7 @@ Public Class PTL_Tests
     Public Sub Drawer_Label_Carries_Its_QR_Code()
         Dev.Make_Devices("B,C,R,P")
         Dim F = TestData.Start_With_Pack(Rack_Setup.Replace("|12345678901|", "||"))
-        TestData.Exec(Main_Module.Common.Drug_DataBase, "INSERT INTO NDC (NDC_NO, DRUG_NAME, DRUG_DESC) VALUES ('123456789', 'ASPIRIN 81 MG', '81 MG TAB')")
+        Test_DB.Exec(Main_Module.Common.Drug_DataBase, "INSERT INTO NDC (NDC_NO, DRUG_NAME, DRUG_DESC) VALUES ('123456789', 'ASPIRIN 81 MG', '81 MG TAB')")
         Dim P = Zentaza.My.MyProject.Forms.Pill_Rack
         Dim Q = Zentaza.My.MyProject.Forms.Ask_Barcode_Sub_Info
         Dim Label_Text As String = "", QR As ZXing.Result = Nothing
@@ -233,7 +233,7 @@ Public Class PTL_Tests
         End Try
         Assert.Equal("ASPIRIN|81MG", Label_Text)
         Assert.Equal("123456789$-$", QR?.Text)
-        Assert.Equal("123456789|2|F|123456789||12/2027|", TestData.Query(Main_Module.Common.Config_DataBase, "SELECT VALUECHAR FROM LCL_CONFIG WHERE ITEM = 'PTL_RACK_NDC' AND VALUEINT = 45"))
+        Assert.Equal("123456789|2|F|123456789||12/2027|", Test_DB.Query(Main_Module.Common.Config_DataBase, "SELECT VALUECHAR FROM LCL_CONFIG WHERE ITEM = 'PTL_RACK_NDC' AND VALUEINT = 45").Single)
     End Sub
 
     ' Job 10: the rack unplugged, picking the med opens the device error dialog naming the rack and

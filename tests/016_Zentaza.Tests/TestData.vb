@@ -7,8 +7,7 @@ Imports Xunit
 ' schema path from the shipped DISPDDL.DB3; Start then opens Form1 as the program does.
 Public Class TestData
     Public Shared Function New_DataDir() As String
-        Dim Cmn = Main_Module.Common
-        Return Test_DB.New_DataDir("zentaza016_", Cmn.Drug_DataBase, Cmn.History_DataBase, Cmn.Image_DataBase)
+        Return Test_DB.New_DataDir("zentaza016_", Function(Cmn) {Cmn.Drug_DataBase, Cmn.History_DataBase, Cmn.Image_DataBase})
     End Function
 
     ' Form1 shown: its Load runs Initialize_Form.

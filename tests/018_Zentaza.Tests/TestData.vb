@@ -15,25 +15,9 @@ Public Module TestData
     Private WithEvents Closer As New Timer With {.Interval = 300}
 
     Public Sub New_DataDir()
-        Dim Dir As String = Path.Combine(Path.GetTempPath(), "zentaza018_" & Guid.NewGuid.ToString("N"))
-        Directory.CreateDirectory(Dir)
-        Global.Common.SQL_Cls.DataDir = Dir
-        File.Copy(Path.Combine(Build_Dir(), "DISPDDL.DB3"), Path.Combine(Dir, "DISPDDL.DB3"))
-        Dim Cmn As New Global.Common.SQL_Cls(Nothing)
-        Cmn.Validate_SQlite_Config_DB()
-        For Each Db In {Cmn.History_DataBase, Cmn.Stats_DataBase, Cmn.Drug_DataBase, Cmn.Archive_DataBase}
-            Cmn.Validate_SQlite_Database(Db)
-        Next
+        Test_DB.New_DataDir("zentaza018_", Function(Cmn) {Cmn.History_DataBase, Cmn.Stats_DataBase, Cmn.Drug_DataBase, Cmn.Archive_DataBase})
         Exec(Global.Common.SQL_Cls.SECURITY_DB, "INSERT INTO USERS (USER_ID, LOGON_USER_ID, USER_NAME, PASSWORD) VALUES (3,'Public','Public','Public')")
     End Sub
-
-    Public Function Build_Dir() As String
-        Dim Build As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
-        Do Until File.Exists(Path.Combine(Build.FullName, "build", "DISPDDL.DB3"))
-            Build = Build.Parent
-        Loop
-        Return Path.Combine(Build.FullName, "build")
-    End Function
 
     ' One patient, one pack P1 (pack id 4521) with ASPIRIN: 1 in case 1, 2 in case 2.
     Public Sub Add_Pack()
@@ -95,21 +79,5 @@ Public Module TestData
             Threading.Thread.Sleep(20)
         Loop
         Return Done()
-    End Function
-
-    Public Sub Exec(Db As String, Sql As String)
-        Dim Cn As New Global.Common.SQL_Cls.SQL_Connectors(1)
-        Assert.True(Main_Module.Common.OpenConnection2(Cn.Conn, Db, True, True))
-        Cn.Cmd.CommandText = Sql
-        Cn.Cmd.ExecuteNonQuery()
-        Cn.Dispose()
-    End Sub
-
-    Public Function Query(Db As String, Sql As String) As String
-        Dim Cn As New Global.Common.SQL_Cls.SQL_Connectors(1)
-        Assert.True(Main_Module.Common.OpenConnection2(Cn.Conn, Db, True, True))
-        Cn.Cmd.CommandText = Sql
-        Query = If(Cn.Cmd.ExecuteScalar, "").ToString
-        Cn.Dispose()
     End Function
 End Module

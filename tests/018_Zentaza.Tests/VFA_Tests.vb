@@ -20,7 +20,7 @@ Public Class VFA_Tests
         Application.DoEvents()
         Assert.True(Main_Module.PTL_Matrix.Cast(Of Boolean).Count(Function(B) B) > 0)
         F.Pack_filled.PerformClick()
-        Assert.Equal("Y", TestData.Query(Main_Module.Common.History_DataBase, "SELECT FILLED FROM VFA_PAGES WHERE PACK_GUID = 'P1'"))
+        Assert.Equal("Y", Test_DB.Query(Main_Module.Common.History_DataBase, "SELECT FILLED FROM VFA_PAGES WHERE PACK_GUID = 'P1'").Single)
         Assert.Contains(TestData.Dialogs, Function(D) D.Contains("Packs Marked Complete"))
     End Sub
 
@@ -80,7 +80,7 @@ Public Class VFA_Tests
         Assert.Equal("QC", Cfg.Visual_Filler_Color_Use)
         Assert.Equal(6, Cfg.Visual_Filler_Aid_Colors.Count)
         Assert.Equal("Yellow", Cfg.Visual_Filler_Aid_Colors(0).Color)
-        Assert.Equal("0", TestData.Query(Main_Module.Common.Config_DataBase, "SELECT COUNT(*) FROM LCL_CONFIG WHERE ITEM LIKE 'PTL_%COLOR%'"))
+        Assert.Equal("0", Test_DB.Query(Main_Module.Common.Config_DataBase, "SELECT COUNT(*) FROM LCL_CONFIG WHERE ITEM LIKE 'PTL_%COLOR%'").Single)
     End Sub
 
     ' Job 4: with photos on and the camera calibrated, a photo taken for the picked med is stored
@@ -106,7 +106,7 @@ Public Class VFA_Tests
         Driver.Start()
         Assert.True(F.Take_Photo_Btn.Visible And F.Take_Photo_Btn.Enabled, String.Join(";", TestData.Dialogs))
         F.Take_Photo_Btn.PerformClick()
-        Assert.NotEqual("", TestData.Query(Main_Module.Common.History_DataBase, "SELECT PHOTO1 FROM HIST_PTL_PHOTO WHERE PACK_GUID = 'P1' AND MED_GUID = 'M1'"))
+        Assert.NotEqual("", Test_DB.Query(Main_Module.Common.History_DataBase, "SELECT PHOTO1 FROM HIST_PTL_PHOTO WHERE PACK_GUID = 'P1' AND MED_GUID = 'M1'").Single)
         Assert.Equal("1", F.DGV_Med.Rows(0).Cells(3).Tag)
         F.PhotoSearchToolStripMenuItem.PerformClick()
         Driver.Dispose()
@@ -169,7 +169,7 @@ Public Class VFA_Tests
         ' takes the errors the window's message loop hands on (Mono wires it to Application.ThreadException).
         Dim App As New Zentaza.My.MyApplication
         Dim Root As String = Path.Combine(Global.Common.SQL_Cls.DataDir, "server")
-        Dim Server As Process = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(TestData.Build_Dir(), "Zentaza_Servers.exe") & """ """ & Root & """ " & Server_Port & " " & (Server_Port + 1) & " " & (Server_Port + 2)) With {.UseShellExecute = False})
+        Dim Server As Process = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(Test_DB.Build_Dir(), "Zentaza_Servers.exe") & """ """ & Root & """ " & Server_Port & " " & (Server_Port + 1) & " " & (Server_Port + 2)) With {.UseShellExecute = False})
         Try
             TestData.Wait_For(Function()
                                   Try
@@ -180,7 +180,7 @@ Public Class VFA_Tests
                                       Return False
                                   End Try
                               End Function, 15)
-            TestData.Exec(Main_Module.Common.History_DataBase, "ALTER TABLE VFA_PAGES RENAME TO VFA_PAGES_DAMAGED")
+            Test_DB.Exec(Main_Module.Common.History_DataBase, "ALTER TABLE VFA_PAGES RENAME TO VFA_PAGES_DAMAGED")
             F.DGV_Patient.ClearSelection()
             Dim Err As Exception = Record.Exception(Sub() F.DGV_Patient.Rows(0).Selected = True)
             Assert.NotNull(Err)

@@ -26,20 +26,10 @@ Public Class Robot_Tests
     ' A DataDir built through the code's own schema path, the robot folders set in the preferences
     ' (YUY_IN_LOC, YUY_ACK_LOC), one robot-bound patient with pack P1 (id 04521), and the program started.
     Shared Function Start() As Form1
-        Dim Dir As String = Path.Combine(Path.GetTempPath(), "zentaza019_" & Guid.NewGuid.ToString("N"))
+        Dim Dir As String = Test_DB.New_DataDir("zentaza019_", Function(C) {C.History_DataBase, C.Stats_DataBase, C.Drug_DataBase})
         Drop = Path.Combine(Dir, "drop") : Ack = Path.Combine(Dir, "ack")
         Directory.CreateDirectory(Drop) : Directory.CreateDirectory(Ack)
-        Global.Common.SQL_Cls.DataDir = Dir
-        Dim Build As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
-        Do Until File.Exists(Path.Combine(Build.FullName, "build", "DISPDDL.DB3"))
-            Build = Build.Parent
-        Loop
-        File.Copy(Path.Combine(Build.FullName, "build", "DISPDDL.DB3"), Path.Combine(Dir, "DISPDDL.DB3"))
         Dim Cmn As New Global.Common.SQL_Cls(Nothing)
-        Cmn.Validate_SQlite_Config_DB()
-        For Each Db In {Cmn.History_DataBase, Cmn.Stats_DataBase, Cmn.Drug_DataBase}
-            Cmn.Validate_SQlite_Database(Db)
-        Next
         Exec(Cmn.Config_DataBase, "INSERT INTO LCL_CONFIG (ITEM, VALUECHAR, VALUEINT, KEEP, CONFIG_NO) VALUES ('YUY_IN_LOC', '" & Drop & "', -1, 'Y', -1);" &
              "INSERT INTO LCL_CONFIG (ITEM, VALUECHAR, VALUEINT, KEEP, CONFIG_NO) VALUES ('YUY_ACK_LOC', '" & Ack & "', -1, 'Y', -1)")
         Exec(Cmn.History_DataBase,
@@ -60,22 +50,6 @@ Public Class Robot_Tests
         Return F
     End Function
 
-    Shared Sub Exec(Db As String, Sql As String)
-        Dim Cn As New Global.Common.SQL_Cls.SQL_Connectors(1)
-        Assert.True(Main_Module.Common.OpenConnection2(Cn.Conn, Db, True, True))
-        Cn.Cmd.CommandText = Sql
-        Cn.Cmd.ExecuteNonQuery()
-        Cn.Dispose()
-    End Sub
-
-    Shared Function Query(Db As String, Sql As String) As String
-        Dim Cn As New Global.Common.SQL_Cls.SQL_Connectors(1)
-        Assert.True(Main_Module.Common.OpenConnection2(Cn.Conn, Db, True, True))
-        Cn.Cmd.CommandText = Sql
-        Query = String.Join(";", Enumerable.Range(0, 1).Select(Function(I) If(Cn.Cmd.ExecuteScalar, "").ToString))
-        Cn.Dispose()
-    End Function
-
     ' Jobs 1 and 2: the robot-bound patient is listed; sending its pack writes the fill script in the
     ' robot folder (one "~" line per med and blister, fillers up to 28 cells) and marks the pack sent;
     ' the robot's acknowledgement marks it filled, is logged and removed.
@@ -93,14 +67,14 @@ Public Class Robot_Tests
         Assert.Equal(2, Lines.Count(Function(L) L.Contains("~ASPIRIN~12345678901~")))
         Assert.Equal(28, Lines.Length)
         Assert.All(Lines, Sub(L) Assert.Contains("~0000000004521~", L))
-        Assert.Equal("S", Query(Main_Module.Common.History_DataBase, "SELECT FILLED FROM VFA_PAGES WHERE PACK_GUID = 'P1'"))
+        Assert.Equal("S", Test_DB.Query(Main_Module.Common.History_DataBase, "SELECT FILLED FROM VFA_PAGES WHERE PACK_GUID = 'P1'").Single)
         Assert.Equal({"Pack Sent To Robot !"}, Dialogs)
 
         Dim Ack_File = Path.Combine(Ack, "BLIENT_ACK_1.txt")
         Robot_Writes(Ack_File, "0000000004521" & vbTab & "77" & vbTab & "C")
         Main_Module.ReProcess_Acknowledgements()
-        Assert.Equal("Y", Query(Main_Module.Common.History_DataBase, "SELECT FILLED FROM VFA_PAGES WHERE PACK_GUID = 'P1'"))
-        Assert.Equal("Completed", Query(Main_Module.Common.History_DataBase, "SELECT STATUS FROM YUY_LOG WHERE YUY_PACK = '77'"))
+        Assert.Equal("Y", Test_DB.Query(Main_Module.Common.History_DataBase, "SELECT FILLED FROM VFA_PAGES WHERE PACK_GUID = 'P1'").Single)
+        Assert.Equal("Completed", Test_DB.Query(Main_Module.Common.History_DataBase, "SELECT STATUS FROM YUY_LOG WHERE YUY_PACK = '77'").Single)
         Assert.False(File.Exists(Ack_File))
     End Sub
 
@@ -172,10 +146,10 @@ Public Class Robot_Tests
         Assert.Equal("Request", File.ReadAllText(Directory.GetFiles(Drop, "CassetteReq_*.txt").Single).Trim)
         Robot_Writes(Path.Combine(Ack, "CassetteList_1.CSV"), "10" & vbTab & "12345678901" & vbTab & "ASPIRIN" & vbCrLf & "5" & vbTab & "22345678901" & vbTab & "TYLENOL")
         Main_Module.ReProcess_Inventory()
-        Assert.Equal("2", Query(Main_Module.Common.Config_DataBase, "SELECT COUNT(*) FROM CMN_CONFIG WHERE ITEM = 'TALVORIA INVENTORY'"))
+        Assert.Equal("2", Test_DB.Query(Main_Module.Common.Config_DataBase, "SELECT COUNT(*) FROM CMN_CONFIG WHERE ITEM = 'TALVORIA INVENTORY'").Single)
         Robot_Writes(Path.Combine(Ack, "CassetteList_2.CSV"), "7" & vbTab & "32345678901" & vbTab & "IBUPROFEN")
         Main_Module.ReProcess_Inventory()
-        Assert.Equal("323456789|IBUPROFEN", Query(Main_Module.Common.Config_DataBase, "SELECT GROUP_CONCAT(VALUECHAR) FROM CMN_CONFIG WHERE ITEM = 'TALVORIA INVENTORY'"))
+        Assert.Equal("323456789|IBUPROFEN", Test_DB.Query(Main_Module.Common.Config_DataBase, "SELECT GROUP_CONCAT(VALUECHAR) FROM CMN_CONFIG WHERE ITEM = 'TALVORIA INVENTORY'").Single)
     End Sub
     ' Job 4: the preferences save the robot folders and the filled-pack display where the program
     ' reads them back.

@@ -12,15 +12,16 @@ Public Module Test_DB
         Return Path.Combine(Build.FullName, "build")
     End Function
 
-    ' The configuration databases and each of Databases are validated (created) in the new folder.
-    Public Function New_DataDir(Prefix As String, ParamArray Databases As String()) As String
+    ' The configuration databases and each of Databases (names read from a SQL_Cls made once DataDir is
+    ' set) are validated (created) in the new folder.
+    Public Function New_DataDir(Prefix As String, Databases As Func(Of Global.Common.SQL_Cls, String())) As String
         Dim Dir As String = Path.Combine(Path.GetTempPath(), Prefix & Guid.NewGuid.ToString("N"))
         Directory.CreateDirectory(Dir)
         Global.Common.SQL_Cls.DataDir = Dir
         File.Copy(Path.Combine(Build_Dir(), "DISPDDL.DB3"), Path.Combine(Dir, "DISPDDL.DB3"))
         Dim Cmn As New Global.Common.SQL_Cls(Nothing)
         Cmn.Validate_SQlite_Config_DB()
-        For Each Db In Databases
+        For Each Db In Databases(Cmn)
             Cmn.Validate_SQlite_Database(Db)
         Next
         Return Dir
