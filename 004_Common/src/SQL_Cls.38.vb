@@ -322,6 +322,9 @@ Partial Public Class SQL_Cls
         Return Result
     End Function
 
+    ' Shared by SQLite_Connectors and SQL_Connectors: see their Dispose.
+    Friend Shared ReadOnly GC_Lock As New Object
+
     Public Class SQLite_Connectors
         Public Const Verify_Patient As Int32 = 1
         Public Enum Access_Type As Int32
@@ -380,8 +383,12 @@ Partial Public Class SQL_Cls
                 End Try
             End If
             Try
-                GC.Collect()
-                GC.WaitForPendingFinalizers()
+                ' Under Mono two threads waiting for the finalizers at once can both wait for ever; one
+                ' waits at a time.
+                SyncLock GC_Lock
+                    GC.Collect()
+                    GC.WaitForPendingFinalizers()
+                End SyncLock
             Catch ex As Exception
             End Try
         End Sub
@@ -446,8 +453,12 @@ Partial Public Class SQL_Cls
                 End Try
             End If
             Try
-                GC.Collect()
-                GC.WaitForPendingFinalizers()
+                ' Under Mono two threads waiting for the finalizers at once can both wait for ever; one
+                ' waits at a time.
+                SyncLock GC_Lock
+                    GC.Collect()
+                    GC.WaitForPendingFinalizers()
+                End SyncLock
             Catch ex As Exception
             End Try
         End Sub

@@ -42,13 +42,6 @@ Public Module TestData
             F = Zentaza.My.MyProject.Forms.Form1
         End If
         F.Show()
-        If Not Wait_For(Function() F.DGV_Patient.RowCount = 1) Then
-            ' Seen about once in three first starts on a loaded machine: the list stays empty. Start a new
-            ' window once, as a new run of the program does.
-            F.Dispose()
-            F = Zentaza.My.MyProject.Forms.Form1
-            F.Show()
-        End If
         Assert.True(Wait_For(Function() F.DGV_Patient.RowCount = 1), String.Join(";", Dialogs))
         F.DGV_Patient.Rows(0).Selected = True
         Assert.True(Wait_For(Function() F.DGV_Med.RowCount = 1), String.Join(";", Dialogs))
