@@ -539,7 +539,7 @@ Module Common_Module
                 Dim Resp As MsgBoxResult = MsgBox("Pill Photos will be downloaded from the Zentaza WebSite.  Click Ok to Continue", MsgBoxStyle.OkCancel)
                 If Resp = MsgBoxResult.Ok Then
                     Try
-                        Process.Start(SQL_Cls.ProgramDir + "\Pill_Photos_Updater.exe")
+                        Process.Start((SQL_Cls.ProgramDir + "\Pill_Photos_Updater.exe").Replace("\", IO.Path.DirectorySeparatorChar))
                     Catch ex As Exception
                         MsgBox("Could Not find the Program to Download the Pill Photos.")
                     End Try

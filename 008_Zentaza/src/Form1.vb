@@ -30,6 +30,8 @@ Partial Public Class Form1
         Tray_TabControl.DrawMode = TabDrawMode.OwnerDrawFixed
 
         Call Initialize_Form()
+        ' Errors that Common kept (ERROR.LOG marks them) are sent to the service once the configuration is read.
+        If IO.File.Exists(SQL_Cls.DataDir & "\ERROR.LOG") Then Call New Thread_Error().Send_Error_Messages(Config.Common)
         ' The connection counts as valid only when the test result splits into exactly four
         ' pipe-separated fields; a reply with no pipe gives one field and fails.
         Valid_Connection = Split(Common.Test_DBMS_Connection(), "|").Length = 4

@@ -150,7 +150,7 @@ Public Class Thread_Unhandled
     End Sub
     Public Sub Log_Unhandled(ByVal Msg As String)
         ' Appends, and creates the file if it does not exist.
-        Dim sw As StreamWriter = New StreamWriter("C:\ProgramData\Zentaza\Unhandled.log", True)
+        Dim sw As StreamWriter = New StreamWriter(SQL_Cls.DataDir & "\Unhandled.log", True)
         sw.WriteLine(Msg)
         sw.Close()
         sw.Dispose()

@@ -22,7 +22,11 @@ Public Class Config_Tests
         For Each Sql As String In Seed
             Query("DISPCFG", Sql)
         Next
-        MyProject.Forms.Form1 = Nothing
+        ' A form closed after ShowDialog is kept and raises no Shown again: each start lets go of every form
+        ' that the tests before left (Form1 too), so that a test that waits for a dialog gets a new one.
+        For Each P In MyProject.Forms.GetType.GetProperties
+            P.SetValue(MyProject.Forms, Nothing)
+        Next
         F.Show()
         Application.DoEvents()
     End Sub

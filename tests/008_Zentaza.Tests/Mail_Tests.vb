@@ -24,7 +24,6 @@ Public Class Mail_Tests
                 Net.ServicePointManager.ServerCertificateValidationCallback = Function() True
                 Environment.SetEnvironmentVariable("ZENTAZA_SMTP", "127.0.0.1:" & Port)
                 Assert.True(Wait_For(Function() File.Exists(Path.Combine(Root, "smtp.pfx")) AndAlso Accepts(Port)))
-                MyProject.Forms.Static_WSID = Nothing
                 Dim Dlg = MyProject.Forms.Static_WSID
                 Dlg.Show()
                 Config_Tests.Answering("me@pharmacy.example", Sub() Config_Tests.Click(Dlg.Send_Mail))
@@ -41,7 +40,7 @@ Public Class Mail_Tests
         End Using
     End Sub
 
-    Private Shared Function Accepts(ByVal Port As Integer) As Boolean
+    Friend Shared Function Accepts(ByVal Port As Integer) As Boolean
         Try
             Using C As New TcpClient("127.0.0.1", Port)
             End Using
@@ -51,7 +50,7 @@ Public Class Mail_Tests
         End Try
     End Function
 
-    Private Shared Function Wait_For(ByVal Done As Func(Of Boolean)) As Boolean
+    Friend Shared Function Wait_For(ByVal Done As Func(Of Boolean)) As Boolean
         Dim Limit As Date = Now.AddSeconds(30)
         While Not Done() AndAlso Now < Limit
             Application.DoEvents()
