@@ -50,8 +50,8 @@ Public Class Mail_Tests
         End Try
     End Function
 
-    Friend Shared Function Wait_For(ByVal Done As Func(Of Boolean)) As Boolean
-        Dim Limit As Date = Now.AddSeconds(30)
+    Friend Shared Function Wait_For(ByVal Done As Func(Of Boolean), Optional ByVal Seconds As Integer = 30) As Boolean
+        Dim Limit As Date = Now.AddSeconds(Seconds)
         While Not Done() AndAlso Now < Limit
             Application.DoEvents()
             Threading.Thread.Sleep(50)

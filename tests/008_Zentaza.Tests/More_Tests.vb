@@ -14,15 +14,6 @@ Public Class More_Tests
         End Get
     End Property
 
-    Private Shared Function Wait_For(ByVal Done As Func(Of Boolean), Optional ByVal Seconds As Integer = 30) As Boolean
-        Dim Limit As Date = Now.AddSeconds(Seconds)
-        While Not Done() AndAlso Now < Limit
-            Application.DoEvents()
-            Threading.Thread.Sleep(50)
-        End While
-        Return Done()
-    End Function
-
     ' Answers (Yes or OK) every message box that the code opens while Act runs and returns their texts.
     Private Shared Function Messages(ByVal Act As Action) As List(Of String)
         Dim Seen As New List(Of String)
@@ -80,13 +71,13 @@ Public Class More_Tests
             MyProject.Forms.Form1 = Nothing
             F.Show()
             Main_Module.Auto_Logoff_Timer.Stop()
-            Assert.True(Wait_For(Function() Not File.Exists(Global.Common.SQL_Cls.DataDir & "/ERROR.LOG")))
+            Assert.True(Mail_Tests.Wait_For(Function() Not File.Exists(Global.Common.SQL_Cls.DataDir & "/ERROR.LOG")))
             Assert.Contains("CATCH_ERROR_59", File.ReadAllText(Path.Combine(Root, "received.log")))
             Assert.Contains("Tray 9 missing", File.ReadAllText(Path.Combine(Root, "received.log")))
             Dim Dlg = MyProject.Forms.Unhandled
             Dim Sent As Boolean = False
             Config_Tests.On_Shown(Dlg, Sub()
-                                           Sent = Wait_For(Function() Dlg.OK_Button.Enabled)
+                                           Sent = Mail_Tests.Wait_For(Function() Dlg.OK_Button.Enabled)
                                            Dlg.Close() ' its OK button ends every DISP* process: not pressed here
                                        End Sub)
             Dim App = MyProject.Application ' the program's own application object, which the code has made already
@@ -177,8 +168,8 @@ Public Class More_Tests
             Config_Tests.On_Shown(Dlg, Sub()
                                            Dlg.E_SIGN_FirstName.Text = "Jane"
                                            Config_Tests.Click(Dlg.OK_Button)
-                                           Wait_For(Function() File.Exists(Path.Combine(Root, "received.log")) AndAlso File.ReadAllText(Path.Combine(Root, "received.log")).Contains("BAA"))
-                                           Wait_For(Function() False, 3)
+                                           Mail_Tests.Wait_For(Function() File.Exists(Path.Combine(Root, "received.log")) AndAlso File.ReadAllText(Path.Combine(Root, "received.log")).Contains("BAA"))
+                                           Mail_Tests.Wait_For(Function() False, 3)
                                            Dlg.Close()
                                        End Sub)
             F.Dflt_Ph_Phone.Text = "5559998888"
@@ -294,7 +285,7 @@ Public Class More_Tests
         Try
             Dim Asked = Messages(Sub() F.Use_Pill_Photos.Checked = True)
             Assert.Contains(Asked, Function(A) A.StartsWith("Pill Photos will be downloaded"))
-            Wait_For(Function()
+            Mail_Tests.Wait_For(Function()
                          For Each Dir_ As String In Directory.GetDirectories("/proc")
                              Dim Pid As Integer
                              If Not Integer.TryParse(Path.GetFileName(Dir_), Pid) Then Continue For
@@ -308,7 +299,7 @@ Public Class More_Tests
                          Return Child > 0
                      End Function, 10)
             Assert.True(Child > 0)
-            Wait_For(Function() False, 3) ' the updater loads and stays up (it ended at once when its path kept "\")
+            Mail_Tests.Wait_For(Function() False, 3) ' the updater loads and stays up (it ended at once when its path kept "\")
             Dim Running As Boolean = File.Exists("/proc/" & Child & "/stat") AndAlso Not File.ReadAllText("/proc/" & Child & "/stat").Contains(") Z ")
             If Running Then Process.GetProcessById(Child).Kill()
             Assert.True(Running)
