@@ -15,7 +15,11 @@ Public Class TestData
     End Function
 
     ' Data folder ready and the program started as Main does (Main_Startup_Tasks, then the list).
+    ' Main_Startup_Tasks starts Thread_Startup before any form exists, so xunit waits for that worker;
+    ' a Windows Forms context put in place by the first control (Mono) would take xunit's wait into a
+    ' message loop that never runs here, and the run would hang: no such context in these tests.
     Public Shared Sub Start()
+        WindowsFormsSynchronizationContext.AutoInstall = False
         New_DataDir()
         Main_Module.Can_Edit = False
         Main_Module.Can_Print = False
