@@ -105,23 +105,21 @@ Public Class Admin_Tests
         Config.Common.Security_Encrypt_At_Rest = True
         F.ToolStripMenuItem1.GetType().GetMethod("OnDropDownOpened", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(F.ToolStripMenuItem1, {EventArgs.Empty})
         Assert.False(F.EncryptionAtRestToolStripMenuItem.Checked)
-        Behind_Gate()
-        Dim Enc_Shown As Boolean = False
-        Config_Tests.On_Shown(MyProject.Forms.ENCRYPTION, Sub()
-                                                              Enc_Shown = True
-                                                              MyProject.Forms.ENCRYPTION.Close()
-                                                          End Sub)
-        Config_Tests.Click(F.EncryptionAtRestToolStripMenuItem)
-        Assert.True(Enc_Shown)
-        Behind_Gate()
-        Dim List_Shown As Boolean = False
-        Config_Tests.On_Shown(MyProject.Forms.Port_List, Sub()
-                                                             List_Shown = True
-                                                             MyProject.Forms.Port_List.Close()
-                                                         End Sub)
-        Config_Tests.Click(F.ViewListOfMySQLInstancesToolStripMenuItem)
-        Assert.False(List_Shown)
+        Assert.True(Opens_Behind_Gate(F.EncryptionAtRestToolStripMenuItem, MyProject.Forms.ENCRYPTION))
+        Assert.False(Opens_Behind_Gate(F.ViewListOfMySQLInstancesToolStripMenuItem, MyProject.Forms.Port_List))
     End Sub
+
+    ' Clicks an admin item behind the gate; tells whether Dlg was shown (and closes it).
+    Private Shared Function Opens_Behind_Gate(ByVal Item As ToolStripItem, ByVal Dlg As Form) As Boolean
+        Behind_Gate()
+        Dim Shown As Boolean = False
+        Config_Tests.On_Shown(Dlg, Sub()
+                                       Shown = True
+                                       Dlg.Close()
+                                   End Sub)
+        Config_Tests.Click(Item)
+        Return Shown
+    End Function
 
     ' A security log report is shown (Chooser) and mailed as an HTML table (eMAil_Selector,
     ' Rpt_to_HTML) to the mail server's stand-in of build/Zentaza_Servers.exe.
@@ -161,8 +159,7 @@ Public Class Admin_Tests
             Assert.Contains(">John Doe</td>", Text)
         Finally
             Environment.SetEnvironmentVariable("ZENTAZA_SMTP", Nothing)
-            Environment.SetEnvironmentVariable("ZENTAZA_SERVER", Nothing)
-            Srv.Kill()
+            Config_Tests.Stop_Servers(Srv)
         End Try
     End Sub
 

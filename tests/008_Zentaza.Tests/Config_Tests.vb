@@ -109,6 +109,12 @@ Public Class Config_Tests
         Next
     End Function
 
+    ' Stops what Start_Servers started and lets go of its address.
+    Friend Shared Sub Stop_Servers(ByVal Srv As Process)
+        Environment.SetEnvironmentVariable("ZENTAZA_SERVER", Nothing)
+        Srv.Kill()
+    End Sub
+
     Friend Shared Function Query(ByVal DB As String, ByVal Sql As String) As Object
         Dim Cnx As New Common.SQL_Cls.SQL_Connectors(1)
         Common_Module.Common.OpenConnection2(Cnx.Conn, DB, True, True)
@@ -343,8 +349,7 @@ Public Class Config_Tests
             Assert.Equal(1L, Query("DISPCUST", "SELECT COUNT(*) FROM SETS WHERE SET_NAME = 'Hilltop Pharmacy, Springfield, IL'"))
             Assert.Equal("Hilltop Pharmacy, Springfield, IL", F.Custom_SetName.Text)
         Finally
-            Environment.SetEnvironmentVariable("ZENTAZA_SERVER", Nothing)
-            Srv.Kill()
+            Stop_Servers(Srv)
         End Try
     End Sub
     <Fact>
@@ -472,8 +477,7 @@ Public Class Config_Tests
             Assert.StartsWith("Valid Connection", Result)
             Assert.Equal("WG1", Query("DISPCFG", "SELECT VALUECHAR FROM LCL_CONFIG WHERE ITEM = 'COMM METHOD'"))
         Finally
-            Environment.SetEnvironmentVariable("ZENTAZA_SERVER", Nothing)
-            Srv.Kill()
+            Stop_Servers(Srv)
         End Try
     End Sub
     ' Admin menu: the multi-user setting (behind Secure_Access, so started directly) lets a second copy run

@@ -94,9 +94,8 @@ Public Class More_Tests
             Assert.Contains("UNHANDLED_6.0", File.ReadAllText(Path.Combine(Root, "received.log")))
             Assert.Contains("Tray 3 jammed", File.ReadAllText(Path.Combine(Root, "received.log")))
         Finally
-            Environment.SetEnvironmentVariable("ZENTAZA_SERVER", Nothing)
+            Config_Tests.Stop_Servers(Srv)
             Common_Module.Common.Cmn_NonSQL = New Global.Common.Non_SQL
-            Srv.Kill()
         End Try
     End Sub
 
@@ -187,9 +186,8 @@ Public Class More_Tests
             Assert.Equal("", Failure)
             Assert.Contains("Business Associate Agreement, version 2", Shown_Text)
         Finally
-            Environment.SetEnvironmentVariable("ZENTAZA_SERVER", Nothing)
+            Config_Tests.Stop_Servers(Srv)
             Common_Module.Common.Cmn_NonSQL = New Global.Common.Non_SQL
-            Srv.Kill()
         End Try
     End Sub
 

@@ -17,12 +17,7 @@ Public Class PTL_Tests
     Public Sub Pack_Lights_Its_Cells_And_Drawer()
         Dev.Make_Devices("B,C,R,P")
         Dim F = TestData.Start_With_Pack(Rack_Setup)
-        Dim V = Zentaza.My.MyProject.Forms.Barcode_Validation
-        Dim Scan As EventHandler = Sub() If V.Visible Then V.Drawer_Barcode.Text = "12345678901$-$"
-        AddHandler V.VisibleChanged, Scan
-        F.DGV_Med.Rows(0).Selected = True
-        Application.DoEvents()
-        RemoveHandler V.VisibleChanged, Scan
+        Pick_Med(F)
         Assert.Equal(45, Dev.Devices(2).Lit_Drawer)
         Dim Frame = Board().Frames.Last
         Assert.Equal(49, Frame.Length)
