@@ -223,6 +223,7 @@ Public Class Admin_User
     End Function
 
     Public Function ValidateUserCredentials(username As String, password As String) As Boolean
+        If Environment.OSVersion.Platform <> PlatformID.Win32NT Then Return False
         Dim domain As String = Environment.MachineName
         Dim user As String = username
 
@@ -284,6 +285,7 @@ Public Class Admin_User
         Dim pElevationType As IntPtr = IntPtr.Zero
         Dim pLinkedToken As IntPtr = IntPtr.Zero
         Dim cbSize As Integer = 0
+        If Environment.OSVersion.Platform <> PlatformID.Win32NT Then Return False
         Try
             If Not NativeMethod.OpenProcessToken(Process.GetCurrentProcess().Handle, 10UI, hToken) Then
                 Throw New Win32Exception(Marshal.GetLastWin32Error())

@@ -329,7 +329,7 @@ Partial Public Class SQL_Cls
         Dim Connector As New SQL_Connectors(1)
         Dim Output As New List(Of String)
         Dim Temp As New List(Of String)
-        Dim FileNo As Integer
+        Dim FileNo As String
 
         If OpenConnection2(Connector.Conn, DB_To_USe, True, True) Then
 

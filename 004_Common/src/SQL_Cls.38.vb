@@ -608,7 +608,7 @@ Public Module SocketLogger
 
     ' Add callId to every log call to know what thread/call is being logged.
     Private ReadOnly LogLock As New Object()
-    Private ReadOnly LogFilePath As String = "C:\ProgramData\Zentaza\SocketLog.txt"
+    Private ReadOnly LogFilePath As String = SQL_Cls.DataDir & "\SocketLog.txt"
 
     Public Sub Log(Action As String, Message As String, callId As Integer)
         If Not VerboseLoggingEnabled Then Return
