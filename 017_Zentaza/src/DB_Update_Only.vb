@@ -66,6 +66,7 @@ Public Class DB_Update_Only
         Error_Count = Error_List.Count
         Error_List.AddRange(Common.Validate_SQlite_Database(Common.Stats_DataBase))
         Error_List.AddRange(Common.Validate_SQlite_Database(Common.Custom_DataBase))
+        Error_List.AddRange(Common.Validate_SQlite_Database("STDSETS"))
         Error_List.AddRange(Common.Validate_SQlite_Database(Common.Error_DataBase))
 
         If Error_List.Count = Error_Count Then

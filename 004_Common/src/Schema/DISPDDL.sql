@@ -2,8 +2,8 @@
 -- Validate_SQlite_Database, Create_SQLite_Table, ...). The build turns this text into
 -- DISPDDL.DB3 with sqlite3 (Schema.targets). DDL_DEF rows: COL_WIDTH 0 gives a bare type with an
 -- unquoted COL_DEFAULT; any other width gives TYPE ( width ) with a quoted default. KEY 'PRI'
--- columns form the primary key. STDSETS (008's standard sheet layouts) and MASTER_DRUG (downloaded
--- by 011) are data files: their tables are defined here, but no DB update creates them.
+-- columns form the primary key. MASTER_DRUG (downloaded by 011) is a data file: its table is defined
+-- here, but no DB update creates it.
 CREATE TABLE DDL_DEF (DB_NAME VARCHAR(50) NOT NULL, TB_NAME VARCHAR(50) NOT NULL, ENGINE VARCHAR(10) NOT NULL DEFAULT 'SQLITE', COL_NAME VARCHAR(50) NOT NULL, COL_TYPE VARCHAR(20) NOT NULL, COL_WIDTH INTEGER NOT NULL DEFAULT 0, COL_DEFAULT VARCHAR(50) NOT NULL DEFAULT '', KEY VARCHAR(3) NOT NULL DEFAULT '');
 CREATE TABLE INDEXES (DB_NAME VARCHAR(50) NOT NULL, TB_NAME VARCHAR(50) NOT NULL, INX_NAME VARCHAR(50) NOT NULL, COL_LIST VARCHAR(200) NOT NULL, ENGINE VARCHAR(10) NOT NULL DEFAULT 'SQLITE');
 CREATE TABLE DISPRESTORE (DB_NAME VARCHAR(50) NOT NULL, TB_NAME VARCHAR(50) NOT NULL);
@@ -187,6 +187,14 @@ INSERT INTO D VALUES
 ('DISPSTATS','STATS2','PRINT_TYPE','VARCHAR',20,'',''),
 ('DISPSTATS','STATS2','LAST_TSTMP','VARCHAR',25,'',''),
 ('DISPSTATS','STATS2','MOIS','VARCHAR',10,'','');
+-- DISPSTATS.STATS_DETAIL (the print counts of STATS2, one row a print; cleared with STATS2 after an upload)
+INSERT INTO D VALUES
+('DISPSTATS','STATS_DETAIL','MANUALL','INTEGER',0,'0',''),
+('DISPSTATS','STATS_DETAIL','REPRINT','INTEGER',0,'0',''),
+('DISPSTATS','STATS_DETAIL','AUTO','INTEGER',0,'0',''),
+('DISPSTATS','STATS_DETAIL','PRINT_TYPE','VARCHAR',20,'',''),
+('DISPSTATS','STATS_DETAIL','LAST_TSTMP','VARCHAR',25,'',''),
+('DISPSTATS','STATS_DETAIL','MOIS','VARCHAR',10,'','');
 -- DISPSTATS.PTL_RACK_STATS
 INSERT INTO D VALUES
 ('DISPSTATS','PTL_RACK_STATS','TSTAMP','VARCHAR',25,'',''),
