@@ -3,8 +3,9 @@
 ' Every second it takes the fill scripts Zentaza_<PACKID>_<ts>.txt from the drop folder ("~" fields, the
 ' pack id in field 19), "fills" them and answers with BLIENT_ACK_<n>.txt in the ack folder
 ' (pack id <TAB> robot pack number <TAB> C); a CassetteReq_<ts>.txt request is answered with
-' CassetteList_<ts>.CSV (qty <TAB> NDC <TAB> drug name per line) listing the drugs of the scripts it has
-' filled. Local folders only; it stops after [seconds] when given.
+' CassetteList_<ts>.CSV (cassette number <TAB> NDC <TAB> drug name per line) listing the drugs of the
+' scripts it has filled, each drug in its own cassette (1, 2, ... in the order first filled). Local
+' folders only; it stops after [seconds] when given.
 Module Robot_Standin
     Private ReadOnly Cassettes As New SortedDictionary(Of String, String())
 
@@ -19,12 +20,8 @@ Module Robot_Standin
                     Dim F = Line.Split("~"c)
                     If F.Length > 18 Then
                         Pack_ID = F(18)
-                        If F(6).Trim.Length >= 9 Then
-                            Dim Qty As Double = 0
-                            Double.TryParse(F(9), Qty)
-                            Dim Old As String() = Nothing
-                            If Cassettes.TryGetValue(F(6), Old) Then Qty += CDbl(Old(0))
-                            Cassettes(F(6)) = {Qty.ToString, F(5)}
+                        If F(6).Trim.Length >= 9 AndAlso Not Cassettes.ContainsKey(F(6)) Then
+                            Cassettes(F(6)) = {(Cassettes.Count + 1).ToString, F(5)}
                         End If
                     End If
                 Next
@@ -37,7 +34,7 @@ Module Robot_Standin
             For Each Request In IO.Directory.GetFiles(Drop, "CassetteReq_*.txt")
                 IO.File.Delete(Request)
                 IO.File.WriteAllText(IO.Path.Combine(Ack, "CassetteList_" & Now.ToString("yyyyMMddHHmmss") & ".CSV"),
-                                     String.Join(vbCrLf, Cassettes.Select(Function(C) CInt(C.Value(0)).ToString & vbTab & C.Key & vbTab & C.Value(1))))
+                                     String.Join(vbCrLf, Cassettes.Select(Function(C) C.Value(0) & vbTab & C.Key & vbTab & C.Value(1))))
             Next
             Threading.Thread.Sleep(1000)
         Loop

@@ -859,7 +859,7 @@ Partial Class Form1
         Me.FLineMed.Visible = False
         'Cassette
         Me.Cassette.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.None
-        DataGridViewCellStyle1.Font = New System.Drawing.Font("Microsoft Sans Serif", 21.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        DataGridViewCellStyle1.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Cassette.DefaultCellStyle = DataGridViewCellStyle1
         Me.Cassette.FillWeight = 10.0!
         Me.Cassette.Frozen = True

@@ -313,7 +313,7 @@ Partial Module Main_Module
                                             Form1.DGV_Med.Rows(Form1.DGV_Med.RowCount - 1).Cells("Mline").Value &= "||" & Temp_Line
                                             TmpMline = M_Line
                                         Else
-                                            Form1.DGV_Med.Rows.Add(M_Line.RX_Name, Temp_Line, -1, Nothing, "", Get_Cassette_NO(M_Line.Rx_NDCNo))
+                                            Form1.DGV_Med.Rows.Add(M_Line.RX_Name, Temp_Line, -1, Nothing, Get_Cassette_NO(M_Line.Rx_NDCNo))
                                             TmpMline = M_Line
                                         End If
                                     End If
@@ -434,7 +434,7 @@ Partial Module Main_Module
                                 TmpMline = M_Line
                             Else
                                 ' Unlike the file-based reader, the F line text goes in the fourth
-                                ' column and the cassette in the fifth.
+                                ' column.
                                 Form1.DGV_Med.Rows.Add(M_Line.RX_Name, M_lines(i), -1, F_Line_Txt, Get_Cassette_NO(M_Line.Rx_NDCNo))
                                 TmpMline = M_Line
                             End If

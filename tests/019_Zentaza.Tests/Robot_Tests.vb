@@ -139,14 +139,28 @@ Public Class Robot_Tests
     End Sub
 
     ' Job 3: the start asks the robot for its cassettes; a cassette list in the ack folder fills
-    ' the inventory; the next list replaces it.
+    ' the inventory and the pack grid draws each med's cassette number, whether its meds are read
+    ' from the history or from the label file; the next list replaces the inventory.
     <Fact>
     Public Sub Cassette_List_Loads_And_Is_Replaced()
-        Start()
+        Dim F = Start()
         Assert.Equal("Request", File.ReadAllText(Directory.GetFiles(Drop, "CassetteReq_*.txt").Single).Trim)
         Robot_Writes(Path.Combine(Ack, "CassetteList_1.CSV"), "10" & vbTab & "12345678901" & vbTab & "ASPIRIN" & vbCrLf & "5" & vbTab & "22345678901" & vbTab & "TYLENOL")
         Main_Module.ReProcess_Inventory()
         Assert.Equal("2", Test_DB.Query(Main_Module.Common.Config_DataBase, "SELECT COUNT(*) FROM CMN_CONFIG WHERE ITEM = 'TALVORIA INVENTORY'").Single)
+        For Each From_File In {False, True}
+            If From_File Then Exec(Main_Module.Common.History_DataBase, "DELETE FROM HIST_MEDS; INSERT INTO HIST_FILEDATA_ROOT (FILE_SEQ, FILENAME) VALUES (1, '1');" &
+                "INSERT INTO HIST_FILEDATA (SEQ, FILE_SEQ, DATA) VALUES (1, 1, 'F1,SMITH,JOHN,,1950-02-02,1 MAIN ST,,TOWN,ST,12345,,2026-12-10,7');" &
+                "INSERT INTO HIST_FILEDATA (SEQ, FILE_SEQ, DATA) VALUES (2, 1, 'M" & F.DGV_Med.Rows(0).Cells("MLine").Value & "')")
+            F.DGV_Patient.ClearSelection()
+            F.DGV_Patient.Rows(0).Selected = True
+            Application.DoEvents()
+            Assert.Equal("10", F.DGV_Med.Rows(0).Cells("Cassette").Value)
+            Dim Cell = F.DGV_Med.GetCellDisplayRectangle(F.Cassette.Index, 0, False)
+            Dim Shot As New Drawing.Bitmap(F.DGV_Med.Width, F.DGV_Med.Height)
+            F.DGV_Med.DrawToBitmap(Shot, New Drawing.Rectangle(0, 0, Shot.Width, Shot.Height))
+            Assert.Contains(0.0!, Enumerable.Range(Cell.Left + 2, Cell.Width - 4).Select(Function(X) Shot.GetPixel(X, Cell.Top + Cell.Height \ 2).GetBrightness))
+        Next
         Robot_Writes(Path.Combine(Ack, "CassetteList_2.CSV"), "7" & vbTab & "32345678901" & vbTab & "IBUPROFEN")
         Main_Module.ReProcess_Inventory()
         Assert.Equal("323456789|IBUPROFEN", Test_DB.Query(Main_Module.Common.Config_DataBase, "SELECT GROUP_CONCAT(VALUECHAR) FROM CMN_CONFIG WHERE ITEM = 'TALVORIA INVENTORY'").Single)
