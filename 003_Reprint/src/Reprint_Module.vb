@@ -439,8 +439,9 @@ Module Reprint_Module
                     PRRRTyPe = Connection.Rdr.Item(0)
                     If PRRRTyPe.Substring(0, 1).ToUpper = "F" Then
                         RecFound = False
-                        If Not F_Line_Found And NPrnStruc.Count > 0 AndAlso (NPrnStruc.Item(NPrnStruc.Count - 1).StartsWith("F") Or NPrnStruc.Item(NPrnStruc.Count - 1).StartsWith("T")) Then
+                        If Not F_Line_Found And NPrnStruc.Count > 0 AndAlso NPrnStruc.Item(NPrnStruc.Count - 1).StartsWith("I") Then
 
+                            NPrnStruc.RemoveAt(NPrnStruc.Count - 1)
                             NPrnStruc.RemoveAt(NPrnStruc.Count - 1)
                             NPrnStruc.RemoveAt(NPrnStruc.Count - 1)
 
@@ -465,8 +466,9 @@ Module Reprint_Module
                 End While
                 Connection.Rdr.Close()
 
-                If Not F_Line_Found And NPrnStruc.Count > 0 AndAlso (NPrnStruc.Item(NPrnStruc.Count - 1).StartsWith("F") Or NPrnStruc.Item(NPrnStruc.Count - 1).StartsWith("T")) Then
+                If Not F_Line_Found And NPrnStruc.Count > 0 AndAlso NPrnStruc.Item(NPrnStruc.Count - 1).StartsWith("I") Then
 
+                    NPrnStruc.RemoveAt(NPrnStruc.Count - 1)
                     NPrnStruc.RemoveAt(NPrnStruc.Count - 1)
                     NPrnStruc.RemoveAt(NPrnStruc.Count - 1)
 

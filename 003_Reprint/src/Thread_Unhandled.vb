@@ -138,7 +138,7 @@ Public Class Thread_Unhandled : Implements System.IDisposable
 	End Sub
 
 	Public Sub Log_Unhandled(ByVal Msg As String)
-		Dim SW As New StreamWriter("C:\ProgramData\Zentaza\Unhandled.log", True)
+		Dim SW As New StreamWriter(SQL_Cls.DataDir & "\Unhandled.log", True)
 		SW.WriteLine(Msg)
 		SW.Close()
 		SW.Dispose()

@@ -57,6 +57,39 @@ Public Class Reprint_Tests
         Assert.DoesNotContain(Lines, Function(L) L.Contains("ASPIRIN"))
     End Sub
 
+    ' Job 2, serial number list: a printout whose pack pages carry serials (their FILENO is the
+    ' printout's file name) gives the list job: marker, patient line, one header per serial, its meds.
+    <Fact>
+    Public Sub Serial_List_Is_Written_For_Serialized_Pages()
+        TestData.Start()
+        Dim Tstmp As String = "2026-12-10 10:00:00.00"
+        TestData.Add_Printout(Tstmp, {}, True)
+        Test_DB.Exec(Reprint_Module.Common.History_DataBase, "INSERT INTO VFA_PAGES (FILENO, PACK_GUID, PACK_DATES, TSTAMP, PAGENO, SERIAL) VALUES ('F1.PDF', 'P1', 'Dec 01 - Dec 07', '" & Tstmp & "', 1, 'S0001');" &
+            "INSERT INTO VFA_BLISTER (MED_GUID, PACK_GUID) VALUES ('M1', 'P1');" &
+            "INSERT INTO HIST_MEDS (GUID, RX_NO, NDC_NO, DRUG_NAME, CALL_TSTMP) VALUES ('M1', 'RX1', '12345678901', 'ASPIRIN', '" & Tstmp & "')")
+        Reprint_Module.Timer1_Tick(Nothing, Nothing)
+        Global.Reprint.My.MyProject.Forms.Reprint.DataGridView2.Rows(0).Selected = True
+        Global.Reprint.My.MyProject.Forms.Reprint.SN_List_Btn.PerformClick()
+        Dim Lines = TestData.Job_Lines(Global.Common.Non_SQL.DispReprint)
+        Assert.Equal({"T SERIAL_LIST", "F1,SMITH,JOHN,,1950-02-02", "HDR:### SMITH, JOHN### STD### FAC1### S0001### Dec 01 - Dec 07### SMITH, JOHN###NEW"}, Lines.Take(3))
+        Assert.Contains("ASPIRIN", Lines(3))
+    End Sub
+
+    ' Job 2, controlled drug report on a selection without a controlled med: the user is told and
+    ' no job goes to the printing program.
+    <Fact>
+    Public Sub Controlled_Report_Without_Controlled_Meds_Says_So()
+        TestData.Start()
+        TestData.Add_Printout("2026-12-10 10:00:00.00", {"M1,ASPIRIN,81 MG,WHITE ROUND,,,,,12345678901"}, True)
+        Reprint_Module.Timer1_Tick(Nothing, Nothing)
+        Global.Reprint.My.MyProject.Forms.Reprint.DataGridView2.Rows(0).Selected = True
+        Dim Tmr = TestData.Close_Boxes()
+        Global.Reprint.My.MyProject.Forms.Reprint.Ctrl_Drug_Button.PerformClick()
+        Tmr.Dispose()
+        Assert.Equal({"No Controlled Meds in the Selection"}, TestData.Boxes)
+        Assert.False(File.Exists(Global.Common.SQL_Cls.DataDir & Global.Common.Non_SQL.DispReprint))
+    End Sub
+
     ' Job 3: the summary activity report counts the prescriptions packed per patient in the period.
     <Fact>
     Public Sub Activity_Summary_Counts_Packed_Prescriptions()
@@ -99,6 +132,32 @@ Public Class Reprint_Tests
             Assert.Contains("Zentaza Reprint|Test failure|| ||Main|at Reprint.Main|", Log)
         Finally
             Server.Kill()
+        End Try
+    End Sub
+    ' Job 5, a server that answers with an error: the failure is logged in DataDir\Unhandled.log.
+    <Fact>
+    Public Sub Unhandled_Error_Refused_By_The_Server_Is_Logged_In_DataDir()
+        TestData.New_DataDir()
+        Test_DB.Exec(Reprint_Module.Common.Config_DataBase, "INSERT INTO LCL_CONFIG (ITEM, VALUECHAR, VALUEINT, CONFIG_NO) VALUES ('COMM METHOD', 'WG1', 0, -1)")
+        Dim Server As New Net.HttpListener
+        Server.Prefixes.Add("http://127.0.0.1:" & TestData.Server_Port.ToString & "/")
+        Server.Start()
+        Server.BeginGetContext(Sub(R)
+                                   Dim Ctx = Server.EndGetContext(R)
+                                   Ctx.Response.StatusCode = 500
+                                   Ctx.Response.Close()
+                               End Sub, Nothing)
+        Try
+            Dim Thr As New Thread_Unhandled
+            Thr.Send_Unhandled("Zentaza Reprint", "Test failure", "", "", "", "Main", "at Reprint.Main")
+            Dim Log As String = Path.Combine(Global.Common.SQL_Cls.DataDir, "Unhandled.log")
+            For i As Integer = 1 To 40
+                If File.Exists(Log) Then Exit For
+                Threading.Thread.Sleep(250)
+            Next
+            Assert.StartsWith("Error :", File.ReadAllText(Log))
+        Finally
+            Server.Close()
         End Try
     End Sub
     ' Job 1, QR search: a scanned 32-character pack code lists its pack (patient, pack id) for the
@@ -170,22 +229,14 @@ Public Class Reprint_Tests
     Public Sub Security_On_Without_Logged_On_User_Refuses()
         TestData.New_DataDir()
         Test_DB.Exec(Reprint_Module.Common.Config_DataBase, "INSERT INTO CMN_CONFIG (ITEM, VALUECHAR, VALUEINT) VALUES ('SECURITY USE', 'True', 0)")
-        Dim Boxes As New List(Of String)
-        Dim Tmr As New Timer With {.Interval = 100}
-        AddHandler Tmr.Tick, Sub()
-                                 For Each F As Form In Application.OpenForms.Cast(Of Form).Where(Function(X) X.GetType.Name = "MessageBoxForm").ToList
-                                     Boxes.Add(CStr(F.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(F)))
-                                     F.DialogResult = DialogResult.OK
-                                 Next
-                             End Sub
-        Tmr.Start()
+        Dim Tmr = TestData.Close_Boxes()
         TestData.Close_Start_Form()
         Global.Reprint.My.MyProject.Forms.Reprint.Show()
         Tmr.Dispose()
         Reprint_Module.Config.Common.Security = False
-        Assert.Equal(2, Boxes.Count)
-        Assert.StartsWith("Please Logon in Zentaza", Boxes(0))
-        Assert.Equal("You are not authorized to this function. Please Logon with a valid userid.", Boxes(1))
+        Assert.Equal(2, TestData.Boxes.Count)
+        Assert.StartsWith("Please Logon in Zentaza", TestData.Boxes(0))
+        Assert.Equal("You are not authorized to this function. Please Logon with a valid userid.", TestData.Boxes(1))
         Assert.False(Reprint_Module.pUserProfile.Function_Authorized)
     End Sub
 End Class

@@ -40,6 +40,21 @@ Public Module TestData
         Next
     End Sub
 
+    ' Message boxes opened while the returned timer runs are closed; their texts go to Boxes.
+    Public ReadOnly Boxes As New List(Of String)
+    Public Function Close_Boxes() As Timer
+        Boxes.Clear()
+        Dim Tmr As New Timer With {.Interval = 100}
+        AddHandler Tmr.Tick, Sub()
+                                 For Each F As Form In Application.OpenForms.Cast(Of Form).Where(Function(X) X.GetType.Name = "MessageBoxForm").ToList
+                                     Boxes.Add(CStr(F.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(F)))
+                                     F.DialogResult = DialogResult.OK
+                                 Next
+                             End Sub
+        Tmr.Start()
+        Return Tmr
+    End Function
+
     ' The decrypted lines of a job file the program wrote in DataDir.
     Public Function Job_Lines(Name As String) As String()
         Dim Text As String = File.ReadAllText(Global.Common.SQL_Cls.DataDir & Name)
