@@ -156,6 +156,7 @@ Partial Class Form1
         Me.MDC_In_Fields.EditMode = System.Windows.Forms.DataGridViewEditMode.EditProgrammatically
         Me.MDC_In_Fields.Location = New System.Drawing.Point(65, 107)
         Me.MDC_In_Fields.MultiSelect = False
+        Me.MDC_In_Fields.ReadOnly = True
         Me.MDC_In_Fields.Name = "MDC_In_Fields"
         Me.MDC_In_Fields.RowHeadersVisible = False
         Me.MDC_In_Fields.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect

@@ -823,6 +823,7 @@ Partial Class Form1
         Me.RxList_In_Fields.EditMode = System.Windows.Forms.DataGridViewEditMode.EditProgrammatically
         Me.RxList_In_Fields.Location = New System.Drawing.Point(75, 94)
         Me.RxList_In_Fields.MultiSelect = False
+        Me.RxList_In_Fields.ReadOnly = True
         Me.RxList_In_Fields.Name = "RxList_In_Fields"
         Me.RxList_In_Fields.RowHeadersVisible = False
         Me.RxList_In_Fields.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect

@@ -185,9 +185,13 @@ Partial Module Main_Module
         Validate_Change_In_Config()
 
         ' Save_Cfg_Cmds must already exist here; Save_Config runs only when it has entries after
-        ' validation.
+        ' validation. The configuration is then reloaded, as Save does, so later edits compare
+        ' with what is now stored.
         If Save_Cfg_Cmds.Count > 0 Then
             Save_Config()
+            Remove_All_change_Handlers()
+            Load_Config(Curr_Cfg_No)
+            Set_All_change_Handlers()
         End If
 
         ' Original_Preview_Values must already exist, or Clear fails. The list is then replaced by

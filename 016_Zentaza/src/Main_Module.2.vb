@@ -228,9 +228,8 @@ Partial Module Main_Module
         AddHandler Form1.MDC_In_Fields.SelectionChanged, AddressOf MDC_In_Fields_SelectedIndexChanged
         AddHandler Form1.MDC_Avail_Fields.SelectionChanged, AddressOf MDC_Avail_Fields_SelectedIndexChanged
 
-        ' CellContentDoubleClick fires only when the cell's content is double-clicked, not the
-        ' blank space around it.
-        AddHandler Form1.MDC_In_Fields.CellContentDoubleClick, AddressOf MDC_In_Fields_Modify
+        ' A double-click on any cell of the grid opens the selected field for change.
+        AddHandler Form1.MDC_In_Fields.CellDoubleClick, AddressOf MDC_In_Fields_Modify
 
         '' Rxlist Costum Columns Costum Columns
         AddHandler Form1.selectbtn.Click, AddressOf selectbtn_Click
@@ -239,10 +238,10 @@ Partial Module Main_Module
         AddHandler Form1.downBtn.Click, AddressOf downBtn_Click
 
         ' The RxList field pickers follow the same pattern as the MDC ones above, with the same
-        ' empty-selection and content-only double-click rules.
+        ' empty-selection and double-click rules.
         AddHandler Form1.RxList_In_Fields.SelectionChanged, AddressOf Rxlist_in_fields_SelectedIndexChanged
         AddHandler Form1.RxList_Avail_Fields.SelectionChanged, AddressOf RxList_Avail_fields_SelectedIndexChanged
-        AddHandler Form1.RxList_In_Fields.CellContentDoubleClick, AddressOf Rxlist_in_fields_Modify
+        AddHandler Form1.RxList_In_Fields.CellDoubleClick, AddressOf Rxlist_in_fields_Modify
 
         '' Quick Menu
 

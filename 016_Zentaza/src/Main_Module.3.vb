@@ -111,7 +111,7 @@ Partial Module Main_Module
         ' a row. Detaching keeps selection handling from running against a half-loaded list.
         RemoveHandler Form1.MDC_In_Fields.SelectionChanged, AddressOf MDC_In_Fields_SelectedIndexChanged
         RemoveHandler Form1.MDC_Avail_Fields.SelectionChanged, AddressOf MDC_Avail_Fields_SelectedIndexChanged
-        RemoveHandler Form1.MDC_In_Fields.CellContentDoubleClick, AddressOf MDC_In_Fields_Modify
+        RemoveHandler Form1.MDC_In_Fields.CellDoubleClick, AddressOf MDC_In_Fields_Modify
         RemoveHandler Form1.selectbtn.Click, AddressOf selectbtn_Click
         RemoveHandler Form1.deselectBtn.Click, AddressOf deselectBtn_Click
         RemoveHandler Form1.upBtn.Click, AddressOf upBtn_Click
@@ -121,7 +121,7 @@ Partial Module Main_Module
         ' double-click that opens a field for change.
         RemoveHandler Form1.RxList_In_Fields.SelectionChanged, AddressOf Rxlist_in_fields_SelectedIndexChanged
         RemoveHandler Form1.RxList_Avail_Fields.SelectionChanged, AddressOf RxList_Avail_fields_SelectedIndexChanged
-        RemoveHandler Form1.RxList_In_Fields.CellContentDoubleClick, AddressOf Rxlist_in_fields_Modify
+        RemoveHandler Form1.RxList_In_Fields.CellDoubleClick, AddressOf Rxlist_in_fields_Modify
 
         RemoveHandler Form1.QM_MAR_Facility_Info.Click, AddressOf QM_MAR_Facility_Click
         ' RemoveHandler only detaches a delegate naming the same method that was given to

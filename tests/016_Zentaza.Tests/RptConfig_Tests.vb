@@ -35,8 +35,8 @@ Public Class RptConfig_Tests
         Assert.Equal(Before, Test_DB.Query(Main_Module.Common.Config_DataBase, "SELECT ITEM, VALUECHAR FROM REPORTING ORDER BY ITEM"))
     End Sub
 
-    ' Job 2: two RxList fields are chosen; the field-change dialog on the second row changes that
-    ' row's field only.
+    ' Job 2: two RxList fields are chosen; a double-click on the second row opens the field-change
+    ' dialog, which changes that row's field only.
     <Fact>
     Public Sub Field_Change_Dialog_Changes_The_Row_Field()
         TestData.Start()
@@ -48,13 +48,17 @@ Public Class RptConfig_Tests
         Next
         Assert.Equal(2, Grid.Rows.Count)
         Grid.Rows(1).Selected = True
+        ' The double-click's second press on the current cell begins no edit that would put the old
+        ' width back (Mono begins one there whatever the EditMode).
+        Grid.CurrentCell = Grid.Rows(1).Cells(2)
+        Assert.False(Grid.BeginEdit(False))
         Dim Name As String = Grid.Rows(1).Cells(1).Value
         TestData.On_Modal(Sub(F)
                               Assert.Equal(Name, DirectCast(F, Zentaza.RxList_Field_Change).Field_Name.Text)
                               DirectCast(F, Zentaza.RxList_Field_Change).Field_Width.Value = 77
                               DirectCast(F, Zentaza.RxList_Field_Change).OK_Button.PerformClick()
                           End Sub)
-        TestData.Raise(Grid, "OnCellContentDoubleClick", New DataGridViewCellEventArgs(1, 1))
+        TestData.Raise(Grid, "OnCellDoubleClick", New DataGridViewCellEventArgs(1, 1))
         Assert.Equal(Name, Grid.Rows(1).Cells(1).Value)
         Assert.Equal({50, 77}, {CInt(Grid.Rows(0).Cells(2).Value), CInt(Grid.Rows(1).Cells(2).Value)})
         Assert.True(Form1.Save_Btn.Enabled)
@@ -62,7 +66,7 @@ Public Class RptConfig_Tests
 
     ' Job 7: a preview saves the pending change, hands CFGPREVIEW<id>.TXT to the printing program
     ' (stubs/DispBatch), waits for its PREVIEW_ON<id>.TXT to come and go, then puts the view
-    ' settings back.
+    ' settings back; a Save after it saves that change no second time.
     <Fact>
     Public Sub Preview_Goes_To_The_Printing_Program_And_Restores_View_Settings()
         TestData.Start("INSERT INTO REPORTING (ITEM, VALUECHAR, VALUEINT, KEEP, CONFIG_NO) VALUES ('PROFILE AUTOMATIC','True',0,'N',0)")
@@ -87,6 +91,9 @@ Public Class RptConfig_Tests
         Assert.Equal({"PROFILE AUTOMATIC|True|0"}, Reporting("PROFILE AUTOMATIC"))
         Assert.Equal({"PHOTO MAR|" & Form1.MAR_Patient_Photo.Checked.ToString & "|0"}, Reporting("PHOTO MAR"))
         Assert.Equal(1, Test_DB.Query(Main_Module.Common.Config_DataBase, "SELECT ITEM FROM PREVIEW").Count)
+        Form1.Save_Btn.PerformClick()
+        Assert.Equal({"PHOTO MAR|" & Form1.MAR_Patient_Photo.Checked.ToString & "|0"}, Reporting("PHOTO MAR"))
+        Assert.Equal(1, Test_DB.Query(Main_Module.Common.History_DataBase, "SELECT CONFIG_NAME FROM CFG_LOG").Count)
     End Sub
 
     ' Job 6: switching to another configuration with a change pending asks; Yes saves it under
