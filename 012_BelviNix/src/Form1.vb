@@ -441,10 +441,11 @@ Public Class Form1
     ''' installed.
     ''' </summary>
     Function Get_Version_from_Register() As String
+        Dim RegD As Microsoft.Win32.RegistryKey = Nothing
         Try
             Dim Reg_Path = "SOFTWARE\Microsoft\Windows\CurrentVersion\Uninstall\{61D1DB0C-F121-45A3-973C-5A9AC5BBE5B7}"
             Dim Reg64 As Microsoft.Win32.RegistryKey = Microsoft.Win32.RegistryKey.OpenBaseKey(Microsoft.Win32.RegistryHive.LocalMachine, Microsoft.Win32.RegistryView.Registry32)
-            Dim RegD As Microsoft.Win32.RegistryKey = Reg64.OpenSubKey(Reg_Path)
+            RegD = Reg64.OpenSubKey(Reg_Path)
             If Not RegD Is Nothing AndAlso Not RegD.GetValue("DisplayVersion") Is Nothing Then
                 Return RegD.GetValue("DisplayVersion")
             Else
@@ -458,6 +459,9 @@ Public Class Form1
       End If
     Catch
       Return ""
+    Finally
+      ' Closed, so that the next read sees the key gone after the uninstall (Mono keeps an open key's values).
+      If RegD IsNot Nothing Then RegD.Close()
     End Try
   End Function
   ''' <summary>

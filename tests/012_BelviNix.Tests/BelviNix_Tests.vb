@@ -70,15 +70,22 @@ Public Class BelviNix_Tests
         Assert.False(Found(0).Running)
     End Sub
 
+    ' An installed version (files and Uninstall key, read at the start as Main does) is uninstalled by msiexec and
+    ' the folders are cleaned.
     <Fact>
     Public Sub Install_Sequence_Succeeds_When_The_Old_Files_Are_Gone()
         Environment.SetEnvironmentVariable("ZENTAZA_INSTALL_DIR", Module1.ProgramDir)
+        Using Key = Registry.LocalMachine.CreateSubKey(Uninstall_Key)
+            Key.SetValue("DisplayVersion", "8.5.0.0")
+        End Using
         Dim F As New Form1
+        F.Validate_Version()
         F.Do_Tasks()
         Assert.False(Directory.Exists(Module1.ProgramDir))
         Assert.False(File.Exists(Path.Combine(Module1.DataDir, "DISPDDL.DB3")))
         Assert.Empty(Directory.GetFiles(Path.Combine(Module1.DataDir, "News")))
         Assert.Same(F.Valid_Version_Icon.InitialImage, F.UnInstall_Icon.Image)
+        Assert.Null(Registry.LocalMachine.OpenSubKey(Uninstall_Key))
         Dim Calls As String = File.ReadAllText(Log)
         Assert.Contains("msiexec /qn /x {61d1db0c-f121-45a3-973c-5a9ac5bbe5b7} REBOOT=ReallySuppress", Calls)
         Assert.Contains("sc DELETE Zentaza_Service", Calls)
