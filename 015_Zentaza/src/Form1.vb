@@ -92,7 +92,9 @@ Public Class Form1
                         Common.DoEvents()
                         System.Threading.Thread.Sleep(3000)
 
+                        ' No DoEvents after Close: under Mono it takes the quit message that ends the program.
                         Me.Close()
+                        Exit Sub
                     Else
                         Install_Icon.Image = Download_Icon.ErrorImage
                         Install_Icon.Visible = True

@@ -38,9 +38,20 @@ Public Class Pill_Photos_Updater_Tests
             Query(Cmn, Cmn.Config_DataBase, "INSERT INTO CMN_CONFIG (ITEM, VALUECHAR, VALUEINT, KEEP) VALUES ('ALERT PILL PHOTOS', 'Y', 0, 'N')")
             Make_Package(Path.Combine(Srv.Root, "download", "MASTER_DRUG_PHOTOS.zip"), 14200000)
 
-            Dim F As New Form1
-            F.Show()
-            Assert.True(Stub_Server.Wait_For(Function() F.IsDisposed))     ' closes itself after a successful install
+            ' The program's message loop (as My.MyApplication runs it) ends by itself after a successful install; a
+            ' guard ends it after 60 s (its quit goes to no window).
+            Dim Program As New ApplicationContext(New Form1)
+            Dim Ended_Itself As Boolean = True
+            Dim Guard As New Timer With {.Interval = 60000}
+            AddHandler Guard.Tick, Sub()
+                                       Ended_Itself = False
+                                       Program.MainForm = Nothing
+                                       Application.ExitThread()
+                                   End Sub
+            Guard.Start()
+            Application.Run(Program)
+            Guard.Stop()
+            Assert.True(Ended_Itself)
             Assert.Equal(1L, Query(Cmn, Cmn.Pill_Photo_DataBase, "SELECT COUNT(*) FROM PILL_PHOTOS WHERE PHOTO_ID = 1"))
             Assert.Equal("FFD8", Query(Cmn, Cmn.Pill_Photo_DataBase, "SELECT PHOTO FROM PILL_PHOTOS WHERE PHOTO_ID = 900001"))
             Assert.Equal("True", Query(Cmn, Cmn.Config_DataBase, "SELECT VALUECHAR FROM CMN_CONFIG WHERE ITEM = 'USE PILL PHOTOS'"))
