@@ -100,9 +100,6 @@ Partial Public Class MedInfo
         Custom1_Lbl.Text = Cmn_NonSQL.Get_Title(Config.Std(0).Field_Titles, "L"c, "NDC_CUSTOM1")
         Custom2_Lbl.Text = Cmn_NonSQL.Get_Title(Config.Std(0).Field_Titles, "L"c, "NDC_CUSTOM2")
         Custom3_lbl.Text = Cmn_NonSQL.Get_Title(Config.Std(0).Field_Titles, "L"c, "NDC_CUSTOM3")
-
-        ' Attached last so the assignments made during load do not count as user edits.
-        Set_TextChanged_Handlers()
     End Sub
 
     Private Sub Set_buttons()
@@ -891,7 +888,7 @@ Partial Public Class MedInfo
     Private Sub PillPhotosDatabaseToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PillPhotosDatabaseToolStripMenuItem.Click
         Reset_Auto_Logoff_Timer()
         Try
-            Process.Start(New ProcessStartInfo(ProgramDir & "\Pill_Photos_Updater.exe") With {.WorkingDirectory = ProgramDir})
+            Process.Start(New ProcessStartInfo((ProgramDir & "\Pill_Photos_Updater.exe").Replace("\", IO.Path.DirectorySeparatorChar)) With {.WorkingDirectory = ProgramDir})
         Catch ex As Exception
             MsgBox("Pill Photos Updater could not Start" & vbCrLf & "Error : " & ex.Message, MsgBoxStyle.OkOnly)
         End Try

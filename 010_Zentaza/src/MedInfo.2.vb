@@ -551,7 +551,7 @@ Repeat_Family_Search:
 
 
         With StartInfo_Drug_Updater
-            .FileName = WorkingDir & ExecName
+            .FileName = (WorkingDir & ExecName).Replace("\", IO.Path.DirectorySeparatorChar)
             .WorkingDirectory = WorkingDir
             .Arguments = ""
         End With

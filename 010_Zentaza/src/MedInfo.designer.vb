@@ -640,7 +640,7 @@ Partial Class MedInfo
         'MedInfo
         '
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
-        Me.ClientSize = New System.Drawing.Size(680, 663)
+        Me.ClientSize = New System.Drawing.Size(890, 663)
         Me.GroupBox1.Controls.Add(Me.OTC)
         Me.GroupBox1.Controls.Add(Me.QM_Match11)
         Me.Controls.Add(Me.Label1)

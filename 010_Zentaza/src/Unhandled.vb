@@ -228,7 +228,7 @@ Public Class Unhandled
 
         Dim procInfo As New ProcessStartInfo
         procInfo.UseShellExecute = True
-        procInfo.FileName = Global.Common.SQL_Cls.ProgramDir + "\PriveRel.exe"
+        procInfo.FileName = (Global.Common.SQL_Cls.ProgramDir + "\PriveRel.exe").Replace("\", IO.Path.DirectorySeparatorChar)
 
         procInfo.WindowStyle = ProcessWindowStyle.Normal
         ' runas asks for elevation; declining the prompt makes Start throw, which lands in the

@@ -12,17 +12,19 @@ Public Class MedInfo_Tests
     ' RxNav's product line for one 11-digit NDC (tablet, schedule II, round white "LILLY").
     Private Const RxNav_Drug As String = "00002014101" & vbTab & "1049621" & vbTab & "Oxycodone 5 MG Oral Tablet" & vbTab & "SCD" & vbTab & "CII" & vbTab & "Oral Tablet" & vbTab & "C48325" & vbTab & "C48348" & vbTab & "LILLY" & vbTab & "Eli Lilly"
 
-    ' Job 1: an NDC typed and looked up shows its fields, custom fields and active state.
+    ' Job 1: an NDC typed and looked up shows its fields, custom fields, manual changes and active state.
     <Fact>
     Public Sub Lookup_Of_An_NDC_Fills_The_Form()
         TestData.Start()
         TestData.Add_NDC("12345678901", "ASPIRIN", "81 MG WHITE ROUND", "SHELF 4")
+        Test_DB.Exec(Medinfo_Module.Common.Drug_DataBase, "UPDATE NDC SET MANUAL_STATUS = 'NI'")
         TestData.Form.NDC_Code.Text = "12345678901"
         TestData.Form.Lookup_NDC.PerformClick()
         Assert.Equal("ASPIRIN", TestData.Form.Drug_Name.Text)
         Assert.Equal("81 MG WHITE ROUND", TestData.Form.Drug_Desc.Text)
         Assert.Equal("BRAND", TestData.Form.Drug_Brand.Text)
         Assert.Equal("SHELF 4", TestData.Form.Custom1.Text)
+        Assert.Equal("NI", TestData.Form.Man_Status.Text)
         Assert.StartsWith("2", TestData.Form.CSA_Schedules.Text)
         Assert.Equal("Active", TestData.Form.Active_Text.Text)
     End Sub
@@ -203,6 +205,7 @@ Public Class MedInfo_Tests
         Assert.Equal("Round, White Txt: LILLY", Shown_Desc)
         Assert.Contains("Oxycodone", TestData.Form.Drug_Name.Text, StringComparison.OrdinalIgnoreCase)
         Assert.Equal("OLD DESC", TestData.Form.Drug_Desc.Text)
+        Assert.Equal(ToolStripItemPlacement.Main, TestData.Form.RxNavChangesToolStripMenuItem.Placement)   ' inside the window
     End Sub
     ' Job 6: the search dialog's name and schedule criteria list the matching NDCs to choose from.
     <Fact>
@@ -218,7 +221,24 @@ Public Class MedInfo_Tests
             TestData.Form.SearchToolStripMenuItem.PerformClick()
         End Using
         Assert.True(TestData.Form.Choose_Button.Visible)
+        Assert.Equal(ToolStripItemPlacement.Main, TestData.Form.SearchToolStripMenuItem.Placement)   ' inside the window
         Dim Combo = DirectCast(TestData.Form.Controls("Med_Combo"), ComboBox)
         Assert.Equal({"12345678901-ASPIRIN-81 MG WHITE ROUND"}, Combo.Items.Cast(Of Object).Select(Function(I) I.ToString).ToArray)
+    End Sub
+    ' Master Drug Refresh starts the drug and the pill photo updaters (the built programs); each loads and stays up
+    ' (they ended at once when their path kept "\") and is ended here. Their server address goes nowhere.
+    <Fact>
+    Public Sub Master_Drug_Refresh_Starts_The_Updaters()
+        TestData.Start()
+        Dim Own_Dir As String = Global.Common.SQL_Cls.ProgramDir
+        Global.Common.SQL_Cls.ProgramDir = Test_DB.Build_Dir()
+        Environment.SetEnvironmentVariable("ZENTAZA_SERVER", "http://127.0.0.1:9")
+        TestData.Form.DrugDatabaseToolStripMenuItem1.PerformClick()
+        TestData.Form.PillPhotosDatabaseToolStripMenuItem.PerformClick()
+        Global.Common.SQL_Cls.ProgramDir = Own_Dir
+        Threading.Thread.Sleep(5000)
+        Dim Children = {"Master_Drug_Updater.exe", "Pill_Photos_Updater.exe"}.Select(Function(Name) TestData.Running_Child(Name)).ToList
+        Children.Where(Function(P) P > 0).ToList.ForEach(Sub(P) Process.GetProcessById(P).Kill())
+        Assert.DoesNotContain(0, Children)
     End Sub
 End Class

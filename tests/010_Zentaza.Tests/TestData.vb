@@ -93,6 +93,20 @@ Public Module TestData
         Server = Nothing
     End Sub
 
+    ' The id of a running (not ended) child of this process whose command line names Program, else 0.
+    Public Function Running_Child(Program As String) As Integer
+        For Each Dir_ As String In Directory.GetDirectories("/proc")
+            Dim Pid As Integer
+            If Not Integer.TryParse(Path.GetFileName(Dir_), Pid) Then Continue For
+            Try
+                Dim Stat As String() = File.ReadAllText(Dir_ & "/stat").Split(")"c).Last.Split(" "c)
+                If Stat(1) <> "Z" AndAlso Stat(2) = Process.GetCurrentProcess.Id.ToString AndAlso File.ReadAllText(Dir_ & "/cmdline").Contains(Program) Then Return Pid
+            Catch ex As IOException
+            End Try
+        Next
+        Return 0
+    End Function
+
     ' The web service messages the server took since the last RxNav_Products (fields joined by "##").
     Public Function Posted() As List(Of String)
         Dim Log As String = Path.Combine(Server_Root, "received.log")
