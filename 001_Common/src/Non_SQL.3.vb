@@ -645,13 +645,18 @@ NEXT_CHAR:
     Private ReadOnly WTS_CURRENT_SERVER_HANDLE As IntPtr = IntPtr.Zero
 
     ' A running program's own name: under Mono every managed program runs as the runtime ("mono-sgen"), so off
-    ' Windows it is the name of the first .exe on the process's command line.
+    ' Windows it is the name of the first .exe on the process's command line. Mono reads the name live, so a
+    ' process that ended after the list was taken gives "" (Windows keeps the name from the list).
     Public Shared Function Program_Name(P As Process) As String
-        If Environment.OSVersion.Platform <> PlatformID.Win32NT Then
-            For Each Arg As String In IO.File.ReadAllText("/proc/" & P.Id & "/cmdline").Split(ChrW(0))
-                If Arg.ToUpper.EndsWith(".EXE") Then Return IO.Path.GetFileNameWithoutExtension(Arg)
-            Next
-        End If
-        Return P.ProcessName
+        Try
+            If Environment.OSVersion.Platform <> PlatformID.Win32NT Then
+                For Each Arg As String In IO.File.ReadAllText("/proc/" & P.Id & "/cmdline").Split(ChrW(0))
+                    If Arg.ToUpper.EndsWith(".EXE") Then Return IO.Path.GetFileNameWithoutExtension(Arg)
+                Next
+            End If
+            Return P.ProcessName
+        Catch ex As Exception
+            Return ""
+        End Try
     End Function
 End Class
