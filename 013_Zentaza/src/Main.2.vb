@@ -54,7 +54,7 @@ Partial Class Main
         Next
         For Each Col_View In Patient_Cols
             If DataGridView2.Columns.Contains(Col_View.Colname) Then
-                DataGridView2.Columns(Col_View.Colname).Visible = True
+                DataGridView2.Columns(Col_View.Colname).Visible = Col_View.Col_loc >= 0
                 If Col_View.Col_loc >= 0 And Col_View.Col_loc < DataGridView2.Columns.Count Then DataGridView2.Columns(Col_View.Colname).DisplayIndex = Col_View.Col_loc
                 If Col_View.Size > 0 Then DataGridView2.Columns(Col_View.Colname).Width = Col_View.Size
             End If

@@ -220,6 +220,7 @@ Partial Public Class Meds_Grouping
             PatientInfo.Med_GridView.Rows(Datarow).Cells("STATUS").Value = "EDIT"
         Next
         Changes_Done = True
+        Set_Buttons()
     End Sub
     ''' <summary>
     ''' Works like Int_Time_SelectedIndexChanged, but for the packaging setup boxes. The CONFIG_
@@ -254,6 +255,7 @@ Partial Public Class Meds_Grouping
             PatientInfo.Med_GridView.Rows(Datarow).Cells("STATUS").Value = "EDIT"
         Next
         Changes_Done = True
+        Set_Buttons()
 
     End Sub
 

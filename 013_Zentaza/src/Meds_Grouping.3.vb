@@ -156,6 +156,8 @@ Partial Public Class Meds_Grouping
     ''' </summary>
     Private Sub OK_Button_Click(sender As Object, e As EventArgs) Handles OK_Button.Click
         Try
+            ' A new patient takes its IDNO here, so its grouping is stored under it.
+            If Patient_Info_Module.Action = "New" And IDNO = 0 Then IDNO = Common.Get_Next_IDNO()
             Common.Delete_Patient_Grouping(IDNO)
             For Each Box In Int_Boxes()
                 If Box.Value.SelectedIndex > 0 Or Config_Boxes(Box.Key).SelectedIndex > 0 Then

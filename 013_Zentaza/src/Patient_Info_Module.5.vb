@@ -175,7 +175,7 @@ Partial Module Patient_Info_Module
         Dim Row As New DataGridViewRow
         Row.CreateCells(PatientInfo.Med_GridView)
         For Each Cell As DataGridViewCell In Row.Cells
-            Cell.Value = ""
+            If Not TypeOf Cell Is DataGridViewImageCell Then Cell.Value = ""
         Next
         Row.Cells(PatientInfo.Med_GridView.Columns("PILL_NO").Index).Value = Pill_No.ToString
         Fill_Row_From_DrugInfo(Row)
@@ -306,7 +306,7 @@ Partial Module Patient_Info_Module
 
     Private Sub OK_Button_Click(ByVal sender As Object, ByVal e As EventArgs)
         Reset_Auto_Logoff_Timer()
-        If Action = "New" Then IDNO = Common.Get_Next_IDNO()
+        If Action = "New" And IDNO = 0 Then IDNO = Common.Get_Next_IDNO()
         Dim Res As DialogResult = Save_Patient_DB()
         Changes_Saved = True
         Data_Updated = False
@@ -319,7 +319,7 @@ Partial Module Patient_Info_Module
         PatientInfo.Close()
     End Sub
 
-    ''' <summary>Asks before losing changes; saves the window layout; releases the patient lock.</summary>
+    ''' <summary>Asks before losing changes; saves the window layout; releases the lock an edit set (a view holds none).</summary>
     Private Sub Form_Closing(ByVal sender As Object, ByVal e As FormClosingEventArgs)
         If Data_Updated AndAlso Not Changes_Saved AndAlso Can_Edit Then
             If MsgBox("Updates were made.  Do you want to quit without saving ?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Quit Without saving ?") = MsgBoxResult.No Then
@@ -327,7 +327,7 @@ Partial Module Patient_Info_Module
                 Exit Sub
             End If
         End If
-        Set_Patient_Lock(IDNO, False)
+        If Action <> "View" Then Set_Patient_Lock(IDNO, False)
         Form_Loaded = False
         Patient_Info_Release_Handlers()
     End Sub
@@ -427,11 +427,8 @@ Partial Module Patient_Info_Module
         Next
         Cur_Pill_No = New_Pill_No
         If DrugInfo.ShowDialog() = DialogResult.OK Then
-            If DrugInfo_Module.Row_Added Then
-                Fill_Row_From_DrugInfo(PatientInfo.Med_GridView.Rows(PatientInfo.Med_GridView.RowCount - 1))
-            Else
-                PatientInfo.Med_GridView.Rows.Add(Return_Row_From_DrugInfo(New_Pill_No))
-            End If
+            ' DrugInfo's OK has removed the row a Modify added, so the med always takes a new row.
+            PatientInfo.Med_GridView.Rows.Add(Return_Row_From_DrugInfo(New_Pill_No))
             PatientInfo.Med_GridView.Rows(PatientInfo.Med_GridView.RowCount - 1).Cells("STATUS").Value = "NEW"
         End If
         After_Med_Change()

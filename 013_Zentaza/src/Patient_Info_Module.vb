@@ -230,7 +230,6 @@ Partial Module Patient_Info_Module
         AddHandler PatientInfo.Extra_Info.Click, AddressOf Additional_Info_Click
         AddHandler PatientInfo.OK_Button.Click, AddressOf OK_Button_Click
         AddHandler PatientInfo.Med_GridView.CellDoubleClick, AddressOf datagridview1_CellDoubleClick
-        AddHandler PatientInfo.Med_GridView.CellContentDoubleClick, AddressOf datagridview1_CellDoubleClick
         AddHandler PatientInfo.Med_GridView.CellMouseDoubleClick, AddressOf datagridview1_CellMouseDoubleClick
         AddHandler PatientInfo.Printall_Btn.Click, AddressOf Printall_Btn_Click
         AddHandler PatientInfo.SizeChanged, AddressOf PatientInfo_SizeChanged
@@ -281,7 +280,6 @@ Partial Module Patient_Info_Module
             RemoveHandler PatientInfo.Extra_Info.Click, AddressOf Additional_Info_Click
             RemoveHandler PatientInfo.OK_Button.Click, AddressOf OK_Button_Click
             RemoveHandler PatientInfo.Med_GridView.CellDoubleClick, AddressOf datagridview1_CellDoubleClick
-            RemoveHandler PatientInfo.Med_GridView.CellContentDoubleClick, AddressOf datagridview1_CellDoubleClick
             RemoveHandler PatientInfo.Med_GridView.CellMouseDoubleClick, AddressOf datagridview1_CellMouseDoubleClick
             RemoveHandler PatientInfo.Printall_Btn.Click, AddressOf Printall_Btn_Click
             RemoveHandler PatientInfo.SizeChanged, AddressOf PatientInfo_SizeChanged

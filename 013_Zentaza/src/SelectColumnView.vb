@@ -44,7 +44,8 @@ Public Class SelectColumnView
 
             ' The medication columns are read from PatientInfo's grid, so a form is created when
             ' none is open.
-            If PatientInfo Is Nothing OrElse PatientInfo.IsDisposed Then
+            Created_PatientInfo = PatientInfo Is Nothing OrElse PatientInfo.IsDisposed
+            If Created_PatientInfo Then
                 PatientInfo = New PatientInfo_Form
             End If
 
@@ -297,12 +298,14 @@ Public Class SelectColumnView
 
     End Sub
 
+    Private Created_PatientInfo As Boolean = False
     ''' <summary>
-    ''' PatientInfo is closed and disposed here whether this dialog created it or it was already
-    ''' open.
+    ''' PatientInfo is closed and disposed here only when this dialog created it; a patient form
+    ''' already open stays as it is.
     ''' </summary>
     Private Sub SelectColumnView_FormClosing()
-        If PatientInfo IsNot Nothing Then
+        If PatientInfo IsNot Nothing And Created_PatientInfo Then
+            Created_PatientInfo = False
             If Not PatientInfo.IsDisposed Then
                 PatientInfo.Close()
                 PatientInfo.Dispose()
