@@ -565,13 +565,12 @@ Public Class Custom_Export
         Else
             MsgBox("Process cancelled by User", vbExclamation)
         End If
-        ' This also runs on the cancel path, so the progress form is shown modally either way. It
-        ' is hidden first because ShowDialog throws on a form that is already visible.
+        ' This also runs on the cancel path. The progress form stays open with the result until the
+        ' user dismisses it; it is shown modally only when the export never showed it.
         Sql_Conn.Dispose()
         Export_B.OK_Button.Enabled = True
         Me.Close()
-        Export_B.Hide()
-        Export_B.ShowDialog()
+        If Not Export_B.Visible Then Export_B.ShowDialog()
     End Sub
 
     ''' <summary>

@@ -201,12 +201,11 @@ Public Class Export_Dialog
             MsgBox("Process cancelled by User", MsgBoxStyle.Exclamation)
         End If
         SQL.Dispose()
-        ' The progress window is re-shown modally after this dialog closes, so the user sees the
-        ' result and must dismiss it. Its OK button is re-enabled for that.
+        ' The progress window stays open with the result until the user dismisses it; its OK button
+        ' is re-enabled for that. Shown modally only when the export never showed it (cancelled).
         Export_B.OK_Button.Enabled = True
         Me.Close()
-        Export_B.Hide()
-        Export_B.ShowDialog()
+        If Not Export_B.Visible Then Export_B.ShowDialog()
     End Sub
 
     Private Sub Cancel_Button_Click(sender As Object, e As EventArgs) Handles Cancel_Button.Click
