@@ -190,7 +190,7 @@ Public Class Import_Dialog
 
                 ' split record in to parts
 
-                If sParts.Length < 40 Then
+                If sParts.Length < 39 Then
                     'Skip bad records
                     Warning_Lst.Items.Add("Invalid Line in Import File :" & s)
                     Rec_Warning.Text = (CInt(Rec_Warning.Text) + 1).ToString
