@@ -75,7 +75,8 @@ Public Class Import_A
                 Data_Line &= Data_Delimiter                                     '26
                 Data_Line &= Data_Array(3).ToString & Data_Delimiter            'caretaker 27
                 Data_Line &= Data_Delimiter                                     '28
-                Data_Line &= Data_Array(4).ToString & Data_Delimiter            'Caretaker_Phone 29
+                ' The import reads field 29 as the Rx: "-1" marks a line of patient data only (no med).
+                Data_Line &= "-1" & Data_Delimiter                              'Rx 29
                 ' Address field 30 joins CSV columns 5 and 6 with a space, e.g. "12 MAIN ST" and
                 ' "SPRINGFIELD" give "12 MAIN ST SPRINGFIELD".
                 Data_Line &= Data_Array(5).ToString & " " & Data_Array(6).ToString & Data_Delimiter 'address 30
