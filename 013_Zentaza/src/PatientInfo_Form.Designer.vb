@@ -300,11 +300,11 @@ Partial Class PatientInfo_Form
         Me.DayCare_Btn.Name = "DayCare_Btn"
         Me.DayCare_Btn.Size = New System.Drawing.Size(78, 26)
         Me.DayCare_Btn.Text = "Day Care"
-        Me.Font_Plus.Location = New System.Drawing.Point(830, 584)
+        Me.Font_Plus.Location = New System.Drawing.Point(10, 618)
         Me.Font_Plus.Name = "Font_Plus"
         Me.Font_Plus.Size = New System.Drawing.Size(30, 26)
         Me.Font_Plus.Text = "+"
-        Me.Font_Less.Location = New System.Drawing.Point(864, 584)
+        Me.Font_Less.Location = New System.Drawing.Point(44, 618)
         Me.Font_Less.Name = "Font_Less"
         Me.Font_Less.Size = New System.Drawing.Size(30, 26)
         Me.Font_Less.Text = "-"
@@ -574,7 +574,7 @@ Partial Class PatientInfo_Form
         Me.OK_Button.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         Me.Cancel_Button.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
         Me.ClientSize = New System.Drawing.Size(866, 652)
         Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.FirstNameTextBox, Me.LastNameTextBox, Me.BirthNameTextBox, Me.FileIdTextBox, Me.Adress1TxtBox, Me.Adress2TextBox, Me.City_TextBox, Me.State_TextBox, Me.ZipCode_TextBox, Me.phone_TextBox, Me.BirthDateDateTimePicker, Me.Sex_CB, Me.Fac_ID, Me.Location_Txt, Me.Language_Box, Me.Intake_Times, Me.Custom_Set, Me.Config_List, Me.Patient_Doctor, Me.Patient_Dr_ID, Me.Diagnosis, Me.Allergies, Me.Patient_Comment, Me.Other_Info, Me.DayCare_Value, Me.Import_Freeze, Me.Deep_Blister, Me.Deep_Blister_Icon, Me.Facility_Clear, Me.Patient_Picture, Me.Picture, Me.Med_Status, Me.Med_No_CB, Me.Only_Show_Zentaza_Meds, Me.Med_GridView, Me.NewMEd_Button, Me.Edit_Med_Button, Me.Del_Med_Button, Me.Med_Grouping_Btn, Me.Suspend_Button, Me.Show_Meds_Grid, Me.Printall_Btn, Me.Modify_CalDate, Me.Extra_Info, Me.DayCare_Btn, Me.Font_Plus, Me.Font_Less, Me.OK_Button, Me.Cancel_Button, Me.Label1, Me.Label2, Me.Label3, Me.Label4, Me.Label5, Me.Label6, Me.Label7, Me.Label8, Me.Label9, Me.Label10, Me.Label11, Me.Label12, Me.Label13, Me.Label14, Me.Label15, Me.Label16, Me.Label17, Me.Label18, Me.Label19, Me.Label20, Me.Label21, Me.Label22, Me.Label23, Me.Label24})
         Me.Name = "PatientInfo_Form"
