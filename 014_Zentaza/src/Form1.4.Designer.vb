@@ -51,7 +51,6 @@ Partial Class Form1
         Me.TestDeviceToolStripMenuItem.Name = "TestDeviceToolStripMenuItem"
         Me.TestDeviceToolStripMenuItem.Text = "Test Devices"
         Me.TestDeviceToolStripMenuItem.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
-        Me.TestDeviceToolStripMenuItem.Enabled = False
         Me.TestDeviceToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Test28CellsBoardToolStripMenuItem, Me.Test32CellsBoardToolStripMenuItem, Me.TestPillRackToolStripMenuItem})
         Me.PillRackToolStripMenuItem.Name = "PillRackToolStripMenuItem"
         Me.PillRackToolStripMenuItem.Text = "Pill Rack"
