@@ -31,8 +31,8 @@ Namespace Global.XComponent.SliderBar
         Public Property TrackLineColor As Color
         Public Property TrackLineHeight As Integer
 
-        Protected Overrides Sub OnValueChanged(e As EventArgs)
-            MyBase.OnValueChanged(e)
+        ' Raised from the base control's event: Mono's TrackBar raises it without calling OnValueChanged.
+        Private Sub Base_ValueChanged(sender As Object, e As EventArgs) Handles MyBase.ValueChanged
             RaiseEvent ValueChanged(Me, Value)
         End Sub
     End Class
