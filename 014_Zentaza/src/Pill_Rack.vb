@@ -986,6 +986,7 @@ Public Class Pill_Rack
                 If Proceed_Replenish Then
                     Replenish.Batch.Enabled = False
                     Replenish.Expiry.Enabled = False
+                    Replenish.Drawer_NDC = PTL_Rack.Item(i).Barcode.Trim
                     If Replenish.ShowDialog = DialogResult.OK Then
                         Rack_Info = PTL_Rack.Item(i)
                         Rack_Info.Batch = Replenish.Batch.Text
