@@ -56,7 +56,7 @@ Partial Class Replenish_Validation
         '
         Me.Drawer_Barcode.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Drawer_Barcode.Location = New System.Drawing.Point(174, 20)
-        Me.Drawer_Barcode.Mask = "99000000000CCC"
+        Me.Drawer_Barcode.Mask = "000000000CCCCC"
         Me.Drawer_Barcode.Name = "Drawer_Barcode"
         Me.Drawer_Barcode.PasswordChar = Global.Microsoft.VisualBasic.ChrW(42)
         Me.Drawer_Barcode.PromptChar = Global.Microsoft.VisualBasic.ChrW(32)
