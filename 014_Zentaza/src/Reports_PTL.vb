@@ -138,6 +138,10 @@ Public Class Reports_PTL
         For Each c In PrintPreviewDialog1.Controls
             If c.Name.ToString = "toolStrip1" Then
                 toolstrip1 = c
+            ElseIf TypeOf c Is ToolBar Then
+                ' Mono's preview has a ToolBar instead, whose own print button prints nothing.
+                RemoveHandler CType(c, ToolBar).ButtonClick, AddressOf Mono_Print_Button_Click
+                AddHandler CType(c, ToolBar).ButtonClick, AddressOf Mono_Print_Button_Click
             End If
         Next
 
@@ -185,6 +189,13 @@ Public Class Reports_PTL
         PrintPreviewDialog1.Name = "Print Preview"
         Print_From_Memory()
         PrintPreviewDialog1.Close()
+    End Sub
+
+    ''' <summary>
+    ''' The print button of Mono's preview is the one tagged 0.
+    ''' </summary>
+    Private Sub Mono_Print_Button_Click(ByVal sender As Object, ByVal e As ToolBarButtonClickEventArgs)
+        If Equals(e.Button.Tag, 0) Then PrintPreviewDialog1_PreviewKeyDown(sender, e)
     End Sub
 
     ''' <summary>
