@@ -90,7 +90,7 @@ Partial Public Class Form1
             Auto_Logoff_Timer.Enabled = False
         End If
         ' The patient list is read in the background once the logon check above, which may ask with a
-        ' message box, is done: the reader's end fills the list and closes Data_Loading on the shown window.
+        ' message box, is done: the reader's end fills the list and hides Data_Loading on the shown window.
         Load_History_Patient()
         DGV_Med.Rows.Clear()
         DGV_Patient.ClearSelection()

@@ -511,7 +511,7 @@ Partial Module Main_Module
         Form1.DGV_Patient.ClearSelection()
 
         If Data_Loading.Visible Then
-            Data_Loading.Close()
+            Data_Loading.Hide()
         End If
 
         Sort_Patient_Grid()
