@@ -78,6 +78,9 @@ Partial Public Class Form1
         PhotoRetentionToolStripMenuItem.Visible = False
         PhotoSearchToolStripMenuItem.Visible = False
         CameraCalibrationToolStripMenuItem.Visible = False
+        Take_Photo_Btn.Visible = False
+        View_Photo.Visible = False
+        Photo2_1.Visible = False
 
 
         Qty_To_Color.Clear()
@@ -493,7 +496,7 @@ Partial Public Class Form1
                 End If
 
                 Set_Med_Tot_Qty()
-                Set_Photo_Buttons(P_GUID, Pack_ID, Nothing)
+                If Config.Common.PTL_Photo > 0 And Stats_Abbrev = "VFA" Then Set_Photo_Buttons(P_GUID, Pack_ID, Nothing)
                 Me.QM_Debug.Visible = True
                 ' The pump speed is only changed when a pump is connected, a medication row is
                 ' selected and the on/off bar is at 1.
