@@ -666,7 +666,7 @@ Partial Public Class Form1
         Call Refresh_Btn_Click(Me, Nothing)
     End Sub
 
-    Private Sub DGV_Med_CellContentDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles DGV_Med.CellContentDoubleClick
+    Private Sub DGV_Med_CellContentDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles DGV_Med.CellDoubleClick
 
         Dim Drawer_List As New List(Of Byte)
 

@@ -156,7 +156,7 @@ Public Class Photo_Search
         Search_Photo()
     End Sub
 
-    Private Sub DGV_Patient_CellContentDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles DGV_Patient.CellContentDoubleClick
+    Private Sub DGV_Patient_CellContentDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles DGV_Patient.CellDoubleClick
         ' MultiSelect is off and FullRowSelect is on, so SelectedRows(0) is the row that was
         ' double-clicked.
         Photo_Display.Med_GUIDS = DGV_Patient.SelectedRows(0).Cells("MED_GUID").Value
