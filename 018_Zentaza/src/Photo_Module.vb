@@ -383,7 +383,7 @@ Module Photo_Module
         Catch ex As Exception
             If Config.Common.Debug_Active Then
                 ' Log Error
-                Dim SWL = New System.IO.StreamWriter("C:\ProgramData\Zentaza\Photo_Retention.log", True)
+                Dim SWL = New System.IO.StreamWriter(SQL_Cls.DataDir & "\Photo_Retention.log", True)
                 SWL.WriteLine()
                 SWL.WriteLine("Error Capturing Camera List : " & ex.Message)
                 SWL.Close()
@@ -408,7 +408,7 @@ Module Photo_Module
                 Next
                 ' Device is not in the List
                 If Config.Common.Debug_Active And Not Changed Then
-                    Dim SWL = New System.IO.StreamWriter("C:\ProgramData\Zentaza\Photo_Retention.log", True)
+                    Dim SWL = New System.IO.StreamWriter(SQL_Cls.DataDir & "\Photo_Retention.log", True)
                     SWL.WriteLine()
                     SWL.WriteLine("Capturing Camera List @ " & Format(Now, "yyyy-MM-dd HH:mm:ss.ff"))
                     SWL.Close()
@@ -428,14 +428,14 @@ Module Photo_Module
                 If TempCam.VideoCapabilities.Count > 0 Then
                     If videoDevices.Item(i).Name.ToUpper.ToString.Contains("SPLITTER") Then
                         If Config.Common.Debug_Active Then
-                            Dim SWL = New System.IO.StreamWriter("C:\ProgramData\Zentaza\Photo_Retention.log", True)
+                            Dim SWL = New System.IO.StreamWriter(SQL_Cls.DataDir & "\Photo_Retention.log", True)
                             SWL.WriteLine("Device Ignored : " & videoDevices.Item(i).Name)
                             SWL.Close()
                             SWL.Dispose()
                         End If
                     Else
                         If Config.Common.Debug_Active Then
-                            Dim SWL = New System.IO.StreamWriter("C:\ProgramData\Zentaza\Photo_Retention.log", True)
+                            Dim SWL = New System.IO.StreamWriter(SQL_Cls.DataDir & "\Photo_Retention.log", True)
                             SWL.WriteLine(videoDevices.Item(i).Name & " added to the Camera list")
                             SWL.Close()
                             SWL.Dispose()
@@ -444,7 +444,7 @@ Module Photo_Module
                     End If
                 Else
                     If Config.Common.Debug_Active Then
-                        Dim SWL = New System.IO.StreamWriter("C:\ProgramData\Zentaza\Photo_Retention.log", True)
+                        Dim SWL = New System.IO.StreamWriter(SQL_Cls.DataDir & "\Photo_Retention.log", True)
                         SWL.WriteLine(videoDevices.Item(i).Name & " has no Video Capabilities")
                         SWL.Close()
                         SWL.Dispose()
@@ -453,7 +453,7 @@ Module Photo_Module
             Catch ex As Exception
                 If Config.Common.Debug_Active Then
                     ' Log Error
-                    Dim SWL = New System.IO.StreamWriter("C:\ProgramData\Zentaza\Photo_Retention.log", True)
+                    Dim SWL = New System.IO.StreamWriter(SQL_Cls.DataDir & "\Photo_Retention.log", True)
                     SWL.WriteLine("Error Capturing Camera List for : " & videoDevices.Item(i).Name & "  : " & ex.Message)
                     SWL.Close()
                     SWL.Dispose()
@@ -476,7 +476,7 @@ Found:
                 If Not Find_x Then
                     Changed = True
                     If Config.Common.Debug_Active Then
-                        Dim SWL = New System.IO.StreamWriter("C:\ProgramData\Zentaza\Photo_Retention.log", True)
+                        Dim SWL = New System.IO.StreamWriter(SQL_Cls.DataDir & "\Photo_Retention.log", True)
                         SWL.WriteLine(Camera_List(i).Camera_Name & " Disconnected and Removed from the List")
                         SWL.Close()
                         SWL.Dispose()
@@ -497,7 +497,7 @@ Changes:
             ' The camera is stopped before its capabilities are read.
             Stop_Camera()
             If Config.Common.Debug_Active Then
-                Dim SWL = New System.IO.StreamWriter("C:\ProgramData\Zentaza\Photo_Retention.log", True)
+                Dim SWL = New System.IO.StreamWriter(SQL_Cls.DataDir & "\Photo_Retention.log", True)
                 SWL.WriteLine()
                 SWL.WriteLine("Getting Max Resolution for : " & Get_Camera_Name(photocapture.Source))
                 SWL.Close()
@@ -505,7 +505,7 @@ Changes:
             End If
             For i As Integer = 0 To photocapture.VideoCapabilities.Count - 1
                 If Config.Common.Debug_Active Then
-                    Dim SWL = New System.IO.StreamWriter("C:\ProgramData\Zentaza\Photo_Retention.log", True)
+                    Dim SWL = New System.IO.StreamWriter(SQL_Cls.DataDir & "\Photo_Retention.log", True)
                     SWL.WriteLine("#" & i.ToString & "  ==>  Frame Size: " & photocapture.VideoCapabilities(i).FrameSize.Width.ToString & " x " & photocapture.VideoCapabilities(i).FrameSize.Height.ToString)
                     SWL.Close()
                     SWL.Dispose()
@@ -525,14 +525,14 @@ Changes:
         Catch ex As Exception
             If Config.Common.Debug_Active Then
                 ' Log Error
-                Dim SWL = New System.IO.StreamWriter("C:\ProgramData\Zentaza\Photo_Retention.log", True)
+                Dim SWL = New System.IO.StreamWriter(SQL_Cls.DataDir & "\Photo_Retention.log", True)
                 SWL.WriteLine("Error Getting Max Resolution for : " & photocapture.Source & " : " & ex.Message)
                 SWL.Close()
                 SWL.Dispose()
             End If
         End Try
         If Config.Common.Debug_Active Then
-            Dim SWL = New System.IO.StreamWriter("C:\ProgramData\Zentaza\Photo_Retention.log", True)
+            Dim SWL = New System.IO.StreamWriter(SQL_Cls.DataDir & "\Photo_Retention.log", True)
             SWL.WriteLine("Max Resolution for : " & Get_Camera_Name(photocapture.Source) & " = " & Ret.ToString)
             SWL.Close()
             SWL.Dispose()
@@ -546,7 +546,7 @@ Changes:
         Dim Ret As Integer = Resolution
         Try
             If Config.Common.Debug_Active Then
-                Dim SWL = New System.IO.StreamWriter("C:\ProgramData\Zentaza\Photo_Retention.log", True)
+                Dim SWL = New System.IO.StreamWriter(SQL_Cls.DataDir & "\Photo_Retention.log", True)
                 SWL.WriteLine("Changing Resolution to : " & Resolution.ToString & " for : " & Get_Camera_Name(Camera_GUID))
                 SWL.Close()
                 SWL.Dispose()
@@ -620,7 +620,7 @@ Changes:
                         CI.Frame_Height = PhotoCapture.VideoResolution.FrameSize.Height
                         If CI.Frame_Height >= 640 And CI.Frame_Width >= 800 Then
                             If Config.Common.Debug_Active Then
-                                Dim SWL = New System.IO.StreamWriter("C:\ProgramData\Zentaza\Photo_Retention.log", True)
+                                Dim SWL = New System.IO.StreamWriter(SQL_Cls.DataDir & "\Photo_Retention.log", True)
                                 SWL.WriteLine("Resolution set to : " & CI.Frame_Width.ToString & " x " & CI.Frame_Height.ToString & " using Video Capability #" & TempCaptureIndex.ToString)
                                 SWL.Close()
                                 SWL.Dispose()
