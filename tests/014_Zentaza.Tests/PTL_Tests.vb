@@ -51,16 +51,14 @@ Public Class PTL_Tests
         Assert.DoesNotContain(Dev.Devices, Function(D) D.Frames.Any(Function(Fr) Fr.Take(48).Any(Function(B) B <> 0)))
     End Sub
 
-    ' Job 4: the pump status dialog shows the fields the pump answers (on, temperature, vacuum,
-    ' hours left before maintenance).
+    ' Job 4: the pump switched on and its speed slider moved to 2, the pump status dialog shows the
+    ' fields the pump answers (on, temperature, the vacuum of speed 2, hours left before maintenance).
     <Fact>
     Public Sub Pump_Status_Is_Shown()
         Dev.Make_Devices("B,C,R,P")
         Dim F = TestData.Start_With_Pack()
-        F.PTL_Pump.Initialize_Device(F.PTL_Pump.Device_No)
-        F.PTL_Pump.Write_Byte_to_Device(1, 1, True)
-        F.PTL_Pump.Write_Byte_to_Device(5 + 2, 1, True)
-        F.PTL_Pump.Close_Device()
+        F.Pump_On_Off.Value = 1
+        F.Fan_Speed.Value = 2
         Dim D = Zentaza.My.MyProject.Forms.Pump_Status_Dlg
         D.Show()
         Assert.Equal("ON", D.Pump_On_Off.Text)
@@ -74,7 +72,8 @@ Public Class PTL_Tests
     <Fact>
     Public Sub Tester_Lights_Cells_One_By_One()
         Dev.Make_Devices("B,C,R,P")
-        TestData.Start_With_Pack()
+        Dim F = TestData.Start_With_Pack()
+        Assert.True(F.TestDeviceToolStripMenuItem.Enabled And F.Test32CellsBoardToolStripMenuItem.Enabled)
         Dim T = Zentaza.My.MyProject.Forms.Tester_8
         T.Show()
         Dim Before = Dev.Devices(0).Frames.Count
@@ -87,18 +86,18 @@ Public Class PTL_Tests
         T.Close()
     End Sub
 
-    ' Job 3: replenishing drawer 45 asks for its drawer label; the scanned label lets the refill
-    ' be recorded in HIST_PTL_RACK with its batch.
+    ' Job 3: replenishing drawer 45 asks for its drawer label; the scanned label (as the program
+    ' prints it for a 9-digit NDC) lets the refill be recorded in HIST_PTL_RACK with its batch.
     <Fact>
     Public Sub Replenish_Records_The_Refill()
         Dev.Make_Devices("B,C,R,P")
-        Dim F = TestData.Start_With_Pack(Rack_Setup)
+        Dim F = TestData.Start_With_Pack(Rack_Setup.Replace("|12345678901|", "|123456789|"))
         Dim P = Zentaza.My.MyProject.Forms.Pill_Rack
         Dim V = Zentaza.My.MyProject.Forms.Replenish_Validation
         Dim R = Zentaza.My.MyProject.Forms.Replenish
         Dim Scan As EventHandler = Sub()
                                        If Not V.Visible Then Return
-                                       V.Drawer_Barcode.Text = "12345678901$-$"
+                                       V.Drawer_Barcode.Text = "123456789$-$"
                                        If V.Visible Then V.Cancel_Button.PerformClick()
                                    End Sub
         Dim Refill As EventHandler = Sub()
@@ -255,5 +254,100 @@ Public Class PTL_Tests
         Assert.Equal("Device Working Properly", Retried)
         Assert.Equal(2, F.PTL_Rack.Device_No)
         Assert.NotEmpty(Board().Frames)
+    End Sub
+
+    ' Job 3: associating a pill bottle with drawer 45 (Pill Rack menu) asks for the drawer label, takes
+    ' the bottle's scan and saves it with the drawer.
+    <Fact>
+    Public Sub Bottle_Associates_To_Drawer()
+        Dev.Make_Devices("B,C,R,P")
+        Dim F = TestData.Start_With_Pack(Rack_Setup)
+        Dim P = Zentaza.My.MyProject.Forms.Pill_Rack
+        Dim V = Zentaza.My.MyProject.Forms.Barcode_Validation
+        Dim R = Zentaza.My.MyProject.Forms.Replenish
+        Const Bottle As String = "0100312345678906" & "10AB1" & "17271231"
+        Dim Scanned As Exception = Nothing
+        Dim Scan As EventHandler = Sub() If V.Visible Then V.Drawer_Barcode.Text = "12345678901$-$"
+        Dim Associate As EventHandler = Sub()
+                                            If Not R.Visible Then Return
+                                            Scanned = Record.Exception(Sub() R.Pill_Bottle.Text = Bottle)
+                                            R.OK_Button.PerformClick()
+                                        End Sub
+        Dim Open As EventHandler = Sub()
+                                       If Not P.Visible Then Return
+                                       P.Drawer_No.SelectedIndex = 44
+                                       P.Pill_Barcode_Btn.PerformClick()
+                                       P.OK_Button.PerformClick()
+                                   End Sub
+        AddHandler V.VisibleChanged, Scan
+        AddHandler R.VisibleChanged, Associate
+        AddHandler P.VisibleChanged, Open
+        F.PillRackToolStripMenuItem.PerformClick()
+        RemoveHandler P.VisibleChanged, Open
+        RemoveHandler R.VisibleChanged, Associate
+        RemoveHandler V.VisibleChanged, Scan
+        Assert.Null(Scanned)
+        Assert.Equal(Bottle, Test_DB.Query(Main_Module.Common.Config_DataBase, "SELECT VALUECHAR FROM LCL_CONFIG WHERE ITEM = 'PTL_RACK_NDC' AND VALUEINT = 45").Single.Split("|"c)(6))
+    End Sub
+
+    ' Job 7: the print button of Mono's own preview (a ToolBar button) prints the report through
+    ' Print_From_Memory, which closes the preview. Under Mono a report needs a printer (the README's
+    ' CUPS PDF printer) to lay out its page at all, so with none installed there is nothing to try.
+    <Fact>
+    Public Sub Report_Prints_From_The_Preview()
+        If Drawing.Printing.PrinterSettings.InstalledPrinters.Count = 0 Then Return
+        Dev.Make_Devices("B,C,R,P")
+        Dim F = TestData.Start_With_Pack(Rack_Setup)
+        Dim R = Zentaza.My.MyProject.Forms.Reports_PTL
+        Dim Printed As Exception = Nothing
+        Dim Print As EventHandler = Sub()
+                                        Dim Bar = R.PrintPreviewDialog1.Controls.OfType(Of ToolBar).Single
+                                        Printed = Record.Exception(Sub() GetType(ToolBar).GetMethod("OnButtonClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Bar, {New ToolBarButtonClickEventArgs(Bar.Buttons(0))}))
+                                        If R.PrintPreviewDialog1.Visible Then R.PrintPreviewDialog1.Close()
+                                    End Sub
+        Dim Report As EventHandler = Sub()
+                                         If Not R.Visible Then Return
+                                         R.Rpt_Rack_Setup.Checked = True
+                                         R.Rpt_Show_Btn.PerformClick()
+                                         R.Close()
+                                     End Sub
+        AddHandler R.PrintPreviewDialog1.Shown, Print
+        AddHandler R.VisibleChanged, Report
+        F.ReportingToolStripMenuItem.PerformClick()
+        RemoveHandler R.VisibleChanged, Report
+        RemoveHandler R.PrintPreviewDialog1.Shown, Print
+        Assert.Null(Printed)
+        Assert.Equal("Print Preview", R.PrintPreviewDialog1.Name)
+    End Sub
+
+    ' Jobs 1 and 2: photos are for Visual Fill Board; with photo mode on, Pick_to_Light shows no photo
+    ' buttons, at start or once a med is picked.
+    <Fact>
+    Public Sub No_Photo_Buttons_In_Pick_To_Light()
+        Dev.Make_Devices("B,C,R,P")
+        Dim F = TestData.Start_With_Pack(Rack_Setup & ";INSERT INTO LCL_CONFIG (ITEM, VALUECHAR, VALUEINT) VALUES ('PTL_PHOTO', '', 1)")
+        Assert.False(F.Take_Photo_Btn.Visible Or F.View_Photo.Visible Or F.Photo2_1.Visible)
+        Pick_Med(F)
+        Assert.False(F.Take_Photo_Btn.Visible Or F.View_Photo.Visible Or F.Photo2_1.Visible)
+    End Sub
+
+    ' Job 3: a double-click on the picked med (CellDoubleClick, which Mono raises) opens the pill
+    ' rack once, on the med's drawer.
+    <Fact>
+    Public Sub Med_Double_Click_Opens_Its_Drawer()
+        Dev.Make_Devices("B,C,R,P")
+        Dim F = TestData.Start_With_Pack(Rack_Setup)
+        Pick_Med(F)
+        Dim P = Zentaza.My.MyProject.Forms.Pill_Rack
+        Dim Opened As New List(Of String)
+        Dim Look As EventHandler = Sub()
+                                       If Not P.Visible Then Return
+                                       Opened.Add(P.Drawer_No.Text)
+                                       P.Cancel_Button.PerformClick()
+                                   End Sub
+        AddHandler P.VisibleChanged, Look
+        GetType(DataGridView).GetMethod("OnCellDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(F.DGV_Med, {New DataGridViewCellEventArgs(1, 0)})
+        RemoveHandler P.VisibleChanged, Look
+        Assert.Equal({"45"}, Opened)
     End Sub
 End Class

@@ -43,6 +43,8 @@ Public Module TestData
         End If
         F.Show()
         Assert.True(Wait_For(Function() F.DGV_Patient.RowCount = 1), String.Join(";", Dialogs))
+        ' The list is loaded: the loading window is gone.
+        Assert.False(Zentaza.My.MyProject.Forms.Data_Loading.Visible)
         F.DGV_Patient.Rows(0).Selected = True
         Assert.True(Wait_For(Function() F.DGV_Med.RowCount = 1), String.Join(";", Dialogs))
         Return F

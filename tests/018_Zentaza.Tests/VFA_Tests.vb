@@ -83,23 +83,34 @@ Public Class VFA_Tests
         Assert.Equal("0", Test_DB.Query(Main_Module.Common.Config_DataBase, "SELECT COUNT(*) FROM LCL_CONFIG WHERE ITEM LIKE 'PTL_%COLOR%'").Single)
     End Sub
 
-    ' Job 4: with photos on and the camera calibrated, a photo taken for the picked med is stored
-    ' in HIST_PTL_PHOTO and Photo Search finds it again.
+    ' Job 4: with photos (and debug) on and the camera calibrated, the start logs the camera list in
+    ' the data folder; a photo taken for the picked med is stored in HIST_PTL_PHOTO, Photo Search
+    ' finds it again and a double-click on it (CellDoubleClick, which Mono raises) shows it.
     <Fact>
     Public Sub Photo_Is_Stored_And_Found_By_Search()
-        Dim F = TestData.Start_With_Pack("INSERT INTO LCL_CONFIG (ITEM, VALUECHAR, VALUEINT) VALUES ('PTL_PHOTO', '', 1), ('CAMERA_GUID', '@device:stand-in#camera0', 0), ('CAMERA_CALIBRATION', '10|10|200|100', 0)")
+        Dim F = TestData.Start_With_Pack("INSERT INTO LCL_CONFIG (ITEM, VALUECHAR, VALUEINT) VALUES ('PTL_PHOTO', '', 1), ('CAMERA_GUID', '@device:stand-in#camera0', 0), ('CAMERA_CALIBRATION', '10|10|200|100', 0);" &
+                                         "INSERT INTO LCL_CONFIG (ITEM, VALUECHAR, VALUEINT, CONFIG_NO) VALUES ('DEBUG ACTIVE', 'True', 0, -1)")
+        Assert.Contains("Capturing Camera List", File.ReadAllText(Path.Combine(Global.Common.SQL_Cls.DataDir, "Photo_Retention.log")))
         F.DGV_Med.Rows(0).Selected = True
         Application.DoEvents()
         Dim P = Zentaza.My.MyProject.Forms.Show_Photo
         Dim S = Zentaza.My.MyProject.Forms.Photo_Search
-        Dim Found As String = ""
+        Dim D = Zentaza.My.MyProject.Forms.Photo_Display
+        Dim Found As String = "", Shown As New List(Of String)
+        Dim Look As EventHandler = Sub()
+                                       If Not D.Visible Then Return
+                                       Shown.Add(D.Drug_Name.Text)
+                                       D.Close()
+                                   End Sub
+        AddHandler D.VisibleChanged, Look
         Dim Driver As New Timer With {.Interval = 200}
         AddHandler Driver.Tick, Sub()
                                     If P.Visible AndAlso P.Validate_Btn.Visible Then P.Validate_Btn.PerformClick()
-                                    If S.Visible Then
+                                    If S.Visible And Found = "" Then
                                         S.PAtient_NAme.Text = "SMITH"
                                         S.Search_Btn.PerformClick()
                                         Found = String.Join(";", S.DGV_Patient.Rows.Cast(Of DataGridViewRow).Select(Function(R) R.Cells("DrugName").Value & "|" & R.Cells("MED_GUID").Value))
+                                        GetType(DataGridView).GetMethod("OnCellDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(S.DGV_Patient, {New DataGridViewCellEventArgs(0, 0)})
                                         S.Close()
                                     End If
                                 End Sub
@@ -110,7 +121,9 @@ Public Class VFA_Tests
         Assert.Equal("1", F.DGV_Med.Rows(0).Cells(3).Tag)
         F.PhotoSearchToolStripMenuItem.PerformClick()
         Driver.Dispose()
+        RemoveHandler D.VisibleChanged, Look
         Assert.Equal("ASPIRIN|('M1')", Found)
+        Assert.Equal({"ASPIRIN"}, Shown)
     End Sub
 
     ' Job 8, config wait and auto log-off: the start loads the configuration behind Config_Wait (shown,
