@@ -53,19 +53,19 @@ Public Class Replenish
             Reg = New Regex(Reg_GBES)
 
 
-            Grp_Match = 1
-            Grp_SN = 2
+            Grp_Match = 2
+            Grp_SN = 3
         ElseIf Regex.IsMatch(Batch.Text, Reg_GBE) Then
             Reg = New Regex(Reg_GBE)
 
-            Grp_Match = 1
-            Grp_SN = 2
+            Grp_Match = 2
+            Grp_SN = 3
         ElseIf Regex.IsMatch(Batch.Text, Reg_GEB) Then
             Reg = New Regex(Reg_GEB)
 
 
-            Grp_Match = 2
-            Grp_SN = 1
+            Grp_Match = 3
+            Grp_SN = 2
 
         ElseIf Regex.IsMatch(Batch.Text, Reg_GESB) Then
             Reg = New Regex(Reg_GESB)
@@ -112,18 +112,18 @@ Public Class Replenish
             Reg = New Regex(Reg_GBES)
 
 
-            Grp_Match = 1
-            Grp_SN = 2
+            Grp_Match = 2
+            Grp_SN = 3
         ElseIf Regex.IsMatch(Pill_Bottle.Text, Reg_GBE) Then
             Reg = New Regex(Reg_GBE)
 
-            Grp_Match = 1
-            Grp_SN = 2
+            Grp_Match = 2
+            Grp_SN = 3
         ElseIf Regex.IsMatch(Pill_Bottle.Text, Reg_GEB) Then
             Reg = New Regex(Reg_GEB)
 
-            Grp_Match = 2
-            Grp_SN = 1
+            Grp_Match = 3
+            Grp_SN = 2
         ElseIf Regex.IsMatch(Pill_Bottle.Text, Reg_GESB) Then
             Reg = New Regex(Reg_GESB)
 

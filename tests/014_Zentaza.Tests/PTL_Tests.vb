@@ -266,11 +266,12 @@ Public Class PTL_Tests
         Dim V = Zentaza.My.MyProject.Forms.Barcode_Validation
         Dim R = Zentaza.My.MyProject.Forms.Replenish
         Const Bottle As String = "0100312345678906" & "10AB1" & "17271231"
-        Dim Scanned As Exception = Nothing
+        Dim Scanned As Exception = Nothing, Read As String = ""
         Dim Scan As EventHandler = Sub() If V.Visible Then V.Drawer_Barcode.Text = "12345678901$-$"
         Dim Associate As EventHandler = Sub()
                                             If Not R.Visible Then Return
                                             Scanned = Record.Exception(Sub() R.Pill_Bottle.Text = Bottle)
+                                            Read = R.Batch.Text & "|" & R.Expiry.Value.ToString("yyyy-MM-dd")
                                             R.OK_Button.PerformClick()
                                         End Sub
         Dim Open As EventHandler = Sub()
@@ -287,6 +288,7 @@ Public Class PTL_Tests
         RemoveHandler R.VisibleChanged, Associate
         RemoveHandler V.VisibleChanged, Scan
         Assert.Null(Scanned)
+        Assert.Equal("AB1|2027-12-31", Read)
         Assert.Equal(Bottle, Test_DB.Query(Main_Module.Common.Config_DataBase, "SELECT VALUECHAR FROM LCL_CONFIG WHERE ITEM = 'PTL_RACK_NDC' AND VALUEINT = 45").Single.Split("|"c)(6))
     End Sub
 
