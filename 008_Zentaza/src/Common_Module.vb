@@ -734,12 +734,15 @@ Module Common_Module
 
     ''' <summary>
     ''' Load_Config reloads the data, then rebuilds the configuration list, recolours the form and
-    ''' refills every control. The change handlers are detached first, so the values written by
-    ''' Load_Form do not reach Main_Module.Config_Changed. The lists are cleared again afterwards to
-    ''' drop anything the refill queued.
+    ''' refills every control. The handlers are detached before the refill, so the values it writes
+    ''' do not reach Main_Module.Config_Changed or Change_Of_Config, and attached again after it, as
+    ''' Form1_Load attaches them. The lists are cleared again afterwards to drop anything the refill
+    ''' queued.
     ''' </summary>
     Public Sub Load_Config(ByVal Cfg_No As Integer)
         ReLoad_Config(Cfg_No)
+        Remove_Handlers()
+        Remove_All_change_Handlers()
 
         Form1.Config_List.Items.Clear()
         For i = 0 To Full_Cfg.Std.Count - 1
@@ -762,9 +765,9 @@ Module Common_Module
             Form1.Dflt_Config_Lbl.Visible = False
             Set_All_Controls_Color(System.Drawing.Color.Azure)
         End If
-        Remove_Handlers()
-        Remove_All_change_Handlers()
         Load_Form()
+        Set_All_change_Handlers()
+        Set_Handlers()
 
         Config_Change_List.Clear()
         Save_Cfg_Cmds.Clear()

@@ -2906,6 +2906,11 @@ Partial Class Form1
         Me.Presc_View_Format.Location = New System.Drawing.Point(168, 184)
         Me.Presc_View_Format.Size = New System.Drawing.Size(220, 24)
         Me.Tab_Presc.Controls.Add(Me.Presc_View_Format)
+        Dim Cap_Presc_FullName As New System.Windows.Forms.Label() With {.Text = "Prescriber", .AutoSize = False, .Size = New System.Drawing.Size(155, 20), .Location = New System.Drawing.Point(398, 186)}
+        Me.Tab_Presc.Controls.Add(Cap_Presc_FullName)
+        Me.Presc_FullName.Location = New System.Drawing.Point(558, 184)
+        Me.Presc_FullName.Size = New System.Drawing.Size(220, 24)
+        Me.Tab_Presc.Controls.Add(Me.Presc_FullName)
         Me.Pill_Photos_GB.Location = New System.Drawing.Point(8, 8)
         Me.Pill_Photos_GB.Size = New System.Drawing.Size(300, 100)
         Me.Pill_Photos_Tab.Controls.Add(Me.Pill_Photos_GB)

@@ -463,10 +463,10 @@ Partial Public Class Form1
 
 
     ''' <summary>
-    ''' This runs on a double-click of cell content. It needs a selected row, because
+    ''' This runs on a double-click of a cell. It needs a selected row, because
     ''' SelectedRows(0) is read first.
     ''' </summary>
-    Private Sub HL7_Fac_DG_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles HL7_Fac_DG.CellContentDoubleClick
+    Private Sub HL7_Fac_DG_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles HL7_Fac_DG.CellDoubleClick
         Dim Max_index As Integer = 0
 
         ' The row's existing column-4 value is kept, so the edited entry retains its index.

@@ -76,6 +76,10 @@ Partial Module Main_Module
         RemoveHandler Form1.Presc_View_Format.SelectedIndexChanged, AddressOf Prescribers_TextChanged
     End Sub
     Public Sub Add_Prescribers_Handlers()
+        ' Removing first keeps the handler from being attached twice (Load_Form attaches it through
+        ' Load_Prescriber_List before Form1_Load calls this sub); a second attachment copied the
+        ' shown prescriber's fields into the next one selected.
+        Remove_Prescribers_Handlers()
         AddHandler Form1.Presc_FN.TextChanged, AddressOf Prescribers_TextChanged
         AddHandler Form1.Presc_LN.TextChanged, AddressOf Prescribers_TextChanged
         AddHandler Form1.Presc_Adr1.Leave, AddressOf Prescribers_TextChanged

@@ -148,6 +148,7 @@ Partial Module Main_Module
         AddHandler Form1.Extra_Blister_Info1.Click, AddressOf Extra_Info1_Click
         AddHandler Form1.Extra_Blister_Info2.Click, AddressOf Extra_Info2_Click
         AddHandler Form1.Printer_List.SelectedIndexChanged, AddressOf Printer_List_SelectedIndexChanged
+        AddHandler Form1.Config_List.SelectedIndexChanged, AddressOf Change_Of_Config
         RemoveHandler Form1.Fac_ID.SelectedIndexChanged, AddressOf Facility_ID_SelectedIndexChanged
         AddHandler Form1.Fac_ID.SelectedIndexChanged, AddressOf Facility_ID_SelectedIndexChanged
         RemoveHandler Form1.Presc_FullName.SelectedIndexChanged, AddressOf Presc_FullName_SelectedIndexChanged

@@ -150,6 +150,7 @@ Partial Module Main_Module
         RemoveHandler Form1.Extra_Blister_Info1.Click, AddressOf Extra_Info1_Click
         RemoveHandler Form1.Extra_Blister_Info2.Click, AddressOf Extra_Info2_Click
         RemoveHandler Form1.Printer_List.SelectedIndexChanged, AddressOf Printer_List_SelectedIndexChanged
+        RemoveHandler Form1.Config_List.SelectedIndexChanged, AddressOf Change_Of_Config
     End Sub
 
     ''' <summary>

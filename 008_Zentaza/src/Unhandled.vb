@@ -19,8 +19,10 @@ Public Class Unhandled
                 End Try
             End If
         Next
-        Me.DialogResult = System.Windows.Forms.DialogResult.OK
-        Me.Close()
+        ' Close ends the program here. Left to the run time, its exit after this window closes every
+        ' form while the dialogs and menus below it are still running under Mono; they then touch the
+        ' disposed forms, which raises the error (and this window, and its report) again.
+        End
     End Sub
 
     Sub Create_Error_File()

@@ -30,6 +30,11 @@ Module DispBatch_Module
     Sub Print_Job(ByVal Data_Dir As String, ByVal Job_File As String, ByVal Name As String, ByVal Preview_Seconds As Integer)
         Dim Content As String
         Try
+            ' A job is read once it is complete: the writer makes the file empty and then fills it,
+            ' so an empty file or one whose size still changes is left for the next pass.
+            Dim Size As Long = New FileInfo(Job_File).Length
+            Thread.Sleep(300)
+            If Size = 0 OrElse New FileInfo(Job_File).Length <> Size Then Return
             Content = File.ReadAllText(Job_File)
         Catch ex As IOException
             Return ' still being written: next pass
