@@ -13,11 +13,25 @@ Public Class Config_Tests
         End Get
     End Property
 
+    Private Shared Made_Dir As String
+
+    ' The databases are made once as `./run.sh data` makes them: the installer's own database update
+    ' (017's DB_Update_Only, from build/UAC_Zentaza.exe) on a folder holding DISPDDL.DB3 and Translate2.txt.
+    ' Each start copies them into a new DataDir.
     Friend Shared Sub Start(ParamArray ByVal Seed() As String)
-        TestData.New_DataDir(True)
-        Dim Cmn As New Common.SQL_Cls(Nothing)
-        For Each DB As String In {"ZENTAZAHIST", "DISPCUST", "DISPSTATS", "DISPERR", "DISPIMG", "STDSETS"}
-            Cmn.Validate_SQlite_Database(DB)
+        Dim Build As String = IO.Path.GetFullPath(IO.Path.Combine(AppContext.BaseDirectory, "../../../../build"))
+        If Made_Dir Is Nothing Then
+            Made_Dir = TestData.New_DataDir()
+            For Each Name As String In {"DISPDDL.DB3", "Translate2.txt"}
+                IO.File.Copy(IO.Path.Combine(Build, Name), IO.Path.Combine(Made_Dir, Name))
+            Next
+            Dim Upd = CType(Activator.CreateInstance(Reflection.Assembly.LoadFrom(IO.Path.Combine(Build, "UAC_Zentaza.exe")).GetType("Zentaza.DB_Update_Only")), Form)
+            Upd.Show()
+            Assert.True(Mail_Tests.Wait_For(Function() Upd.IsDisposed, 120), "the database update listed errors")
+        End If
+        TestData.New_DataDir()
+        For Each File_ As String In IO.Directory.GetFiles(Made_Dir)
+            IO.File.Copy(File_, IO.Path.Combine(Common.SQL_Cls.DataDir, IO.Path.GetFileName(File_)))
         Next
         For Each Sql As String In Seed
             Query("DISPCFG", Sql)
@@ -183,16 +197,31 @@ Public Class Config_Tests
         Assert.Contains(Config.Common.SIGS, Function(S) S.SIG = "BIDX" And S.Texte = "Take twice a day")
     End Sub
 
+    ' Two prescribers are saved (the second does not take the first one's city), then the first is
+    ' picked from the list on the Prescribers tab and edited.
     <Fact>
-    Public Sub New_Prescriber_Is_Saved()
+    Public Sub Prescribers_Are_Saved_Picked_And_Edited()
         Start()
         Click(F.Presc_NewBtn)
         F.Presc_FN.Text = "Gregory"
         F.Presc_LN.Text = "House"
+        F.Presc_City.Text = "Princeton"
+        Raise(F.Presc_City, "OnLeave")
         Assert.True(F.Save_Btn.Enabled)
         Click(F.Save_Btn)
-        Assert.Contains(Config.Common.Prescribers, Function(P) P.Prescriber_LastName = "House" And P.Prescriber_FirstName = "Gregory")
-        Assert.Contains("House, Gregory", F.Presc_FullName.Items.Cast(Of String))
+        Click(F.Presc_NewBtn)
+        Assert.Equal("", F.Presc_City.Text)
+        F.Presc_FN.Text = "James"
+        F.Presc_LN.Text = "Wilson"
+        Click(F.Save_Btn)
+        Assert.Same(F.Tab_Presc, F.Presc_FullName.Parent)
+        F.Presc_FullName.SelectedItem = "House, Gregory"
+        Assert.Equal("Princeton", F.Presc_City.Text)
+        F.Presc_Phone.Text = "5551234567"
+        Raise(F.Presc_Phone, "OnLeave")
+        Click(F.Save_Btn)
+        Assert.Contains(Config.Common.Prescribers, Function(P) P.Prescriber_LastName = "House" And P.Prescriber_City = "Princeton" And P.Prescriber_Phone = "5551234567")
+        Assert.Contains(Config.Common.Prescribers, Function(P) P.Prescriber_LastName = "Wilson" And P.Prescriber_City = "" And P.Prescriber_Phone = "")
     End Sub
 
     <Fact>
@@ -204,19 +233,28 @@ Public Class Config_Tests
         Assert.Contains("T TRAYS-" & F.Days8_Blue_Tray.Text & "##8 Days Blue Labels##Letter", Msg)
     End Sub
 
+    ' The preview job goes whole to the printing program's stand-in (build/DispBatch.exe), which hands
+    ' the preview back (PREVIEW_ON) and logs the job; the wait window closes when it is done.
     <Fact>
-    Public Sub Label_Preview_Hands_Off_And_Waits()
+    Public Sub Label_Preview_Reaches_The_Printing_Program()
         Start()
-        Click(F.Label_Preview)
-        Assert.True(IO.File.Exists(Common.SQL_Cls.DataDir & Common.Non_SQL.CfgPreview))
-        Assert.True(MyProject.Forms.Generate_Preview.Visible)
-        IO.File.WriteAllText(Common.SQL_Cls.DataDir & Common.Non_SQL.Preview_On, "")
-        Common_Module.Wait_For_Preview_to_Appear(F, EventArgs.Empty)
-        Assert.False(MyProject.Forms.Generate_Preview.Visible)
+        Dim Build As String = IO.Path.GetFullPath(IO.Path.Combine(AppContext.BaseDirectory, "../../../../build"))
+        Dim Printer As Process = Process.Start(New ProcessStartInfo("mono", String.Format("""{0}"" ""{1}""", IO.Path.Combine(Build, "DispBatch.exe"), Common.SQL_Cls.DataDir)) With {.UseShellExecute = False})
+        Try
+            Click(F.Label_Preview)
+            Assert.True(MyProject.Forms.Generate_Preview.Visible)
+            Assert.True(Mail_Tests.Wait_For(Function() Not MyProject.Forms.Generate_Preview.Visible))
+        Finally
+            Printer.Kill()
+        End Try
+        Dim Log As String = IO.File.ReadAllText(IO.Path.Combine(Common.SQL_Cls.DataDir, "DISPBATCH_PRINTED.LOG"))
+        Assert.Contains(vbCrLf & "T STD" & vbCrLf, Common_Module.Cmn_NonSQL.AES_Decrypt(Log.Substring(Log.IndexOf(vbLf) + 1).Trim))
     End Sub
 
+    ' A configuration made in the manager; the menus still answer after the configuration is read
+    ' again, and the new one, chosen in the list, shows and saves its own rows.
     <Fact>
-    Public Sub Configuration_Manager_Creates_A_Configuration()
+    Public Sub Configuration_Manager_Creates_A_Configuration_That_Is_Chosen_And_Saved()
         Start()
         Dim Mgr = MyProject.Forms.Config_Mgr
         On_Shown(Mgr, Sub()
@@ -224,23 +262,41 @@ Public Class Config_Tests
                           Mgr.Close()
                       End Sub)
         Click(F.ManageConfigurationsToolStripMenuItem)
-        Assert.Contains(Common_Module.Common.Get_Config_List(), Function(C) C.Cfg_Name = "WEEKLY")
         Assert.Contains("WEEKLY", F.Config_List.Items.Cast(Of String))
+        Dim Opened As Boolean = False
+        On_Open(Of SecurityCenter)(Sub(Sec)
+                                       Opened = True
+                                       Sec.Close()
+                                   End Sub)
+        Answering("", Sub() Click(F.Security_Menu))
+        Assert.True(Opened)
+        Dim Weekly As Integer = Common_Module.Common.Get_Config_No_From_Config_Name("WEEKLY")
+        F.Config_List.SelectedItem = "WEEKLY"
+        Assert.Equal("WEEKLY", Config.Std.Config_Name)
+        F.Total_Pill_Qty.Checked = Not F.Total_Pill_Qty.Checked
+        Click(F.Save_Btn)
+        Assert.Equal(CLng(Weekly), Query("DISPCFG", "SELECT CONFIG_NO FROM CONFIG WHERE ITEM = 'TOTAL PILL QTY'"))
     End Sub
 
     <Fact>
     Public Sub Security_Center_Creates_A_User()
         Start()
+        Dim Can_Create As Boolean = False
         On_Open(Of SecurityCenter)(Sub(Sec)
+                                       Sec.Use_Security.Checked = True
+                                       Sec.Main_TabContol.SelectedTab = Sec.USERS
                                        Sec.Userid2_TB.Text = "jdoe"
                                        Sec.UserName_TB.Text = "John Doe"
                                        Sec.Email_TB.Text = "jdoe@pharmacy.example"
+                                       Can_Create = Sec.USERS.Contains(Sec.Userid2_TB) And Sec.Create_User_Btn.Enabled
                                        Answering("", Sub()
                                                          Click(Sec.Create_User_Btn)
+                                                         Sec.Use_Security.Checked = False
                                                          Sec.Close()
                                                      End Sub)
                                    End Sub)
         Answering("", Sub() Click(F.Security_Menu))
+        Assert.True(Can_Create)
         Assert.Equal("John Doe", Query("DISPSECU", "SELECT USER_NAME FROM USERS WHERE LOGON_USER_ID = 'jdoe'"))
     End Sub
 
@@ -276,11 +332,19 @@ Public Class Config_Tests
                       End Sub)
         Click(F.HL7_New_Fac)
         Assert.Equal("NORTHWING", F.HL7_Fac_DG.Rows(0).Cells(0).Value)
+        ' A double-click on the row (CellDoubleClick, which Mono raises) opens it in the same dialog.
+        On_Open(Of HL7_Facility)(Sub(Edit)
+                                     Edit.Port_No.Text = "6904"
+                                     Edit.OK_Button.PerformClick()
+                                 End Sub)
+        F.HL7_Fac_DG.Rows(0).Selected = True
+        F.HL7_Fac_DG.GetType().GetMethod("OnCellDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(F.HL7_Fac_DG, {New DataGridViewCellEventArgs(1, 0)})
+        Assert.Equal("6904", F.HL7_Fac_DG.Rows(0).Cells(2).Value)
         On_Shown(MyProject.Forms.HL7_Monitor, Sub() MyProject.Forms.HL7_Monitor.Close())
         Click(F.HL7_DashBoard)
         Assert.Equal(6, MyProject.Forms.HL7_Monitor.ImageList1.Images.Count)
         Click(F.Save_Btn)
-        Assert.Contains(Full_Cfg.HL7.Facilities, Function(H) H.Facility_Id = "NORTHWING" And H.Port = "6903")
+        Assert.Contains(Full_Cfg.HL7.Facilities, Function(H) H.Facility_Id = "NORTHWING" And H.Port = "6904")
     End Sub
 
     ' The agreement is asked for again after the pharmacy's contact changes, only when it was

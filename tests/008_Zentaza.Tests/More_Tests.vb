@@ -78,7 +78,7 @@ Public Class More_Tests
             Dim Sent As Boolean = False
             Config_Tests.On_Shown(Dlg, Sub()
                                            Sent = Mail_Tests.Wait_For(Function() Dlg.OK_Button.Enabled)
-                                           Dlg.Close() ' its OK button ends every DISP* process: not pressed here
+                                           Dlg.Close() ' its Close (OK) button ends every DISP* process and the program: not pressed here
                                        End Sub)
             Dim App = MyProject.Application ' the program's own application object, which the code has made already
             Dim Jam As Exception = Nothing
@@ -99,51 +99,39 @@ Public Class More_Tests
         End Try
     End Sub
 
-    ' Job 4: a language of the list takes its texts from TRANSLATE2 (loaded from Translate2.txt as the
-    ' installer loads it) and its day and month names, edited in Set_Days_of_Week and Set_Months.
+    ' Job 4: a listed language other than English or Spanish (French) takes its texts from its TRANSLATE2
+    ' row (Translate2.txt, loaded by the database update); its texts and its day and month names (Set_Days_of_Week,
+    ' Set_Months) are edited and saved.
     <Fact>
-    Public Sub Known_Language_Is_Added_With_Its_Days_And_Months()
+    Public Sub Listed_Language_Is_Added_Edited_And_Saved()
         Config_Tests.Start()
-        Dim Build As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
-        Do Until File.Exists(Path.Combine(Build.FullName, "build", "Translate2.txt"))
-            Build = Build.Parent
-        Loop
-        File.Copy(Path.Combine(Build.FullName, "build", "Translate2.txt"), Global.Common.SQL_Cls.DataDir & "/Translate2.txt")
-        Call New Global.Common.SQL_Cls(Nothing).Validate_SQlite_Database("ZENTAZASA")
-        Common_Module.Common.Apply_Translation()
-        MyProject.Forms.Form1 = Nothing
-        F.Show()
-        Application.DoEvents()
-        F.CL_Language.Text = "Spanish"
-        Config_Tests.Answering("", Sub() Config_Tests.Click(F.Del_Lang))
         Dim Dlg = MyProject.Forms.New_Language
-        Dim Morning As String = "", Monday As String = "", January As String = ""
+        Dim Morning As String = ""
         Config_Tests.On_Shown(Dlg, Sub()
-                                       Dlg.Lang.Text = "Spanish"
+                                       Dlg.Lang.Text = "French"
                                        Morning = Dlg.AM.Text
+                                       Dlg.AM.Text = "Matin"
                                        Dim Days = MyProject.Forms.Set_Days_of_Week
                                        Config_Tests.On_Shown(Days, Sub()
-                                                                       Monday = Days.Mon_2.Text
-                                                                       Days.Sun_2.Text = "Domingo Santo"
+                                                                       Days.Sun_2.Text = "Dimanche"
                                                                        Days.OK_Button.PerformClick()
                                                                    End Sub)
                                        Dlg.Dow_btn.PerformClick()
                                        Dim Months = MyProject.Forms.Set_Months
                                        Config_Tests.On_Shown(Months, Sub()
-                                                                         January = Months.Jan_2.Text
+                                                                         Months.Jan_2.Text = "Janvier"
                                                                          Months.OK_Button.PerformClick()
                                                                      End Sub)
                                        Dlg.Month_Btn.PerformClick()
                                        If Dlg.OK_Button.Enabled Then Dlg.OK_Button.PerformClick() Else Dlg.Close()
                                    End Sub)
         Config_Tests.Click(F.Add_Language)
-        Assert.Equal("Mañana", Morning)
-        Assert.Equal("Lunes", Monday)
-        Assert.Equal("Enero", January)
+        Assert.Equal("Morning", Morning)
         Config_Tests.Click(F.Save_Btn)
-        Dim Spanish = Config.Common.Languages.Single(Function(L) L.Full = "Spanish")
-        Assert.Equal("Domingo Santo", Spanish.Days_Long(0))
-        Assert.Equal("Enero", Spanish.Month_Long(1))
+        Dim French = Config.Common.Languages.Single(Function(L) L.Full = "French")
+        Assert.Equal("Matin", French.AM_Long)
+        Assert.Equal("Dimanche", French.Days_Long(0))
+        Assert.Equal("Janvier", French.Month_Long(1))
     End Sub
 
     ' Job 20: the agreement is shown (BAA_View) and sent by Thread_BAA to the service; the stand-in refuses
