@@ -461,7 +461,7 @@ Public Class Form1
         Else
             If Success_Box.Items.Count > 0 Then
                 AddHandler Me.MouseHover, AddressOf Form1_MouseHover
-                Timer_Close.Start()
+                Me.Invoke(Sub() Timer_Close.Start())
             End If
         End If
     End Sub
@@ -585,70 +585,70 @@ Public Class Form1
 
         AllProcess = Process.GetProcesses()  'refresh the process collection
         For i = 0 To AllProcess.Length - 1
-            If AllProcess(i).ProcessName.ToUpper.Contains("DISPBATCH") Then
+            If Common.Non_SQL.Program_Name(AllProcess(i)).ToUpper.Contains("DISPBATCH") Then
                 Try
                     AllProcess(i).Kill()
                 Catch ex As Exception
                     Error_Box.Items.Add("Error Stopping Zentaza Process")
                     Kill_Success = False
                 End Try
-            ElseIf AllProcess(i).ProcessName.ToUpper.Contains("ZENTAZACONFIG") Then
+            ElseIf Common.Non_SQL.Program_Name(AllProcess(i)).ToUpper.Contains("ZENTAZACONFIG") Then
                 Try
                     AllProcess(i).Kill()
                 Catch ex As Exception
                     Error_Box.Items.Add("Error Stopping Zentaza Configuration Process")
                     Kill_Success = False
                 End Try
-            ElseIf AllProcess(i).ProcessName.ToUpper.Contains("PATIENT PROFILE") Then
+            ElseIf Common.Non_SQL.Program_Name(AllProcess(i)).ToUpper.Contains("PATIENT PROFILE") Then
                 Try
                     AllProcess(i).Kill()
                 Catch ex As Exception
                     Error_Box.Items.Add("Error Stopping Zentaza Patient Profile Process")
                     Kill_Success = False
                 End Try
-            ElseIf AllProcess(i).ProcessName.Trim.ToUpper = "ZENTAZA REPRINT" Then
+            ElseIf Common.Non_SQL.Program_Name(AllProcess(i)).Trim.ToUpper = "ZENTAZA REPRINT" Then
                 Try
                     AllProcess(i).Kill()
                 Catch ex As Exception
                     Error_Box.Items.Add("Error Stopping Zentaza Reprint Process")
                     Kill_Success = False
                 End Try
-            ElseIf AllProcess(i).ProcessName.Trim.ToUpper = "DRUG DATABASE" Then
+            ElseIf Common.Non_SQL.Program_Name(AllProcess(i)).Trim.ToUpper = "DRUG DATABASE" Then
                 Try
                     AllProcess(i).Kill()
                 Catch ex As Exception
                     Error_Box.Items.Add("Error Stopping Zentaza Drug Database Process")
                     Kill_Success = False
                 End Try
-            ElseIf AllProcess(i).ProcessName.Trim.ToUpper = "RPTCONFIG" Then
+            ElseIf Common.Non_SQL.Program_Name(AllProcess(i)).Trim.ToUpper = "RPTCONFIG" Then
                 Try
                     AllProcess(i).Kill()
                 Catch ex As Exception
                     Error_Box.Items.Add("Error Stopping Reporting Config Process")
                     Kill_Success = False
                 End Try
-            ElseIf AllProcess(i).ProcessName.Trim.ToUpper = "VISUAL FILL BOARD" Then
+            ElseIf Common.Non_SQL.Program_Name(AllProcess(i)).Trim.ToUpper = "VISUAL FILL BOARD" Then
                 Try
                     AllProcess(i).Kill()
                 Catch ex As Exception
                     Error_Box.Items.Add("Error Stopping Visual Fill Board Process")
                     Kill_Success = False
                 End Try
-            ElseIf AllProcess(i).ProcessName.Trim.ToUpper = "PICK_TO_LIGHT" Then
+            ElseIf Common.Non_SQL.Program_Name(AllProcess(i)).Trim.ToUpper = "PICK_TO_LIGHT" Then
                 Try
                     AllProcess(i).Kill()
                 Catch ex As Exception
                     Error_Box.Items.Add("Error Stopping Pick-To-Light Process")
                     Kill_Success = False
                 End Try
-            ElseIf AllProcess(i).ProcessName.Trim.ToUpper = "SQL_EDITOR" Then
+            ElseIf Common.Non_SQL.Program_Name(AllProcess(i)).Trim.ToUpper = "SQL_EDITOR" Then
                 Try
                     AllProcess(i).Kill()
                 Catch ex As Exception
                     Error_Box.Items.Add("Error Stopping SQL Editor")
                     Kill_Success = False
                 End Try
-            ElseIf AllProcess(i).ProcessName.Trim.ToUpper.Contains("ZENTAZA") And (Not AllProcess(i).ProcessName.Trim.ToUpper.Contains("PATCHER")) And (Not AllProcess(i).ProcessName.Trim.ToUpper.Contains("MANAGER")) Then
+            ElseIf Common.Non_SQL.Program_Name(AllProcess(i)).Trim.ToUpper.Contains("ZENTAZA") And (Not Common.Non_SQL.Program_Name(AllProcess(i)).Trim.ToUpper.Contains("PATCHER")) And (Not Common.Non_SQL.Program_Name(AllProcess(i)).Trim.ToUpper.Contains("MANAGER")) Then
                 Try
                     AllProcess(i).Kill()
                 Catch ex As Exception
@@ -777,46 +777,46 @@ Public Class Form1
 
         AllProcess = Process.GetProcesses()  'refresh the process collection
         For i = 0 To AllProcess.Length - 1
-            If Not AllProcess(i).ProcessName.ToUpper.Contains("VSHOST") Then
-                If AllProcess(i).ProcessName.ToUpper.Contains("DISPBATCH") Then
+            If Not Common.Non_SQL.Program_Name(AllProcess(i)).ToUpper.Contains("VSHOST") Then
+                If Common.Non_SQL.Program_Name(AllProcess(i)).ToUpper.Contains("DISPBATCH") Then
                     Running_Var.ProcessID = AllProcess(i).Id
                     Running_Var.Process_Name = "Zentaza Main Application"
                     Running_Apps.Add(Running_Var)
-                ElseIf AllProcess(i).ProcessName.ToUpper.Contains("ZENTAZACONFIG") Then
+                ElseIf Common.Non_SQL.Program_Name(AllProcess(i)).ToUpper.Contains("ZENTAZACONFIG") Then
                     Running_Var.ProcessID = AllProcess(i).Id
                     Running_Var.Process_Name = "Zentaza Config"
                     Running_Apps.Add(Running_Var)
-                ElseIf AllProcess(i).ProcessName.ToUpper.Contains("PATIENT PROFILE") Then
+                ElseIf Common.Non_SQL.Program_Name(AllProcess(i)).ToUpper.Contains("PATIENT PROFILE") Then
                     Running_Var.ProcessID = AllProcess(i).Id
                     Running_Var.Process_Name = "Patient Profile"
                     Running_Apps.Add(Running_Var)
-                ElseIf AllProcess(i).ProcessName.Trim.ToUpper = "ZENTAZA REPRINT" Then
+                ElseIf Common.Non_SQL.Program_Name(AllProcess(i)).Trim.ToUpper = "ZENTAZA REPRINT" Then
                     Running_Var.ProcessID = AllProcess(i).Id
                     Running_Var.Process_Name = "Zentaza Reprint"
                     Running_Apps.Add(Running_Var)
-                ElseIf AllProcess(i).ProcessName.Trim.ToUpper = "DRUG DATABASE" Then
+                ElseIf Common.Non_SQL.Program_Name(AllProcess(i)).Trim.ToUpper = "DRUG DATABASE" Then
                     Running_Var.ProcessID = AllProcess(i).Id
                     Running_Var.Process_Name = "Drug Database & Med Photos"
                     Running_Apps.Add(Running_Var)
-                ElseIf AllProcess(i).ProcessName.Trim.ToUpper = "RPTCONFIG" Then
+                ElseIf Common.Non_SQL.Program_Name(AllProcess(i)).Trim.ToUpper = "RPTCONFIG" Then
                     Running_Var.ProcessID = AllProcess(i).Id
                     Running_Var.Process_Name = "Reporting Config"
                     Running_Apps.Add(Running_Var)
-                ElseIf AllProcess(i).ProcessName.Trim.ToUpper = "VISUAL FILL BOARD" Then
+                ElseIf Common.Non_SQL.Program_Name(AllProcess(i)).Trim.ToUpper = "VISUAL FILL BOARD" Then
                     Running_Var.ProcessID = AllProcess(i).Id
                     Running_Var.Process_Name = "Visual Fill Board"
                     Running_Apps.Add(Running_Var)
-                ElseIf AllProcess(i).ProcessName.Trim.ToUpper = "PICK_TO_LIGHT" Then
+                ElseIf Common.Non_SQL.Program_Name(AllProcess(i)).Trim.ToUpper = "PICK_TO_LIGHT" Then
                     Running_Var.ProcessID = AllProcess(i).Id
                     Running_Var.Process_Name = "Pick-To-Light"
                     Running_Apps.Add(Running_Var)
-                ElseIf AllProcess(i).ProcessName.Trim.ToUpper = "SQL_EDITOR" Then
+                ElseIf Common.Non_SQL.Program_Name(AllProcess(i)).Trim.ToUpper = "SQL_EDITOR" Then
                     Running_Var.ProcessID = AllProcess(i).Id
-                    Running_Var.Process_Name = AllProcess(i).ProcessName
+                    Running_Var.Process_Name = Common.Non_SQL.Program_Name(AllProcess(i))
                     Running_Apps.Add(Running_Var)
-                ElseIf AllProcess(i).ProcessName.Trim.ToUpper.Contains("ZENTAZA") And (Not AllProcess(i).ProcessName.Trim.ToUpper.Contains("PATCHER")) Then
+                ElseIf Common.Non_SQL.Program_Name(AllProcess(i)).Trim.ToUpper.Contains("ZENTAZA") And (Not Common.Non_SQL.Program_Name(AllProcess(i)).Trim.ToUpper.Contains("PATCHER")) Then
                     Running_Var.ProcessID = AllProcess(i).Id
-                    Running_Var.Process_Name = AllProcess(i).ProcessName
+                    Running_Var.Process_Name = Common.Non_SQL.Program_Name(AllProcess(i))
                     Running_Apps.Add(Running_Var)
                 End If
 

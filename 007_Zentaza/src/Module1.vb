@@ -110,7 +110,7 @@ Module Module1
         AddHandler Stats_Timer.Elapsed, AddressOf Stats_Timer_Tick
         AddHandler Common.Archive_Task_Debug, AddressOf Debug_Handler
         Debug_File = SQL_Cls.DataDir & "\Service.log"
-        Config_Watcher.Path = SQL_Cls.DataDir
+        Config_Watcher.Path = SQL_Cls.DataDir.Replace("\", IO.Path.DirectorySeparatorChar)
         Config_Watcher.EnableRaisingEvents = True
         ' Only writes to the config DB3 file are counted. Timer2 does the reload itself.
         Config_Watcher.Filter = Common.Config_DataBase & ".DB3"

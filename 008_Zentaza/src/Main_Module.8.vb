@@ -107,7 +107,7 @@ Partial Module Main_Module
         Default_Config.HL7 = Common.Reset_HL7_Config(Default_Config.HL7)
 
         If Not Cmn_NonSQL.Check_Multi_User_Allowed(Config.Common.Multi_User) Then
-            Dim procList() As Process = Process.GetProcessesByName("TelbeTo")
+            Dim procList() As Process = Process.GetProcesses().Where(Function(P) Non_SQL.Program_Name(P) = "TelbeTo").ToArray
             ' The running process is itself in this list, so more than one match means another
             ' instance is already open. End stops the process at once, without closing the forms.
             If procList.Length > 1 Then

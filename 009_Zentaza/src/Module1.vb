@@ -238,50 +238,50 @@ Module Module1
         Running.Running = True
         plist = System.Diagnostics.Process.GetProcesses()
         For Idx3 = 0 To plist.Length - 1
-            If plist(Idx3).ProcessName.ToUpper.Contains("VSHOST") Then Continue For
-            If plist(Idx3).ProcessName.ToUpper.Contains("DISPBATCH") Then
+            If Non_SQL.Program_Name(plist(Idx3)).ToUpper.Contains("VSHOST") Then Continue For
+            If Non_SQL.Program_Name(plist(Idx3)).ToUpper.Contains("DISPBATCH") Then
                 Running.ProcessID = plist(Idx3).Id
                 Running.Process_Name = "Main Zentaza Application"
                 Running_Apps.Add(Running)
             End If
-            If plist(Idx3).ProcessName.ToUpper.Contains("ZENTAZACONFIG") Then
+            If Non_SQL.Program_Name(plist(Idx3)).ToUpper.Contains("ZENTAZACONFIG") Then
                 Running.ProcessID = plist(Idx3).Id
                 Running.Process_Name = "Zentaza Config"
                 Running_Apps.Add(Running)
             End If
-            If plist(Idx3).ProcessName.ToUpper.Contains("PATIENT PROFILE") Then
+            If Non_SQL.Program_Name(plist(Idx3)).ToUpper.Contains("PATIENT PROFILE") Then
                 Running.ProcessID = plist(Idx3).Id
                 Running.Process_Name = "Patient Profile"
                 Running_Apps.Add(Running)
             End If
-            If plist(Idx3).ProcessName.Trim.ToUpper = "ZENTAZA REPRINT" Then
+            If Non_SQL.Program_Name(plist(Idx3)).Trim.ToUpper = "ZENTAZA REPRINT" Then
                 Running.ProcessID = plist(Idx3).Id
                 Running.Process_Name = "Zentaza Reprint"
                 Running_Apps.Add(Running)
             End If
-            If plist(Idx3).ProcessName.Trim.ToUpper = "DRUG DATABASE" Then
+            If Non_SQL.Program_Name(plist(Idx3)).Trim.ToUpper = "DRUG DATABASE" Then
                 Running.ProcessID = plist(Idx3).Id
                 Running.Process_Name = "Drug Database & Med Photos"
                 Running_Apps.Add(Running)
             End If
-            If plist(Idx3).ProcessName.Trim.ToUpper = "RPTCONFIG" Then
+            If Non_SQL.Program_Name(plist(Idx3)).Trim.ToUpper = "RPTCONFIG" Then
                 Running.ProcessID = plist(Idx3).Id
                 Running.Process_Name = "Reporting Config"
                 Running_Apps.Add(Running)
             End If
-            If plist(Idx3).ProcessName.Trim.ToUpper = "VISUAL FILL BOARD" Then
+            If Non_SQL.Program_Name(plist(Idx3)).Trim.ToUpper = "VISUAL FILL BOARD" Then
                 Running.ProcessID = plist(Idx3).Id
                 Running.Process_Name = "Visual Fill Board"
                 Running_Apps.Add(Running)
             End If
-            If plist(Idx3).ProcessName.Trim.ToUpper = "PICK_TO_LIGHT" Then
+            If Non_SQL.Program_Name(plist(Idx3)).Trim.ToUpper = "PICK_TO_LIGHT" Then
                 Running.ProcessID = plist(Idx3).Id
                 Running.Process_Name = "Pick-To-Light"
                 Running_Apps.Add(Running)
             End If
-            If plist(Idx3).ProcessName.Trim.ToUpper = "SQL_EDITOR" Then
+            If Non_SQL.Program_Name(plist(Idx3)).Trim.ToUpper = "SQL_EDITOR" Then
                 Running.ProcessID = plist(Idx3).Id
-                Running.Process_Name = plist(Idx3).ProcessName
+                Running.Process_Name = Non_SQL.Program_Name(plist(Idx3))
                 Running_Apps.Add(Running)
             End If
         Next
@@ -544,7 +544,7 @@ Module Module1
     Public Sub Restart_Zentaza()
         Dim p As New Process()
         Dim psi As New ProcessStartInfo
-        psi.FileName = SQL_Cls.ProgramDir + "\DispBatch.exe"
+        psi.FileName = (SQL_Cls.ProgramDir + "\DispBatch.exe").Replace("\", IO.Path.DirectorySeparatorChar)
         psi.WorkingDirectory = SQL_Cls.ProgramDir
         psi.Arguments = ""
         p.StartInfo = psi

@@ -202,50 +202,50 @@ Public Class Form1
     pList = Process.GetProcesses()
     For I As Integer = 0 To pList.Length - 1
       ' Processes whose names contain VSHOST are never collected.
-      If Not pList(I).ProcessName.ToUpper.Contains("VSHOST") Then
-        If pList(I).ProcessName.ToUpper.Contains("DISPBATCH") Then
+      If Not Common.Non_SQL.Program_Name(pList(I)).ToUpper.Contains("VSHOST") Then
+        If Common.Non_SQL.Program_Name(pList(I)).ToUpper.Contains("DISPBATCH") Then
           Running.ProcessID = pList(I).Id
           Running.Process_Name = "Main Zentaza Application"
           Running_Apps.Add(Running)
         End If
-        If pList(I).ProcessName.ToUpper.Contains("ZENTAZACONFIG") Then
+        If Common.Non_SQL.Program_Name(pList(I)).ToUpper.Contains("ZENTAZACONFIG") Then
           Running.ProcessID = pList(I).Id
           Running.Process_Name = "Zentaza Config"
           Running_Apps.Add(Running)
         End If
-        If pList(I).ProcessName.ToUpper.Contains("ZENTAZA MANUAL INTERFACE") Or pList(I).ProcessName.ToUpper.Contains("PATIENT PROFILE") Then
+        If Common.Non_SQL.Program_Name(pList(I)).ToUpper.Contains("ZENTAZA MANUAL INTERFACE") Or Common.Non_SQL.Program_Name(pList(I)).ToUpper.Contains("PATIENT PROFILE") Then
           Running.ProcessID = pList(I).Id
           Running.Process_Name = "Patient Profile"
           Running_Apps.Add(Running)
         End If
-        If pList(I).ProcessName.Trim.ToUpper = "ZENTAZA REPRINT" Then
+        If Common.Non_SQL.Program_Name(pList(I)).Trim.ToUpper = "ZENTAZA REPRINT" Then
           Running.ProcessID = pList(I).Id
           Running.Process_Name = "Zentaza Reprint"
           Running_Apps.Add(Running)
         End If
-        If pList(I).ProcessName.Trim.ToUpper = "MEDINFO_UPDATE" Or pList(I).ProcessName.ToUpper.Contains("DRUG DATABASE") Then
+        If Common.Non_SQL.Program_Name(pList(I)).Trim.ToUpper = "MEDINFO_UPDATE" Or Common.Non_SQL.Program_Name(pList(I)).ToUpper.Contains("DRUG DATABASE") Then
           Running.ProcessID = pList(I).Id
           Running.Process_Name = "Med Info & Med Photos"
           Running_Apps.Add(Running)
         End If
-        If pList(I).ProcessName.Trim.ToUpper = "RPTCONFIG" Then
+        If Common.Non_SQL.Program_Name(pList(I)).Trim.ToUpper = "RPTCONFIG" Then
           Running.ProcessID = pList(I).Id
           Running.Process_Name = "Reporting Config"
           Running_Apps.Add(Running)
         End If
-        If pList(I).ProcessName.Trim.ToUpper = "VISUAL_FILLER_AID" Or pList(I).ProcessName.ToUpper.Contains("VISUAL FILL BOARD") Then
+        If Common.Non_SQL.Program_Name(pList(I)).Trim.ToUpper = "VISUAL_FILLER_AID" Or Common.Non_SQL.Program_Name(pList(I)).ToUpper.Contains("VISUAL FILL BOARD") Then
           Running.ProcessID = pList(I).Id
           Running.Process_Name = "Visual Fill Board"
           Running_Apps.Add(Running)
         End If
-        If pList(I).ProcessName.Trim.ToUpper = "PICK_TO_LIGHT" Then
+        If Common.Non_SQL.Program_Name(pList(I)).Trim.ToUpper = "PICK_TO_LIGHT" Then
           Running.ProcessID = pList(I).Id
           Running.Process_Name = "Pick-To-Light"
           Running_Apps.Add(Running)
         End If
-        If pList(I).ProcessName.Trim.ToUpper = "SQL_EDITOR" Then
+        If Common.Non_SQL.Program_Name(pList(I)).Trim.ToUpper = "SQL_EDITOR" Then
           Running.ProcessID = pList(I).Id
-          Running.Process_Name = pList(I).ProcessName
+          Running.Process_Name = Common.Non_SQL.Program_Name(pList(I))
           Running_Apps.Add(Running)
         End If
       End If

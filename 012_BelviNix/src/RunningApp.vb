@@ -163,9 +163,9 @@ Public Class RunningApp
         For i = 0 To Running_Apps.Count - 1 Step 1
             If Running_Apps(i).Running Then
                 Try
-                    ' GetProcessById throws if no process with that ID is running. Any exception
-                    ' here counts the app as closed.
-                    Process.GetProcessById(CInt(Running_Apps(i).ProcessID))
+                    ' GetProcessById throws if no process with that ID is running; under Mono it may still
+                    ' find one that has ended, whose name then throws. Any exception here counts the app as closed.
+                    Dim Name As String = Process.GetProcessById(CInt(Running_Apps(i).ProcessID)).ProcessName
                 Catch ex As Exception
                     Dim MyRunningApp As Running_Process_Struc = Running_Apps(i)
                     MyRunningApp.Running = False

@@ -39,9 +39,19 @@ Public Class Patcher_Tests
         Return F
     End Function
 
+    ' A suite program runs (the printing program stand-in, started by the shell as a user would): the patcher
+    ' lists it, waits until it ends, then patches; the success screen's close timer runs.
     <Fact>
     Public Sub Patch_List_Is_Downloaded_And_Applied()
+        Dim Pid As Integer = CInt(Process.Start(New ProcessStartInfo("sh", String.Format("-c 'mono ""{0}"" ""{1}"" >/dev/null 2>&1 & echo $!'", Path.Combine(Srv.Build, "DispBatch.exe"), Srv.Root)) With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadLine())
+        Dim Closer As New Threading.Thread(Sub()
+                                               Threading.Thread.Sleep(2500)
+                                               Process.Start("kill", Pid.ToString).WaitForExit()
+                                           End Sub)
+        Closer.Start()
         Dim F As Form1 = Run_Patcher(Serve("Drug Database", "new 1") & "|" & Serve("RptConfig", "new 2"))
+        Assert.Contains(New Running_Process_Struc With {.ProcessID = Pid, .Process_Name = "Zentaza Main Application", .Running = False}, Module1.Running_Apps)
+        Assert.True(Stub_Server.Wait_For(Function() CInt(GetType(Form1).GetField("Close_Count", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(F)) > 0, 5))
         Assert.Equal("new 1", File.ReadAllText(Path.Combine(Module1.ProgramDir, "Drug Database.exe")))
         Assert.Equal("new 2", File.ReadAllText(Path.Combine(Module1.ProgramDir, "RptConfig.exe")))
         Assert.Equal("symbols of new 2", File.ReadAllText(Path.Combine(Module1.ProgramDir, "RptConfig.pdb")))

@@ -13,7 +13,11 @@ Public Class Stub_Server
     Public Sub New()
         Directory.CreateDirectory(Path.Combine(Root, "download"))
         Dim Http_Port As Integer = Free_Port(), Sock_Port As Integer = Free_Port()
-        Proc = Process.Start(New ProcessStartInfo("mono", String.Format("""{0}"" ""{1}"" {2} {3} {4}", Path.Combine(Build, "Zentaza_Servers.exe"), Root, Http_Port, Sock_Port, Free_Port())) With {.UseShellExecute = False})
+        ' It runs as a copy of another name: the patcher (006) closes every running program whose name holds "Zentaza".
+        File.Copy(Path.Combine(Build, "Zentaza_Servers.exe"), Path.Combine(Root, "Servers.exe"))
+        Dim Start As New ProcessStartInfo("mono", String.Format("""{0}"" ""{1}"" {2} {3} {4}", Path.Combine(Root, "Servers.exe"), Root, Http_Port, Sock_Port, Free_Port())) With {.UseShellExecute = False}
+        Start.EnvironmentVariables("MONO_PATH") = Build
+        Proc = Process.Start(Start)
         Environment.SetEnvironmentVariable("ZENTAZA_SERVER", "http://127.0.0.1:" & Http_Port)
         For i = 1 To 100
             Try
