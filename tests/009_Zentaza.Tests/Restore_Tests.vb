@@ -61,4 +61,20 @@ Public Class Restore_Tests
         Assert.Contains(Error_Lines, Function(L) L.StartsWith("Error Importing DISPCFG from DISPCFG-CMN_CONFIG.SQLITEBKP"))
     End Sub
 
+    ' OK after a restore relaunches the printing program from the program folder; the next restore's
+    ' running-programs step lists it and goes on once it has ended.
+    <Fact>
+    Public Sub Relaunched_Printing_Program_Is_Listed_Until_It_Ends()
+        SQL_Cls.ProgramDir = Path.GetFullPath(Path.Combine(AppContext.BaseDirectory, "../../../../build"))
+        Zentaza.Module1.Running_Apps.Clear()
+        Zentaza.Module1.Restart_Zentaza()
+        Dim Closer As New Threading.Thread(Sub()
+                                               Threading.Thread.Sleep(3000)
+                                               Process.Start("pkill", "-P " & Process.GetCurrentProcess.Id & " -f DispBatch.exe").WaitForExit()
+                                           End Sub)
+        Closer.Start()
+        Zentaza.Module1.Make_Sure_All_Apps_Closed()             ' RunningApp shows until the program ends
+        Assert.Contains(Zentaza.Module1.Running_Apps, Function(A) A.Process_Name = "Main Zentaza Application" AndAlso Not A.Running)
+    End Sub
+
 End Class

@@ -52,9 +52,8 @@ Public Class BelviNix_Tests
 
     <Fact>
     Public Sub Running_Programs_Are_Listed_And_Waited_For()
-        Dim Made As String = Path.Combine(Root, "SQL_Editor")
-        File.Copy("/bin/sleep", Made)
-        Dim P As Process = Process.Start(Made, "30")
+        ' The printing program's stand-in, a managed program as the suite's are.
+        Dim P As Process = Process.Start(New ProcessStartInfo("mono", String.Format("""{0}"" ""{1}""", Path.GetFullPath(Path.Combine(AppContext.BaseDirectory, "../../../../build/DispBatch.exe")), Root)) With {.UseShellExecute = False})
         Threading.Thread.Sleep(300)
         Dim Killer As New Threading.Thread(Sub()
                                                Threading.Thread.Sleep(1500)
@@ -66,7 +65,7 @@ Public Class BelviNix_Tests
         F.Make_Sure_All_Apps_Closed()                            ' RunningApp shows until the made program ends
         Dim Found = Module1.Running_Apps.Where(Function(a) a.ProcessID = P.Id).ToList
         Assert.Single(Found)
-        Assert.Equal("SQL_Editor", Found(0).Process_Name)
+        Assert.Equal("Main Zentaza Application", Found(0).Process_Name)
         Assert.False(Found(0).Running)
     End Sub
 
