@@ -28,7 +28,9 @@ Public Class Instance_Tests
         Finally
             For Each P In Started
                 If Not P.HasExited Then P.Kill()
+                P.WaitForExit()
             Next
+            Dirs.ForEach(Sub(D) Directory.Delete(D, True))
         End Try
     End Sub
 
