@@ -6,11 +6,13 @@ Imports Common
 
 Public Class Service_Tests
 
-    ' Timer2's minute tick at Backup_Time runs the backup: the zip lands in Backup_Folder and
-    ' HIST_BACKUP records it.
+    ' Backup_Time changed while the service runs (DataDir written as the program's own, with a "\") is
+    ' seen by the config watcher; Timer2's minute tick at that time runs the backup: the zip lands in
+    ' Backup_Folder and HIST_BACKUP records it.
     <Fact>
     Public Sub Minute_Tick_Runs_Backup_At_Backup_Time()
         Dim Dir As String = TestData.New_DataDir(True)
+        SQL_Cls.DataDir = Path.GetDirectoryName(Dir) & "\" & Path.GetFileName(Dir)
         Dim Cmn As New SQL_Cls(Nothing)
         Cmn.Validate_SQlite_Database(Cmn.History_DataBase)
         Dim Folder As String = Path.Combine(Dir, "Backups")
@@ -22,13 +24,18 @@ Public Class Service_Tests
         Loop
         SQL_Cls.ProgramDir = Path.Combine(Build.FullName, "build")
         Cmn.Save_Common_Config_Element("BACKUP FOLDER", Folder, 0, "Y", "", False)
-        Do While Now.Second >= 50
+        Do While Now.Second >= 45
             Thread.Sleep(1000)
         Loop
-        Cmn.Save_Common_Config_Element("BACKUP TIME", Format(Now, "HH:mm"), 0, "Y", "", False)
+        Cmn.Save_Common_Config_Element("BACKUP TIME", "23:59", 0, "Y", "", False)
 
         Zentaza.Module1.Load_Tasks()
         Zentaza.Module1.Timer2.Stop()
+        Cmn.Save_Common_Config_Element("BACKUP TIME", Format(Now, "HH:mm"), 0, "Y", "", False)
+        Dim Seen As Date = Now.AddSeconds(10)
+        Do Until Zentaza.Module1.Config_Change_Count > 0 OrElse Now > Seen
+            Thread.Sleep(100)
+        Loop
         Dim Tick As MethodInfo = GetType(Zentaza.Module1).GetMethod("Timer2_Tick", BindingFlags.NonPublic Or BindingFlags.Static)
         Dim Worker As New Thread(Sub() Tick.Invoke(Nothing, {Nothing, EventArgs.Empty})) With {.IsBackground = True}
         Worker.Start()
