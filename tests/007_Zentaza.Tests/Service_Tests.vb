@@ -57,4 +57,42 @@ Public Class Service_Tests
         Assert.Single(Directory.GetFiles(Folder, "BACKUP ZENTAZA *-S-V4.zip"))
     End Sub
 
+    Private Shared Function Count(Cmn As SQL_Cls, DB As String, Table As String) As Long
+        Dim Cnx As New SQL_Cls.SQL_Connectors(1)
+        Assert.True(Cmn.OpenConnection2(Cnx.Conn, DB, True, True))
+        Cnx.Cmd.CommandText = "SELECT COUNT(*) FROM " & Table
+        Count = CLng(Cnx.Cmd.ExecuteScalar())
+        Cnx.Conn.Close()
+        Cnx.Dispose()
+    End Function
+
+    ' The stats tick posts STATS2's rows older than 12 hours (task STATS3) to the web service; on its
+    ' Processed_Ok both stats tables are emptied, with no error row.
+    <Fact>
+    Public Sub Stats_Upload_Empties_The_Stats_Tables()
+        Using Srv As New Stub_Server
+            Dim Cmn As SQL_Cls = Srv.New_DataDir("DISPSTATS", "DISPERR")
+            Cmn.Save_Local_Config_Element("COMM METHOD", "WG1", 0, "N", "", False)
+            Dim Cnx As New SQL_Cls.SQL_Connectors(1)
+            Assert.True(Cmn.OpenConnection2(Cnx.Conn, Cmn.Stats_DataBase, True, True))
+            Cnx.Cmd.CommandText = "INSERT INTO STATS2 (MANUALL, REPRINT, AUTO, PRINT_TYPE, LAST_TSTMP, MOIS) VALUES (1, 2, 3, 'STD', @T, '2026:01')"
+            Cnx.Cmd.Parameters.AddWithValue("@T", Format(Now.AddDays(-1), "yyyy-MM-dd HH:mm:ss"))
+            Cnx.Cmd.ExecuteNonQuery()
+            Cnx.Conn.Close()
+            Zentaza.Module1.Load_Tasks()
+            Zentaza.Module1.Stats_Timer_Tick(Nothing, EventArgs.Empty)
+            Zentaza.Module1.Timer1.Stop()
+            Zentaza.Module1.Timer2.Stop()
+            Zentaza.Module1.Stats_Timer.Stop()
+            Dim Deadline As Date = Now.AddSeconds(30)
+            Do While Count(Cmn, Cmn.Stats_DataBase, "STATS2") > 0 AndAlso Now < Deadline
+                Thread.Sleep(500)
+            Loop
+            Thread.Sleep(1000)
+            Assert.Contains("STATS3", File.ReadAllText(Path.Combine(Srv.Root, "received.log")))
+            Assert.Equal(0L, Count(Cmn, Cmn.Stats_DataBase, "STATS2"))
+            Assert.Equal(0L, Count(Cmn, "DISPERR", "OTH_ERROR"))
+        End Using
+    End Sub
+
 End Class
