@@ -5,6 +5,7 @@ Public Class UAC_Tests
     Implements IDisposable
     Private ReadOnly Srv As New Stub_Server
     Private ReadOnly Answer As New Timer With {.Interval = 300}
+    Private Boxes As Integer = 0
 
     Public Sub New()
         AddHandler Answer.Tick, AddressOf Answer_Dialogs
@@ -31,8 +32,12 @@ Public Class UAC_Tests
                     .Pharm_NPI.Text = "1234567890"
                     .Button1.PerformClick()
                 End With
-            ElseIf TypeOf Dlg Is Backup_Setup Then
-                DirectCast(Dlg, Backup_Setup).Cancel_Button.PerformClick()
+            ElseIf TypeOf Dlg Is Backup_Setup AndAlso DirectCast(Dlg, Backup_Setup).Backup_Folder.Text <> Path.Combine(Srv.Root, "backups") Then
+                DirectCast(Dlg, Backup_Setup).Backup_Folder.Text = Path.Combine(Srv.Root, "backups")
+                Dlg.BeginInvoke(New Action(AddressOf DirectCast(Dlg, Backup_Setup).OK_Button.PerformClick))  ' its message box opens outside this tick
+            ElseIf Dlg.GetType.Name = "MessageBoxForm" Then                      ' "Task Scheduler Not Updated ..."
+                Boxes += 1
+                Dlg.Controls.OfType(Of Button).First(Function(B) B.Text = "OK").PerformClick()
             ElseIf TypeOf Dlg Is Refresh_DB Then
                 DirectCast(Dlg, Refresh_DB).Cancel_Button.PerformClick()
             ElseIf TypeOf Dlg Is Reset_BirthDate Then
@@ -66,6 +71,9 @@ Public Class UAC_Tests
         Assert.Equal("Main Street Pharmacy", Query("DISPCFG", "SELECT VALUECHAR FROM STORES WHERE ITEM = 'PHARMNAME'"))
         Assert.Equal(3L, Query("DISPSECU", "SELECT COUNT(*) FROM USERS WHERE USER_ID <= 3"))
         Assert.Contains("Can't add Full Control to Data Dir", F.Error_Box.Items.Cast(Of String))   ' Windows ACLs fail into the list
+        Assert.Equal(1, Boxes)                                                    ' Backup Setup saved; no Task Scheduler here
+        Assert.Equal(Path.Combine(Srv.Root, "backups"), Query("DISPCFG", "SELECT VALUECHAR FROM CMN_CONFIG WHERE ITEM = 'BACKUP FOLDER'"))
+        Assert.Same(F.Security_Icon.InitialImage, F.Auto_Backup_Icon.Image)
         Dim Log As String = Path.Combine(Srv.Root, "received.log")               ' the comm-method probe posts POKE to the stand-in
         Assert.True(Stub_Server.Wait_For(Function() File.Exists(Log) AndAlso File.ReadAllText(Log).Contains("POKE") AndAlso Query("DISPCFG", "SELECT VALUECHAR FROM LCL_CONFIG WHERE ITEM = 'COMM METHOD'") IsNot Nothing, 30))
         Assert.Contains(Query("DISPCFG", "SELECT VALUECHAR FROM LCL_CONFIG WHERE ITEM = 'COMM METHOD'"), {"WG1", "WG2", "WP1"})
