@@ -79,6 +79,7 @@ Public Class Service_Tests
             Cnx.Cmd.Parameters.AddWithValue("@T", Format(Now.AddDays(-1), "yyyy-MM-dd HH:mm:ss"))
             Cnx.Cmd.ExecuteNonQuery()
             Cnx.Conn.Close()
+            Zentaza.Backup_Module.Common = New SQL_Cls(Nothing)                 ' relay addresses of this test's stand-in, as at a start
             Zentaza.Module1.Load_Tasks()
             Zentaza.Module1.Stats_Timer_Tick(Nothing, EventArgs.Empty)
             Zentaza.Module1.Timer1.Stop()
