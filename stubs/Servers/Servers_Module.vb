@@ -9,7 +9,7 @@
 ' Every request is recorded in <root>/received.log. A stats task is answered with Processed_Ok and, as its
 ' Parameters, the text of <root>/tasks/<TASK>.txt when a test or a run put one there (else empty). A key or
 ' licence request is always refused (Valid_Call False, status "I"): this stand-in grants nothing.
-' Usage: Zentaza_Servers.exe <root folder> [http port, default 8080] [socket port, default 51490] [smtp port, default 2525]
+' Usage: Servers_Standin.exe <root folder> [http port, default 8080] [socket port, default 51490] [smtp port, default 2525]
 ' Point the programs at it with ZENTAZA_SERVER=http://127.0.0.1:<http port> (see Non_SQL.Server_URL).
 Imports System.IO
 Imports System.Net

@@ -1,5 +1,5 @@
 ' STAND-IN for the mail server (smtp.gmail.com) that 008's mail jobs (Static_WSID, Chooser) send through.
-' Listens on 127.0.0.1 only (port: 4th argument of Zentaza_Servers.exe, default 2525) and speaks the SMTP that
+' Listens on 127.0.0.1 only (port: 4th argument of Servers_Standin.exe, default 2525) and speaks the SMTP that
 ' System.Net.Mail.SmtpClient uses: EHLO/HELO, STARTTLS, AUTH LOGIN/PLAIN (any account is let in; the user name
 ' is recorded), MAIL FROM, RCPT TO, DATA, RSET, NOOP, QUIT. Each message is kept as <root>/mail/<n>.eml, with a
 ' line in <root>/received.log. The STARTTLS certificate is <root>/smtp.pfx; when missing it is made with openssl

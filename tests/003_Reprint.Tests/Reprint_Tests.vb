@@ -117,7 +117,7 @@ Public Class Reprint_Tests
         TestData.New_DataDir()
         Test_DB.Exec(Reprint_Module.Common.Config_DataBase, "INSERT INTO LCL_CONFIG (ITEM, VALUECHAR, VALUEINT, CONFIG_NO) VALUES ('COMM METHOD', 'WG1', 0, -1)")
         Dim Root As String = Path.Combine(Global.Common.SQL_Cls.DataDir, "server")
-        Dim Server As Process = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(Test_DB.Build_Dir(), "Zentaza_Servers.exe") & """ """ & Root & """ " & TestData.Server_Port.ToString & " " & (TestData.Server_Port + 1).ToString & " " & (TestData.Server_Port + 2).ToString) With {.UseShellExecute = False})
+        Dim Server As Process = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(Test_DB.Build_Dir(), "Servers_Standin.exe") & """ """ & Root & """ " & TestData.Server_Port.ToString & " " & (TestData.Server_Port + 1).ToString & " " & (TestData.Server_Port + 2).ToString) With {.UseShellExecute = False})
         Try
             Threading.Thread.Sleep(2000)
             Dim Thr As New Thread_Unhandled

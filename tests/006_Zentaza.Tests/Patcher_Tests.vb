@@ -45,7 +45,10 @@ Public Class Patcher_Tests
     Public Sub Patch_List_Is_Downloaded_And_Applied()
         Dim Pid As Integer = CInt(Process.Start(New ProcessStartInfo("sh", String.Format("-c 'mono ""{0}"" ""{1}"" >/dev/null 2>&1 & echo $!'", Path.Combine(Srv.Build, "DispBatch.exe"), Srv.Root)) With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadLine())
         Dim Closer As New Threading.Thread(Sub()
-                                               Threading.Thread.Sleep(2500)
+                                               Dim Limit As Date = Now.AddSeconds(30)
+                                               Do Until Module1.Running_Apps.Exists(Function(R) R.ProcessID = Pid) OrElse Now > Limit
+                                                   Threading.Thread.Sleep(50)
+                                               Loop
                                                Process.Start("kill", Pid.ToString).WaitForExit()
                                            End Sub)
         Closer.Start()

@@ -122,7 +122,7 @@ Public Class Admin_Tests
     End Function
 
     ' A security log report is shown (Chooser) and mailed as an HTML table (eMAil_Selector,
-    ' Rpt_to_HTML) to the mail server's stand-in of build/Zentaza_Servers.exe.
+    ' Rpt_to_HTML) to the mail server's stand-in of build/Servers_Standin.exe.
     <Fact>
     Public Sub Security_Log_Report_Is_Mailed()
         Dim Root As String = Path.Combine(Path.GetTempPath(), "zentaza_srv_" & Guid.NewGuid.ToString("N"))

@@ -103,14 +103,14 @@ Public Class Config_Tests
         Ctrl.GetType().GetMethod(Method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Ctrl, {EventArgs.Empty})
     End Sub
 
-    ' Starts the servers' stand-in (build/Zentaza_Servers.exe) on free ports and points the program at it.
+    ' Starts the servers' stand-in (build/Servers_Standin.exe) on free ports and points the program at it.
     Friend Shared Function Start_Servers(ByVal Root As String) As Process
         Dim L As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
         L.Start()
         Dim Port As Integer = CType(L.LocalEndpoint, Net.IPEndPoint).Port
         L.Stop()
         Dim Build As String = IO.Path.GetFullPath(IO.Path.Combine(AppContext.BaseDirectory, "../../../../build"))
-        Start_Servers = Process.Start(New ProcessStartInfo("mono", String.Format("""{0}"" ""{1}"" {2} {3} {4}", IO.Path.Combine(Build, "Zentaza_Servers.exe"), Root, Port, Port + 1, Port + 2)) With {.UseShellExecute = False})
+        Start_Servers = Process.Start(New ProcessStartInfo("mono", String.Format("""{0}"" ""{1}"" {2} {3} {4}", IO.Path.Combine(Build, "Servers_Standin.exe"), Root, Port, Port + 1, Port + 2)) With {.UseShellExecute = False})
         Environment.SetEnvironmentVariable("ZENTAZA_SERVER", "http://127.0.0.1:" & Port)
         For Try_No As Integer = 1 To 100 ' until it listens
             Threading.Thread.Sleep(200)
@@ -393,7 +393,7 @@ Public Class Config_Tests
         Click(F.Save_Btn)
         Assert.Contains(Config.Common.Facilities, Function(Fac) Fac.Facility_ID = "NORTH" And Fac.Facility_name = "North Wing Care Home")
     End Sub
-    ' The list and the set come from the download server (the stand-in, build/Zentaza_Servers.exe).
+    ' The list and the set come from the download server (the stand-in, build/Servers_Standin.exe).
     <Fact>
     Public Sub Custom_Set_Is_Downloaded_And_Offered()
         Dim Root As String = IO.Path.Combine(IO.Path.GetTempPath(), "zentaza_srv_" & Guid.NewGuid.ToString("N"))

@@ -4,7 +4,7 @@ Imports Xunit
 Imports Zentaza.My
 
 ' The mail job: Static WSID mails the workstation id, with the mail account from the configuration, to the
-' stand-in mail server of build/Zentaza_Servers.exe, which the ZENTAZA_SMTP setting points the program at.
+' stand-in mail server of build/Servers_Standin.exe, which the ZENTAZA_SMTP setting points the program at.
 Public Class Mail_Tests
 
     <Fact>
@@ -17,7 +17,7 @@ Public Class Mail_Tests
         L.Start()
         Dim Port As Integer = CType(L.LocalEndpoint, Net.IPEndPoint).Port
         L.Stop()
-        Dim Servers As String = Path.GetFullPath(Path.Combine(AppContext.BaseDirectory, "../../../../build/Zentaza_Servers.exe"))
+        Dim Servers As String = Path.GetFullPath(Path.Combine(AppContext.BaseDirectory, "../../../../build/Servers_Standin.exe"))
         Using Srv As Process = Process.Start(New ProcessStartInfo("mono", String.Format("""{0}"" ""{1}"" {2} {3} {4}", Servers, Root, Port + 1, Port + 2, Port)) With {.UseShellExecute = False})
             Try
                 ' The test trusts the stand-in's own certificate; a run trusts it with cert-sync (README).

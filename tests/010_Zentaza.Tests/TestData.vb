@@ -64,7 +64,7 @@ Public Module TestData
         Return Tmr
     End Function
 
-    ' The stand-in servers (build/Zentaza_Servers.exe, stubs/Servers) on Server_Port: RxNav answers come from
+    ' The stand-in servers (build/Servers_Standin.exe, stubs/Servers) on Server_Port: RxNav answers come from
     ' Server_Root\rxnav_ndc.tsv and the web service's messages are kept, decrypted, in Server_Root\received.log.
     ' One server serves the whole test class; Server_Fixture stops it.
     Public ReadOnly Server_Root As String = Path.Combine(Path.GetTempPath(), "zentaza010_srv_" & Guid.NewGuid.ToString("N"))
@@ -74,7 +74,7 @@ Public Module TestData
         File.WriteAllLines(Path.Combine(Server_Root, "rxnav_ndc.tsv"), Lines)
         File.Delete(Path.Combine(Server_Root, "received.log"))
         If Server IsNot Nothing Then Exit Sub
-        Server = Process.Start(New ProcessStartInfo("mono", String.Format("""{0}"" ""{1}"" {2} {3} {4}", Path.Combine(Test_DB.Build_Dir(), "Zentaza_Servers.exe"), Server_Root, Server_Port, Server_Port + 1, Server_Port + 2)) With {.UseShellExecute = False})
+        Server = Process.Start(New ProcessStartInfo("mono", String.Format("""{0}"" ""{1}"" {2} {3} {4}", Path.Combine(Test_DB.Build_Dir(), "Servers_Standin.exe"), Server_Root, Server_Port, Server_Port + 1, Server_Port + 2)) With {.UseShellExecute = False})
         For i As Integer = 1 To 100
             Try
                 Using C As New Net.Sockets.TcpClient("127.0.0.1", Server_Port)

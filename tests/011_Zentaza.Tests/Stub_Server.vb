@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.Net.Sockets
 
 ' Test data for the updaters: a DataDir with the schema made by Common's own path, and the stand-in servers
-' (build/Zentaza_Servers.exe) on free local ports, serving files the test puts under Root\download. The
+' (build/Servers_Standin.exe) on free local ports, serving files the test puts under Root\download. The
 ' ZENTAZA_SERVER setting points the programs at it.
 Public Class Stub_Server
     Implements IDisposable
@@ -13,11 +13,7 @@ Public Class Stub_Server
     Public Sub New()
         Directory.CreateDirectory(Path.Combine(Root, "download"))
         Dim Http_Port As Integer = Free_Port(), Sock_Port As Integer = Free_Port()
-        ' It runs as a copy of another name: the patcher (006) closes every running program whose name holds "Zentaza".
-        File.Copy(Path.Combine(Build, "Zentaza_Servers.exe"), Path.Combine(Root, "Servers.exe"))
-        Dim Start As New ProcessStartInfo("mono", String.Format("""{0}"" ""{1}"" {2} {3} {4}", Path.Combine(Root, "Servers.exe"), Root, Http_Port, Sock_Port, Free_Port())) With {.UseShellExecute = False}
-        Start.EnvironmentVariables("MONO_PATH") = Build
-        Proc = Process.Start(Start)
+        Proc = Process.Start(New ProcessStartInfo("mono", String.Format("""{0}"" ""{1}"" {2} {3} {4}", Path.Combine(Build, "Servers_Standin.exe"), Root, Http_Port, Sock_Port, Free_Port())) With {.UseShellExecute = False})
         Environment.SetEnvironmentVariable("ZENTAZA_SERVER", "http://127.0.0.1:" & Http_Port)
         For i = 1 To 100
             Try

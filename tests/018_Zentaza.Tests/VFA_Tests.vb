@@ -182,7 +182,7 @@ Public Class VFA_Tests
         ' takes the errors the window's message loop hands on (Mono wires it to Application.ThreadException).
         Dim App As New Zentaza.My.MyApplication
         Dim Root As String = Path.Combine(Global.Common.SQL_Cls.DataDir, "server")
-        Dim Server As Process = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(Test_DB.Build_Dir(), "Zentaza_Servers.exe") & """ """ & Root & """ " & Server_Port & " " & (Server_Port + 1) & " " & (Server_Port + 2)) With {.UseShellExecute = False})
+        Dim Server As Process = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(Test_DB.Build_Dir(), "Servers_Standin.exe") & """ """ & Root & """ " & Server_Port & " " & (Server_Port + 1) & " " & (Server_Port + 2)) With {.UseShellExecute = False})
         Try
             TestData.Wait_For(Function()
                                   Try
