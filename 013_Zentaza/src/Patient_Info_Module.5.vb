@@ -168,8 +168,7 @@ Partial Module Patient_Info_Module
     End Sub
 
     ''' <summary>
-    ''' The med just accepted in DrugInfo, as a grid row (a new row, or the values copied into the
-    ''' selected one by Fill_Row_From_DrugInfo).
+    ''' The med just accepted in DrugInfo, as a new grid row.
     ''' </summary>
     Public Function Return_Row_From_DrugInfo(ByVal Pill_No As Integer) As DataGridViewRow
         Dim Row As New DataGridViewRow
