@@ -316,6 +316,8 @@ Partial Public Class SQL_Cls
                             End If
                         Case "LAST_SAVE", "LAST_SERIAL"
                             'Just used for grid saving
+                        Case "HL7_ALL_MEDS", "HL7_REFILL_HOLD", "HL7_USE_DB_DESC", "HL7_DRUG_NAME", "HL7_FILES", "HL7_PROCESSED_FILES", "HL7_RDE_PORT", "HL7_RDE_IP", "HL7_ADT_PORT", "HL7_ADT_IP", "HL7_FILL_LIST", "HL7_EPIC_PRN_TQ1", "HL7_FREQUENCY_CODE_SKIP", "HL7_EXPIRED_RETENTION", "HL7_SPECIALIZED_MED_AS", "HL7_FACILITY", "HL7_STORES", "HL7_LOG_LEVEL", "HL7_LOG_SIZE"
+                            'Read by Exec_Load_HL7_Config
                         Case "SERVER MEMORY"
                             Config.Server_Memory = ValueIntInt
                         Case "DB_INFO"
