@@ -239,6 +239,7 @@ Public Class Replenish_Validation
     Private Sub Barcode_Validation_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         Drawer_Barcode.Text = ""
+        Drawer_Barcode.SelectionStart = 0
         Pill_Bottle.Text = ""
         MSg.Text = ""
         Msg2.Text = ""

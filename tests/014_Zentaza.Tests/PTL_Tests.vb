@@ -88,6 +88,7 @@ Public Class PTL_Tests
 
     ' Job 3: replenishing drawer 45 asks for its drawer label; the scanned label (as the program
     ' prints it for a 9-digit NDC) lets the refill be recorded in HIST_PTL_RACK with its batch.
+    ' Twice in one run: the label is typed (as a scanner does) into the reopened window's field.
     <Fact>
     Public Sub Replenish_Records_The_Refill()
         Dev.Make_Devices("B,C,R,P")
@@ -95,19 +96,24 @@ Public Class PTL_Tests
         Dim P = Zentaza.My.MyProject.Forms.Pill_Rack
         Dim V = Zentaza.My.MyProject.Forms.Replenish_Validation
         Dim R = Zentaza.My.MyProject.Forms.Replenish
+        Dim Lots As New Queue(Of String)({"LOT7", "LOT8"})
         Dim Scan As EventHandler = Sub()
                                        If Not V.Visible Then Return
-                                       V.Drawer_Barcode.Text = "123456789$-$"
+                                       ' Each character reaches the focused field as a key (WM_CHAR) does.
+                                       For Each C In "123456789$-$"
+                                           GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(V.ActiveControl, {Message.Create(V.ActiveControl.Handle, &H102, New IntPtr(AscW(C)), IntPtr.Zero)})
+                                       Next
                                        If V.Visible Then V.Cancel_Button.PerformClick()
                                    End Sub
         Dim Refill As EventHandler = Sub()
                                          If Not R.Visible Then Return
-                                         R.Batch.Text = "LOT7"
+                                         R.Batch.Text = Lots.Dequeue
                                          R.OK_Button.PerformClick()
                                      End Sub
         Dim Open As EventHandler = Sub()
                                        If Not P.Visible Then Return
                                        P.Drawer_No.SelectedIndex = 44
+                                       P.Replenish_Button.PerformClick()
                                        P.Replenish_Button.PerformClick()
                                        P.Cancel_Button.PerformClick()
                                    End Sub
@@ -118,7 +124,7 @@ Public Class PTL_Tests
         RemoveHandler P.VisibleChanged, Open
         RemoveHandler R.VisibleChanged, Refill
         RemoveHandler V.VisibleChanged, Scan
-        Assert.Equal("45|123456789|LOT7|12/2027", Test_DB.Query(Main_Module.Common.History_DataBase, "SELECT DRAWER_NO || '|' || NDC || '|' || BATCH || '|' || EXPIRY FROM HIST_PTL_RACK").Single)
+        Assert.Equal({"45|123456789|LOT7|12/2027", "45|123456789|LOT8|12/2027"}, Test_DB.Query(Main_Module.Common.History_DataBase, "SELECT DRAWER_NO || '|' || NDC || '|' || BATCH || '|' || EXPIRY FROM HIST_PTL_RACK ORDER BY BATCH"))
     End Sub
 
     ' Picks the pack's med as a user does, scanning drawer 45's label when asked.
