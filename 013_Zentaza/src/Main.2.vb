@@ -38,7 +38,7 @@ Partial Class Main
         Cn.Dispose()
         DataGridView2.Rows.AddRange(Rows.ToArray)
         Datagrid_Load_Time = CInt((Now - Start).TotalMilliseconds)
-        Apply_Patient_Columns()
+        Apply_Patient_Columns(DataGridView2, Patient_Cols)
         Main_Grid_Paint(Not Show_Active_Only.Checked, Nothing)
         DataGridView2.ClearSelection()
         AddHandler DataGridView2.SelectionChanged, AddressOf DataGridView2_SelectionChanged
@@ -46,20 +46,26 @@ Partial Class Main
         Set_Buttons()
     End Sub
 
-    ''' <summary>Column order and visibility of the saved "MAN INT VIEW MAIN" layout.</summary>
-    Private Sub Apply_Patient_Columns()
-        If Patient_Cols Is Nothing OrElse Patient_Cols.Count = 0 Then Exit Sub
-        For Each Col As DataGridViewColumn In DataGridView2.Columns
+    ''' <summary>Column order and visibility of a saved layout: "MAN INT VIEW MAIN" on the patient list, "MAN INT VIEW MEDS" on a patient's med grid.</summary>
+    Public Sub Apply_Patient_Columns(ByVal Grid As DataGridView, ByVal Cols As List(Of GridView_Struc))
+        If Cols Is Nothing OrElse Cols.Count = 0 Then Exit Sub
+        For Each Col As DataGridViewColumn In Grid.Columns
             If Col.Name <> "IDNO" And Col.Name <> "SUSPEND" Then Col.Visible = False
         Next
-        For Each Col_View In Patient_Cols
-            If DataGridView2.Columns.Contains(Col_View.Colname) Then
-                DataGridView2.Columns(Col_View.Colname).Visible = Col_View.Col_loc >= 0
-                If Col_View.Col_loc >= 0 And Col_View.Col_loc < DataGridView2.Columns.Count Then DataGridView2.Columns(Col_View.Colname).DisplayIndex = Col_View.Col_loc
-                If Col_View.Size > 0 Then DataGridView2.Columns(Col_View.Colname).Width = Col_View.Size
+        ' Cols come in Col_loc order; each shown column goes right after the one placed before it
+        ' (under Mono a column set to a DisplayIndex already taken may land before or after its holder).
+        Dim Place As Integer = 1
+        For Each Col_View In Cols
+            If Grid.Columns.Contains(Col_View.Colname) Then
+                Grid.Columns(Col_View.Colname).Visible = Col_View.Col_loc >= 0
+                If Col_View.Col_loc >= 0 And Place < Grid.Columns.Count Then
+                    Grid.Columns(Col_View.Colname).DisplayIndex = Place
+                    Place = Grid.Columns(Col_View.Colname).DisplayIndex + 1
+                End If
+                If Col_View.Size > 0 Then Grid.Columns(Col_View.Colname).Width = Col_View.Size
             End If
         Next
-        DataGridView2.Columns("SUSPEND").Visible = False
+        If Grid.Columns.Contains("SUSPEND") Then Grid.Columns("SUSPEND").Visible = False
     End Sub
 
     ''' <summary>

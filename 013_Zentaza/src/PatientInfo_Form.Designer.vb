@@ -548,10 +548,10 @@ Partial Class PatientInfo_Form
         Me.Col_CUSTOM3.Name = "CUSTOM3"
         Me.Col_CUSTOM3.HeaderText = "Custom 3"
         Me.Col_CUSTOM3.DataPropertyName = "CUSTOM3"
-        Me.Col_BATCH.Name = "BATCH"
+        Me.Col_BATCH.Name = "RX_BATCH"
         Me.Col_BATCH.HeaderText = "Batch"
         Me.Col_BATCH.DataPropertyName = "BATCH"
-        Me.Col_EXPIRY.Name = "EXPIRY"
+        Me.Col_EXPIRY.Name = "RX_EXPIRY"
         Me.Col_EXPIRY.HeaderText = "Expiry"
         Me.Col_EXPIRY.DataPropertyName = "EXPIRY"
         Me.Photo_Menu.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ClearPictureToolStripMenuItem})

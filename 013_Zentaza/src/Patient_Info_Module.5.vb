@@ -104,6 +104,7 @@ Partial Module Patient_Info_Module
         End With
         Load_Required_Config(PatientInfo.Config_List.Text, PatientInfo.Fac_ID.Text)
         Original_Patient_Text = Current_Patient_Info()
+        Main.Apply_Patient_Columns(PatientInfo.Med_GridView, Meds_Cols)
         Set_Grid_Color()
         PatientInfo.Set_buttons()
         Patient_Info_Add_Handlers()
@@ -163,8 +164,8 @@ Partial Module Patient_Info_Module
         Row.Cells("CUSTOM2").Value = Med.Custom2
         Row.Cells("CUSTOM3").Value = Med.Custom3
         Dim NDC_Data As Non_SQL.NDCData_Struc = Get_NDC(If(Med.NDC, ""))
-        Row.Cells("BATCH").Value = If(NDC_Data.Batch, "")
-        Row.Cells("EXPIRY").Value = If(NDC_Data.Expiry, "")
+        Row.Cells("RX_BATCH").Value = If(NDC_Data.Batch, "")
+        Row.Cells("RX_EXPIRY").Value = If(NDC_Data.Expiry, "")
     End Sub
 
     ''' <summary>
@@ -220,8 +221,8 @@ Partial Module Patient_Info_Module
         Row.Cells(Col("CUSTOM1")).Value = RX_Custom_Fields.TextBox1.Text
         Row.Cells(Col("CUSTOM2")).Value = RX_Custom_Fields.TextBox2.Text
         Row.Cells(Col("CUSTOM3")).Value = RX_Custom_Fields.TextBox3.Text
-        Row.Cells(Col("BATCH")).Value = Med.Batch
-        Row.Cells(Col("EXPIRY")).Value = Med.Expiry
+        Row.Cells(Col("RX_BATCH")).Value = Med.Batch
+        Row.Cells(Col("RX_EXPIRY")).Value = Med.Expiry
     End Sub
 
     Private Function Current_Patient_Info() As String
@@ -381,7 +382,10 @@ Partial Module Patient_Info_Module
 
     Private Sub Show_Meds_Grid_Click(ByVal sender As Object, ByVal e As EventArgs)
         sColView = "MAN INT VIEW MEDS"
-        SelectColumnView.ShowDialog()
+        If SelectColumnView.ShowDialog() = DialogResult.OK Then
+            Load_ManualConfig()
+            Main.Apply_Patient_Columns(PatientInfo.Med_GridView, Meds_Cols)
+        End If
     End Sub
 
     Private Sub Zentaza_Only_Checkchanged(ByVal sender As Object, ByVal e As EventArgs)
