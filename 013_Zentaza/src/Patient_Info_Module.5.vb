@@ -385,6 +385,7 @@ Partial Module Patient_Info_Module
         If SelectColumnView.ShowDialog() = DialogResult.OK Then
             Load_ManualConfig()
             Main.Apply_Patient_Columns(PatientInfo.Med_GridView, Meds_Cols)
+            Set_Grid_Color()
         End If
     End Sub
 
