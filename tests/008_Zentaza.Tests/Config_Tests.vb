@@ -343,8 +343,18 @@ Public Class Config_Tests
         On_Shown(MyProject.Forms.HL7_Monitor, Sub() MyProject.Forms.HL7_Monitor.Close())
         Click(F.HL7_DashBoard)
         Assert.Equal(6, MyProject.Forms.HL7_Monitor.ImageList1.Images.Count)
+        On_Open(Of HL7_Facility)(Sub(Pharm)
+                                     Pharm.Facility_ID.Text = "MAINRX"
+                                     Pharm.OK_Button.PerformClick()
+                                 End Sub)
+        Click(F.HL7_New_Pharm)
         Click(F.Save_Btn)
         Assert.Contains(Full_Cfg.HL7.Facilities, Function(H) H.Facility_Id = "NORTHWING" And H.Port = "6904")
+        ' A later save of an unrelated setting keeps the saved HL7 rows (the save reads them back).
+        F.Cells_RX.Checked = Not F.Cells_RX.Checked
+        Click(F.Save_Btn)
+        Assert.Contains(Full_Cfg.HL7.Facilities, Function(H) H.Facility_Id = "NORTHWING" And H.Port = "6904")
+        Assert.Contains(Full_Cfg.HL7.Stores, Function(H) H.Facility_Id = "MAINRX")
     End Sub
 
     ' The agreement is asked for again after the pharmacy's contact changes, only when it was
