@@ -13,6 +13,12 @@ with_display() {
   if [ -n "${DISPLAY:-}" ]; then "$@"; else xvfb-run -a -s "-screen 0 1280x1024x24" "$@"; fi
 }
 
+# What an installation lays into the data folder: the schema, and the translations on a new folder.
+lay_files() {
+  mkdir -p "$DATADIR/Restore"
+  [ -f "$DATADIR/DISPDDL.DB3" ] || cp "$ROOT/build/DISPDDL.DB3" "$ROOT/build/Translate2.txt" "$DATADIR/"
+}
+
 case "${1:-}" in
   test)
     cd "$ROOT"
@@ -21,9 +27,7 @@ case "${1:-}" in
     with_display dotnet test Zentaza.sln --no-build -nologo -m:1 --blame-hang-timeout 8m
     ;;
   data)
-    mkdir -p "$DATADIR/Restore"
-    [ -f "$DATADIR/DISPDDL.DB3" ] || cp "$ROOT/build/DISPDDL.DB3" "$DATADIR/"
-    [ -f "$DATADIR/Translate2.txt" ] || cp "$ROOT/build/Translate2.txt" "$DATADIR/"
+    lay_files
     cd "$ROOT/build" && with_display mono UAC_Zentaza.exe DB_UPGRADE
     ;;
   service)
@@ -35,6 +39,7 @@ case "${1:-}" in
     ;;
   *)
     name="$1"; shift
+    if [ "$name" = UAC_Zentaza ]; then lay_files; fi
     # BelviNix starts msiexec and sc.exe by name: their stand-ins come first on PATH.
     export PATH="$ROOT/stubs/012_installer:$PATH"
     cd "$ROOT/build" && with_display mono "$name.exe" "$@"
