@@ -13,10 +13,11 @@ with_display() {
   if [ -n "${DISPLAY:-}" ]; then "$@"; else xvfb-run -a -s "-screen 0 1280x1024x24" "$@"; fi
 }
 
-# What an installation lays into the data folder: the schema, and the translations on a new folder.
+# What an installation lays into the data folder: the schema and the translations, each where it is missing.
 lay_files() {
   mkdir -p "$DATADIR/Restore"
-  [ -f "$DATADIR/DISPDDL.DB3" ] || cp "$ROOT/build/DISPDDL.DB3" "$ROOT/build/Translate2.txt" "$DATADIR/"
+  [ -f "$DATADIR/DISPDDL.DB3" ] || cp "$ROOT/build/DISPDDL.DB3" "$DATADIR/"
+  [ -f "$DATADIR/Translate2.txt" ] || cp "$ROOT/build/Translate2.txt" "$DATADIR/"
 }
 
 case "${1:-}" in
