@@ -319,7 +319,7 @@ Partial Module Patient_Info_Module
         PatientInfo.Close()
     End Sub
 
-    ''' <summary>Asks before losing changes; saves the window layout; releases the lock an edit set (a view holds none).</summary>
+    ''' <summary>Asks before losing changes; saves the changed med view settings (Med No, Med Status, med grid font, form size and place); releases the lock an edit set (a view holds none).</summary>
     Private Sub Form_Closing(ByVal sender As Object, ByVal e As FormClosingEventArgs)
         If Data_Updated AndAlso Not Changes_Saved AndAlso Can_Edit Then
             If MsgBox("Updates were made.  Do you want to quit without saving ?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Quit Without saving ?") = MsgBoxResult.No Then
@@ -328,6 +328,12 @@ Partial Module Patient_Info_Module
             End If
         End If
         If Action <> "View" Then Set_Patient_Lock(IDNO, False)
+        If Patient_Info_Config_Changed Then
+            Common.Save_Patient_Info_Config(Manual_Config.Med_Status, Manual_Config.Med_No)
+            Common.Save_PatientInfo_Font_Sizes(Manual_Config.Med_Grid_Font_Size)
+            Common.Save_MI_FormSize_And_Loc("PATIENTINFO", Manual_Config.PatientInfo_Size, PatientInfo.Location)
+            Patient_Info_Config_Changed = False
+        End If
         Form_Loaded = False
         Patient_Info_Release_Handlers()
     End Sub
@@ -383,7 +389,8 @@ Partial Module Patient_Info_Module
     Private Sub Show_Meds_Grid_Click(ByVal sender As Object, ByVal e As EventArgs)
         sColView = "MAN INT VIEW MEDS"
         If SelectColumnView.ShowDialog() = DialogResult.OK Then
-            Load_ManualConfig()
+            Manual_Config.Man_Int_Meds = Common.Load_Manual_Config().Man_Int_Meds
+            Meds_Cols = Manual_Config.Man_Int_Meds
             Main.Apply_Patient_Columns(PatientInfo.Med_GridView, Meds_Cols)
             Set_Grid_Color()
         End If
