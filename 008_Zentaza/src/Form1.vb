@@ -559,15 +559,14 @@ Partial Public Class Form1
     End Sub
 
     Private Sub HL7_Remove_Fac_Click(sender As Object, e As EventArgs) Handles HL7_Remove_Fac.Click
-        ' The grid row position, not the column-4 value, is recorded. It must be read before
-        ' RemoveAt shifts the rows below it.
-        Deleted_HL7_Facilities.Add(HL7_Fac_DG.SelectedRows(0).Index)
+        ' The row's column-4 value (its stored VALUEINT) is recorded before the row is removed.
+        Deleted_HL7_Facilities.Add(HL7_Fac_DG.SelectedRows(0).Cells(4).Value)
         HL7_Fac_DG.Rows.RemoveAt(HL7_Fac_DG.SelectedRows(0).Index)
     End Sub
 
     Private Sub HL7_Remove_Pharm_Click(sender As Object, e As EventArgs) Handles HL7_Remove_Pharm.Click
-        ' The pharmacy row position is recorded before the row is removed, as with facilities.
-        Deleted_HL7_Stores.Add(HL7_Pharm_DG.SelectedRows(0).Index)
+        ' The pharmacy row's column-4 value is recorded before the row is removed, as with facilities.
+        Deleted_HL7_Stores.Add(HL7_Pharm_DG.SelectedRows(0).Cells(4).Value)
         HL7_Pharm_DG.Rows.RemoveAt(HL7_Pharm_DG.SelectedRows(0).Index)
     End Sub
 

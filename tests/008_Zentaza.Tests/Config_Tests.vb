@@ -355,6 +355,28 @@ Public Class Config_Tests
         Click(F.Save_Btn)
         Assert.Contains(Full_Cfg.HL7.Facilities, Function(H) H.Facility_Id = "NORTHWING" And H.Port = "6904")
         Assert.Contains(Full_Cfg.HL7.Stores, Function(H) H.Facility_Id = "MAINRX")
+        ' With a second of each saved, removing the first of each and saving, then the one left of each
+        ' (now grid row 0, stored as VALUEINT 1) and saving, leaves none stored.
+        On_Open(Of HL7_Facility)(Sub(Fac2)
+                                     Fac2.Facility_ID.Text = "SOUTHWING"
+                                     Fac2.OK_Button.PerformClick()
+                                 End Sub)
+        Click(F.HL7_New_Fac)
+        On_Open(Of HL7_Facility)(Sub(Pharm2)
+                                     Pharm2.Facility_ID.Text = "BRANCHRX"
+                                     Pharm2.OK_Button.PerformClick()
+                                 End Sub)
+        Click(F.HL7_New_Pharm)
+        Click(F.Save_Btn)
+        For Round As Integer = 1 To 2
+            F.HL7_Fac_DG.Rows(0).Selected = True
+            Click(F.HL7_Remove_Fac)
+            F.HL7_Pharm_DG.Rows(0).Selected = True
+            Click(F.HL7_Remove_Pharm)
+            Click(F.Save_Btn)
+        Next
+        Assert.Empty(Full_Cfg.HL7.Facilities)
+        Assert.Empty(Full_Cfg.HL7.Stores)
     End Sub
 
     ' The agreement is asked for again after the pharmacy's contact changes, only when it was
