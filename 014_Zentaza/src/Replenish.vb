@@ -27,6 +27,11 @@ Public Class Replenish
     Dim NDC_9b As String
     Dim NDC_9c As String
 
+    Private Sub Replenish_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        Pill_Bottle.Focus()
+        Pill_Bottle.SelectAll()
+    End Sub
+
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
         DialogResult = Windows.Forms.DialogResult.OK
         Close()

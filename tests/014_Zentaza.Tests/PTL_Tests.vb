@@ -88,7 +88,8 @@ Public Class PTL_Tests
 
     ' Job 3: replenishing drawer 45 asks for its drawer label; the scanned label (as the program
     ' prints it for a 9-digit NDC) lets the refill be recorded in HIST_PTL_RACK with its batch.
-    ' Twice in one run: the label is typed (as a scanner does) into the reopened window's field.
+    ' Twice in one run: the label is typed (as a scanner does) into the reopened window's field, and
+    ' the second refill's bottle into the reopened Replenish dialog's focused field.
     <Fact>
     Public Sub Replenish_Records_The_Refill()
         Dev.Make_Devices("B,C,R,P")
@@ -96,19 +97,31 @@ Public Class PTL_Tests
         Dim P = Zentaza.My.MyProject.Forms.Pill_Rack
         Dim V = Zentaza.My.MyProject.Forms.Replenish_Validation
         Dim R = Zentaza.My.MyProject.Forms.Replenish
-        Dim Lots As New Queue(Of String)({"LOT7", "LOT8"})
+        Dim Refills = 0
+        Dim WndProc = GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        ' Each character reaches the focused field as a key (WM_CHAR) does.
+        Dim Type As Action(Of Form, String) = Sub(D, Keys)
+                                                  For Each C In Keys
+                                                      WndProc.Invoke(D.ActiveControl, {Message.Create(D.ActiveControl.Handle, &H102, New IntPtr(AscW(C)), IntPtr.Zero)})
+                                                  Next
+                                              End Sub
         Dim Scan As EventHandler = Sub()
                                        If Not V.Visible Then Return
-                                       ' Each character reaches the focused field as a key (WM_CHAR) does.
-                                       For Each C In "123456789$-$"
-                                           GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(V.ActiveControl, {Message.Create(V.ActiveControl.Handle, &H102, New IntPtr(AscW(C)), IntPtr.Zero)})
-                                       Next
+                                       Type(V, "123456789$-$")
                                        If V.Visible Then V.Cancel_Button.PerformClick()
                                    End Sub
+        ' The first refill's lot is typed in and OK clicked (button down and up); the second's bottle is scanned.
         Dim Refill As EventHandler = Sub()
                                          If Not R.Visible Then Return
-                                         R.Batch.Text = Lots.Dequeue
-                                         R.OK_Button.PerformClick()
+                                         Refills += 1
+                                         If Refills = 1 Then
+                                             R.Batch.Text = "LOT7"
+                                             WndProc.Invoke(R.OK_Button, {Message.Create(R.OK_Button.Handle, &H201, New IntPtr(1), New IntPtr(&H50005))})
+                                             WndProc.Invoke(R.OK_Button, {Message.Create(R.OK_Button.Handle, &H202, IntPtr.Zero, New IntPtr(&H50005))})
+                                         Else
+                                             Type(R, "0100312345678913" & "10LOT8" & "17290131")
+                                             R.OK_Button.PerformClick()
+                                         End If
                                      End Sub
         Dim Open As EventHandler = Sub()
                                        If Not P.Visible Then Return
@@ -124,7 +137,7 @@ Public Class PTL_Tests
         RemoveHandler P.VisibleChanged, Open
         RemoveHandler R.VisibleChanged, Refill
         RemoveHandler V.VisibleChanged, Scan
-        Assert.Equal({"45|123456789|LOT7|12/2027", "45|123456789|LOT8|12/2027"}, Test_DB.Query(Main_Module.Common.History_DataBase, "SELECT DRAWER_NO || '|' || NDC || '|' || BATCH || '|' || EXPIRY FROM HIST_PTL_RACK ORDER BY BATCH"))
+        Assert.Equal({"45|123456789|LOT7|12/2027", "45|123456789|LOT8|01/2029"}, Test_DB.Query(Main_Module.Common.History_DataBase, "SELECT DRAWER_NO || '|' || NDC || '|' || BATCH || '|' || EXPIRY FROM HIST_PTL_RACK ORDER BY BATCH"))
     End Sub
 
     ' Picks the pack's med as a user does, scanning drawer 45's label when asked.
