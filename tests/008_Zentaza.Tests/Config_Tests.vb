@@ -343,11 +343,15 @@ Public Class Config_Tests
         On_Shown(MyProject.Forms.HL7_Monitor, Sub() MyProject.Forms.HL7_Monitor.Close())
         Click(F.HL7_DashBoard)
         Assert.Equal(6, MyProject.Forms.HL7_Monitor.ImageList1.Images.Count)
-        On_Open(Of HL7_Facility)(Sub(Pharm)
-                                     Pharm.Facility_ID.Text = "MAINRX"
-                                     Pharm.OK_Button.PerformClick()
-                                 End Sub)
-        Click(F.HL7_New_Pharm)
+        ' An entry by ID alone, through the New button and the dialog it opens.
+        Dim Add_HL7 = Sub(New_Btn As Button, Id As String)
+                          On_Open(Of HL7_Facility)(Sub(Entry)
+                                                       Entry.Facility_ID.Text = Id
+                                                       Entry.OK_Button.PerformClick()
+                                                   End Sub)
+                          Click(New_Btn)
+                      End Sub
+        Add_HL7(F.HL7_New_Pharm, "MAINRX")
         Click(F.Save_Btn)
         Assert.Contains(Full_Cfg.HL7.Facilities, Function(H) H.Facility_Id = "NORTHWING" And H.Port = "6904")
         ' A later save of an unrelated setting keeps the saved HL7 rows (the save reads them back).
@@ -357,16 +361,8 @@ Public Class Config_Tests
         Assert.Contains(Full_Cfg.HL7.Stores, Function(H) H.Facility_Id = "MAINRX")
         ' With a second of each saved, removing the first of each and saving, then the one left of each
         ' (now grid row 0, stored as VALUEINT 1) and saving, leaves none stored.
-        On_Open(Of HL7_Facility)(Sub(Fac2)
-                                     Fac2.Facility_ID.Text = "SOUTHWING"
-                                     Fac2.OK_Button.PerformClick()
-                                 End Sub)
-        Click(F.HL7_New_Fac)
-        On_Open(Of HL7_Facility)(Sub(Pharm2)
-                                     Pharm2.Facility_ID.Text = "BRANCHRX"
-                                     Pharm2.OK_Button.PerformClick()
-                                 End Sub)
-        Click(F.HL7_New_Pharm)
+        Add_HL7(F.HL7_New_Fac, "SOUTHWING")
+        Add_HL7(F.HL7_New_Pharm, "BRANCHRX")
         Click(F.Save_Btn)
         For Round As Integer = 1 To 2
             F.HL7_Fac_DG.Rows(0).Selected = True
