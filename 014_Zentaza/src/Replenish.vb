@@ -146,9 +146,8 @@ Public Class Replenish
 
 
             Batch.Text = M.Groups(Grp_Match).Value.ToString
-            ' Drops the "10" identifier by trimming leading '1's, then leading '0's: "10AB12"
-            ' becomes "AB12".
-            Batch.Text = Batch.Text.TrimStart(CChar("1")).TrimStart(CChar("0"))
+            ' Drops the two characters of the "10" identifier: "100AB12" becomes "0AB12".
+            Batch.Text = Batch.Text.Substring(2)
             Dim temp As String = M.Groups(Grp_SN).Value.TrimStart(CChar("1")).TrimStart(CChar("7"))
             ' Six digits parse as yyMMdd and four as yyMM. Any other length or a parse failure,
             ' such as a GS1 day of 00, leaves today's date.

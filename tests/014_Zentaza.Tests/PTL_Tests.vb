@@ -110,7 +110,7 @@ Public Class PTL_Tests
                                        Type(V, "123456789$-$")
                                        If V.Visible Then V.Cancel_Button.PerformClick()
                                    End Sub
-        ' The first refill's lot is typed in and OK clicked (button down and up); the second's bottle is scanned.
+        ' The first refill's lot is typed in and OK clicked (button down and up); the second's bottle (lot 0LOT8) is scanned.
         Dim Refill As EventHandler = Sub()
                                          If Not R.Visible Then Return
                                          Refills += 1
@@ -119,7 +119,7 @@ Public Class PTL_Tests
                                              WndProc.Invoke(R.OK_Button, {Message.Create(R.OK_Button.Handle, &H201, New IntPtr(1), New IntPtr(&H50005))})
                                              WndProc.Invoke(R.OK_Button, {Message.Create(R.OK_Button.Handle, &H202, IntPtr.Zero, New IntPtr(&H50005))})
                                          Else
-                                             Type(R, "0100312345678913" & "10LOT8" & "17290131")
+                                             Type(R, "0100312345678913" & "100LOT8" & "17290131")
                                              R.OK_Button.PerformClick()
                                          End If
                                      End Sub
@@ -137,7 +137,7 @@ Public Class PTL_Tests
         RemoveHandler P.VisibleChanged, Open
         RemoveHandler R.VisibleChanged, Refill
         RemoveHandler V.VisibleChanged, Scan
-        Assert.Equal({"45|123456789|LOT7|12/2027", "45|123456789|LOT8|01/2029"}, Test_DB.Query(Main_Module.Common.History_DataBase, "SELECT DRAWER_NO || '|' || NDC || '|' || BATCH || '|' || EXPIRY FROM HIST_PTL_RACK ORDER BY BATCH"))
+        Assert.Equal({"45|123456789|0LOT8|01/2029", "45|123456789|LOT7|12/2027"}, Test_DB.Query(Main_Module.Common.History_DataBase, "SELECT DRAWER_NO || '|' || NDC || '|' || BATCH || '|' || EXPIRY FROM HIST_PTL_RACK ORDER BY BATCH"))
     End Sub
 
     ' Picks the pack's med as a user does, scanning drawer 45's label when asked.
