@@ -33,6 +33,7 @@ Partial Module Patient_Info_Module
         Remove_All_Patient_Change_Handlers()
         Manual_Config.Med_No = PatientInfo.Med_No_CB.Checked
         Set_Grid_Color()
+        Set_All_Patient_Change_Handlers()
         Patient_Info_Config_Changed = True
     End Sub
 

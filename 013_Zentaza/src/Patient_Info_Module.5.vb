@@ -44,6 +44,7 @@ Partial Module Patient_Info_Module
                 .Patient_Doctor.Items.Add(StrConv(Presc.Prescriber_LastName.Trim, VbStrConv.ProperCase) & ", " & StrConv(Presc.Prescriber_FirstName.Trim, VbStrConv.ProperCase))
             Next
             If Manual_Config.PatientInfo_Size.Width > 0 Then .Size = Manual_Config.PatientInfo_Size
+            If Not Manual_Config.PatientInfo_Loc.IsEmpty Then .StartPosition = FormStartPosition.Manual : .Location = Manual_Config.PatientInfo_Loc
             .Med_Status.SelectedIndex = Math.Max(0, Math.Min(3, Manual_Config.Med_Status))
             .Med_No_CB.Checked = Manual_Config.Med_No
             .Only_Show_Zentaza_Meds.Checked = Manual_Config.Show_Only_Zentaza_Meds
@@ -316,7 +317,6 @@ Partial Module Patient_Info_Module
 
     Private Sub Cancel_Button_Click(ByVal sender As Object, ByVal e As EventArgs)
         PatientInfo.DialogResult = DialogResult.Cancel
-        PatientInfo.Close()
     End Sub
 
     ''' <summary>Asks before losing changes; saves the changed med view settings (Med No, Med Status, med grid font, form size and place); releases the lock an edit set (a view holds none).</summary>
@@ -341,6 +341,7 @@ Partial Module Patient_Info_Module
     Private Sub PatientInfo_SizeChanged(ByVal sender As Object, ByVal e As EventArgs)
         If PatientInfo.WindowState = FormWindowState.Normal Then
             Manual_Config.PatientInfo_Size = PatientInfo.Size
+            Manual_Config.PatientInfo_Loc = PatientInfo.Location
             Patient_Info_Config_Changed = True
         End If
     End Sub

@@ -233,6 +233,7 @@ Partial Module Patient_Info_Module
         AddHandler PatientInfo.Med_GridView.CellMouseDoubleClick, AddressOf datagridview1_CellMouseDoubleClick
         AddHandler PatientInfo.Printall_Btn.Click, AddressOf Printall_Btn_Click
         AddHandler PatientInfo.SizeChanged, AddressOf PatientInfo_SizeChanged
+        AddHandler PatientInfo.LocationChanged, AddressOf PatientInfo_SizeChanged
         AddHandler PatientInfo.Cancel_Button.Click, AddressOf Cancel_Button_Click
         AddHandler PatientInfo.FormClosing, AddressOf Form_Closing
         AddHandler PatientInfo.NewMEd_Button.Click, AddressOf NewMed_Button_Click
@@ -283,6 +284,7 @@ Partial Module Patient_Info_Module
             RemoveHandler PatientInfo.Med_GridView.CellMouseDoubleClick, AddressOf datagridview1_CellMouseDoubleClick
             RemoveHandler PatientInfo.Printall_Btn.Click, AddressOf Printall_Btn_Click
             RemoveHandler PatientInfo.SizeChanged, AddressOf PatientInfo_SizeChanged
+            RemoveHandler PatientInfo.LocationChanged, AddressOf PatientInfo_SizeChanged
             RemoveHandler PatientInfo.Cancel_Button.Click, AddressOf Cancel_Button_Click
             RemoveHandler PatientInfo.FormClosing, AddressOf Form_Closing
             RemoveHandler PatientInfo.NewMEd_Button.Click, AddressOf NewMed_Button_Click

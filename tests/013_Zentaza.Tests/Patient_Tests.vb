@@ -33,10 +33,12 @@ Public Class Patient_Tests
     End Sub
 
     ' Job 2: a new patient with one new med is saved (PATIENT, MEDS) and logged (MANUAL_LOG).
+    ' Issue 42: Med No ticked first, the names typed after it still enable OK.
     <Fact>
     Public Sub New_Patient_Is_Saved_With_Its_Med()
         TestData.Start()
         Patient_Info_Module.Load_Patient_Form("New", 0)
+        Patient_Info_Module.PatientInfo.Med_No_CB.Checked = True
         Patient_Info_Module.PatientInfo.FirstNameTextBox.Text = "Mary"
         Patient_Info_Module.PatientInfo.LastNameTextBox.Text = "Jones"
         Patient_Info_Module.PatientInfo.Sex_CB.SelectedIndex = 1
@@ -51,7 +53,6 @@ Public Class Patient_Tests
             .Cells("RXNAME").Value = "ASPIRIN" : .Cells("INTAKE_TIME").Value = "1;0;0;0" : .Cells("REPEATABILITY").Value = "2" : .Cells("PRN_QTY").Value = "" : .Cells("PRESC_ID").Value = "-1"
         End With
         Patient_Info_Module.PatientInfo.Show()
-        Patient_Info_Module.PatientInfo.Set_buttons()
         Assert.True(Patient_Info_Module.PatientInfo.OK_Button.Enabled)
         Patient_Info_Module.PatientInfo.OK_Button.PerformClick()
 
