@@ -409,11 +409,13 @@ Partial Public Class Form1
     Private Sub HL7_New_Fac_Click(sender As Object, e As EventArgs) Handles HL7_New_Fac.Click
         Dim Max_index As Integer = 0
 
-        ' Max_index ends up one more than the largest value in column 4, or 0 for an empty grid.
+        ' Max_index ends up one more than the largest value in column 4 or in Deleted_HL7_Facilities
+        ' (indexes removed since the last save), or 0 when both are empty.
         ' For example, values 0, 3 and 1 give 4.
         For I_fac = 0 To HL7_Fac_DG.RowCount - 1
             Max_index = Math.Max(Max_index, CInt(HL7_Fac_DG.Rows(I_fac).Cells(4).Value) + 1)
         Next
+        Max_index = Math.Max(Max_index, Deleted_HL7_Facilities.DefaultIfEmpty(-1).Max() + 1)
 
         HL7_Facility.Label1.Text = "Facility ID"
         HL7_Facility.Component = "F"
@@ -432,6 +434,7 @@ Partial Public Class Form1
         For I_fac = 0 To HL7_Pharm_DG.RowCount - 1
             Max_index = Math.Max(Max_index, CInt(HL7_Pharm_DG.Rows(I_fac).Cells(4).Value) + 1)
         Next
+        Max_index = Math.Max(Max_index, Deleted_HL7_Stores.DefaultIfEmpty(-1).Max() + 1)
         ' This test is case-insensitive and matches "QS" anywhere in the name. Set_HL7_Buttons
         ' tests for "QS/1" case-sensitively.
         If interface_name.Text.ToUpper.Contains("QS") Then
@@ -533,8 +536,8 @@ Partial Public Class Form1
             HL7_Remove_Pharm.Visible = True
         End If
 
-        ' This block runs last, so its setting of HL7_Remove_Fac overrides the selection check
-        ' above. The match is case-sensitive.
+        ' In the QS/1 branch HL7_Remove_Fac again follows the selection check above. The match is
+        ' case-sensitive.
         If interface_name.Text.Contains("QS/1") = False Then
             ' Disabling QS/1 specific Parameters if the interface Name is not QS/1
             HL7_Fill_List.Visible = False
@@ -552,7 +555,7 @@ Partial Public Class Form1
             HL7_Freq_Code.Visible = True
             HL7_Refill_Hold.Visible = True
             HL7_Fac_DG.Visible = True
-            HL7_Remove_Fac.Visible = True
+            HL7_Remove_Fac.Visible = HL7_Fac_DG.SelectedRows.Count > 0
             HL7_New_Fac.Visible = True
             Label184.Visible = True 'Facility Label
         End If

@@ -373,6 +373,18 @@ Public Class Config_Tests
         Next
         Assert.Empty(Full_Cfg.HL7.Facilities)
         Assert.Empty(Full_Cfg.HL7.Stores)
+        ' One of each saved, then removed and replaced by another in the same session: the new ones are stored.
+        Add_HL7(F.HL7_New_Fac, "EASTWING")
+        Add_HL7(F.HL7_New_Pharm, "EASTRX")
+        Click(F.Save_Btn)
+        F.HL7_Fac_DG.Rows(0).Selected = True
+        Click(F.HL7_Remove_Fac)
+        F.HL7_Pharm_DG.Rows(0).Selected = True
+        Click(F.HL7_Remove_Pharm)
+        Add_HL7(F.HL7_New_Fac, "WESTWING")
+        Add_HL7(F.HL7_New_Pharm, "WESTRX")
+        Click(F.Save_Btn)
+        Assert.Equal({"WESTWING", "WESTRX"}, Full_Cfg.HL7.Facilities.Concat(Full_Cfg.HL7.Stores).Select(Function(H) H.Facility_Id))
     End Sub
 
     ' The agreement is asked for again after the pharmacy's contact changes, only when it was
