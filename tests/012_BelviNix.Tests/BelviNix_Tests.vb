@@ -31,8 +31,16 @@ Public Class BelviNix_Tests
         Registry.LocalMachine.DeleteSubKeyTree(Uninstall_Key, False)
     End Sub
 
+    ' Uninstall_package starts sc.exe without waiting, so its stand-in may still be writing the log here: try again.
     Public Sub Dispose() Implements IDisposable.Dispose
-        Directory.Delete(Root, True)
+        For Attempt = 1 To 20
+            Try
+                Directory.Delete(Root, True)
+                Return
+            Catch ex As IOException
+                Threading.Thread.Sleep(100)
+            End Try
+        Next
     End Sub
 
     <Fact>
