@@ -145,8 +145,8 @@ Public Class Admin_User
     End Function
 
     ''' <summary>
-    ''' Returns False when sc.exe cannot be started or writes anything to standard error. The exit
-    ''' code and standard output are not examined.
+    ''' Returns False when sc.exe cannot be started, writes anything to standard error or exits
+    ''' with a non-zero code. Standard output is not examined.
     ''' </summary>
     Public Function SetServiceAccount(serviceName As String, userAccount As String, password As String) As Boolean
 
@@ -166,7 +166,7 @@ Public Class Admin_User
                 Dim output As String = p.StandardOutput.ReadToEnd()
                 Dim errors As String = p.StandardError.ReadToEnd()
                 p.WaitForExit()
-                If String.IsNullOrEmpty(errors) Then
+                If String.IsNullOrEmpty(errors) AndAlso p.ExitCode = 0 Then
                 Else
                     ret_value = False
                 End If
