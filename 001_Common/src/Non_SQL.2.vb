@@ -179,11 +179,12 @@ Partial Public Class Non_SQL
 									 .Where(Function(p) p.All(Function(c) Char.IsLetterOrDigit(c) OrElse c = "."c)) _
 									 .ToList()
 
-					' First throws InvalidOperationException when no segment before the last one
-					' consists only of letters, digits and periods, e.g. "A B, C D, E". On equal
+					' When no segment before the last one consists only of letters, digits and
+					' periods, e.g. "A B, C D, E", the first segment is used. On equal
 					' lengths the earliest segment wins, because OrderByDescending is stable.
 					Dim firstName As String = candidates _
 											  .OrderByDescending(Function(s) s.Length) _
+											  .DefaultIfEmpty(segments(0)) _
 											  .First()
 					parts.FirstName = Capitalize(firstName)
 					usedTokens.Add(firstName)
@@ -212,6 +213,16 @@ Partial Public Class Non_SQL
 									 .Select(Function(p) p(0) & ".")).Replace("..", ".")
 
 
+				ElseIf segments.Count = 2 Then
+					parts.LastName = CapitalizeEach(segments(0))
+					Dim firstMiddleSeg() As String = segments(1).Split(" "c)
+					parts.FirstName = Capitalize(firstMiddleSeg(0))
+					If parts.FirstName.Length = 1 Then parts.FirstName &= "."
+					If firstMiddleSeg.Length > 1 Then
+						parts.MiddleNames = String.Join(" ", firstMiddleSeg.Skip(1).Select(Function(p) Capitalize(p)))
+						parts.MiddleInitials = String.Join(" ", firstMiddleSeg.Skip(1).Select(Function(p) p(0) & ".")).Replace(
+							"..", ".")
+					End If
 				Else
 					parts.FirstName = CapitalizeEach(input)
 				End If
@@ -507,12 +518,12 @@ Partial Public Class Non_SQL
 
 		'If middle is present (contained one or more middle names)
 		If middle <> "" Then
-			' Tokens of one or two characters get a period: "P" gives "P.", and "P." gives "P.."
-			' which the final Replace collapses. "Al" gives "Al.".
+			' Single-character tokens get a period: "P" gives "P.". Longer tokens such as "P."
+			' or "Al" are kept as they are.
 			middle =
 				String.Join(" ",
 							middle.Split(" "c).
-								   Select(Function(m) If(m.Length > 2, m, m & ".")))
+								   Select(Function(m) If(m.Length > 1, m, m & ".")))
 		End If
 
 		' Conditionally include name suffix based on the flag
