@@ -529,6 +529,7 @@ NEXT_CHAR:
         ia.SetColorMatrix(colorMatrix)
         g.DrawImage(original, New Rectangle(0, 0, original.Width, original.Height), 0, 0, original.Width, original.Height, GraphicsUnit.Pixel, ia)
         g.Dispose()
+        ia.Dispose()
         ' Both images share the same Tag value.
         grayscale.Tag = original.Tag
         Return grayscale
@@ -591,7 +592,7 @@ NEXT_CHAR:
     ''' caller gets no signal.
     ''' </summary>
     Public Sub Check_My_Socket_Reader()
-        Dim sc As ServiceController
+        Dim sc As ServiceController = Nothing
         Try
             sc = New ServiceController("Zentaza_HL7_Socket_Listener")
             If sc.Status.Equals(ServiceControllerStatus.Running) Then
@@ -600,6 +601,8 @@ NEXT_CHAR:
             End If
         Catch ex As Exception
 
+        Finally
+            If sc IsNot Nothing Then sc.Dispose()
         End Try
     End Sub
     ''' <summary>
@@ -607,7 +610,7 @@ NEXT_CHAR:
     ''' ignored.
     ''' </summary>
     Public Sub Check_HL7_Service()
-        Dim sc As ServiceController
+        Dim sc As ServiceController = Nothing
         Try
             sc = New ServiceController("Zentaza_HL7_Service")
             If sc.Status.Equals(ServiceControllerStatus.Running) Then
@@ -616,6 +619,8 @@ NEXT_CHAR:
             End If
         Catch ex As Exception
 
+        Finally
+            If sc IsNot Nothing Then sc.Dispose()
         End Try
     End Sub
 
