@@ -216,18 +216,20 @@ Partial Public Class Non_SQL
 
     Public Sub Stop_Service() 
         Try
-            Dim service As New ServiceController("Zentaza_Service")
-            ' The second service name is tried only when this block throws, e.g. when Status is
-            ' read for a service that is not installed under this name.
-            If service.Status.Equals(ServiceControllerStatus.Running) Or service.Status.Equals(ServiceControllerStatus.StartPending) Then
-                service.Stop()
-            End If
-        Catch Ex As Exception
-            Try
-                Dim service As New ServiceController("ZentazaService")
+            Using service As New ServiceController("Zentaza_Service")
+                ' The second service name is tried only when this block throws, e.g. when Status is
+                ' read for a service that is not installed under this name.
                 If service.Status.Equals(ServiceControllerStatus.Running) Or service.Status.Equals(ServiceControllerStatus.StartPending) Then
                     service.Stop()
                 End If
+            End Using
+        Catch Ex As Exception
+            Try
+                Using service As New ServiceController("ZentazaService")
+                    If service.Status.Equals(ServiceControllerStatus.Running) Or service.Status.Equals(ServiceControllerStatus.StartPending) Then
+                        service.Stop()
+                    End If
+                End Using
             Catch
             End Try
         End Try
@@ -248,6 +250,7 @@ Partial Public Class Non_SQL
                 Return ""
             End If
         Catch Ex As Exception 
+            service.Dispose()
             Return Ex.Message
         End Try
         Dim Number_of_Waits As Integer = 0
@@ -259,7 +262,10 @@ Partial Public Class Non_SQL
         Do Until service.Status.Equals(ServiceControllerStatus.Running)
             Threading.Thread.Sleep(1000)
             Number_of_Waits += 1
-            If Number_of_Waits > 15 Then Return "Too long delay for Service Start"
+            If Number_of_Waits > 15 Then
+                service.Dispose()
+                Return "Too long delay for Service Start"
+            End If
             service.Dispose() 
             service = New ServiceController("Zentaza_Service") 
         Loop
@@ -401,8 +407,8 @@ Partial Public Class Non_SQL
 
         No_Good.Add("with breakfast")
         No_Good.Add("with a meal")
-        No_Good.Add("with meal")
         No_Good.Add("with meals")
+        No_Good.Add("with meal")
         No_Good.Add("for pain")
         No_Good.Add("for anxiety")
         No_Good.Add("for headache")
@@ -446,8 +452,8 @@ Partial Public Class Non_SQL
         No_Good.Add("finished ")
         No_Good.Add("finish")
         No_Good.Add("MG")
-        No_Good.Add("ml")
         No_Good.Add("mls")
+        No_Good.Add("ml")
         No_Good.Add("Gm")
         No_Good.Add("gms")
         No_Good.Add("grams")
@@ -632,14 +638,6 @@ Partial Public Class Non_SQL
 
                     SIG = SIG.ToUpper.Replace("AT " & Group.ToString & Wrd & "M", Rep)
 
-                    ElseIf SIG.ToUpper.Contains("AT " & Group.ToString & " " & Wrd & ".M") Then
-
-                        SIG = SIG.ToUpper.Replace("AT " & Group.ToString & " " & Wrd & ".M", Rep)
-
-                    ElseIf SIG.ToUpper.Contains("AT " & Group.ToString & Wrd & ".M") Then
-
-                        SIG = SIG.ToUpper.Replace("AT " & Group.ToString & Wrd & ".M", Rep)
-
                     ElseIf SIG.ToUpper.Contains("AT " & Group.ToString & " " & Wrd & ".M.") Then
 
                         SIG = SIG.ToUpper.Replace("AT " & Group.ToString & " " & Wrd & ".M.", Rep)
@@ -647,6 +645,14 @@ Partial Public Class Non_SQL
                     ElseIf SIG.ToUpper.Contains("AT " & Group.ToString & Wrd & ".M.") Then
 
                         SIG = SIG.ToUpper.Replace("AT " & Group.ToString & Wrd & ".M.", Rep)
+
+                    ElseIf SIG.ToUpper.Contains("AT " & Group.ToString & " " & Wrd & ".M") Then
+
+                        SIG = SIG.ToUpper.Replace("AT " & Group.ToString & " " & Wrd & ".M", Rep)
+
+                    ElseIf SIG.ToUpper.Contains("AT " & Group.ToString & Wrd & ".M") Then
+
+                        SIG = SIG.ToUpper.Replace("AT " & Group.ToString & Wrd & ".M", Rep)
 
                 End If
 
