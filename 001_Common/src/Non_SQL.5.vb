@@ -219,7 +219,7 @@ Partial Public Class Non_SQL
             ElseIf Dt_Str.Contains(":") And
                     Dt_Str.Trim.Length = 8 Then
                 Dt_Strt = Date.ParseExact(Dt_Str, "HH:mm:ss", culture_FR)
-            ElseIf Not Dt_Str.Contains("") And
+            ElseIf Not Dt_Str.Contains(" ") And
                     Dt_Str.Trim.Length = 6 Then
                 Dt_Strt = Date.ParseExact(Dt_Str, "HHmmss", culture_US)
             ElseIf Dt_Str.Trim.Length = 4 Then
@@ -305,6 +305,7 @@ Partial Public Class Non_SQL
             ElseIf Tm.Length = 3 Then
                 Tm = "0" + Tm
             End If
+            If in_Time.ToUpper.Contains("AM") And Tm.StartsWith("12") Then Tm = "00" + Tm.Substring(2)
 
             Try
                 Dim Dt As DateTime = DateTime.ParseExact(Tm, TimeFormat, Nothing)
@@ -365,7 +366,7 @@ Partial Public Class Non_SQL
 
         ' PM rules: one digit from 1 to 9 and two digits from 1 to 11 add twelve hours, so "05"
         ' gives "1700". Twelve stays "1200" (noon). Three digits add 1200, so "530" gives "1730".
-        ' Four digits starting "12" are kept, and those below 1159 add 1200.
+        ' Four digits starting "12" are kept, and those up to 1159 add 1200.
         If Tm.ToUpper.Contains("PM") Then
             New_Time = New_Time.Replace("PM", "")
             If Regex.IsMatch(New_Time, "\b0*\b") Then
@@ -389,7 +390,7 @@ Partial Public Class Non_SQL
                         If Not New_Time.StartsWith("00") Then
                             If New_Time.StartsWith("12") Then
                                 Return New_Time
-                            ElseIf Tm_num < 1159 Then
+                            ElseIf Tm_num <= 1159 Then
                                 Return (Tm_num + 1200).ToString("0000")
                             ElseIf Tm_num < 2359 Then
                                 Return New_Time
