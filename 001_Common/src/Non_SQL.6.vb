@@ -16,7 +16,7 @@ Partial Public Class Non_SQL
         Dim Op As Integer = Data.IndexOf("(")
         Dim Cl As Integer = Data.IndexOf(")")
         Dim strt As Integer = -1
-        Do While Op >= 1 And Cl >= 1 And Cl > Op
+        Do While Op >= 0 And Cl >= 1 And Cl > Op
             strt = Op
             For i As Integer = Op To Cl
                 If Data.Substring(i, 1) = "(" Then strt = i
@@ -55,7 +55,7 @@ Partial Public Class Non_SQL
                 Try
                     Rep_Count = 0
                     Do While Data.ToLower.IndexOf(Search.ToLower) > -1
-                        Ind = Data.ToLower.IndexOf(Search.ToLower)
+                        Ind = If(m = 2, Data.ToLower.LastIndexOf(Search.ToLower), Data.ToLower.IndexOf(Search.ToLower))
                         If Ind = 0 And Abbreviations(n).Not_On_First_Word Then
                             Exit Do
                         End If
@@ -78,7 +78,7 @@ Partial Public Class Non_SQL
         Do While Data.Contains("  ")
             Data = Data.Replace("  ", " ")
         Loop
-        If Data.Trim.Length > 1 Then Data = Data.Substring(0, 1).ToUpper & Data.Substring(1, Data.Length - 1)
+        If Data.Trim.Length > 1 Then Data = Data.Trim.Substring(0, 1).ToUpper & Data.Trim.Substring(1)
 
         Return Data.Trim
     End Function
@@ -167,6 +167,7 @@ Partial Public Class Non_SQL
         Try
             Dim dataBytes As Byte() = Convert.FromBase64String(input)
             Dim decryptedBytes As Byte() = AES_Decrypt(dataBytes)
+            If decryptedBytes Is dataBytes Then Return input
             Return Text.Encoding.UTF8.GetString(decryptedBytes)
         Catch ex As Exception
         End Try
@@ -386,6 +387,10 @@ No_Regex_Match:
                 Var_Struc.valB = o1.GetValue(val2)
 
                 If o1.Name = "Facilities" Or o1.Name = "Stores" Then
+                    If Var_Struc.valA Is Nothing OrElse Var_Struc.valB Is Nothing Then
+                        If Var_Struc.valA IsNot Var_Struc.valB Then Return False
+                        Continue For
+                    End If
                     If Var_Struc.valB.count <> Var_Struc.valA.count Then
                         Return False
                     End If
