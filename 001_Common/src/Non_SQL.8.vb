@@ -772,10 +772,10 @@ Partial Public Class Non_SQL
 			Dim fields As System.Reflection.FieldInfo() = val1.[GetType]().GetFields()
 			For Each field As System.Reflection.FieldInfo In fields
 
-				' Fields whose name starts with "FULL" (case-sensitive) or contains
+				' Fields whose name starts with "FULL" (in any case) or contains
 				' "PATIENT_DR_ID" are not compared. A change in PATIENT_DR_ID alone is never
 				' reported, while PATIENT_DOCTOR still is.
-				If Not field.Name.StartsWith("FULL") And Not field.Name.Contains("PATIENT_DR_ID") Then
+				If Not field.Name.StartsWith("FULL", StringComparison.OrdinalIgnoreCase) And Not field.Name.Contains("PATIENT_DR_ID") Then
 					Dim varx As New Variance
 					' Prop is set for every compared field, but only differing fields are added to
 					' the list.
