@@ -368,7 +368,7 @@ Partial Public Class Non_SQL
         End If
         If value.All(Function(c) c = "I"c OrElse c = "V"c) Then
             Return value
-        ElseIf New String() {"MD", "PhD", "MBA", "DDS", "RN", "NP", "DO", "PA", "OD", "RD", "DC", "FNP", "DNP", "BSC", "MSC", "CNA", "EMT"}.Contains(value.ToUpperInvariant()) Then
+        ElseIf New String() {"MD", "PHD", "MBA", "DDS", "RN", "NP", "DO", "PA", "OD", "RD", "DC", "FNP", "DNP", "BSC", "MSC", "CNA", "EMT"}.Contains(value.ToUpperInvariant()) Then
             Return value.ToUpperInvariant()
         Else
             Return Char.ToUpper(value(0)) & value.Substring(1).ToLower().Replace("..", ".")
