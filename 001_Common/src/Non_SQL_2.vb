@@ -29,6 +29,7 @@ Partial Public Class Non_SQL
         If NewImage.Size.Width < image.Size.Width Then
             Return NewImage
         Else
+            NewImage.Dispose()
             Return image
         End If
     End Function
@@ -42,7 +43,9 @@ Partial Public Class Non_SQL
             Dim Buffer() As Byte
             Buffer = hexToByteArray(Shex)
             Using ms As New System.IO.MemoryStream(Buffer)
-                NewImage = System.Drawing.Image.FromStream(ms)
+                Using Src As Image = System.Drawing.Image.FromStream(ms)
+                    NewImage = New Bitmap(Src)
+                End Using
                 ms.Flush()
                 ms.Dispose()
             End Using
