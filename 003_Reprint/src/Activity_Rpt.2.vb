@@ -18,14 +18,15 @@ Public Class Activity_Rpt
         Dim FoNT3 As New Font(FONT_NAME, 16, FontStyle.Regular)
 
 
-        If LineNum <= UBound(aryLines) Then
+        NewY = TopMargin + FoNT2.GetHeight(e.Graphics)
+        While LineNum <= UBound(aryLines)
 
-            NewY = TopMargin + ((LineNum + 1) * FoNT2.GetHeight(e.Graphics))
+            e.Graphics.DrawString(aryLines(LineNum), FoNT2, Brushes.Black, LeftMargin, NewY)
+            NewY += e.Graphics.MeasureString(aryLines(LineNum), FoNT2).Height
 
             LineNum += 1
-            e.Graphics.DrawString(aryLines(LineNum), FoNT2, Brushes.Black, LeftMargin, NewY)
 
-        End If
+        End While
 
         If LineNum < UBound(aryLines) Then
             e.HasMorePages = True
@@ -33,6 +34,10 @@ Public Class Activity_Rpt
             e.HasMorePages = False
             LineNum = -1
         End If
+        FoNT1.Dispose()
+        FoNT2.Dispose()
+        FoNTwgt.Dispose()
+        FoNT3.Dispose()
     End Sub
 
 
@@ -62,6 +67,7 @@ Public Class Activity_Rpt
             PrtDoc.DefaultPageSettings.Margins.Top = 0
 
 
+            Try
             If Common.OpenConnection2(Connection.Conn, Common.History_DataBase) Then
 
                 '------------ We want the Report headers to appear in the order we added the records -------------
@@ -110,6 +116,8 @@ Public Class Activity_Rpt
                     aryLines = Array.CreateInstance(GetType(String), FileBuffer.Count + 1)
                     aryLines(0) = "ACTIVITY REPORT RECAP" & vbCrLf
                     aryLines(0) &= "From : " & DTP1.Value.ToString("MM/dd/yyyy") & " TO : " & DTP2.Value.ToString("MM/dd/yyyy") & vbCrLf & vbCrLf
+                    FltR = ""
+                    FltH = ""
                     For i = 0 To FileBuffer.Count - 1
                         Data = FileBuffer(i)
                         Tstamp = Mid(Data, Data.IndexOf("||") + 3, Data.Length)
@@ -133,6 +141,9 @@ Public Class Activity_Rpt
                                 End If
                             ElseIf Data.Substring(0, 4) <> "P###" Then
                                 FltR = "**" & Mid(Data, 1, Data.Length)
+                            Else
+                                aryLines(i + 1) = ""
+                                Continue For
                             End If
                         End If
                         RptLine = String.Format("{0,-26}", FltR.Substring(0, Math.Min(26, FltR.Length)))
@@ -156,7 +167,11 @@ Public Class Activity_Rpt
             Else
                 MsgBox("Error Generating Activity Report")
             End If
-            Connection.Dispose()
+            Finally
+                If Connection.Rdr IsNot Nothing Then Connection.Rdr.Close()
+                Connection.Conn.Close()
+                Connection.Dispose()
+            End Try
         End If
     End Sub
 
