@@ -275,10 +275,10 @@ ExitRoutine:
         Sqlcmd = Sqlcmd & " where t1.med_guid = t2.guid"
         Sqlcmd = Sqlcmd & " and t1.pack_guid = t3.pack_guid"
         Sqlcmd = Sqlcmd & " and t3.tstamp = t4.call_tstmp"
-        ' Bounds are formatted as "yyyy-MM-dd HH:mm:ss" text. The upper bound is 23:00:00 on the
-        ' chosen end day.
+        ' Bounds are formatted as "yyyy-MM-dd HH:mm:ss" text. The upper bound is midnight after the
+        ' chosen end day, excluded.
         Sqlcmd = Sqlcmd & " and t3.tstamp >= '" & Format(Start_Date, "yyyy-MM-dd HH:mm:ss") & "'"
-        Sqlcmd = Sqlcmd & " and t3.tstamp <= '" & Format(End_Date.AddHours(23), "yyyy-MM-dd HH:mm:ss") & "'"
+        Sqlcmd = Sqlcmd & " and t3.tstamp < '" & Format(End_Date.AddDays(1), "yyyy-MM-dd HH:mm:ss") & "'"
         Sqlcmd = Sqlcmd & " order by t4.FACILITY, NAME, DRUG_NAME"
 
         Dim Sqlcmd_Cnt As String
@@ -291,7 +291,7 @@ ExitRoutine:
         Sqlcmd_Cnt = Sqlcmd_Cnt & " and t1.pack_guid = t3.pack_guid"
         Sqlcmd_Cnt = Sqlcmd_Cnt & " and t3.tstamp = t4.call_tstmp"
         Sqlcmd_Cnt = Sqlcmd_Cnt & " and t3.tstamp >= '" & Format(Start_Date, "yyyy-MM-dd HH:mm:ss") & "'"
-        Sqlcmd_Cnt = Sqlcmd_Cnt & " and t3.tstamp <= '" & Format(End_Date.AddHours(23), "yyyy-MM-dd HH:mm:ss") & "'"
+        Sqlcmd_Cnt = Sqlcmd_Cnt & " and t3.tstamp < '" & Format(End_Date.AddDays(1), "yyyy-MM-dd HH:mm:ss") & "'"
         Sqlcmd_Cnt = Sqlcmd_Cnt & " order by t4.FACILITY, NAME, DRUG_NAME"
 
         Chooser.dgv_List.Columns("Column1").HeaderText = "Facility"
@@ -327,7 +327,7 @@ ExitRoutine:
         Sqlcmd = Sqlcmd & " from history t1, vfa_pages t2"
         Sqlcmd = Sqlcmd & " where t1.call_tstmp = t2.tstamp"
         Sqlcmd = Sqlcmd & " and t1.call_tstmp >= '" & Format(Start_Date, "yyyy-MM-dd HH:mm:ss") & "'"
-        Sqlcmd = Sqlcmd & " and t1.call_tstmp <= '" & Format(End_Date.AddHours(23), "yyyy-MM-dd HH:mm:ss") & "'"
+        Sqlcmd = Sqlcmd & " and t1.call_tstmp < '" & Format(End_Date.AddDays(1), "yyyy-MM-dd HH:mm:ss") & "'"
         Sqlcmd = Sqlcmd & " order by 1"
         Chooser.dgv_List.Rows.Clear()
 
@@ -358,7 +358,7 @@ ExitRoutine:
         Sqlcmd = Sqlcmd & " from history t1, vfa_pages t2"
         Sqlcmd = Sqlcmd & " where t1.call_tstmp = t2.tstamp"
         Sqlcmd = Sqlcmd & " And t1.call_tstmp >= '" & Format(Start_Date, "yyyy-MM-dd HH:mm:ss") & "'"
-        Sqlcmd = Sqlcmd & " and t1.call_tstmp <= '" & Format(End_Date.AddHours(23), "yyyy-MM-dd HH:mm:ss") & "'"
+        Sqlcmd = Sqlcmd & " and t1.call_tstmp < '" & Format(End_Date.AddDays(1), "yyyy-MM-dd HH:mm:ss") & "'"
         Sqlcmd = Sqlcmd & " group by papertype, date(t1.call_tstmp)"
         Sqlcmd = Sqlcmd & " order by 1,2"
 
@@ -382,7 +382,7 @@ ExitRoutine:
         Sqlcmd = Sqlcmd & " and t1.pack_guid = t3.pack_guid"
         Sqlcmd = Sqlcmd & " and t3.tstamp = t4.call_tstmp"
         Sqlcmd = Sqlcmd & " and t3.tstamp >= '" & Format(Start_Date, "yyyy-MM-dd HH:mm:ss") & "'"
-        Sqlcmd = Sqlcmd & " and t3.tstamp <= '" & Format(End_Date.AddHours(23), "yyyy-MM-dd HH:mm:ss") & "'"
+        Sqlcmd = Sqlcmd & " and t3.tstamp < '" & Format(End_Date.AddDays(1), "yyyy-MM-dd HH:mm:ss") & "'"
         Sqlcmd = Sqlcmd & " group by t4.facility, name"
         Sqlcmd = Sqlcmd & " order by t4.FACILITY, NAME"
 
