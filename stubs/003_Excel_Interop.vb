@@ -27,7 +27,7 @@ Namespace Global.Microsoft.Office.Interop.Excel
                 Return New Worksheet(Me, Book.Worksheet(CStr(Index)))
             End Get
         End Property
-        Public Sub Close()
+        Public Sub Close(Optional SaveChanges As Object = Nothing)
         End Sub
     End Class
 

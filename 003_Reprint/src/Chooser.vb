@@ -133,6 +133,16 @@ Public Class Chooser
 
 ' Every failure jumps here, so the COM objects are always released and the progress bar hidden.
 Ending:
+        If err Then
+            Try
+                oBooks.Close(False)
+            Catch
+            End Try
+            Try
+                oExcel.Quit()
+            Catch
+            End Try
+        End If
         releaseObject(oExcel)
         releaseObject(oBooks)
         releaseObject(oSheet)
@@ -206,12 +216,13 @@ Ending:
         End Try
 
         Try
-            Dim Writer As New System.IO.StreamWriter(SQL_Cls.DataDir & "\Activity_Report.csv", False)
-            For i = 0 To List.Count - 1
-                Writer.WriteLine(List(i))
-            Next i
-            Writer.Close()
-            Writer.Dispose()
+            Using Writer As New System.IO.StreamWriter(SQL_Cls.DataDir & "\Activity_Report.csv", False)
+                For i = 0 To List.Count - 1
+                    Writer.WriteLine(List(i))
+                Next i
+                Writer.Close()
+                Writer.Dispose()
+            End Using
 
         Catch ex As Exception
             MsgBox("Error saving Activity Report : " & ex.Message)
