@@ -245,6 +245,11 @@ Public Class Med_Selection
             End If
         End If
         AddHandler TreeView1.AfterCheck, AddressOf TreeView1_AfterCheck
+        For X = 0 To TreeView1.Nodes.Count - 1
+            For Y = 0 To TreeView1.Nodes(X).Nodes.Count - 1
+                If TreeView1.Nodes(X).Nodes(Y).Checked Then SomethinfChecked = True
+            Next
+        Next
         If SomethinfChecked Then
             OK_Button.Enabled = True
         Else
