@@ -844,7 +844,7 @@ Partial Class Reprint
         Me.Controls.Add(Me.DataGridView2)
         Me.Controls.Add(Me.Panel1)
         Me.Controls.Add(Me.MenuStrip1)
-        Me.Font = New System.Drawing.Font("Courier New", 1.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Name = "Reprint"
         Me.Text = "Reprint"
         Me.MenuStrip1.ResumeLayout(False)
