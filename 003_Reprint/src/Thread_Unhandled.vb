@@ -39,12 +39,19 @@ Public Class Thread_Unhandled : Implements System.IDisposable
 			Unhandled_Events.Add("Successfully Sent Unhandled Data to Server " & Config.Common.Comm_Method)
 
 		Catch ex As Exception
+			If Reader IsNot Nothing Then Reader.Close()
+			If DataStream IsNot Nothing Then DataStream.Close()
+			If Response IsNot Nothing Then Response.Close()
 			Log_Unhandled("Error :" & ex.Message)
 			Unhandled_Events.Add("Error sending Unhandled Data to Server " & Config.Common.Comm_Method & " : " & ex.Message)
 			Reprint_Module.Common.Send_Error(Reflection.MethodBase.GetCurrentMethod().Name, Config.Common.Comm_Method, ex.Message)
 		End Try
 
 		Dispose()
+	End Sub
+
+	Private Sub Unhandled_Timeout(ByVal State As Object, ByVal TimedOut As Boolean)
+		If TimedOut Then CType(State, System.Net.WebRequest).Abort()
 	End Sub
 
 	Public Sub Do_Work_Web_Unhandled() Handles Thread_Web.DoWork
@@ -64,7 +71,8 @@ Public Class Thread_Unhandled : Implements System.IDisposable
 			DataStream.Close()
 			' The reply is handled in Unhandled_Completed, which also disposes this object. So no
 			' Dispose here on success.
-			Request.BeginGetResponse(AddressOf Unhandled_Completed, AsyncState)
+			Dim Pending As IAsyncResult = Request.BeginGetResponse(AddressOf Unhandled_Completed, AsyncState)
+			ThreadPool.RegisterWaitForSingleObject(Pending.AsyncWaitHandle, AddressOf Unhandled_Timeout, Request, Request.Timeout, True)
 
 		Catch ex As WebException
 			Reprint_Module.Common.Save_Local_Web_Exception(ThreadName, System.Reflection.MethodBase.GetCurrentMethod().Name, ex, Config.Common.Zentaza_Service_URL)
