@@ -56,15 +56,14 @@ Partial Public Class SQL_Cls
 				' form compared with the blank resource.
 				Dim SpreadSheet_Hex As String = BitConverter.ToString(File.ReadAllBytes(SpreadSheetPath)).Replace("-", "")
 
-				' The delete is committed on its own before the insert runs. If the insert fails,
-				' the patient is left with no stored sheet rather than the old one.
+				' The delete and the insert are committed together. If either fails, the patient
+				' keeps the old stored sheet.
 				SQL_Conn.Trx = SQL_Conn.Conn.BeginTransaction
 				SQL_Conn.Cmd.Transaction = SQL_Conn.Trx
 
 				SQL_Conn.Cmd.CommandText = "DELETE FROM PATIENT_EXTRA WHERE IDNO = " & IDNO.ToString
 				Try
 					SQL_Conn.Cmd.ExecuteNonQuery()
-					SQL_Conn.Trx.Commit()
 				Catch ex As Exception
 					Send_Error(System.Reflection.MethodBase.GetCurrentMethod().Name, SQL_Conn.Cmd.CommandText, ex.Message)
 					Save_SpreadSheet = False
@@ -81,20 +80,24 @@ Partial Public Class SQL_Cls
 					Catch ex As Exception
 						Send_Error(System.Reflection.MethodBase.GetCurrentMethod().Name, SQL_Conn.Cmd.CommandText, ex.Message)
 						Save_SpreadSheet = False
+						GoTo bypass
 					End Try
 				End If
+				SQL_Conn.Trx.Commit()
 bypass:
 				SQL_Conn.Conn.Close()
 			Else
 				Save_SpreadSheet = False
 			End If
 
-			' The disk copy is removed whether or not the database save worked. The database then
+			' The disk copy is removed only when the database save worked. The database then
 			' holds the only copy.
-			Try
-				My.Computer.FileSystem.DeleteFile(SpreadSheetPath)
-			Catch ex As Exception
-			End Try
+			If Save_SpreadSheet Then
+				Try
+					My.Computer.FileSystem.DeleteFile(SpreadSheetPath)
+				Catch ex As Exception
+				End Try
+			End If
 		End If
 
 		SQL_Conn.Dispose()
@@ -211,7 +214,7 @@ bypass:
 		Dim rowz As Integer = 0
 
 		If OpenConnection2(SQL_Conn.Conn, Drug_DataBase, True, True) Then
-			SQL_Conn.Cmd.CommandText = "SELECT COUNT(*) FROM NDC_SENT WHERE NDC_NO = @NDC"
+			SQL_Conn.Cmd.CommandText = "SELECT COUNT(*) FROM NDC_SENT WHERE NDC_NO = @NDC AND SENT = 'True'"
 			SQL_Conn.Cmd.Parameters.AddWithValue("@NDC", NDC)
 
 			Try
@@ -219,8 +222,7 @@ bypass:
 			Catch ex As Exception
 				rowz = 0
 			End Try
-			' Any row counts, whatever its SENT value, so flagging with Sent = False still makes
-			' the code read as sent. A failed query counts as not sent.
+			' Only a row whose SENT value is "True" counts. A failed query counts as not sent.
 			If rowz > 0 Then
 				NDC_Already_Sent = True
 			End If
@@ -237,11 +239,13 @@ bypass:
 		Dim SQL_Conn As New SQL_Connectors(1)
 
 		If OpenConnection2(SQL_Conn.Conn, Drug_DataBase, True, True) Then
-			' Each call inserts a new row and never updates an existing one. SENT is stored as the
+			' Each call replaces any earlier rows for the NDC with one new row. SENT is stored as the
 			' text "True" or "False".
-			SQL_Conn.Cmd.CommandText = "INSERT INTO NDC_SENT ( NDC_NO, SENT ) VALUES ( @NDC,'" & Sent.ToString & "')"
+			SQL_Conn.Cmd.CommandText = "DELETE FROM NDC_SENT WHERE NDC_NO = @NDC"
 			SQL_Conn.Cmd.Parameters.AddWithValue("@NDC", NDC)
 			Try
+				SQL_Conn.Cmd.ExecuteNonQuery()
+				SQL_Conn.Cmd.CommandText = "INSERT INTO NDC_SENT ( NDC_NO, SENT ) VALUES ( @NDC,'" & Sent.ToString & "')"
 				SQL_Conn.Cmd.ExecuteNonQuery()
 			Catch ex As Exception
 			End Try
@@ -374,6 +378,8 @@ skip_commit:
 						MOR.Med_Date_Bloc_Qty = 0
 					End If
 					MOR_List.Add(MOR)
+					MOR.Repeat_DAte_Block = False
+					MOR.Date_Block_Qty = 1
 				End If
 				MOR.Config_No = SQL_Conn.Rdr(3)
 				xConfig_No = SQL_Conn.Rdr(3)
