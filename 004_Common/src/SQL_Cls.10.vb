@@ -50,11 +50,11 @@ Partial Public Class SQL_Cls
                 PillCn.Cmd.Transaction = PillCn.Trx
                 PillCn.Cmd.CommandText = "DELETE FROM PILL_PHOTOS WHERE PHOTO_ID = " & NewPhotoID.ToString
                 PillCn.Cmd.ExecuteNonQuery()
-                PillCn.Trx.Commit()
 
                 PillCn.Cmd.CommandText = "INSERT INTO PILL_PHOTOS (PHOTO_ID, PHOTO, LAST_UPDT) VALUES " &
                                         "('" & NewPhotoID.ToString & "','" & Img_Str.Replace("'", "''") & "','" & Format(Now(), "yyyy-MM-dd HH:mm:ss") & "')"
                 PillCn.Cmd.ExecuteNonQuery()
+                PillCn.Trx.Commit()
 
                 '------------------------------------------------------------------------
                 '       Find every NDC with same initial 9 digits
@@ -154,7 +154,7 @@ Partial Public Class SQL_Cls
                     Commande = "UPDATE NDC SET MANUAL_STATUS = '" & DrugCn.Rdr.Item(0).ToString.Replace("P", "") & "',"
                     Commande = Commande &
                             " PHOTO_ID = 0 WHERE NDC_NO = '" & DrugCn.Rdr.Item(1).ToString & "'"
-                    i = CType(DrugCn.Rdr.Item(2), Integer)
+                    If Not IsDBNull(DrugCn.Rdr.Item(2)) Then i = CType(DrugCn.Rdr.Item(2), Integer)
                     Responses.Add(Commande)
 
                 End While
@@ -291,15 +291,12 @@ Trt:
                 Cn.Cmd.CommandText = " DELETE FROM PATIENT_EXTRA "
                 Cn.Cmd.CommandText &= " WHERE IDNO = " & idno.ToString
                 Cn.Cmd.ExecuteNonQuery()
-                Cn.Trx.Commit()
             Catch ex As Exception
                 Send_Error(System.Reflection.MethodBase.GetCurrentMethod.Name, Cn.Cmd.CommandText, ex.Message)
                 GoTo Trt
             End Try
 
             Try
-                Cn.Trx = Cn.Conn.BeginTransaction
-                Cn.Cmd.Transaction = Cn.Trx
                 Cn.Cmd.CommandText = "INSERT INTO PATIENT_EXTRA (IDNO, S_SHEET) VALUES ( "
                 Cn.Cmd.CommandText &= idno.ToString & ",'" & Extra_Info.Replace("'", "''") & "')"
                 Cn.Cmd.ExecuteNonQuery()
@@ -517,9 +514,17 @@ Trt:
                 version = Get_Agreement_Version("EULA", "V")
                 Cn.Cmd.CommandText = "Select COUNT(*) FROM EULA WHERE VERSION = '" & version & "'"
                 ' Creates an unaccepted ('N') row for the current version when none exists, so the
-                ' later Save_EULA update has a row to match. The COUNT query is outside the Try,
-                ' so its errors reach the caller.
-                If CInt(Cn.Cmd.ExecuteScalar) = 0 Then
+                ' later Save_EULA update has a row to match. Errors of the COUNT query still reach
+                ' the caller, after the connection is closed.
+                Dim Cnt As Integer
+                Try
+                    Cnt = CInt(Cn.Cmd.ExecuteScalar)
+                Catch
+                    Cn.Conn.Close()
+                    Cn.Dispose()
+                    Throw
+                End Try
+                If Cnt = 0 Then
                     Cn.Cmd.CommandText = "INSERT INTO EULA (ACCEPTED, ACCEP_BY, ACCEP_TIME, ACCEP_WSNAME, FREE_TIME, VERSION) "
                     Cn.Cmd.CommandText &= " VALUES ('N','','" & Format(Now, Std_Date_Tmst) & "',''," & Delta.ToString & ",'" & version & "')"
                 Else
