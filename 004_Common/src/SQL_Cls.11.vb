@@ -26,7 +26,13 @@ Partial Public Class SQL_Cls : Implements IDisposable
         ' IDNO is an Integer, so only digits and a possible minus sign are added to the SQL text.
         SQL.Cmd.CommandText &= " FROM PATIENT WHERE IDNO = " & IDNO.ToString
 
-        SQL.Rdr = SQL.Cmd.ExecuteReader
+        Try
+            SQL.Rdr = SQL.Cmd.ExecuteReader
+        Catch ex As Exception
+            SQL.Conn.Close()
+            SQL.Dispose()
+            Throw
+        End Try
 
         If SQL.Rdr.Read Then
             Patient_Info.BIRTHNAME = SQL.Rdr.Item(0).ToString.Replace(vbCrLf, " ").Replace(vbCrLf, " ")
@@ -123,6 +129,7 @@ Partial Public Class SQL_Cls : Implements IDisposable
 
         ' Med_Info is reused for every row. Fields that a row does not overwrite carry over from
         ' the previous row.
+        Try
         While SQL.Rdr.Read
             Med_Info.IDNO = SQL.Rdr.Item(0)
             Med_Info.Med_No = SQL.Rdr.Item(1)
@@ -224,6 +231,12 @@ Partial Public Class SQL_Cls : Implements IDisposable
             Med_Info.Custom3 = SQL.Rdr.Item(40).ToString
             Old_Meds_Info.Add(Med_Info)
         End While
+        Catch ex As Exception
+            If Not SQL.Rdr Is Nothing Then SQL.Rdr.Close()
+            SQL.Conn.Close()
+            SQL.Dispose()
+            Throw
+        End Try
 closit:
         If Not SQL.Rdr Is Nothing Then SQL.Rdr.Close()
         SQL.Conn.Close()
@@ -357,6 +370,7 @@ closit:
                 SQL.Cmd.ExecuteNonQuery()
             Catch ex As Exception
                 If ex.Message.ToUpper.Contains("DUPLICATE") Then
+                    SQL.Cmd.CommandText = "SELECT MAX(CHANGE_ID) FROM CFG_LOG"
                     Continue While
                 Else
                     Send_Error(System.Reflection.MethodBase.GetCurrentMethod().Name, SQL.Cmd.CommandText, ex.Message)
@@ -405,6 +419,7 @@ closit:
                 SQL.Cmd.ExecuteNonQuery()
             Catch ex As Exception
                 If ex.Message.ToUpper.Contains("DUPLICATE") Then
+                    SQL.Cmd.CommandText = "SELECT MAX(CHANGE_ID) FROM YUY_LOG"
                     Continue While
                 Else
                     Send_Error(System.Reflection.MethodBase.GetCurrentMethod().Name, SQL.Cmd.CommandText, ex.Message)
