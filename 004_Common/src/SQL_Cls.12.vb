@@ -274,7 +274,7 @@ Partial Public Class SQL_Cls
                 Imp_Ret_Val.Warning_Msg = ex.Message
             End Try
             ' A missing patient counts as success and only carries a warning.
-            If Ret = 0 Then
+            If Ret = 0 AndAlso Imp_Ret_Val.Success Then
                 Imp_Ret_Val.Success = True
                 Imp_Ret_Val.Warning_Msg = "Patient not Found.  IDNO = " & ID.ToString
             End If
@@ -374,25 +374,35 @@ Partial Public Class SQL_Cls
             ' afterwards.
             SQL_Con.Cmd.CommandText = " SELECT IDNO, RXNO, NAME FROM MEDS"
             SQL_Con.Cmd.CommandText &= InString
-            ' Only meds that are not manual, have KEEP 'N', and have a pill number below 500 are
-            ' eligible.
-            SQL_Con.Cmd.CommandText &= " AND MANUAL_INPUT <> 'Y' AND KEEP ='N' AND PILL_NO < 500 AND IDNO = " & ID.ToString
-            SQL_Con.Rdr = SQL_Con.Cmd.ExecuteReader
-            While SQL_Con.Rdr.Read
-                Med_Info.IDNO = SQL_Con.Rdr(0)
-                Med_Info.RXNO = SQL_Con.Rdr(1)
-                Med_Info.RXName = SQL_Con.Rdr(2)
-                Meds_Deleted.Add(Med_Info)
-            End While
-            If SQL_Con.Rdr IsNot Nothing Then SQL_Con.Rdr.Close()
-            SQL_Con.Cmd.CommandText = " SELECT LASTNAME,FIRSTNAME FROM PATIENT"
-            SQL_Con.Cmd.CommandText &= " WHERE IDNO = " & ID.ToString()
-            SQL_Con.Rdr = SQL_Con.Cmd.ExecuteReader
-            If SQL_Con.Rdr.Read() Then
-                ' The name is stored as "LAST, FIRST". It stays empty if the patient is not found.
-                PatName = SQL_Con.Rdr(0).ToString & ", " & SQL_Con.Rdr(1)
-            End If
-            If SQL_Con.Rdr IsNot Nothing Then SQL_Con.Rdr.Close()
+            ' Only meds that are not profile-only or manual, have KEEP 'N', and have a pill number
+            ' below 500 are eligible, the same filter as the delete below.
+            SQL_Con.Cmd.CommandText &= " AND PROFILE_ONLY <> 'Y' AND MANUAL_INPUT <> 'Y' AND KEEP ='N' AND PILL_NO < 500 AND IDNO = " & ID.ToString
+            Try
+                SQL_Con.Rdr = SQL_Con.Cmd.ExecuteReader
+                While SQL_Con.Rdr.Read
+                    Med_Info.IDNO = SQL_Con.Rdr(0)
+                    Med_Info.RXNO = SQL_Con.Rdr(1)
+                    Med_Info.RXName = SQL_Con.Rdr(2)
+                    Meds_Deleted.Add(Med_Info)
+                End While
+                If SQL_Con.Rdr IsNot Nothing Then SQL_Con.Rdr.Close()
+                SQL_Con.Cmd.CommandText = " SELECT LASTNAME,FIRSTNAME FROM PATIENT"
+                SQL_Con.Cmd.CommandText &= " WHERE IDNO = " & ID.ToString()
+                SQL_Con.Rdr = SQL_Con.Cmd.ExecuteReader
+                If SQL_Con.Rdr.Read() Then
+                    ' The name is stored as "LAST, FIRST". It stays empty if the patient is not found.
+                    PatName = SQL_Con.Rdr(0).ToString & ", " & SQL_Con.Rdr(1)
+                End If
+                If SQL_Con.Rdr IsNot Nothing Then SQL_Con.Rdr.Close()
+            Catch ex As Exception
+                Send_Error(System.Reflection.MethodInfo.GetCurrentMethod.Name, SQL_Con.Cmd.CommandText, ex.Message)
+                If SQL_Con.Rdr IsNot Nothing Then SQL_Con.Rdr.Close()
+                Imp_Ret_Val.Success = False
+                Imp_Ret_Val.Warning_Msg = ex.Message
+                SQL_Con.Conn.Close()
+                SQL_Con.Dispose()
+                Return Imp_Ret_Val
+            End Try
             SQL_Con.Cmd.CommandText = " DELETE FROM MEDS"
             SQL_Con.Cmd.CommandText &= InString
             SQL_Con.Cmd.CommandText &= " AND PROFILE_ONLY <> 'Y' AND MANUAL_INPUT <> 'Y' AND KEEP ='N' AND PILL_NO < 500 AND IDNO = " & ID.ToString
