@@ -125,6 +125,9 @@ Partial Public Class SQL_Cls
         RtnValue.Warning_Msg = MyEx.Message
       End Try
       SC.Conn.Close()
+    Else
+      RtnValue.Success = False
+      RtnValue.Warning_Msg = "Unable to Open DB Connection"
     End If
 
     SC.Dispose()
@@ -281,6 +284,8 @@ Partial Public Class SQL_Cls
         End If
 
       Catch MyEx As Exception
+        Send_Error(System.Reflection.MethodInfo.GetCurrentMethod.Name, SC.Cmd.CommandText, MyEx.Message)
+        If SC.Rdr IsNot Nothing AndAlso Not SC.Rdr.IsClosed Then SC.Rdr.Close()
       End Try
 
       Dim GUIDS_To_Update As New List(Of String)
@@ -297,12 +302,15 @@ Partial Public Class SQL_Cls
           SC.Cmd.ExecuteNonQuery()
         Next
       Catch MyEx As Exception
+        Send_Error(System.Reflection.MethodInfo.GetCurrentMethod.Name, SC.Cmd.CommandText, MyEx.Message)
+        If SC.Rdr IsNot Nothing AndAlso Not SC.Rdr.IsClosed Then SC.Rdr.Close()
       End Try
 
       SC.Conn.Close()
 
     End If
 
+    SQL_Stmts.Clear()
     If OpenConnection_Port(SC.Conn, Archive_DataBase, PortNo) Then
 
       SC.Cmd.CommandText = "Select distinct call_tstmp from history where PTL_FILLED = 'Y'"
@@ -329,6 +337,8 @@ Partial Public Class SQL_Cls
         End If
 
       Catch MyEx As Exception
+        Send_Error(System.Reflection.MethodInfo.GetCurrentMethod.Name, SC.Cmd.CommandText, MyEx.Message)
+        If SC.Rdr IsNot Nothing AndAlso Not SC.Rdr.IsClosed Then SC.Rdr.Close()
       End Try
 
       Dim GUIDS_To_Update As New List(Of String)
@@ -345,6 +355,8 @@ Partial Public Class SQL_Cls
           SC.Cmd.ExecuteNonQuery()
         Next
       Catch MyEx As Exception
+        Send_Error(System.Reflection.MethodInfo.GetCurrentMethod.Name, SC.Cmd.CommandText, MyEx.Message)
+        If SC.Rdr IsNot Nothing AndAlso Not SC.Rdr.IsClosed Then SC.Rdr.Close()
       End Try
 
       SC.Conn.Close()
