@@ -164,6 +164,7 @@ Partial Public Class SQL_Cls
 
             If OpenConnection2(SQLite_Conn.Conn, Manual_Interface_DataBase, True, True) = True Then
 
+                Try
                 SQL_Stmt = "SELECT COUNT(*) FROM MEDS "
                 ' The IDNO term and the PRN filter below limit every lookup step. An intake code
                 ' containing PRN only matches stored rows whose INTAKE_TIME starts with PRN, and
@@ -321,15 +322,15 @@ Partial Public Class SQL_Cls
                         End If
 
                         If SQLite_Conn.Rdr.Item(4).ToString.Length > 0 And Return_Value.NAME.Trim.Length = 0 Then
-                            Return_Value.NAME = SQLite_Conn.Rdr.Item(4).Replace(vbCrLf, " ").Replace(vbCrLf, " ")
+                            Return_Value.NAME = SQLite_Conn.Rdr.Item(4).Replace(vbCrLf, " ").Replace(vbCr, " ").Replace(vbLf, " ")
                         End If
 
                         If SQLite_Conn.Rdr.Item(5).ToString.Length > 0 And Return_Value.DESCRIPTION.Trim.Length = 0 Then
-                            Return_Value.DESCRIPTION = SQLite_Conn.Rdr.Item(5).Replace(vbCrLf, " ").Replace(vbCrLf, " ")
+                            Return_Value.DESCRIPTION = SQLite_Conn.Rdr.Item(5).Replace(vbCrLf, " ").Replace(vbCr, " ").Replace(vbLf, " ")
                         End If
 
                         If SQLite_Conn.Rdr.Item(6).ToString.Length > 0 And Return_Value.MANUFACTURER.Trim.Length = 0 Then
-                            Return_Value.MANUFACTURER = SQLite_Conn.Rdr.Item(6).Replace(vbCrLf, " ").Replace(vbCrLf, " ")
+                            Return_Value.MANUFACTURER = SQLite_Conn.Rdr.Item(6).Replace(vbCrLf, " ").Replace(vbCr, " ").Replace(vbLf, " ")
                         End If
 
                         If SQLite_Conn.Rdr.Item(7).ToString.Length > 0 And Return_Value.PRESCRIBER.Trim.Length = 0 Then
@@ -347,7 +348,7 @@ Partial Public Class SQL_Cls
                         End If
 
                         If SQLite_Conn.Rdr.Item(9).ToString.Length > 0 And Return_Value.INSTRUCTIONS.Trim.Length = 0 Then
-                            Return_Value.INSTRUCTIONS = SQLite_Conn.Rdr.Item(9).Replace(vbCrLf, " ").Replace(vbCrLf, " ")
+                            Return_Value.INSTRUCTIONS = SQLite_Conn.Rdr.Item(9).Replace(vbCrLf, " ").Replace(vbCr, " ").Replace(vbLf, " ")
                         End If
 
                         If SQLite_Conn.Rdr.Item(10).ToString.Length > 0 And Return_Value.INTAKE_Code.Trim.Length = 0 Then
@@ -359,7 +360,7 @@ Partial Public Class SQL_Cls
                         End If
 
                         If SQLite_Conn.Rdr.Item(12).ToString.Length > 0 And Return_Value.Side_Effects.Trim.Length = 0 Then
-                            Return_Value.Side_Effects = SQLite_Conn.Rdr.Item(12).Replace(vbCrLf, " ").Replace(vbCrLf, " ")
+                            Return_Value.Side_Effects = SQLite_Conn.Rdr.Item(12).Replace(vbCrLf, " ").Replace(vbCr, " ").Replace(vbLf, " ")
                         End If
 
                         If SQLite_Conn.Rdr.Item(13).ToString.Length > 0 Then
@@ -375,11 +376,11 @@ Partial Public Class SQL_Cls
                         End If
 
                         If SQLite_Conn.Rdr.Item(16).ToString.Length > 0 And Return_Value.BRAND_NAME.Trim.Length = 0 Then
-                            Return_Value.BRAND_NAME = SQLite_Conn.Rdr.Item(16).Replace(vbCrLf, " ").Replace(vbCrLf, " ")
+                            Return_Value.BRAND_NAME = SQLite_Conn.Rdr.Item(16).Replace(vbCrLf, " ").Replace(vbCr, " ").Replace(vbLf, " ")
                         End If
 
                         If SQLite_Conn.Rdr.Item(17).ToString.Length > 0 And Return_Value.IMPRINT.Trim.Length = 0 Then
-                            Return_Value.IMPRINT = SQLite_Conn.Rdr.Item(17).Replace(vbCrLf, " ").Replace(vbCrLf, " ")
+                            Return_Value.IMPRINT = SQLite_Conn.Rdr.Item(17).Replace(vbCrLf, " ").Replace(vbCr, " ").Replace(vbLf, " ")
                         End If
 
                         If SQLite_Conn.Rdr.Item(18).ToString.Length > 0 Then
@@ -415,11 +416,11 @@ Partial Public Class SQL_Cls
                         End If
 
                         If SQLite_Conn.Rdr.Item(24).ToString.Length > 0 And Return_Value.MAIN_INDICATION.Trim.Length = 0 Then
-                            Return_Value.MAIN_INDICATION = SQLite_Conn.Rdr.Item(24).Replace(vbCrLf, " ").Replace(vbCrLf, " ")
+                            Return_Value.MAIN_INDICATION = SQLite_Conn.Rdr.Item(24).Replace(vbCrLf, " ").Replace(vbCr, " ").Replace(vbLf, " ")
                         End If
 
                         If SQLite_Conn.Rdr.Item(25).ToString.Length > 0 And Return_Value.RX_NOTE.Trim.Length = 0 Then
-                            Return_Value.RX_NOTE = SQLite_Conn.Rdr.Item(25).Replace(vbCrLf, " ").Replace(vbCrLf, " ")
+                            Return_Value.RX_NOTE = SQLite_Conn.Rdr.Item(25).Replace(vbCrLf, " ").Replace(vbCr, " ").Replace(vbLf, " ")
                         End If
 
                         If SQLite_Conn.Rdr.Item(26).ToString.Length > 0 Then
@@ -427,7 +428,7 @@ Partial Public Class SQL_Cls
                         End If
 
                         If SQLite_Conn.Rdr.Item(27).ToString.Length > 0 And Return_Value.GENERIC.Trim.Length = 0 Then
-                            Return_Value.GENERIC = SQLite_Conn.Rdr.Item(27).Replace(vbCrLf, " ").Replace(vbCrLf, " ")
+                            Return_Value.GENERIC = SQLite_Conn.Rdr.Item(27).Replace(vbCrLf, " ").Replace(vbCr, " ").Replace(vbLf, " ")
                         End If
 
                         If SQLite_Conn.Rdr.Item(28).ToString.Length > 0 Then
@@ -449,7 +450,7 @@ Partial Public Class SQL_Cls
                         End If
 
                         If SQLite_Conn.Rdr.Item(35).ToString.Length > 0 And Return_Value.Cautionary_Statement.Trim.Length = 0 Then
-                            Return_Value.Cautionary_Statement = SQLite_Conn.Rdr.Item(35).Replace(vbCrLf, " ").Replace(vbCrLf, " ")
+                            Return_Value.Cautionary_Statement = SQLite_Conn.Rdr.Item(35).Replace(vbCrLf, " ").Replace(vbCr, " ").Replace(vbLf, " ")
                         End If
 
                         If SQLite_Conn.Rdr.Item(36).ToString.Length > 0 Then
@@ -457,19 +458,19 @@ Partial Public Class SQL_Cls
                         End If
 
                         If SQLite_Conn.Rdr.Item(37).ToString.Length > 0 Then
-                            Return_Value.Lng_Instr = SQLite_Conn.Rdr.Item(37).Replace(vbCrLf, " ").Replace(vbCrLf, " ")
+                            Return_Value.Lng_Instr = SQLite_Conn.Rdr.Item(37).Replace(vbCrLf, " ").Replace(vbCr, " ").Replace(vbLf, " ")
                         End If
 
                         If SQLite_Conn.Rdr.Item(38).ToString.Length > 0 And Return_Value.Custom1.Trim.Length = 0 Then
-                            Return_Value.Custom1 = SQLite_Conn.Rdr.Item(38).Replace(vbCrLf, " ").Replace(vbCrLf, " ")
+                            Return_Value.Custom1 = SQLite_Conn.Rdr.Item(38).Replace(vbCrLf, " ").Replace(vbCr, " ").Replace(vbLf, " ")
                         End If
 
                         If SQLite_Conn.Rdr.Item(39).ToString.Length > 0 And Return_Value.Custom2.Trim.Length = 0 Then
-                            Return_Value.Custom2 = SQLite_Conn.Rdr.Item(39).Replace(vbCrLf, " ").Replace(vbCrLf, " ")
+                            Return_Value.Custom2 = SQLite_Conn.Rdr.Item(39).Replace(vbCrLf, " ").Replace(vbCr, " ").Replace(vbLf, " ")
                         End If
 
                         If SQLite_Conn.Rdr.Item(40).ToString.Length > 0 And Return_Value.Custom3.Trim.Length = 0 Then
-                            Return_Value.Custom3 = SQLite_Conn.Rdr.Item(40).Replace(vbCrLf, " ").Replace(vbCrLf, " ")
+                            Return_Value.Custom3 = SQLite_Conn.Rdr.Item(40).Replace(vbCrLf, " ").Replace(vbCr, " ").Replace(vbLf, " ")
                         End If
 
                         If SQLite_Conn.Rdr.Item(41).ToString.Length > 0 Then
@@ -485,6 +486,14 @@ Partial Public Class SQL_Cls
                     ' -1 tells the caller that no single stored row matched.
                     Return_Value.Med_No = -1
                 End If
+                Catch ex As Exception
+                    If SQLite_Conn.Rdr Is Nothing = False Then
+                        SQLite_Conn.Rdr.Close()
+                    End If
+                    SQLite_Conn.Conn.Close()
+                    SQLite_Conn.Dispose()
+                    Throw
+                End Try
 
 1:
                 SQLite_Conn.Conn.Close()
