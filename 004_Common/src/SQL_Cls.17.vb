@@ -67,6 +67,7 @@ Partial Public Class SQL_Cls
         BlankMed.Med_No = Med_Line.MI_MEDNO
 
         If Patient_IDNO >= 0 AndAlso OpenConnection2(TUP.Conn, Manual_Interface_DataBase, True, True) Then
+          Try
 
             Dim Find_Med As String = ""
             Dim History As Integer = 0
@@ -104,7 +105,7 @@ Partial Public Class SQL_Cls
                     Find_Med = " AND RXNO = @Med_Value"
                     TUP.Cmd.Parameters("@Med_Value").Value = Med_Line.Rx_No
                 End If
-            ElseIf Med_Line.Treatment = "Y" Then
+            ElseIf History <> 1 And Med_Line.Treatment = "Y" Then
                 Find_Med = " AND UPPER(INSTRUCTIONS) = @Med_Value"
                 TUP.Cmd.Parameters("@Med_Value").Value = Med_Line.Rx_Instr.ToUpper
             End If
@@ -245,6 +246,13 @@ Cleanup:
             Else
                 BlankMed.Med_No = -1
             End If
+          Catch ex As Exception
+            Send_Error(System.Reflection.MethodBase.GetCurrentMethod().Name, TUP.Cmd.CommandText, ex.Message)
+            BlankMed.Med_No = -1
+          Finally
+            If TUP.Rdr IsNot Nothing Then TUP.Rdr.Close()
+            TUP.Conn.Close()
+          End Try
         End If
         ' Runs on every path, including when no connection was opened.
         TUP.Dispose()
