@@ -8,6 +8,7 @@ Partial Public Class SQL_Cls
         Dim Connectors As New SQL_Connectors(1)
         Dim Redo As Boolean = False
         Dim Cmplt_Str As New List(Of String)
+        Try
 
         If OpenConnection_Port(Connectors.Conn, Config_DataBase, PortNo) Then
             Connectors.Cmd.CommandText = "SELECT VALUECHAR FROM CMN_CONFIG WHERE ITEM = 'LANGUAGE'"
@@ -19,16 +20,16 @@ Partial Public Class SQL_Cls
                 ' one for upper case. For example, "cn:abc" becomes "zh:abc". Doubling quotes
                 ' keeps the value a valid SQL literal.
                 If Connectors.Rdr(0).ToString.ToUpper.StartsWith("CN:") Then
-                    Cmplt_Str.Add("UPDATE CMN_CONFIG SET VALUECHAR = '" + Connectors.Rdr(0).ToString.Replace("cn:", "zh:").Replace("'", "''") + "' WHERE ITEM = 'LANGUAGE' AND VALUECHAR LIKE 'cn:%'")
-                    Cmplt_Str.Add("UPDATE CMN_CONFIG SET VALUECHAR = '" + Connectors.Rdr(0).ToString.Replace("CN:", "zh:").Replace("'", "''") + "' WHERE ITEM = 'LANGUAGE' AND VALUECHAR LIKE 'CN:%'")
+                    Cmplt_Str.Add("UPDATE CMN_CONFIG SET VALUECHAR = '" + Connectors.Rdr(0).ToString.Replace("cn:", "zh:").Replace("'", "''") + "' WHERE ITEM = 'LANGUAGE' AND VALUECHAR = '" + Connectors.Rdr(0).ToString.Replace("'", "''") + "'")
+                    Cmplt_Str.Add("UPDATE CMN_CONFIG SET VALUECHAR = '" + Connectors.Rdr(0).ToString.Replace("CN:", "zh:").Replace("'", "''") + "' WHERE ITEM = 'LANGUAGE' AND VALUECHAR = '" + Connectors.Rdr(0).ToString.Replace("'", "''") + "'")
                 End If
                 If Connectors.Rdr(0).ToString.ToUpper.StartsWith("ZH-:") Then
-                    Cmplt_Str.Add("UPDATE CMN_CONFIG SET VALUECHAR = '" + Connectors.Rdr(0).ToString.Replace("zh-", "zh-TW").Replace("'", "''") + "' WHERE ITEM = 'LANGUAGE' AND VALUECHAR LIKE 'zh-:%'")
-                    Cmplt_Str.Add("UPDATE CMN_CONFIG SET VALUECHAR = '" + Connectors.Rdr(0).ToString.Replace("ZH-:", "ZH-TW:").Replace("'", "''") + "' WHERE ITEM = 'LANGUAGE' AND VALUECHAR LIKE 'ZH-:%'")
+                    Cmplt_Str.Add("UPDATE CMN_CONFIG SET VALUECHAR = '" + Connectors.Rdr(0).ToString.Replace("zh-", "zh-TW").Replace("'", "''") + "' WHERE ITEM = 'LANGUAGE' AND VALUECHAR = '" + Connectors.Rdr(0).ToString.Replace("'", "''") + "'")
+                    Cmplt_Str.Add("UPDATE CMN_CONFIG SET VALUECHAR = '" + Connectors.Rdr(0).ToString.Replace("ZH-:", "ZH-TW:").Replace("'", "''") + "' WHERE ITEM = 'LANGUAGE' AND VALUECHAR = '" + Connectors.Rdr(0).ToString.Replace("'", "''") + "'")
                 End If
                 If Connectors.Rdr(0).ToString.ToUpper.StartsWith("IW:") Then
-                    Cmplt_Str.Add("UPDATE CMN_CONFIG SET VALUECHAR = '" + Connectors.Rdr(0).ToString.Replace("iw:", "he:").Replace("'", "''") + "' WHERE ITEM = 'LANGUAGE' AND VALUECHAR LIKE 'iw:%'")
-                    Cmplt_Str.Add("UPDATE CMN_CONFIG SET VALUECHAR = '" + Connectors.Rdr(0).ToString.Replace("IW:", "he:").Replace("'", "''") + "' WHERE ITEM = 'LANGUAGE' AND VALUECHAR LIKE 'IW:%'")
+                    Cmplt_Str.Add("UPDATE CMN_CONFIG SET VALUECHAR = '" + Connectors.Rdr(0).ToString.Replace("iw:", "he:").Replace("'", "''") + "' WHERE ITEM = 'LANGUAGE' AND VALUECHAR = '" + Connectors.Rdr(0).ToString.Replace("'", "''") + "'")
+                    Cmplt_Str.Add("UPDATE CMN_CONFIG SET VALUECHAR = '" + Connectors.Rdr(0).ToString.Replace("IW:", "he:").Replace("'", "''") + "' WHERE ITEM = 'LANGUAGE' AND VALUECHAR = '" + Connectors.Rdr(0).ToString.Replace("'", "''") + "'")
                 End If
             End While
             If Connectors.Rdr IsNot Nothing Then Connectors.Rdr.Close()
@@ -81,6 +82,8 @@ Partial Public Class SQL_Cls
                 Try
                     Connectors.Cmd.ExecuteNonQuery()
                 Catch ex As Exception
+                    Connectors.Trx.Rollback()
+                    Exit Sub
                 End Try
                 Connectors.Trx.Commit()
                 Dim My_Stream As New System.IO.StreamReader(DataDir + "\Translate2.txt")
@@ -109,7 +112,11 @@ Partial Public Class SQL_Cls
                 Connectors.Conn.Close()
             End If
         End If
-        Connectors.Dispose()
+        Finally
+            If Connectors.Rdr IsNot Nothing Then Connectors.Rdr.Close()
+            If Connectors.Conn IsNot Nothing Then Connectors.Conn.Close()
+            Connectors.Dispose()
+        End Try
     End Sub
 
     Public Function Get_Current_License(ByVal WS_ID As String) As Non_SQL.Zentaza_Key
