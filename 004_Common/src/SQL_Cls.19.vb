@@ -26,6 +26,7 @@ Partial Public Class SQL_Cls
         Dim PRN_Serial_List As New List(Of PRN_Serials_Struc)
 
         Dim Line As String
+        Dim Marker_Count As Integer = 0
         Dim Output_Success As Boolean
 
         ' Two connections are needed because Conn_Count keeps a reader open on the outer history
@@ -131,6 +132,7 @@ Partial Public Class SQL_Cls
 
                     ' One marker line is added per entry that has history, inside the loop.
                     Out_Lines.Add("T SERIAL_LIST")
+                    Marker_Count += 1
 
                     Do While Conn_Count.Rdr.Read
 
@@ -209,6 +211,7 @@ Partial Public Class SQL_Cls
                                 If Curr_Call_TStmp <> Call_Tstmp Then
 
                                     Dim Drug_Name As String = ""
+                                    PRN_Serial_List.Clear()
                                     PRN_Serial_Data.Serials = ""
                                     PRN_Serial_Data.NB_Cells = 0
                                     Connector.Cmd.Parameters.Clear()
@@ -292,8 +295,8 @@ Partial Public Class SQL_Cls
 
         Output_Success = False
 
-        ' Only the marker line, or nothing at all, means no file is written and False is returned.
-        If Out_Lines.Count > 1 Then
+        ' Only marker lines, or nothing at all, mean no file is written and False is returned.
+        If Out_Lines.Count > Marker_Count Then
 
             Dim Temp As String = ""
             For Cntr As Integer = 0 To Out_Lines.Count - 1
@@ -302,7 +305,7 @@ Partial Public Class SQL_Cls
 
             ' False opens the file for overwrite rather than append.
             Dim Writer As New System.IO.StreamWriter(Output_File, False)
-            Writer.Write(Cmn_NonSQL.AES_Encrypt(Temp.TrimEnd(CChar(vbCrLf))))
+            Writer.Write(Cmn_NonSQL.AES_Encrypt(Temp.TrimEnd(vbCrLf.ToCharArray)))
             Writer.Close()
             Writer.Dispose()
 
@@ -473,7 +476,7 @@ Partial Public Class SQL_Cls
             Next
 
             Dim Writer As New System.IO.StreamWriter(Output_File, False)
-            Writer.Write(Cmn_NonSQL.AES_Encrypt(Temp.TrimEnd(CChar(vbCrLf))))
+            Writer.Write(Cmn_NonSQL.AES_Encrypt(Temp.TrimEnd(vbCrLf.ToCharArray)))
             Writer.Close()
             Writer.Dispose()
 
