@@ -61,6 +61,8 @@ Partial Public Class SQL_Cls
                     If Fin < Now.AddDays(-180) Then Fin = Fin.AddYears(1)
                     Page_Dates = Format(Debut, "yyyy/MM/dd") & " - " & Format(Fin, "yyyy/MM/dd")
                     Tableau_Dates.Add(Page_Dates)
+                Else
+                    Tableau_Dates.Add("")
                 End If
             Next
 
@@ -92,7 +94,7 @@ Partial Public Class SQL_Cls
                             ' Fields are separated by "###", and any "###" inside a value becomes
                             ' "///", so every D record keeps the same field count. CALL_TSTMP
                             ' (column 7) is not written.
-                            Tableau.Add("D###" & SQL.Rdr(3).ToString().Replace("###", "///") & "###" & SQL.Rdr(0).ToString().Replace("###", "///") & "###" & F_Line.FileNo & "###" & F_Line.Location.Replace("###", "///") & "###" & SQL.Rdr(1).ToString().Replace("###", "///") & "###" & SQL.Rdr(2).ToString().Replace("###", "///") & "###" & SQL.Rdr(4).ToString().Replace("###", "///") & "###" & SQL.Rdr(5).ToString().Replace("###", "///") & "###" & SQL.Rdr(6).ToString().Replace("###", "///") & "###" & SQL.Rdr(8).ToString().Replace("###", "///") & "###" & SQL.Rdr(9).ToString().Replace("###", "///") & "###" & SQL.Rdr(10).Replace("###", "///"))
+                            Tableau.Add("D###" & SQL.Rdr(3).ToString().Replace("###", "///") & "###" & SQL.Rdr(0).ToString().Replace("###", "///") & "###" & F_Line.FileNo & "###" & F_Line.Location.Replace("###", "///") & "###" & SQL.Rdr(1).ToString().Replace("###", "///") & "###" & SQL.Rdr(2).ToString().Replace("###", "///") & "###" & SQL.Rdr(4).ToString().Replace("###", "///") & "###" & SQL.Rdr(5).ToString().Replace("###", "///") & "###" & SQL.Rdr(6).ToString().Replace("###", "///") & "###" & SQL.Rdr(8).ToString().Replace("###", "///") & "###" & SQL.Rdr(9).ToString().Replace("###", "///") & "###" & SQL.Rdr(10).ToString().Replace("###", "///"))
                             ' DM lines are produced only when MDC fields are configured. Each DM
                             ' line follows the D record it belongs to.
                             If Config.Rpt.MDC_Fields.Count > 0 Then
@@ -141,6 +143,8 @@ Partial Public Class SQL_Cls
                         ' An error here is reported, but the loop continues with the next pack.
                         ' Only errors reaching the outer catch stop the loop.
                         MsgBox("Error creating MDC File : " & ex.Message & vbCrLf & SQL2.Cmd.CommandText)
+                        If SQL2.Rdr IsNot Nothing AndAlso Not SQL2.Rdr.IsClosed Then SQL2.Rdr.Close()
+                        If SQL.Rdr IsNot Nothing AndAlso Not SQL.Rdr.IsClosed Then SQL.Rdr.Close()
                     End Try
 
                 Catch ex As Exception
@@ -169,6 +173,9 @@ Partial Public Class SQL_Cls
                 SR.Close()
                 SR.Dispose()
             Catch ex As Exception
+                Dim st As New StackTrace(ex, True)
+                Send_Error(System.Reflection.MethodBase.GetCurrentMethod().Name, NewFile, ex.Message, st)
+                MsgBox("Error writing MDC File : " & ex.Message)
             End Try
 
             Tableau.Clear()
@@ -257,7 +264,7 @@ Partial Public Class SQL_Cls
                             F_Line = Read_F_Line(SQL.Rdr(5).ToString().Substring(1, SQL.Rdr(5).ToString().Length - 1), Config.Std.Monthly_Fill, Config.Std.NbDays_Default)
                             count += 1
 
-                            Tableau.Add("D###" & SQL.Rdr(3).ToString().Replace("###", "///") & "###" & SQL.Rdr(0).ToString().Replace("###", "///") & "###" & F_Line.FileNo & "###" & F_Line.Location.Replace("###", "///") & "###" & SQL.Rdr(1).ToString().Replace("###", "///") & "###" & SQL.Rdr(2).ToString().Replace("###", "///") & "###" & SQL.Rdr(4).ToString().Replace("###", "///") & "###" & SQL.Rdr(5).ToString().Replace("###", "///") & "###" & SQL.Rdr(6).ToString().Replace("###", "///") & "###" & SQL.Rdr(8).ToString().Replace("###", "///") & "###" & SQL.Rdr(9).ToString().Replace("###", "///") & "###" & SQL.Rdr(10).Replace("###", "///"))
+                            Tableau.Add("D###" & SQL.Rdr(3).ToString().Replace("###", "///") & "###" & SQL.Rdr(0).ToString().Replace("###", "///") & "###" & F_Line.FileNo & "###" & F_Line.Location.Replace("###", "///") & "###" & SQL.Rdr(1).ToString().Replace("###", "///") & "###" & SQL.Rdr(2).ToString().Replace("###", "///") & "###" & SQL.Rdr(4).ToString().Replace("###", "///") & "###" & SQL.Rdr(5).ToString().Replace("###", "///") & "###" & SQL.Rdr(6).ToString().Replace("###", "///") & "###" & SQL.Rdr(8).ToString().Replace("###", "///") & "###" & SQL.Rdr(9).ToString().Replace("###", "///") & "###" & SQL.Rdr(10).ToString().Replace("###", "///"))
 
                             If Config.Rpt.MDC_Fields.Count > 0 Then
                                 SQL2.Cmd.CommandText = " SELECT SIDE_EFF, RX_START, RX_END, RX_NO, REFILLS, PRESC_NAME, NDC_NO, MAIN_IND, INSTRUCT, IMPRINT, GENERIC, DRUG_NAME,"
@@ -297,6 +304,8 @@ Partial Public Class SQL_Cls
                         Dim st As New StackTrace(ex, True)
                         Send_Error(System.Reflection.MethodBase.GetCurrentMethod().Name, SQL.Cmd.CommandText, ex.Message, st)
                         MsgBox("Error creating MDC File : " & ex.Message & vbCrLf & SQL2.Cmd.CommandText)
+                        If SQL2.Rdr IsNot Nothing AndAlso Not SQL2.Rdr.IsClosed Then SQL2.Rdr.Close()
+                        If SQL.Rdr IsNot Nothing AndAlso Not SQL.Rdr.IsClosed Then SQL.Rdr.Close()
                     End Try
 
                 Catch ex As Exception
@@ -330,6 +339,9 @@ Partial Public Class SQL_Cls
                 SR.Close()
                 SR.Dispose()
             Catch ex As Exception
+                Dim st As New StackTrace(ex, True)
+                Send_Error(System.Reflection.MethodBase.GetCurrentMethod().Name, NewFile, ex.Message, st)
+                MsgBox("Error writing MDC File : " & ex.Message)
             End Try
 
             Tableau.Clear()
@@ -384,6 +396,7 @@ Partial Public Class SQL_Cls
                         Dim st As New StackTrace(ex, True)
                         Send_Error(System.Reflection.MethodBase.GetCurrentMethod().Name, SQL.Cmd.CommandText, ex.Message, st)
                         MsgBox("Error creating MVR File : " & ex.Message & vbCrLf & SQL2.Cmd.CommandText)
+                        If SQL.Rdr IsNot Nothing AndAlso Not SQL.Rdr.IsClosed Then SQL.Rdr.Close()
                     End Try
 
 
@@ -409,7 +422,9 @@ Partial Public Class SQL_Cls
                 SR.Close()
                 SR.Dispose()
             Catch ex As Exception
-
+                Dim st As New StackTrace(ex, True)
+                Send_Error(System.Reflection.MethodBase.GetCurrentMethod().Name, newfile, ex.Message, st)
+                MsgBox("Error writing MVR File : " & ex.Message)
             End Try
 
             Tableau.Clear()
