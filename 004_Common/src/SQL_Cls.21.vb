@@ -94,7 +94,7 @@ Partial Public Class SQL_Cls
                 Sw.Close()
                 Sw.Dispose()
             Catch ex As Exception
-
+                Send_Error(System.Reflection.MethodBase.GetCurrentMethod().Name, File_To_Use, ex.Message)
             End Try
             Liste_MVR.Clear()
         End If
@@ -579,7 +579,7 @@ Partial Public Class SQL_Cls
             Catch ex As Exception
                 Send_Error(System.Reflection.MethodBase.GetCurrentMethod().Name, SQLs_Config.Cmd.CommandText, ex.Message)
                 Return_Status = False
-                SQLs_Config.Trx.Rollback()
+                If SQLs_Config.Trx IsNot Nothing Then SQLs_Config.Trx.Rollback()
             End Try
             SQLs_Config.Conn.Close()
         End If
@@ -601,7 +601,7 @@ Partial Public Class SQL_Cls
             Catch ex As Exception
                 Send_Error(System.Reflection.MethodBase.GetCurrentMethod().Name, SQLsL_Config.Cmd.CommandText, ex.Message)
                 Return_Status = False
-                SQLsL_Config.Trx.Rollback()
+                If SQLsL_Config.Trx IsNot Nothing Then SQLsL_Config.Trx.Rollback()
             End Try
             SQLsL_Config.Conn.Close()
         End If
