@@ -76,7 +76,10 @@ Partial Public Class SQL_Cls
                 SQLCons.Cmd.CommandText = " UPDATE USERS SET USER_ID = USER_ID + 100 WHERE USER_ID > 3 AND USER_ID < 100"
                 SQLCons.Cmd.ExecuteNonQuery()
 
-                SQLCons.Cmd.CommandText = " UPDATE USER_BY_ROLES SET USER_ID = USER_ID + 100, ROLE_ID = ROLE_ID + 100 WHERE USER_ID > 3 AND USER_ID < 100"
+                SQLCons.Cmd.CommandText = " UPDATE USER_BY_ROLES SET USER_ID = USER_ID + 100 WHERE USER_ID > 3 AND USER_ID < 100"
+                SQLCons.Cmd.ExecuteNonQuery()
+
+                SQLCons.Cmd.CommandText = " UPDATE USER_BY_ROLES SET ROLE_ID = ROLE_ID + 100 WHERE ROLE_ID > 3 AND ROLE_ID < 100"
                 SQLCons.Cmd.ExecuteNonQuery()
 
                 SQLCons.Cmd.CommandText = " UPDATE ROLES SET ROLE_ID = ROLE_ID + 100 WHERE ROLE_ID > 3 AND ROLE_ID < 100"
@@ -109,6 +112,7 @@ Partial Public Class SQL_Cls
         If PortNo = -1 Then PortNo = Me.MySQL_Auth.Port
         Dim SQLCons As New SQL_Connectors(1)
 
+        Try
         If OpenConnection_Port(SQLCons.Conn, Config_DataBase, PortNo) Then
 
             SQLCons.Cmd.CommandText = " UPDATE CMN_CONFIG SET VALUECHAR = 'Zentaza'"
@@ -166,7 +170,10 @@ Partial Public Class SQL_Cls
             SQLCons.Conn.Close()
         End If
 
+        Finally
+        SQLCons.Conn.Close()
         SQLCons.Dispose()
+        End Try
 
     End Sub
 
@@ -302,6 +309,7 @@ Partial Public Class SQL_Cls
 
                 ' Matches FILENAME against FN exactly as held at this point, full path included,
                 ' not against the stripped TmpName.
+                Try
                 SQL.Cmd.CommandText = " SELECT IMAGE FROM IMAGES WHERE FILENAME = '" & FN.Replace("'", "''") & "'"
                 SQL.Rdr = SQL.Cmd.ExecuteReader()
                 If SQL.Rdr.Read Then
@@ -313,7 +321,9 @@ Partial Public Class SQL_Cls
 
                         'Convert to image
                         Using stream As New MemoryStream(imageBytes)
-                            IMG = Image.FromStream(stream)
+                            Using tmpImg As Image = Image.FromStream(stream)
+                                IMG = New Bitmap(tmpImg)
+                            End Using
                             stream.Flush()
                             stream.Dispose()
                         End Using
@@ -323,6 +333,8 @@ Partial Public Class SQL_Cls
                     End Try
                 End If
                 SQL.Rdr.Close()
+                Catch ex As Exception
+                End Try
                 SQL.Conn.Close()
             End If
             SQL.Dispose()
