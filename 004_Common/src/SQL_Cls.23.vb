@@ -100,7 +100,7 @@ Partial Public Class SQL_Cls
                     SQLite_Ref.Cmd.CommandText &= " AND (CONFIG_NO IN " & Std_Str_Comp & ")"
                 End If
 
-                SQLite_Ref.Cmd.CommandText &= " GROUP BY ITEM, VALUECHAR "
+                SQLite_Ref.Cmd.CommandText &= " GROUP BY ITEM, VALUECHAR, VALUEINT "
                 ' Column 4 is COUNT(*), so within each ITEM the value stored by the most rows
                 ' comes first. With the checks below, the most common value per item wins and
                 ' later rows are ignored.
@@ -206,8 +206,8 @@ Partial Public Class SQL_Cls
                 SQLite_Ref.Cmd.CommandText &= " AND (CONFIG_NO IN " & Days32_Comp &
                             " OR CONFIG_NO IN " & Days32_Non_Comp & ")"
 
-                SQLite_Ref.Cmd.CommandText &= " GROUP BY ITEM, VALUECHAR "
-                SQLite_Ref.Cmd.CommandText &= " ORDER BY 4 DESC"
+                SQLite_Ref.Cmd.CommandText &= " GROUP BY ITEM, VALUECHAR, VALUEINT "
+                SQLite_Ref.Cmd.CommandText &= " ORDER BY 5 DESC"
 
                 SQLite_Ref.Rdr = SQLite_Ref.Cmd.ExecuteReader
 
@@ -289,7 +289,7 @@ Partial Public Class SQL_Cls
                     SQLite_Ref.Cmd.CommandText &= " AND CONFIG_NO IN " & Days32_Comp
 
                     SQLite_Ref.Cmd.CommandText &= " GROUP BY ITEM, VALUECHAR "
-                    SQLite_Ref.Cmd.CommandText &= " ORDER BY 4 DESC"
+                    SQLite_Ref.Cmd.CommandText &= " ORDER BY 5 DESC"
 
                     SQLite_Ref.Rdr = SQLite_Ref.Cmd.ExecuteReader
 
