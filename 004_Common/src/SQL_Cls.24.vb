@@ -80,7 +80,7 @@ Partial Public Class SQL_Cls
         Dim sql As New SQL_Connectors(1)
         Dim IMG_ID As Integer = 0
         Insert_Config_Image_in_DB = True
-        Dim OrigImg As Image
+        Dim OrigImg As Image = Nothing
         Dim ImgStr As String
         ImgStr = ""
         ' A missing file is skipped and True is returned.
@@ -112,7 +112,9 @@ Partial Public Class SQL_Cls
                         Dim ImgMult As Single = Math.Sqrt(Max_KB_Size / (OrigImgInfo.Length / 1024))
                         ' Resizing uses the Cmn_NonSQL field, which must be set before a call that
                         ' needs it.
-                        OrigImg = Cmn_NonSQL.ResizeImage(OrigImg, ImgMult)
+                        Dim Resized As Image = Cmn_NonSQL.ResizeImage(OrigImg, ImgMult)
+                        If Resized IsNot OrigImg Then OrigImg.Dispose()
+                        OrigImg = Resized
                         OrigImg.Save(ms, System.Drawing.Imaging.ImageFormat.Jpeg)
                         Dim imageBytes As Byte() = ms.ToArray()
                         ImgStr = BitConverter.ToString(imageBytes).Replace("-", "")
@@ -132,7 +134,6 @@ Partial Public Class SQL_Cls
                         sql.Cmd.Transaction = sql.Trx
                         sql.Cmd.CommandText = "DELETE FROM IMAGES WHERE FILENAME = '" & FN.Replace("'", "''") & "'"
                         sql.Cmd.ExecuteNonQuery()
-                        sql.Trx.Commit()
                         ' On an empty table COALESCE makes the first ID 1. Otherwise the new ID is
                         ' one past the highest.
                         sql.Cmd.CommandText = " SELECT COALESCE(MAX(IMAGE_ID),0) FROM IMAGES"
@@ -143,12 +144,15 @@ Partial Public Class SQL_Cls
                         sql.Cmd.CommandText &= "'" & FN.Replace("'", "''") & "',"
                         sql.Cmd.CommandText &= "'" & Format(Now, "yyyy-MM-dd") & "')"
                         sql.Cmd.ExecuteNonQuery()
+                        sql.Trx.Commit()
                     End If
                     sql.Conn.Close()
                 End If
             Catch ex As Exception
                 Send_Error(System.Reflection.MethodBase.GetCurrentMethod.Name, sql.Cmd.CommandText, ex.Message)
                 Insert_Config_Image_in_DB = False
+            Finally
+                If OrigImg IsNot Nothing Then OrigImg.Dispose()
             End Try
             sql.Conn.Close()
         End If
@@ -305,6 +309,7 @@ Changed:
                 If No_of_Rec > 0 Then
                     ' Each shared tray item is copied once per configuration number in CFG_MGR, so
                     ' every configuration gets its own local copy.
+                    OpenConnection_Port(sql2.Conn, Config_DataBase, PortNo)
                     sql2.Cmd.CommandText = "SELECT DISTINCT CONFIG_NO FROM CFG_MGR"
                     sql2.Rdr = sql2.Cmd.ExecuteReader
                     While sql2.Rdr.Read
@@ -313,6 +318,7 @@ Changed:
                         SQLStr.Add(Phrase)
                     End While
                     sql2.Rdr.Close()
+                    sql2.Conn.Close()
                     For I As Integer = 0 To SQLStr.Count - 1
                         sqlite.Cmd.CommandText = SQLStr.Item(I)
                         sqlite.Cmd.ExecuteNonQuery()
@@ -326,7 +332,12 @@ Changed:
             Catch ex As Exception
                 Send_Error(System.Reflection.MethodBase.GetCurrentMethod.Name, sql.Cmd.CommandText, ex.Message)
                 Transfer_Common_Config = False
-                If sql.Trx IsNot Nothing Then sql.Trx.Rollback()
+                If sql.Trx IsNot Nothing Then
+                    Try
+                        sql.Trx.Rollback()
+                    Catch
+                    End Try
+                End If
             End Try
             SQLStr.Clear()
             sql.Conn.Close()
@@ -359,9 +370,14 @@ Changed:
                 End If
 
             Catch ex As Exception
-                Send_Error(System.Reflection.MethodBase.GetCurrentMethod.Name, sql.Cmd.CommandText, ex.Message)
+                Send_Error(System.Reflection.MethodBase.GetCurrentMethod.Name, sqlite.Cmd.CommandText, ex.Message)
                 Transfer_Common_Config = False
-                If sqlite.Trx IsNot Nothing Then sqlite.Trx.Rollback()
+                If sqlite.Trx IsNot Nothing Then
+                    Try
+                        sqlite.Trx.Rollback()
+                    Catch
+                    End Try
+                End If
             End Try
             sqlite.Conn.Close()
 
@@ -387,9 +403,14 @@ Changed:
                     sqlite.Trx.Commit()
                 End If
             Catch ex As Exception
-                Send_Error(System.Reflection.MethodBase.GetCurrentMethod.Name, sql.Cmd.CommandText, ex.Message)
+                Send_Error(System.Reflection.MethodBase.GetCurrentMethod.Name, sqlite.Cmd.CommandText, ex.Message)
                 Transfer_Common_Config = False
-                If sqlite.Trx IsNot Nothing Then sqlite.Trx.Rollback()
+                If sqlite.Trx IsNot Nothing Then
+                    Try
+                        sqlite.Trx.Rollback()
+                    Catch
+                    End Try
+                End If
             End Try
 
             sqlite.Conn.Close()
