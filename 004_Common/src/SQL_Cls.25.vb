@@ -27,9 +27,9 @@ Partial Public Class SQL_Cls
                         Dim fi = My.Computer.FileSystem.GetFileInfo(Files(Ix))
                         ' Files whose names contain "99" are never registered.
                         If fi.Name.ToUpper.StartsWith("NEWS") And Not fi.Name.Contains("99") Then
-                            ' The number comes from the file name, so "NEWS12.JPG" gives 12.
-                            Dim No As Integer = fi.Name.ToUpper().Replace(".JPG", "").ToUpper.Replace("NEWS", "")
                             Try
+                                ' The number comes from the file name, so "NEWS12.JPG" gives 12.
+                                Dim No As Integer = fi.Name.ToUpper().Replace(".JPG", "").ToUpper.Replace("NEWS", "")
 
 
                                 Connectors.Cmd.CommandText = " Select COUNT(*) FROM NEWS WHERE NO =" & No.ToString()
@@ -177,6 +177,7 @@ Partial Public Class SQL_Cls
             End Try
 
             Try
+            Try
 
                 ' After the fallback, NEXTID is rewritten as a single row, because it may be
                 ' empty. The UPDATE on the other branch would change nothing there.
@@ -200,6 +201,15 @@ Partial Public Class SQL_Cls
             Connectors.Cmd.CommandText = "INSERT INTO NEXTPILL(IDNO, PILL_NO) VALUES (" & NextID.ToString() & ",0)"
             Recs = Connectors.Cmd.ExecuteNonQuery()
             Connectors.Trx.Commit()
+            Catch ex3 As Exception
+                Try
+                    Connectors.Trx.Rollback()
+                Catch
+                End Try
+                Connectors.Conn.Close()
+                Connectors.Dispose()
+                Throw
+            End Try
             Connectors.Conn.Close()
         End If
         Connectors.Dispose()
