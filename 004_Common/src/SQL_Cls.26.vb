@@ -253,12 +253,20 @@ Partial Public Class SQL_Cls
             SQL_Connect.Cmd.CommandText = " SELECT VALUECHAR, VALUEINT FROM CMN_CONFIG "
             SQL_Connect.Cmd.CommandText &= " WHERE ITEM = @item"
             SQL_Connect.Cmd.Parameters.AddWithValue("@item", Item)
-            SQL_Connect.Rdr = SQL_Connect.Cmd.ExecuteReader()
-            If SQL_Connect.Rdr.Read Then
-                Exists = True
-                OldValuec = SQL_Connect.Rdr(0)
-                OldValuei = SQL_Connect.Rdr(1)
-            End If
+            Try
+                SQL_Connect.Rdr = SQL_Connect.Cmd.ExecuteReader()
+                If SQL_Connect.Rdr.Read Then
+                    Exists = True
+                    OldValuec = SQL_Connect.Rdr(0)
+                    OldValuei = SQL_Connect.Rdr(1)
+                End If
+            Catch ex As Exception
+                Send_Error(System.Reflection.MethodBase.GetCurrentMethod().Name, SQL_Connect.Cmd.CommandText, ex.Message)
+                If SQL_Connect.Rdr IsNot Nothing Then SQL_Connect.Rdr.Close()
+                SQL_Connect.Conn.Close()
+                SQL_Connect.Dispose()
+                Return False
+            End Try
             If SQL_Connect.Rdr IsNot Nothing Then SQL_Connect.Rdr.Close()
 
             Dim PrevChgs As New List(Of Config_Change_Struct)
@@ -340,11 +348,19 @@ Partial Public Class SQL_Cls
             SQL_Connect.Cmd.CommandText = " SELECT VALUECHAR, VALUEINT FROM CMN_CONFIG "
             SQL_Connect.Cmd.CommandText &= " WHERE ITEM = @item"
             SQL_Connect.Cmd.Parameters.AddWithValue("@item", Item)
-            SQL_Connect.Rdr = SQL_Connect.Cmd.ExecuteReader()
-            If SQL_Connect.Rdr.Read Then
-                OldValuec = SQL_Connect.Rdr(0)
-                OldValuei = SQL_Connect.Rdr(1)
-            End If
+            Try
+                SQL_Connect.Rdr = SQL_Connect.Cmd.ExecuteReader()
+                If SQL_Connect.Rdr.Read Then
+                    OldValuec = SQL_Connect.Rdr(0)
+                    OldValuei = SQL_Connect.Rdr(1)
+                End If
+            Catch ex As Exception
+                Send_Error(System.Reflection.MethodBase.GetCurrentMethod().Name, SQL_Connect.Cmd.CommandText, ex.Message)
+                If SQL_Connect.Rdr IsNot Nothing Then SQL_Connect.Rdr.Close()
+                SQL_Connect.Conn.Close()
+                SQL_Connect.Dispose()
+                Return False
+            End Try
             If SQL_Connect.Rdr IsNot Nothing Then SQL_Connect.Rdr.Close()
 
             Dim PrevChgs As New List(Of Config_Change_Struct)
@@ -428,6 +444,7 @@ Partial Public Class SQL_Cls
 
         If My.Computer.FileSystem.FileExists(DataDir & "\HL7_Config.ini") Then
             Dim F As New StreamReader(DataDir & "\HL7_Config.Ini")
+            Try
             Do While Not F.EndOfStream
                 ' Lines have the form KEY#value, with an optional third field. Lines with fewer
                 ' than two fields and unknown keys are skipped.
@@ -467,6 +484,7 @@ Partial Public Class SQL_Cls
                             HOS.Specialized_Med_As = Parts(1).Trim
                         Case "FACILITY_CODE"
                             ' This key needs a third field, the server. The port is always 3306.
+                            If Parts.Length >= 3 Then
                             Facility.Facility_Id = Parts(1)
                             Facility.Server = Parts(2)
                             Facility.Port = "3306"
@@ -479,6 +497,7 @@ Partial Public Class SQL_Cls
                             Facility.Facility_Index = i
                             HOS.Facilities.Add(Facility)
                             i = i + 1
+                            End If
                         Case "LOG_LEVEL"
                             Try
                                 HOS.Log_Level = CInt(Parts(1).Trim)
@@ -499,8 +518,10 @@ Partial Public Class SQL_Cls
                     End Select
                 End If
             Loop
-            F.Close()
-            F.Dispose()
+            Finally
+                F.Close()
+                F.Dispose()
+            End Try
 
         End If
 
