@@ -280,19 +280,30 @@ Partial Public Class SQL_Cls
                 sl.Add("INSERT INTO CMN_CONFIG (ITEM, VALUECHAR, VALUEINT, KEEP) VALUES ('REPORT DEFAULTS ADDED','',0,'Y')")
                 ' If the connection does not open, nothing is written and no error is raised. The
                 ' in-memory flag is unchanged, so the next call tries again.
-                If OpenConnection_Port(cnx.Conn, Config_DataBase, PortNo) Then
-                    cnx.Trx = cnx.Conn.BeginTransaction
-                    cnx.Cmd.Transaction = cnx.Trx
-                    For idn = 0 To sl.Count - 1
-                        cnx.Cmd.CommandText = sl(idn)
-                        cnx.Cmd.ExecuteNonQuery()
-                    Next
-                    ' Commit runs only after every statement has executed. An exception from
-                    ' ExecuteNonQuery leaves this method before the commit.
-                    cnx.Trx.Commit()
-                    cnx.Conn.Close()
-                End If
-                cnx.Dispose()
+                Try
+                    If OpenConnection_Port(cnx.Conn, Config_DataBase, PortNo) Then
+                        Try
+                            cnx.Trx = cnx.Conn.BeginTransaction
+                            cnx.Cmd.Transaction = cnx.Trx
+                            For idn = 0 To sl.Count - 1
+                                cnx.Cmd.CommandText = sl(idn)
+                                cnx.Cmd.ExecuteNonQuery()
+                            Next
+                            ' Commit runs only after every statement has executed. An exception from
+                            ' ExecuteNonQuery leaves this method before the commit.
+                            cnx.Trx.Commit()
+                        Catch
+                            If cnx.Trx IsNot Nothing Then
+                                cnx.Trx.Rollback()
+                            End If
+                            Throw
+                        Finally
+                            cnx.Conn.Close()
+                        End Try
+                    End If
+                Finally
+                    cnx.Dispose()
+                End Try
                 sl.Clear()
             End If
         End If
@@ -351,6 +362,7 @@ Partial Public Class SQL_Cls
                 End If
                 cnx.Conn.Close()
             End If
+            cnx.Dispose()
             LastResult = 0
             Try
                 ' Off Windows there is no Task Scheduler; a TaskService made there kills the process
