@@ -53,7 +53,7 @@ Partial Public Class SQL_Cls : Implements IDisposable
                 Catch ex As Exception
                     Apply_Language.Unused_Text = "-- UNUSED --"
                 End Try
-            ElseIf Pipe_Split.Length >= 8 And Pipe_Split.Length < 45 Then
+            ElseIf Pipe_Split.Length >= 8 And Pipe_Split.Length < 46 Then
                 Apply_Language.Full = Pipe_Split(7).Trim
 
                 ' Also translates when the text is only dashes and spaces, or is "-- FR --".
@@ -77,7 +77,7 @@ Partial Public Class SQL_Cls : Implements IDisposable
             Apply_Language.Lang_No = Val_I
             ' Day names start at field 8 (short) and 15 (long). Month names start at field 22
             ' (short) and 34 (long). Months use slots 1 to 12.
-            If Pipe_Split.Length >= 45 Then
+            If Pipe_Split.Length >= 46 Then
                 Try
                     ReDim Apply_Language.Days_Short(7)
                     ReDim Apply_Language.Days_Long(7)
@@ -96,7 +96,7 @@ Partial Public Class SQL_Cls : Implements IDisposable
                 End Try
             Else
                 Try
-                    ' Records with fewer than 45 fields fall back to default day and month names.
+                    ' Records with fewer than 46 fields fall back to default day and month names.
                     Apply_Language = Set_Default_Day_Month(Apply_Language)
                 Catch ex As Exception
 
