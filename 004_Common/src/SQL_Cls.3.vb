@@ -45,6 +45,7 @@ Partial Public Class SQL_Cls
         Dim Change_Count As Integer
         Dim Del_In As String
 
+        Try
         ' If the file is missing, Result stays True and only the delete pass below runs.
         If My.Computer.FileSystem.FileExists(DataDir & "\MASTER_DRUG.DB3") Then
             If OpenConnection_Local_UnEncrypted(Lite.Conn, "MASTER_DRUG", Nothing) Then
@@ -512,8 +513,11 @@ Partial Public Class SQL_Cls
             RaiseEvent Master_Drug_DB_Progress(100)
         End If
         Obsolete_List.Clear()
-        Svr.Dispose()
-        Lite.Dispose()
+        Finally
+            ' Dispose closes any open reader and both connections.
+            Svr.Dispose()
+            Lite.Dispose()
+        End Try
         sb.Clear()
         Return Res
     End Function
