@@ -259,6 +259,7 @@ Partial Public Class SQL_Cls : Implements IDisposable
 				s.StartInfo.CreateNoWindow = False
 				s.StartInfo.WindowStyle = ProcessWindowStyle.Normal
 				s.Start()
+				s.Dispose()
 				' "True" is saved as soon as Start returns, without waiting for the reader.
 				Save_Common_Config_Element("HL7 SOCKET READER", "True", 0, "Y", "", False, -1)
 			Else
