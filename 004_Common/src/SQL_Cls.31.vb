@@ -461,6 +461,7 @@ Partial Public Class SQL_Cls
             Catch ex As Exception
                 Dim st As StackTrace = New StackTrace(ex, True)
                 Send_Error(System.Reflection.MethodBase.GetCurrentMethod.Name, MySQL.Cmd.CommandText, ex.Message, st)
+                If Not MySQL.Rdr Is Nothing Then MySQL.Rdr.Close()
             End Try
 
             'FACILITIES TABLE
@@ -539,6 +540,7 @@ Partial Public Class SQL_Cls
             Catch ex As Exception
                 Dim st As StackTrace = New StackTrace(ex, True)
                 Send_Error(System.Reflection.MethodBase.GetCurrentMethod.Name, MySQL.Cmd.CommandText, ex.Message, st)
+                If Not MySQL.Rdr Is Nothing Then MySQL.Rdr.Close()
             End Try
             ' The last facility is appended only if at least one row was read, so an empty table
             ' leaves Facilities empty.
@@ -668,6 +670,7 @@ Partial Public Class SQL_Cls
             Catch ex As Exception
                 Dim st As StackTrace = New StackTrace(ex, True)
                 Send_Error(System.Reflection.MethodBase.GetCurrentMethod.Name, MySQL.Cmd.CommandText, ex.Message, st)
+                If Not MySQL.Rdr Is Nothing Then MySQL.Rdr.Close()
             End Try
             Zentaza_Cfg = False
             Has_Default = False
@@ -773,6 +776,7 @@ Partial Public Class SQL_Cls
             Catch ex As Exception
                 Dim st As StackTrace = New StackTrace(ex, True)
                 Send_Error(System.Reflection.MethodBase.GetCurrentMethod.Name, MySQL.Cmd.CommandText, ex.Message, st)
+                If Not MySQL.Rdr Is Nothing Then MySQL.Rdr.Close()
                 ' After an error, the prescriber in progress is not appended and the list is not
                 ' sorted.
                 GoTo Skip_Sort
