@@ -71,6 +71,8 @@ Partial Public Class SQL_Cls
                 If Abbrev(J).Search_Term.ToUpper().Trim().Contains(Abbrev(I).Search_Term.ToUpper().Trim()) Then
                     Dim Temp As Non_SQL.Abbreviations_Struc
                     Temp = Abbrev(I)
+                    Abbrev(I) = Abbrev(J)
+                    Abbrev(J) = Temp
                 End If
             Next
         Next
@@ -180,16 +182,20 @@ Partial Public Class SQL_Cls
                 ' ends up holding exactly Lng_List.
                 SQL_Conn.Cmd.CommandText = "DELETE FROM CMN_CONFIG WHERE ITEM = 'LANGUAGE'"
                 SQL_Conn.Cmd.ExecuteNonQuery()
-                SQL_Conn.Trx.Commit()
 
-                SQL_Conn.Trx = SQL_Conn.Conn.BeginTransaction
-                SQL_Conn.Cmd.Transaction = SQL_Conn.Trx
                 For I = 0 To SQL_List.Count - 1
                     SQL_Conn.Cmd.CommandText = SQL_List(I)
                     SQL_Conn.Cmd.ExecuteNonQuery()
                 Next
                 SQL_Conn.Trx.Commit()
             Catch Ex As Exception
+                If SQL_Conn.Trx IsNot Nothing Then
+                    Try
+                        SQL_Conn.Trx.Rollback()
+                    Catch
+                    End Try
+                End If
+                Send_Error(Reflection.MethodInfo.GetCurrentMethod.Name, SQL_Conn.Cmd.CommandText, Ex.Message, New System.Diagnostics.StackTrace(Ex, True))
             End Try
             SQL_Conn.Conn.Close()
         End If
