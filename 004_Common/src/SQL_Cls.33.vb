@@ -48,7 +48,7 @@ Partial Public Class SQL_Cls
             S1.Width = 872
             S1.Height = 677
             Load_Manual_Config.PatientInfo_Size = S1
-            Load_Manual_Config.Main_Loc = New Point((My.Computer.Screen.Bounds.Width - S1.Width) / 2, (My.Computer.Screen.Bounds.Height - S1.Height) / 2)
+            Load_Manual_Config.PatientInfo_Loc = New Point((My.Computer.Screen.Bounds.Width - S1.Width) / 2, (My.Computer.Screen.Bounds.Height - S1.Height) / 2)
 
             S1.Width = 880
             S1.Height = 511
@@ -437,6 +437,8 @@ Close_Table1:
         Catch ex As Exception
             Dim st2 As New StackTrace(ex, True)
             Send_Error(System.Reflection.MethodBase.GetCurrentMethod().Name, Cfg_Dtl.Cmd.CommandText, ex.Message, st2)
+            ' Dispose closes the reader and the connection too.
+            Cfg_Dtl.Dispose()
         End Try
     End Function
 
