@@ -281,6 +281,7 @@ Partial Public Class SQL_Cls
                 SQL.Cmd.CommandText = " SELECT COUNT(*) FROM MED_GROUPING WHERE IDNO = " & IDNO.ToString
                 ' Per-medication intake times are looked up only when the patient has rows in
                 ' MED_GROUPING. Otherwise the patient-level INTAKE_TIMES found above is returned.
+                Try
                 If SQL.Cmd.ExecuteScalar > 0 Then
                     Dim Where As String = ""
                     Dim Cnt As Integer = 0
@@ -319,7 +320,7 @@ Partial Public Class SQL_Cls
                     If Cnt = 1 Then
                         SQL.Cmd.CommandText = "SELECT SPC_PROCESS FROM MEDS "
                         SQL.Cmd.CommandText &= Where
-                        Med_Processing_Str = CStr(SQL.Cmd.ExecuteScalar)
+                        Med_Processing_Str = Convert.ToString(SQL.Cmd.ExecuteScalar)
                         If Not Med_Processing_Str.Contains("|") Then
                             SQL.Cmd.CommandText = "SELECT INTAKE_TIMES FROM MED_GROUPING WHERE IDNO = " & IDNO.ToString & " AND "
                             SQL.Cmd.CommandText &= "SPC_PROCESS = @SPC_PROCESS"
@@ -347,6 +348,9 @@ Partial Public Class SQL_Cls
                         End If
                     End If
                 End If
+                Catch ex As Exception
+                    Send_Error(System.Reflection.MethodBase.GetCurrentMethod().Name, SQL.Cmd.CommandText, ex.Message)
+                End Try
             End If
 Close:
             SQL.Conn.Close()
@@ -425,18 +429,14 @@ Close:
             SQL.Cmd.Parameters.AddWithValue("@ITEM", Form)
             Try
                 SQL.Cmd.ExecuteNonQuery()
-                SQL.Trx.Commit()
             Catch ex As Exception
                 Send_Error(System.Reflection.MethodBase.GetCurrentMethod().Name, SQL.Cmd.CommandText, ex.Message)
                 Flg = False
             End Try
 
-            ' The delete was already committed in its own transaction. Rolling back a failed
-            ' insert therefore leaves the form with no stored entry.
+            ' The delete and the insert share one transaction, so a failed insert rolls the
+            ' delete back and the form keeps its stored entry.
             If Flg Then
-                SQL.Trx = SQL.Conn.BeginTransaction
-                SQL.Cmd.Transaction = SQL.Trx
-
                 Try
                     SQL.Cmd.CommandText = "INSERT INTO MAN_CONFIG " &
                                 " (ITEM, VALUECHAR, VALUEINT, KEEP) " &
@@ -454,7 +454,8 @@ Close:
                 Try
                     SQL.Trx.Commit()
                 Catch ex As Exception
-
+                    Send_Error(System.Reflection.MethodBase.GetCurrentMethod().Name, SQL.Cmd.CommandText, ex.Message)
+                    Flg = False
                 End Try
             Else
                 Try
