@@ -49,6 +49,7 @@ Partial Public Class SQL_Cls
             Try
                 no = CInt(Conns.Cmd.ExecuteScalar())
             Catch ex As Exception
+                ErrLst.Add("Error Reformating Date format for Field : " & Date_Field & ", in table " & Tbl_Name)
                 Send_Error(MethodBase.GetCurrentMethod().Name, Conns.Cmd.CommandText, ex.Message)
                 GoTo Part_2
             End Try
@@ -235,10 +236,10 @@ Part_2:
             If OpenConnection2(Conns.Conn, Drug_DataBase, True, True) Then
 
                 Conns.Cmd.CommandText = "SELECT COUNT(*) FROM NDC "
-                Conns.Cmd.CommandText &= "WHERE NDC_NO LIKE @NDC_Code || '%' AND MATCH11 <> 'N'"
+                Conns.Cmd.CommandText &= "WHERE NDC_NO LIKE @NDC_Code AND MATCH11 <> 'N'"
 
                 Conns.Cmd.Parameters.Clear()
-                Conns.Cmd.Parameters.AddWithValue("@NDC_Code", NDC_Code)
+                Conns.Cmd.Parameters.AddWithValue("@NDC_Code", NDC_Code & "%")
 
                 Try
                     Ret_Val = Conns.Cmd.ExecuteScalar() > 0
@@ -409,9 +410,9 @@ Jump1:
                     Try
                         Conns.Rdr = Conns.Cmd.ExecuteReader
                         If Conns.Rdr.Read Then
-                            NDCData.Custom1 = CStr(Conns.Rdr(0))              'Custom1
-                            NDCData.Custom2 = CStr(Conns.Rdr(1))              'Custom2
-                            NDCData.Custom3 = CStr(Conns.Rdr(2))              'Custom3
+                            NDCData.Custom1 = Conns.Rdr(0).ToString              'Custom1
+                            NDCData.Custom2 = Conns.Rdr(1).ToString              'Custom2
+                            NDCData.Custom3 = Conns.Rdr(2).ToString              'Custom3
                         End If
 
                         If Not Conns.Rdr Is Nothing Then                        'Close Reader
