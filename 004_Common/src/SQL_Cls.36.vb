@@ -14,6 +14,7 @@ Imports Microsoft.VisualBasic.FileIO
 Imports System.Data.SQLite
 Imports System.Reflection
 Imports Microsoft.VisualBasic.CompilerServices
+Imports System.Text.RegularExpressions
 
 
 #End Region
@@ -55,7 +56,7 @@ Partial Public Class SQL_Cls
             End Try
             SqL.Cmd.Parameters.Clear()
 
-            If Not Tble_Sql.Replace("""", "").Contains(Field.ToUpper & " ") And Ok Then
+            If Not Regex.IsMatch(Tble_Sql.Replace("""", ""), "(^|[^A-Z0-9_$])" & Regex.Escape(Field.ToUpper) & " ") And Ok Then
                 SqL.Cmd.CommandText = "ALTER TABLE " & Table & " ADD COLUMN " & Field & " " & Type
                 ' SQLite rejects ADD COLUMN with NOT NULL unless a non-null default is given,
                 ' so NOT NULL is added only together with a default. String defaults are
@@ -462,18 +463,11 @@ Partial Public Class SQL_Cls
 
         If OpenConnection2(SqL.Conn, Key_Info.DB_Name, False, True) Then
 
-            ' A TEMPZZ left over from an earlier run would make the rename below fail, so it
-            ' is dropped first.
+            ' A TEMPZZ left over from an earlier run may hold the only copy of a table's
+            ' rows and would make the rename below fail, so the rebuild is skipped.
             If SQLite_Table_Exists(Key_Info.DB_Name, "TEMPZZ") Then
-                SqL.Cmd.CommandText = "DROP TABLE TEMPZZ"
-                Try
-                    SqL.Trx = SqL.Conn.BeginTransaction
-                    SqL.Cmd.Transaction = SqL.Trx
-                    SqL.Cmd.ExecuteNonQuery()
-                    SqL.Trx.Commit()
-                Catch ex As Exception
-                    Send_Error(System.Reflection.MethodBase.GetCurrentMethod.Name, SqL.Cmd.CommandText, ex.Message)
-                End Try
+                MsG.Add("Table TEMPZZ from an earlier rebuild still exists in " & Key_Info.DB_Name & ", " & Key_Info.Tb_Name & " not rebuilt")
+                GoTo Skip_Update
             End If
 
             ' Tables with no DDL_DEF rows are left alone. Create_SQLite_Table would build
