@@ -76,13 +76,20 @@ Partial Public Class SQL_Cls : Implements IDisposable
                     If DBSL_Conn.Rdr(0).ToString.ToUpper.Contains("PRIMARY KEY") Then
                         PK_Rec.Tb_Name = DBSL_Conn.Rdr(1).ToString()
                         PK_Rec.DB_Name = DB
-                        ' Everything after the first PRIMARY KEY is read as the key list. For
-                        ' example, "CREATE TABLE T (A INT, B INT, PRIMARY KEY (B, A))" leaves "
-                        ' (B, A))", which becomes "B" and "A" once the parentheses are stripped.
+                        ' For a table-level key, everything after the first PRIMARY KEY is read as
+                        ' the key list. For example, "CREATE TABLE T (A INT, B INT, PRIMARY KEY
+                        ' (B, A))" leaves " (B, A))", which becomes "B" and "A" once the
+                        ' parentheses are stripped. When the key is declared on a column, that
+                        ' column's name is the key.
                         Dim DBSL_SQL As String = DBSL_Conn.Rdr(0).ToString.ToUpper
                         Dim Pos As Integer = DBSL_SQL.IndexOf("PRIMARY KEY")
                         If Pos > 0 Then
-                            DBSL_SQL = DBSL_SQL.Substring(Pos + 11, DBSL_SQL.Length - Pos - 11)
+                            If DBSL_SQL.Substring(Pos + 11).TrimStart.StartsWith("(") Then
+                                DBSL_SQL = DBSL_SQL.Substring(Pos + 11, DBSL_SQL.Length - Pos - 11)
+                            Else
+                                Dim Col_Start As Integer = DBSL_SQL.LastIndexOfAny(New Char() {","c, "("c}, Pos) + 1
+                                DBSL_SQL = DBSL_SQL.Substring(Col_Start, Pos - Col_Start).Trim.Split(New Char() {" "c, ControlChars.Tab, ControlChars.Cr, ControlChars.Lf})(0)
+                            End If
                             DBSL_SQL = DBSL_SQL.Replace("(", "").Replace(")", "")
                             PK_Rec.Fields = New List(Of String)
                             For Each Key_Field As String In Split(DBSL_SQL, ",")
@@ -95,7 +102,7 @@ Partial Public Class SQL_Cls : Implements IDisposable
                         End If
                     End If
                 Loop
-                If DDL_Conn.Rdr IsNot Nothing Then DDL_Conn.Rdr.Close()
+                If DBSL_Conn.Rdr IsNot Nothing Then DBSL_Conn.Rdr.Close()
             Catch ex As Exception
                 Results.Add("Cannot access DB_DDL Definition Table")
             End Try
@@ -355,7 +362,14 @@ Proc_Exit:
                     Do While Conn_DDL.Rdr.Read
                         ' The count keeps tables without NULLs from being written.
                         Conn.Cmd.CommandText = " SELECT COUNT(*) FROM " & TbName & " WHERE " & Conn_DDL.Rdr(0).ToString() & " IS NULL"
-                        Dim Cnt As Integer = Conn.Cmd.ExecuteScalar
+                        Dim Cnt As Integer = 0
+                        Try
+                            Cnt = Conn.Cmd.ExecuteScalar
+                        Catch ex As Exception
+                            If Not (ex.Message.ToUpper.Contains("UNKNOWN COLUMN")) Then
+                                Send_Error(System.Reflection.MethodBase.GetCurrentMethod().Name, Conn.Cmd.CommandText, ex.Message)
+                            End If
+                        End Try
 
                         If Cnt > 0 Then
                             If Conn_DDL.Rdr(1).ToString().ToUpper().Contains("CHAR") Then
@@ -478,9 +492,8 @@ Proc_Exit:
 
     End Sub
     ''' <summary>
-    ''' True when the table's CREATE text contains Field anywhere, using a LIKE substring match that
-    ''' is case-insensitive for ASCII. A longer column name containing Field also counts. Returns
-    ''' False when the database cannot be opened or the query fails.
+    ''' True when the table has a column named Field, case-insensitive for ASCII. Returns False
+    ''' when the database cannot be opened or the query fails.
     ''' </summary>
     Function SQLite_DB_Field_Exist(ByVal DB As String, ByVal Table As String, ByVal Field As String) As Boolean
 
@@ -489,9 +502,8 @@ Proc_Exit:
 
         If OpenConnection2(Conn_SQLite.Conn, DB, False, True) Then
 
-            Conn_SQLite.Cmd.CommandText = "select count(*) from sqlite_master "
-            Conn_SQLite.Cmd.CommandText &= "where tbl_name = @TBL_NAME "
-            Conn_SQLite.Cmd.CommandText &= "and sql like '%' || @FIELD || '%' "
+            Conn_SQLite.Cmd.CommandText = "select count(*) from pragma_table_info(@TBL_NAME) "
+            Conn_SQLite.Cmd.CommandText &= "where upper(name) = upper(@FIELD) "
             Conn_SQLite.Cmd.Parameters.AddWithValue("@TBL_NAME", Table)
             Conn_SQLite.Cmd.Parameters.AddWithValue("@FIELD", Field)
             Try
@@ -574,9 +586,10 @@ Proc_Exit:
     ''' Replaces the rows of Tb_Name in New_DB matched by Where_Clause with the rows selected from
     ''' Old_DB.
     ''' </summary>
-    Sub Copy_Replace_Data_To_New_DB(ByVal Tb_Name As String, ByVal Old_DB As String, ByVal New_DB As String, ByVal Where_Clause As String, Optional ByVal PortNo As Integer = 1)
+    Sub Copy_Replace_Data_To_New_DB(ByVal Tb_Name As String, ByVal Old_DB As String, ByVal New_DB As String, ByVal Where_Clause As String, Optional ByVal PortNo As Integer = -1)
 
         If PortNo = -1 Then PortNo = MySQL_Auth.Port
+        If Where_Clause.Trim.Length = 0 Then Where_Clause = Get_Where_Clause(Tb_Name, New_DB)
 
         Dim Conn_SQL As New SQLite_Connectors(1)
         Dim Conn_SQLite As New SQLite_Connectors(1)
@@ -642,24 +655,24 @@ Proc_Exit:
 
             If OpenConnection_Port(DBMS_Target.Conn, New_DB, PortNo) Then
                 Try
-                    ' The delete commits on its own before the inserts start, so if an insert
-                    ' fails only the inserts are rolled back and the deleted rows stay deleted.
+                    ' The delete and the inserts share one transaction, so if an insert fails
+                    ' the delete is rolled back with the inserts.
                     DBMS_Target.Trx = DBMS_Target.Conn.BeginTransaction()
                     DBMS_Target.Cmd.CommandText = "DELETE FROM " & Tb_Name & " " & Where_Clause
                     DBMS_Target.Cmd.ExecuteNonQuery()
-                    DBMS_Target.Trx.Commit()
                 Catch ex As Exception
                     Err_Cnt += 1
+                    Send_Error(System.Reflection.MethodBase.GetCurrentMethod().Name, DBMS_Target.Cmd.CommandText, ex.Message)
                     GoTo Proc_Exit
 
                 End Try
-                DBMS_Target.Trx = DBMS_Target.Conn.BeginTransaction()
                 For j As Integer = 0 To INSERT_List.Count - 1
                     DBMS_Target.Cmd.CommandText = INSERT_List(j)
                     Try
                         DBMS_Target.Cmd.ExecuteNonQuery()
                     Catch ex As Exception
                         Err_Cnt += 1
+                        Send_Error(System.Reflection.MethodBase.GetCurrentMethod().Name, DBMS_Target.Cmd.CommandText, ex.Message)
                         DBMS_Target.Trx.Rollback()
                         GoTo Proc_Exit
                     End Try
