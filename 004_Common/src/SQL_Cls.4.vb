@@ -108,10 +108,10 @@ Partial Public Class SQL_Cls
 
         tmpint = 0
         ' Reader columns are read by position: tmpint counts matching table entries, so the reader
-        ' must return its columns in the same order as DDL_List lists them. Unlike the column list
-        ' above, this filter does not check the database name.
+        ' must return its columns in the same order as DDL_List lists them. Like the column list
+        ' above, this filter also checks the database name.
         For ln = 0 To DDL_List.Count - 1
-            If (DDL_List(ln).Table_Name = Tb_Name) Then
+            If (DDL_List(ln).Table_Name = Tb_Name) And (DDL_List(ln).DB_Name.Trim.ToUpper = DB_name.Trim.ToUpper) Then
                 'Library has more fields added after a release.
 
                 If Rdr.FieldCount >= tmpint + 1 Then
@@ -124,9 +124,9 @@ Partial Public Class SQL_Cls
                             SB.Append("'").Append(DDL_List(ln).Col_Default).Append("',")
                         ElseIf Rdr.Item(tmpint).ToString.Length > DDL_List(ln).Col_Length Then
                             ErrLst.Add("Field too long and will be truncated for " & Tb_Name & "." & DDL_List(ln).Col_Name & ", length = " & Rdr.Item(tmpint).ToString.Length.ToString & ", Max_Length = " & DDL_List(ln).Col_Length.ToString)
-                            ' Keeps Col_Length - 1 characters; with Col_Length 10, a 12-character
-                            ' value is cut to 9.
-                            SB.Append("'" & Rdr.Item(tmpint).ToString.Substring(0, DDL_List(ln).Col_Length - 1).Replace("'", "''")).Append("',")
+                            ' Keeps Col_Length characters; with Col_Length 10, a 12-character
+                            ' value is cut to 10.
+                            SB.Append("'" & Rdr.Item(tmpint).ToString.Substring(0, DDL_List(ln).Col_Length).Replace("'", "''")).Append("',")
                         Else
 
                             ' ChrW(700) (modifier letter apostrophe) is written as an escaped
@@ -138,7 +138,7 @@ Partial Public Class SQL_Cls
 
                         Dim tmpint1 As Integer = 0
                         If Rdr.Item(tmpint) Is DBNull.Value Then
-                            tmpint1 = CInt(DDL_List(ln).Col_Default)
+                            If DDL_List(ln).Col_Default.Trim.Length > 0 Then tmpint1 = CInt(DDL_List(ln).Col_Default)
                         Else
                             Try
                                 tmpint1 = CInt(Rdr.Item(tmpint))
@@ -210,17 +210,17 @@ Partial Public Class SQL_Cls
                         SB.Append("'").Append(tmpstr3).Append("',")
 
                     ElseIf DDL_List(ln).Col_Type.Trim.ToUpper.Contains("REAL") Or DDL_List(ln).Col_Type.Trim.ToUpper.Contains("FLOAT") Then
-                        Dim tmpst3 As Single = 0.0!
+                        Dim tmpst3 As Double = 0.0
                         Try
-                            ' CSng fails on DBNull, so a null REAL or FLOAT value is logged and
+                            ' CDbl fails on DBNull, so a null REAL or FLOAT value is logged and
                             ' written as 0.
-                            tmpst3 = CSng(Rdr.Item(tmpint))
+                            tmpst3 = CDbl(Rdr.Item(tmpint))
                         Catch ex As Exception
                             ErrLst.Add("Value cannot be converted to Real/Float for " & Tb_Name & "." & DDL_List(ln).Col_Name & ", Value = " & Rdr.Item(tmpint).ToString)
-                            tmpst3 = 0.0!
+                            tmpst3 = 0.0
                         End Try
 
-                        ' Single.ToString follows the current culture, so a decimal comma is
+                        ' Double.ToString follows the current culture, so a decimal comma is
                         ' turned into a point for the SQL literal.
                         SB.Append(tmpst3.ToString.Replace(",", ".")).Append(",")
 
@@ -239,9 +239,10 @@ Partial Public Class SQL_Cls
 
                     End If
                 Else
-                    ' No value is written for a missing field, but tmpint still moves on so later
-                    ' columns keep their positions.
+                    ' A missing field is written with its column default, and tmpint still moves on
+                    ' so later columns keep their positions.
                     ErrLst.Add("Missing Field in Reader : " & Tb_Name & "." & DDL_List(ln).Col_Name)
+                    SB.Append("'").Append(DDL_List(ln).Col_Default).Append("',")
                 End If
                 tmpint += 1
             End If
@@ -253,7 +254,8 @@ Partial Public Class SQL_Cls
 
     ''' <summary>
     ''' Builds one extra ", (...)" row for a multi-row INSERT, using the same rules as
-    ''' Build_Insert_Stmt but without collecting errors. A missing reader field adds no value.
+    ''' Build_Insert_Stmt but without collecting errors. A missing reader field is written with its
+    ''' column default.
     ''' </summary>
     Public Function Build_Additional_Insert_Stmt(ByVal DB_Name As String, ByVal Tb_Name As String, Rdr As SQLiteDataReader,
                                                  DDL_List As List(Of DDL_Def_Struc)) As String
@@ -272,14 +274,14 @@ Partial Public Class SQL_Cls
                         If Rdr.Item(tmpint) Is DBNull.Value Then
                             SB.Append("'").Append(DDL_List(ln).Col_Default).Append("',")
                         ElseIf Rdr.Item(tmpint).ToString.Length > DDL_List(ln).Col_Length Then
-                            SB.Append("'" & Rdr.Item(tmpint).ToString.Substring(0, DDL_List(ln).Col_Length - 1).Replace("'", "''")).Append("',")
+                            SB.Append("'" & Rdr.Item(tmpint).ToString.Substring(0, DDL_List(ln).Col_Length).Replace("'", "''")).Append("',")
                         Else
                             SB.Append("'").Append(Rdr.Item(tmpint).ToString.Replace("'", "''").Replace(ChrW(700), "''")).Append("',")
                         End If
                     ElseIf DDL_List(ln).Col_Type.Trim.ToUpper.Contains("INT") Then
                         Dim tmpint1 As Integer = 0
                         If Rdr.Item(tmpint) Is DBNull.Value Then
-                            tmpint1 = CInt(DDL_List(ln).Col_Default)
+                            If DDL_List(ln).Col_Default.Trim.Length > 0 Then tmpint1 = CInt(DDL_List(ln).Col_Default)
                         Else
                             Try
                                 tmpint1 = CInt(Rdr.Item(tmpint))
@@ -332,11 +334,11 @@ Partial Public Class SQL_Cls
 
                         SB.Append("'").Append(tmpstr3).Append("',")
                     ElseIf DDL_List(ln).Col_Type.Trim.ToUpper.Contains("REAL") Or DDL_List(ln).Col_Type.Trim.ToUpper.Contains("FLOAT") Then
-                        Dim tmpst3 As Single = 0.0!
+                        Dim tmpst3 As Double = 0.0
                         Try
-                            tmpst3 = CSng(Rdr.Item(tmpint))
+                            tmpst3 = CDbl(Rdr.Item(tmpint))
                         Catch ex As Exception
-                            tmpst3 = 0.0!
+                            tmpst3 = 0.0
                         End Try
 
                         SB.Append(tmpst3.ToString.Replace(",", ".")).Append(",")
@@ -351,6 +353,8 @@ Partial Public Class SQL_Cls
                             SB.Append("'").Append(Rdr.Item(tmpint).ToString.Replace("'", "''")).Append("',")
                         End If
                     End If
+                Else
+                    SB.Append("'").Append(DDL_List(ln).Col_Default).Append("',")
                 End If
                 tmpint += 1
             End If
@@ -465,7 +469,7 @@ Partial Public Class SQL_Cls
                     Dim Port As Integer = -1
                     Dim Is_Server_Section As Boolean = False
                     For j = 0 To Lnes.Length - 1
-                        If Lnes(j).ToUpper.Trim.StartsWith("[MYSQLD]") Then Is_Server_Section = True
+                        If Lnes(j).Trim.StartsWith("[") Then Is_Server_Section = Lnes(j).ToUpper.Trim.StartsWith("[MYSQLD]")
                         If Lnes(j).ToUpper.Trim.StartsWith("PORT=") And Is_Server_Section Then
                             Try
                                 Port = CInt(Lnes(j).ToUpper.Trim.Replace("PORT=", ""))
@@ -571,7 +575,11 @@ Partial Public Class SQL_Cls
         If My.Computer.FileSystem.FileExists(SIL.SQL_Exe_File) Then
 
             Dim fID As System.Diagnostics.FileVersionInfo = System.Diagnostics.FileVersionInfo.GetVersionInfo(SIL.SQL_Exe_File)
-            SIL.SQL_Version = fID.ProductVersion.TrimEnd("0").TrimEnd(".")
+            Dim tmpver As String = fID.ProductVersion
+            Do While tmpver.EndsWith(".0")
+                tmpver = tmpver.Substring(0, tmpver.Length - 2)
+            Loop
+            SIL.SQL_Version = tmpver
         End If
         Return SIL
 
