@@ -30,8 +30,8 @@ Partial Public Class SQL_Cls
             Inst_List.AddRange(Find_All_MySQL_Instances)
             ' Each instance writes its own set of backups, so the limit scales with the instance
             ' count: 3 copies with 2 instances keeps 6 files per kind. With no instances found the
-            ' limit is 0, and every matching file is deleted.
-            Backup_Copies = Backup_Copies * Inst_List.Count
+            ' limit stays at Backup_Copies.
+            If Inst_List.Count > 0 Then Backup_Copies = Backup_Copies * Inst_List.Count
 
             Backup_File_List = My.Computer.FileSystem.GetFiles(Backup_Folder, FileIO.SearchOption.SearchTopLevelOnly)
 
@@ -237,7 +237,7 @@ Partial Public Class SQL_Cls
             P_guid_list_str = P_guid_list_str.TrimEnd(",")
             ' The 'zz' entry keeps the IN list from being empty. With no old packs the string is
             ' ('zz'), which keeps the statement valid.
-            P_guid_list_str += "'zz')"
+            P_guid_list_str += If(P_guid_list.Count > 0, ",", "") + "'zz')"
 
             ' VFA_PAGES rows are estimated as one per distinct pack. Nb_Tot_Rows only scales
             ' Task_Progress and is never checked against the rows actually deleted.
@@ -300,7 +300,7 @@ Partial Public Class SQL_Cls
                 End Try
 
                 'Block History Serial
-                If Nb_Rows > 0 Then
+                If Nb_Tot_Rows > 0 Then
                     RaiseEvent SplashBox_Progress(Start_PCT + 3, "Cleaning Up History Serial")
                     SQL_Connect.Cmd.CommandText = "DELETE FROM HIST_SERIAL WHERE CALL_TSTMP < '" + Retention_Tstamp + "'"
                     Try
