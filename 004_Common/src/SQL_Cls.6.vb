@@ -87,6 +87,7 @@ Partial Public Class SQL_Cls
         Dim StrBuild As New StringBuilder
         Dim SC = New SQL_Cls.SQL_Connectors(1)
         Dim Ln As New List(Of String)
+        Try
         If Me.OpenConnection2(SC.Conn, DB_To_Use, True, True) Then
             For i = 0 To Guid.Count - 1
                 ' Column 10 is the literal 1, so the s_code field is always "1".
@@ -105,7 +106,7 @@ Partial Public Class SQL_Cls
                     Me.Send_Error(MethodBase.GetCurrentMethod().Name, SC.Cmd.CommandText, ex.Message)
 
                 End Try
-                If SC.Rdr.Read Then
+                If SC.Rdr IsNot Nothing AndAlso Not SC.Rdr.IsClosed AndAlso SC.Rdr.Read Then
                     StrBuild.Clear()
                     ' A leading "M" marks the record type unless the caller asks for the bare
                     ' fields.
@@ -186,6 +187,10 @@ Partial Public Class SQL_Cls
             SC.Conn.Close()
 
         End If
+        Finally
+            ' Dispose closes any open reader and the connection.
+            SC.Dispose()
+        End Try
         StrBuild.Clear()
         Return Ln
 
