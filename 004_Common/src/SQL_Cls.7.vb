@@ -42,6 +42,7 @@ Partial Public Class SQL_Cls
         Dim ARC_NB_ROWS As Integer = 0
         Dim ARC_Man_NB_Rows As Integer = 0
         Dim ARC_Cfg_NB_Rows As Integer = 0
+        Dim ARC_CfgLog_NB_Rows As Integer = 0
         Dim DEL_NB_ROWS As Integer = 0
         Dim LOADED_NBROWS As Integer = 0
         Dim DELETED_NBROWS As Integer = 0
@@ -65,6 +66,7 @@ Partial Public Class SQL_Cls
         ' "And" evaluates both sides, so both OpenConnection_Port calls always run, even when the
         ' first returns False. If either is False, nothing below runs up to the completion
         ' message.
+        Try
         If OpenConnection_Port(SQLConnector.Conn, History_DataBase, PortNo) And OpenConnection_Port(SQLConnector_Archive.Conn, Archive_DataBase, PortNo) Then
 
             SQLConnector_Archive.Cmd.CommandText = "SELECT COUNT(*) FROM MANUAL_LOG "
@@ -284,14 +286,14 @@ Partial Public Class SQL_Cls
 
                 SQLConnector.Cmd.CommandText = "SELECT COUNT(*) FROM CFG_LOG WHERE CHANGE_ID < " & MAX_CFG_SEQ.ToString
                 Try
-                    ARC_Man_NB_Rows = SQLConnector.Cmd.ExecuteScalar()
+                    ARC_CfgLog_NB_Rows = SQLConnector.Cmd.ExecuteScalar()
                 Catch ex As Exception
 
                 End Try
 
                 SQLConnector.Cmd.CommandText = "SELECT COUNT(*) FROM CFG_LOG_DETAILS WHERE CHANGE_ID < " & MAX_CFG_SEQ.ToString
                 Try
-                    ARC_Man_NB_Rows += SQLConnector.Cmd.ExecuteScalar()
+                    ARC_CfgLog_NB_Rows += SQLConnector.Cmd.ExecuteScalar()
                 Catch ex As Exception
 
                 End Try
@@ -461,10 +463,11 @@ Partial Public Class SQL_Cls
                         Catch ex As Exception
                             ' An error on one file name is logged and the loop moves on. Whatever
                             ' that file name already inserted or deleted stays in the open
-                            ' transactions and is committed after the loop.
+                            ' transactions, which are then not committed after the loop.
                             RaiseEvent Archive_Task_Debug("Error : " & SQLConnector.Cmd.CommandText & vbNewLine & ex.Message)
                             Send_Error(Reflection.MethodBase.GetCurrentMethod().Name, SQLConnector.Cmd.CommandText, ex.Message)
                             Proceed = False
+                            To_Proceed = False
                         End Try
 
                     Next
@@ -473,8 +476,8 @@ Partial Public Class SQL_Cls
                     Ret_List.Clear()
                     ' The archive commits before the source. If the source commit fails, the file
                     ' data exists in both databases rather than in neither.
-                    SQLConnector_Archive.Trx.Commit()
-                    SQLConnector.Trx.Commit()
+                    If To_Proceed Then SQLConnector_Archive.Trx.Commit()
+                    If To_Proceed Then SQLConnector.Trx.Commit()
 
                 End If
 
@@ -1311,7 +1314,7 @@ Partial Public Class SQL_Cls
 
                                     SQLConnector_Archive.Cmd.CommandText = "INSERT INTO VFA_PAGES(FILENO,MOT_TIME,PACK_DATES,PACK_GUID,PACK_ID,PAGENO,PRINT_GUID,SERIAL,TP_COLORS,TSTAMP, PACK_INFO, ADD_HDR, FILLED) VALUES ('"
                                     SQL_COMMAND = SQLConnector_Archive.Cmd
-                                    SQL_COMMAND.CommandText &= SQLConnector.Rdr.Item(0).ToString.Replace("'", "''") + " ','"
+                                    SQL_COMMAND.CommandText &= SQLConnector.Rdr.Item(0).ToString.Replace("'", "''") + "','"
                                     SQL_COMMAND = SQLConnector_Archive.Cmd
                                     SQL_COMMAND.CommandText &= SQLConnector.Rdr.Item(1).ToString.Replace("'", "''") + "','"
                                     SQL_COMMAND = SQLConnector_Archive.Cmd
@@ -1678,7 +1681,7 @@ Partial Public Class SQL_Cls
                     If SQLConnector.Rdr IsNot Nothing Then
                         SQLConnector.Rdr.Close()
                     End If
-                    If To_Proceed Then SQLConnector_Archive.Trx.Commit()
+                    If To_Proceed Then SQLConnector_Archive.Trx.Commit() Else SQLConnector_Archive.Trx.Rollback()
 
                     If To_Proceed Then
                         SQLConnector.Cmd.CommandText = "DELETE FROM MANUAL_LOG WHERE CHANGE_ID < " & MAX_MANUAL_SEQ.ToString
@@ -1757,7 +1760,7 @@ Partial Public Class SQL_Cls
                     If SQLConnector.Rdr IsNot Nothing Then
                         SQLConnector.Rdr.Close()
                     End If
-                    If To_Proceed Then SQLConnector_Archive.Trx.Commit()
+                    If To_Proceed Then SQLConnector_Archive.Trx.Commit() Else SQLConnector_Archive.Trx.Rollback()
 
                     If To_Proceed Then
                         SQLConnector.Cmd.CommandText = "DELETE FROM MANUAL_LOG_DETAILS WHERE CHANGE_ID < " & MAX_MANUAL_SEQ.ToString
@@ -1780,7 +1783,7 @@ Partial Public Class SQL_Cls
                 DELETED_NBROWS = 0
 
 
-                RaiseEvent Task_Progress(LOADED_NBROWS, ARC_Man_NB_Rows)
+                RaiseEvent Task_Progress(LOADED_NBROWS, ARC_CfgLog_NB_Rows)
                 If MAX_CFG_SEQ > 0 Then
                     Try
                         SQLConnector_Archive.Trx = SQLConnector_Archive.Conn.BeginTransaction
@@ -1795,14 +1798,17 @@ Partial Public Class SQL_Cls
                     'CFG_LOG --------------------
                     'USERID,   TSTMP, PC_NAME,   CONFIG_NAME, CHANGE_ID 
                     Try
+                        To_Proceed = True
                         SQLConnector.Cmd.CommandText = "SELECT USERID, TSTMP, PC_NAME, CONFIG_NAME, CHANGE_ID FROM CFG_LOG WHERE CHANGE_ID < " & MAX_CFG_SEQ.ToString
                         SQLConnector.Rdr = SQLConnector.Cmd.ExecuteReader
                     Catch ex As Exception
                         RaiseEvent Archive_Task_Debug("Error : " & SQLConnector.Cmd.CommandText & vbNewLine & ex.Message)
                         Send_Error(Reflection.MethodBase.GetCurrentMethod().Name, SQLConnector.Cmd.CommandText, ex.Message)
                         Proceed = False
+                        To_Proceed = False
                     End Try
 
+                    If To_Proceed Then
                     Do While SQLConnector.Rdr.Read
 
                         SQLConnector_Archive.Cmd.CommandText = "INSERT INTO CFG_LOG (USERID, TSTMP, PC_NAME, CONFIG_NAME, CHANGE_ID ) "
@@ -1825,27 +1831,33 @@ Partial Public Class SQL_Cls
                             RaiseEvent Archive_Task_Debug("Error : " & SQLConnector_Archive.Cmd.CommandText & vbNewLine & ex.Message)
                             Send_Error(Reflection.MethodBase.GetCurrentMethod().Name, SQLConnector_Archive.Cmd.CommandText, ex.Message)
                             Proceed = False
+                            To_Proceed = False
                         End Try
 
-                        RaiseEvent Task_Progress(LOADED_NBROWS, ARC_Man_NB_Rows)
+                        RaiseEvent Task_Progress(LOADED_NBROWS, ARC_CfgLog_NB_Rows)
 
                     Loop
+                    End If
 
                     If SQLConnector.Rdr IsNot Nothing Then
                         SQLConnector.Rdr.Close()
                     End If
 
-                    SQLConnector_Archive.Trx.Commit()
+                    ' A failed copy is rolled back, not left open: an open transaction would turn the
+                    ' details' commit below into a no-op while their source rows are still deleted.
+                    If To_Proceed Then SQLConnector_Archive.Trx.Commit() Else SQLConnector_Archive.Trx.Rollback()
 
 
-                    SQLConnector.Cmd.CommandText = "DELETE FROM CFG_LOG WHERE CHANGE_ID < " & MAX_CFG_SEQ.ToString
-                    Try
-                        DELETED_NBROWS = SQLConnector.Cmd.ExecuteNonQuery
-                    Catch ex As Exception
-                        RaiseEvent Archive_Task_Debug("Error : " & SQLConnector.Cmd.CommandText & vbNewLine & ex.Message)
-                        Send_Error(Reflection.MethodBase.GetCurrentMethod().Name, SQLConnector.Cmd.CommandText, ex.Message)
-                        Proceed = False
-                    End Try
+                    If To_Proceed Then
+                        SQLConnector.Cmd.CommandText = "DELETE FROM CFG_LOG WHERE CHANGE_ID < " & MAX_CFG_SEQ.ToString
+                        Try
+                            DELETED_NBROWS = SQLConnector.Cmd.ExecuteNonQuery
+                        Catch ex As Exception
+                            RaiseEvent Archive_Task_Debug("Error : " & SQLConnector.Cmd.CommandText & vbNewLine & ex.Message)
+                            Send_Error(Reflection.MethodBase.GetCurrentMethod().Name, SQLConnector.Cmd.CommandText, ex.Message)
+                            Proceed = False
+                        End Try
+                    End If
 
 
                     Try
@@ -1860,14 +1872,17 @@ Partial Public Class SQL_Cls
 
                     'COMPONENT,  SUB_COMPONENT, OLD_VALUE,  NEW_VALUE, FIELD, CHANGE_ID, SUB_CHANGE_ID
                     Try
+                        To_Proceed = True
                         SQLConnector.Cmd.CommandText = "SELECT COMPONENT, SUB_COMPONENT, OLD_VALUE, NEW_VALUE, FIELD, CHANGE_ID, SUB_CHANGE_ID FROM CFG_LOG_DETAILS WHERE CHANGE_ID < " & MAX_CFG_SEQ.ToString
                         SQLConnector.Rdr = SQLConnector.Cmd.ExecuteReader
                     Catch ex As Exception
                         RaiseEvent Archive_Task_Debug("Error : " & SQLConnector.Cmd.CommandText & vbNewLine & ex.Message)
                         Send_Error(Reflection.MethodBase.GetCurrentMethod().Name, SQLConnector.Cmd.CommandText, ex.Message)
                         Proceed = False
+                        To_Proceed = False
                     End Try
 
+                    If To_Proceed Then
                     Do While SQLConnector.Rdr.Read
 
                         SQLConnector_Archive.Cmd.CommandText = "INSERT INTO CFG_LOG_DETAILS (COMPONENT, SUB_COMPONENT, OLD_VALUE, NEW_VALUE, FIELD, CHANGE_ID, SUB_CHANGE_ID ) "
@@ -1895,25 +1910,29 @@ Partial Public Class SQL_Cls
                             RaiseEvent Archive_Task_Debug("Error : " & SQLConnector_Archive.Cmd.CommandText & vbNewLine & ex.Message)
                             Send_Error(Reflection.MethodBase.GetCurrentMethod().Name, SQLConnector_Archive.Cmd.CommandText, ex.Message)
                             Proceed = False
+                            To_Proceed = False
                         End Try
 
-                        RaiseEvent Task_Progress(LOADED_NBROWS, ARC_Man_NB_Rows)
+                        RaiseEvent Task_Progress(LOADED_NBROWS, ARC_CfgLog_NB_Rows)
 
                     Loop
+                    End If
                     If SQLConnector.Rdr IsNot Nothing Then
                         SQLConnector.Rdr.Close()
                     End If
-                    SQLConnector_Archive.Trx.Commit()
+                    If To_Proceed Then SQLConnector_Archive.Trx.Commit()
 
 
-                    SQLConnector.Cmd.CommandText = "DELETE FROM CFG_LOG_DETAILS WHERE CHANGE_ID < " & MAX_CFG_SEQ.ToString
-                    Try
-                        DELETED_NBROWS = DELETED_NBROWS + SQLConnector.Cmd.ExecuteNonQuery
-                    Catch ex As Exception
-                        RaiseEvent Archive_Task_Debug("Error : " & SQLConnector.Cmd.CommandText & vbNewLine & ex.Message)
-                        Send_Error(Reflection.MethodBase.GetCurrentMethod().Name, SQLConnector.Cmd.CommandText, ex.Message)
-                        Proceed = False
-                    End Try
+                    If To_Proceed Then
+                        SQLConnector.Cmd.CommandText = "DELETE FROM CFG_LOG_DETAILS WHERE CHANGE_ID < " & MAX_CFG_SEQ.ToString
+                        Try
+                            DELETED_NBROWS = DELETED_NBROWS + SQLConnector.Cmd.ExecuteNonQuery
+                        Catch ex As Exception
+                            RaiseEvent Archive_Task_Debug("Error : " & SQLConnector.Cmd.CommandText & vbNewLine & ex.Message)
+                            Send_Error(Reflection.MethodBase.GetCurrentMethod().Name, SQLConnector.Cmd.CommandText, ex.Message)
+                            Proceed = False
+                        End Try
+                    End If
 
                 End If
 
@@ -1977,8 +1996,11 @@ No_Commit:
         ' saved.
         Save_Common_Config_Element("ARCHIVE ERRORS", (Not Proceed).ToString, 0, "Y", "", False, PortNo)
 
-        SQLConnector.Dispose()
-        SQLConnector_Archive.Dispose()
+        Finally
+            ' Dispose closes any open reader and both connections.
+            SQLConnector.Dispose()
+            SQLConnector_Archive.Dispose()
+        End Try
 
     End Sub
 
