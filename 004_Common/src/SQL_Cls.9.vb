@@ -79,7 +79,7 @@ Partial Public Class SQL_Cls
         Dim Color_Val As Integer
         Dim Zentaza_VALUEINT As Integer = -1
 
-        ' Any failure in the colour pass is swallowed here, and the drug-form pass below still
+        ' Any failure in the colour pass is reported here, and the drug-form pass below still
         ' runs.
         Try
             Cnnct.Cmd.CommandText = "SELECT VALUECHAR, VALUEINT FROM CMN_CONFIG " &
@@ -172,6 +172,7 @@ Partial Public Class SQL_Cls
                 Cnnct.Cmd.ExecuteNonQuery()
                 Cnnct.Cmd.CommandText = "DELETE FROM CMN_CONFIG WHERE ITEM LIKE 'COLOR%' AND VALUECHAR = '" & Zentaza_VALUEINT.ToString & "'"
                 Cnnct.Cmd.ExecuteNonQuery()
+                Possible_Color_Set_List.RemoveAll(Function(S) S.Color_Set_Name = "Zentaza")
                 Zentaza_Set_Cnt = 0
                 Cnnct.Trx.Commit()
             End If
@@ -208,7 +209,12 @@ Partial Public Class SQL_Cls
             Cnnct.Cmd.ExecuteNonQuery()
             Cnnct.Trx.Commit()
         Catch ex As Exception
-
+            If Cnnct.Rdr Is Nothing = False AndAlso Cnnct.Rdr.IsClosed = False Then Cnnct.Rdr.Close()
+            Try
+                If Cnnct.Trx Is Nothing = False Then Cnnct.Trx.Rollback()
+            Catch
+            End Try
+            Send_Error(MethodBase.GetCurrentMethod().Name, Cnnct.Cmd.CommandText, ex.Message)
         End Try
 
 
@@ -463,7 +469,9 @@ Partial Public Class SQL_Cls
                         If (Cnnct.Rdr(0).ToString).Length > 100 Then
                             byteArray = Cmn_NonSQL.hexToByteArray(Photo)
                             Using ms As New MemoryStream(byteArray)
-                                Image_Data = Image.FromStream(ms)
+                                Using Src_Image As Image = Image.FromStream(ms)
+                                    Image_Data = New Bitmap(Src_Image)
+                                End Using
                                 ms.Flush()
                                 ms.Dispose()
                             End Using
@@ -490,11 +498,16 @@ Partial Public Class SQL_Cls
         Dim Image_Data As System.Drawing.Image = Nothing
 
         ' A missing photo id is looked up by NDC only when the trimmed NDC has at least 9
-        ' characters. A query with no row gives CInt(Nothing) = 0, so no photo is read.
+        ' characters. A query with no row or a null id leaves Photo_ID as passed, so no photo is read.
         If Photo_ID <= 0 And NDC.Trim.Length >= 9 Then
             If OpenConnection2(Cnnct.Conn, Drug_DataBase, True, True) Then
                 Cnnct.Cmd.CommandText = "SELECT PHOTO_ID FROM NDC WHERE NDC_NO = '" & NDC.Replace("'", "''") & "'"
-                Photo_ID = CInt(Cnnct.Cmd.ExecuteScalar)
+                Try
+                    Dim Result As Object = Cnnct.Cmd.ExecuteScalar
+                    If Result Is Nothing = False AndAlso Not IsDBNull(Result) Then Photo_ID = CInt(Result)
+                Catch ex As Exception
+                    Send_Error(MethodBase.GetCurrentMethod().Name, Cnnct.Cmd.CommandText, ex.Message)
+                End Try
                 Cnnct.Conn.Close()
             End If
         End If
@@ -511,14 +524,16 @@ Partial Public Class SQL_Cls
                             Dim Photo As String = CStr(Cnnct.Rdr(0))
                             byteArray = Cmn_NonSQL.hexToByteArray(Photo)
                             Using ms As New MemoryStream(byteArray)
-                                Image_Data = Image.FromStream(ms)
+                                Using Src_Image As Image = Image.FromStream(ms)
+                                    Image_Data = New Bitmap(Src_Image)
+                                End Using
                                 ' Tag carries the raw bytes alongside the image.
                                 Image_Data.Tag = byteArray
                             End Using
                             Exit While
                         Catch ex As Exception
                             Dim Stack As New StackTrace(ex, True)
-                            Send_Error(MethodBase.GetCurrentMethod().Name, "Error creating Image. Size = " & byteArray.Length.ToString, ex.Message, Stack)
+                            Send_Error(MethodBase.GetCurrentMethod().Name, "Error creating Image. Size = " & If(byteArray Is Nothing, 0, byteArray.Length).ToString, ex.Message, Stack)
                         End Try
                     End While
                     If Cnnct.Rdr Is Nothing = False Then Cnnct.Rdr.Close()
