@@ -70,6 +70,7 @@ Partial Public Class SQL_Cls
         ' When the connection fails, nothing is read or written and only the connector is
         ' disposed.
         Dim ret As Boolean = OpenConnection_Port(SQL.Conn, Manual_Interface_DataBase, PortNo)
+        Try
         If ret Then
             SQL.Cmd.CommandText = "Select idno, pill_no, AM_HOA, PM_HOA, SP_HOA, HS_HOA from MEDS "
             ' A field of one to three characters matches here but matches neither branch below, so
@@ -274,9 +275,11 @@ Partial Public Class SQL_Cls
                 SQL.Trx.Commit()
             End If
 
-            SQL.Conn.Close()
         End If
-        SQL.Dispose()
+        Finally
+            If ret Then SQL.Conn.Close()
+            SQL.Dispose()
+        End Try
         SQL = Nothing
     End Sub
 
@@ -301,7 +304,9 @@ Partial Public Class SQL_Cls
             PortNo = MySQL_Auth.Port
         End If
 
-        If OpenConnection_Port(SQL.Conn, Drug_DataBase, PortNo) Then
+        Dim opened As Boolean = OpenConnection_Port(SQL.Conn, Drug_DataBase, PortNo)
+        Try
+        If opened Then
             SQL.Cmd.CommandText = "  Select COUNT(*) FROM NDC WHERE SUBSTR(NDC_NO,1,9) in ("
             SQL.Cmd.CommandText &= " select Substr(NDC_NO,1,9) from ndc where SPC_Process <> 'STD' and source = 'M' )"
             SQL.Cmd.CommandText &= " AND SOURCE <> 'M'"
@@ -352,11 +357,13 @@ Partial Public Class SQL_Cls
                 End Try
             Next
             Updt_List.Clear()
-            SQL.Conn.Close()
         Else
             ret = False
         End If
-        SQL.Dispose()
+        Finally
+            If opened Then SQL.Conn.Close()
+            SQL.Dispose()
+        End Try
         SQL = Nothing
 
         Return ret
