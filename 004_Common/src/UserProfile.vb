@@ -140,7 +140,7 @@ Public Class UserProfile
 
         Load_User_Profile(UsrProfile)
 
-        If (PW_Rules.Security_Revoke_Tries > 0) And (UsrProfile.Failed_Attempts >= PW_Rules.Security_Revoke_Tries - 1) Then
+        If (PW_Rules.Security_Revoke_Tries > 0) And (UsrProfile.Failed_Attempts >= PW_Rules.Security_Revoke_Tries) Then
             UsrProfile.Error_Message = "Userid BLOCKED.  Please contact your Security Administrator to reset your password"
         Else
             If UsrProfile.User_Id = 0 Then
@@ -170,7 +170,10 @@ Public Class UserProfile
                 End If
             End If
 
-            If (Function_Name = "LOGON") And (UsrProfile.Function_List.Count > 0) Then
+            If Not UsrProfile.Authenticated Then
+                UsrProfile.Function_Authorized = False
+                UsrProfile.Function_View_Only = False
+            ElseIf (Function_Name = "LOGON") And (UsrProfile.Function_List.Count > 0) Then
                 UsrProfile.Function_Authorized = True
                 UsrProfile.Function_View_Only = False
                 Call Log_Security_Event(Log_Authorized, UsrProfile.User_Id, Function_Name)
@@ -263,13 +266,25 @@ Public Class UserProfile
                     If UsrProfile.Function_List(x) = "PATIENT PROFILE IMPORT" Then UsrProfile.Function_Authorized = True
                     If UsrProfile.Function_List(x) = "PATIENT PROFILE LIMITED" Then UsrProfile.Function_Authorized = True
                     If UsrProfile.Function_List(x) = "PATIENT PROFILE PRINT" Then UsrProfile.Function_Authorized = True
-                    If UsrProfile.Function_List(x) = "PATIENT PROFILE VIEW" Then UsrProfile.Function_Authorized = True
+                    If UsrProfile.Function_List(x) = "PATIENT PROFILE VIEW" Then
+                        UsrProfile.Function_Authorized = True
+                        UsrProfile.Function_View_Only = True
+                    End If
                 Case "MED_INFO"
-                    If UsrProfile.Function_List(x) = "MED_INFO VIEW" Then UsrProfile.Function_Authorized = True
+                    If UsrProfile.Function_List(x) = "MED_INFO VIEW" Then
+                        UsrProfile.Function_Authorized = True
+                        UsrProfile.Function_View_Only = True
+                    End If
                 Case "CONFIGURATION"
-                    If UsrProfile.Function_List(x) = "CONFIGURATION VIEW" Then UsrProfile.Function_Authorized = True
+                    If UsrProfile.Function_List(x) = "CONFIGURATION VIEW" Then
+                        UsrProfile.Function_Authorized = True
+                        UsrProfile.Function_View_Only = True
+                    End If
                 Case "REPORT SETTINGS"
-                    If UsrProfile.Function_List(x) = "REPORT SETTINGS VIEW" Then UsrProfile.Function_Authorized = True
+                    If UsrProfile.Function_List(x) = "REPORT SETTINGS VIEW" Then
+                        UsrProfile.Function_Authorized = True
+                        UsrProfile.Function_View_Only = True
+                    End If
             End Select
         Next
         If UsrProfile.Function_Authorized Then
@@ -565,7 +580,7 @@ Public Class UserProfile
                     MsgBox("Database Error : " & ex.Message)
                 End Try
 
-                Call Log_Security_Event(Log_InValid_Logon, pUserProfile.User_Id, Function_Name)
+                If New_Value > 0 Then Call Log_Security_Event(Log_InValid_Logon, pUserProfile.User_Id, Function_Name)
 
                 FQL.Conn.Close()
             End If
