@@ -84,7 +84,13 @@ Public Class Thread_Patch_Patcher
 
     Public Sub Patch_Find_Fail(Return_Struc As Xmit_Stats_Data_Struc)
         Patch_Check_Completed = "F"
-        Log_Events.Add("Negative Response : " & Return_Struc.Return_Msg)
+        Add_Log("Negative Response : " & Return_Struc.Return_Msg)
+    End Sub
+
+    Private Sub Add_Log(Msg As String)
+        SyncLock Log_Events
+            Log_Events.Add(Msg)
+        End SyncLock
     End Sub
 
     ''' <summary>
@@ -122,7 +128,7 @@ Public Class Thread_Patch_Patcher
 
     Public Sub Run_Thread_Socket() Handles Thread_Socket.DoWork
         Try
-            Log_Events.Add("Trying to Find Patch to Patcher Socket")
+            Add_Log("Trying to Find Patch to Patcher Socket")
             ' Handlers go on Stats_Client before sending. Dispose_Socket must remove them, or
             ' later replies would reach this instance.
             AddHandler Stats_Client.OnError, AddressOf Stats_Session_Rejected
@@ -136,7 +142,7 @@ Public Class Thread_Patch_Patcher
     Private Sub Stats_Session_Rejected(Msg As String)
         Xmit_Stats.Return_Msg = "Socket Session Rejected"
         Common.Save_Local_Web_Error("Patch Patcher", System.Reflection.MethodBase.GetCurrentMethod.Name, Msg, "Patch Patcher")
-        Log_Events.Add("Error Finding Patch to Patcher Socket :" & Msg)
+        Add_Log("Error Finding Patch to Patcher Socket :" & Msg)
         Xmit_Stats.Processed_Ok = False
         Patch_Find_Fail(Xmit_Stats)
         Dispose_Socket()
@@ -148,7 +154,7 @@ Public Class Thread_Patch_Patcher
     End Sub
 
     Private Sub Receive_Stats_Response(Xmit_Stats As Xmit_Stats_Data_Struc)
-        Log_Events.Add("Success Finding Patch to Patcher Socket")
+        Add_Log("Success Finding Patch to Patcher Socket")
         If Xmit_Stats.Processed_Ok Then
             Patch_Find_Good(Xmit_Stats)
         Else
@@ -196,6 +202,7 @@ Public Class Thread_Patch_Patcher
         If Not disposed Then
             If disposing Then
                 ' Free other state (managed objects).
+                SyncLock Log_Events
                 If (Config.Common.Debug_Active Or Cmn_NonSQL.Is_Zentaza_Employee) AndAlso Log_Events.Count > 0 Then
                     Try
                         Using sw As New System.IO.StreamWriter(SQL_Cls.DataDir & "\Server_Requests.log", True)
@@ -213,6 +220,7 @@ Public Class Thread_Patch_Patcher
                 End If
 
                 Log_Events.Clear()
+                End SyncLock
                 Thread_Web.Dispose()
                 Thread_Socket.Dispose()
             End If
@@ -243,7 +251,7 @@ Public Class Thread_Patch_Patcher
 
 
             Dim ST_Msg = Cmn_NonSQL.Return_HTTP_Stats_Msg(Xmit_Stats)
-            Log_Events.Add("Trying to Find Patch to Patcher with " & Config.Common.Zentaza_Service_URL)
+            Add_Log("Trying to Find Patch to Patcher with " & Config.Common.Zentaza_Service_URL)
 
             ' Create the content with proper encoding
             Dim content = New StringContent(ST_Msg, Encoding.UTF8, "text/xml")
@@ -259,27 +267,27 @@ Public Class Thread_Patch_Patcher
                     ' reports the server's message.
                     Xmit_Stats = Cmn_NonSQL.Return_HTTP_Stats_Response(responseMsg)
                     If Xmit_Stats.Processed_Ok Then
-                        Log_Events.Add("Success in Finding Patch Patcher with " & Config.Common.Zentaza_Service_URL)
+                        Add_Log("Success in Finding Patch Patcher with " & Config.Common.Zentaza_Service_URL)
                         Patch_Find_Good(Xmit_Stats)
                     Else
-                        Log_Events.Add("Failure in Finding Patch Patcher with " & Config.Common.Zentaza_Service_URL & " : " & Xmit_Stats.Return_Msg)
+                        Add_Log("Failure in Finding Patch Patcher with " & Config.Common.Zentaza_Service_URL & " : " & Xmit_Stats.Return_Msg)
                         Patch_Find_Fail(Xmit_Stats)
                     End If
 
                 Catch parseEx As Exception
-                    Log_Events.Add("Error parsing Patch Patcher response: " & parseEx.Message)
+                    Add_Log("Error parsing Patch Patcher response: " & parseEx.Message)
                     Xmit_Stats.Return_Msg = "Error parsing response: " & parseEx.Message
                     Patch_Find_Fail(Xmit_Stats)
                 End Try
             Else
-                Log_Events.Add("HTTP failure in Patch Patcher: " & responseMessage.StatusCode.ToString)
+                Add_Log("HTTP failure in Patch Patcher: " & responseMessage.StatusCode.ToString)
                 Xmit_Stats.Return_Msg = "HTTP failure: " & responseMessage.StatusCode.ToString
                 Patch_Find_Fail(Xmit_Stats)
             End If
 
         Catch ex As Exception
             Common.Save_Local_Web_Error("Patch Patcher", System.Reflection.MethodBase.GetCurrentMethod.Name, ex.Message, "Patch Patcher")
-            Log_Events.Add("Failure in Finding Patch Patcher with " & Config.Common.Zentaza_Service_URL & " : " & ex.Message)
+            Add_Log("Failure in Finding Patch Patcher with " & Config.Common.Zentaza_Service_URL & " : " & ex.Message)
             Xmit_Stats.Return_Msg = "Error Calling Web Service: " & ex.Message
             Patch_Find_Fail(Xmit_Stats)
         End Try
