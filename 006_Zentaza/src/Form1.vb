@@ -248,6 +248,7 @@ Public Class Form1
                                 Debug("Error capturing " & Other_File_List(i).Other_File_Name & "  for Rollback")
                             End Try
                         End If
+                        If Success Then
                         Try
                             My.Computer.FileSystem.CopyFile(DataDir & "\Patches\" & Other_File_List(i).Other_File_Name, Original_File, True)
                             Me.Invoke(sb, "Other File Applied : " & Other_File_List(i).Other_File_Name)
@@ -258,6 +259,9 @@ Public Class Form1
                             Debug("     Message = " & ex.Message)
                             Me.Invoke(eb, "Error Copying Other File : " & ex.Message)
                         End Try
+                        End If
+                        Cum_Downloaded += Other_File_List(i).Download_Size
+                        Me.Invoke(dp, CInt(Math.Min((Cum_Downloaded / Total_Qty_to_Download * 100), 100)))
                     End If
 
                 Else
@@ -308,8 +312,6 @@ Public Class Form1
         'Copy Other Files First
         If Download_Install_Other_Files() Then
             'Copy Patches
-            Original_List.Clear()
-            Rollback_List.Clear()
             For i = 0 To Patch_List.Count - 1
                 If Success Then
                     Me.Invoke(dl, True, "Patch " & (i + 1).ToString & " of " & Patch_List.Count.ToString, Patch_Txt)
@@ -357,7 +359,7 @@ Public Class Form1
                                     End Try
                                 End If
                                 'copy file to Programs HL7 folder
-                                If Patch_List(i).Component.Contains("HL7") Then
+                                If Success AndAlso Patch_List(i).Component.Contains("HL7") Then
                                     Try
                                         My.Computer.FileSystem.CopyFile(DataDir & "\Patches\" & Patch_List(i).Component & "_" & Patch_List(i).Patch_Version.ToString & "." & Patch_List(i).Extension, ProgramDir_HL7 & "\" & Patch_List(i).Component & "." & Patch_List(i).Extension, True)
                                         Me.Invoke(sb, "Patch Applied : " & Patch_List(i).Component & "." & Patch_List(i).Extension & " Rev." & Patch_List(i).Patch_Version.ToString)
@@ -383,7 +385,7 @@ Public Class Form1
                                             Me.Invoke(eb, "Error Copying Patch in Program Files HL7 : " & ex.Message)
                                         End Try
                                     End If
-                                Else ' file should go to regular program files folder
+                                ElseIf Success Then ' file should go to regular program files folder
                                     Try
                                         My.Computer.FileSystem.CopyFile(DataDir & "\Patches\" & Patch_List(i).Component & "_" & Patch_List(i).Patch_Version.ToString & "." & Patch_List(i).Extension, ProgramDir & "\" & Patch_List(i).Component & "." & Patch_List(i).Extension, True)
                                         Me.Invoke(sb, "Patch Applied : " & Patch_List(i).Component & "." & Patch_List(i).Extension & " Rev." & Patch_List(i).Patch_Version.ToString)
@@ -663,6 +665,7 @@ Public Class Form1
             Dim srvController As New ServiceController("Zentaza_Service")
             If (srvController.Status.Equals(ServiceProcess.ServiceControllerStatus.Running) Or srvController.Status.Equals(ServiceProcess.ServiceControllerStatus.StartPending)) Then
                 srvController.Stop()
+                srvController.WaitForStatus(ServiceProcess.ServiceControllerStatus.Stopped)
             End If
 
         Catch ex As Exception
@@ -670,6 +673,7 @@ Public Class Form1
                 Dim srvController As New ServiceController("ZentazaService")
                 If (srvController.Status.Equals(ServiceProcess.ServiceControllerStatus.Running) Or srvController.Status.Equals(ServiceProcess.ServiceControllerStatus.StartPending)) Then
                     srvController.Stop()
+                    srvController.WaitForStatus(ServiceProcess.ServiceControllerStatus.Stopped)
                 End If
 
             Catch ex3 As Exception
@@ -681,6 +685,7 @@ Public Class Form1
             Dim srvController As New ServiceController("Zentaza_HL7_Service")
             If (srvController.Status.Equals(ServiceProcess.ServiceControllerStatus.Running) Or srvController.Status.Equals(ServiceProcess.ServiceControllerStatus.StartPending)) Then
                 srvController.Stop()
+                srvController.WaitForStatus(ServiceProcess.ServiceControllerStatus.Stopped)
             End If
 
         Catch ex2 As Exception
@@ -691,6 +696,7 @@ Public Class Form1
             Dim srvController As New ServiceController("Zentaza_HL7_Socket_Listener")
             If (srvController.Status.Equals(ServiceProcess.ServiceControllerStatus.Running) Or srvController.Status.Equals(ServiceProcess.ServiceControllerStatus.StartPending)) Then
                 srvController.Stop()
+                srvController.WaitForStatus(ServiceProcess.ServiceControllerStatus.Stopped)
             End If
 
         Catch ex2 As Exception
