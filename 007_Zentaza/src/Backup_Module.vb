@@ -81,9 +81,9 @@ Module Backup_Module
                 Backup_Details.Add("Error Backing Up : " & Tbl_List(Tbl_No).DB_Name & "." & Tbl_List(Tbl_No).Tb_Name & "  Msg = " & BRS.Return_Msg)
             Else
                 ' Success_Tables decides in Take_Backup whether this port holds a Zentaza
-                ' database. Below major version 10 every successful export counts; from 11 one
+                ' database. Below major version 11 every successful export counts; from 11 one
                 ' counts only when the first listed table uses the MYSQL engine.
-                If My.Application.Info.Version.Major < 10 Then
+                If My.Application.Info.Version.Major < 11 Then
                     Success_Tables += 1
                 ElseIf My.Application.Info.Version.Major >= 11 Then
                     If Tbl_List(0).Engine = "MYSQL" Then
@@ -751,6 +751,8 @@ Module Backup_Module
                 ' Continue For skips every zip, copy and logging step for it.
                 If Success_Tables = 0 Then
                     DoLog_Debug("Port #" & Backup_Port & " is not a Zentaza Database,  Port Skipped")
+                    Backup_Details.Clear()
+                    Err_Found = False
                     Continue For
                 End If
                 ' Up to this point Backup_Details holds only failure messages from the exports, so
@@ -794,7 +796,11 @@ Module Backup_Module
                             ' backslash, so C:\Data\Sub\a.db becomes a.db.
                             Dim cur_filename As String = Regex.Replace(ProgramData_Files_To_Copy.Item(i), ".*[\\/]", "")
                             My.Computer.FileSystem.CopyFile(ProgramData_Files_To_Copy.Item(i), ToZip_Folder & "\" & cur_filename)
-                        Catch
+                        Catch ex As Exception
+                            Backup_Ok = False
+                            Err_Found = True
+                            Backup_Details.Add("Error Copying File " & ProgramData_Files_To_Copy.Item(i) & " - " & ex.Message)
+                            DoLog_Debug("Error Copying File " & ProgramData_Files_To_Copy.Item(i) & " - " & ex.Message)
                         End Try
                     Next i
                     Form1.ProgressBar1.Value = 50
@@ -929,7 +935,7 @@ Module Backup_Module
                             DoLog_Debug("Error Saving Pill Photos Zip File - " & ex.Message)
                             Backup_Details.Add("Error Saving Pill Photos Zip File - " & ex.Message)
                             Backup_Ok = False
-                            Err_Found = False
+                            Err_Found = True
                         End Try
                     Else
                         Backup_Details.Add("No Manual Updates to Pill Photos.  Backup Not Taken")
@@ -975,7 +981,7 @@ Module Backup_Module
                             DoLog_Debug("Error Saving Archive File - " & ex.Message)
                             Backup_Details.Add("Error Saving Archive File - " & ex.Message)
                             Backup_Ok = False
-                            Err_Found = False
+                            Err_Found = True
                         End Try
                     Else
                         Backup_Details.Add("Archive Database not configured for Backup")
