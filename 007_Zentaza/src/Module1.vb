@@ -146,7 +146,7 @@ Module Module1
     ''' Runs on a watcher thread and only counts. Config is reloaded on the next Timer2 tick.
     ''' </summary>
     Private Sub Config_Changed(sender As Object, e As FileSystemEventArgs)
-        Config_Change_Count += 1
+        Threading.Interlocked.Increment(Config_Change_Count)
     End Sub
 
     Private Sub Timer2_Tick(sender As Object, e As EventArgs)
@@ -156,15 +156,15 @@ Module Module1
             Dim backup_Time As String = Config.Common.Backup_Time
             Dim Backup_Folder As String = Config.Common.Backup_Folder
 
+            Threading.Interlocked.Exchange(Config_Change_Count, 0)
+            Common.Exec_Load_Common_Config(Config.Common)
+
             If Config.Common.Debug_Active Then
                 ServiceLog_Debug("Debug Active !")
                 Log_Debug = True
             Else
                 Log_Debug = False
             End If
-
-            Common.Exec_Load_Common_Config(Config.Common)
-            Config_Change_Count = 0
             If Backup_Folder <> Config.Common.Backup_Folder Then
                 ServiceLog_Debug("Config Changed : Backup Folder = " & Config.Common.Backup_Folder)
             End If
