@@ -136,14 +136,17 @@ Partial Public Class CS_Maker
         ElseIf CPS.INFO = "GENOA_2D" And Section = "HDR" Then
             Dim bmpImage As Image = GenerateAztecCode("TEST GENOA", CPS.MAX_WIDTH, True)
             Print_Boxed_Image(G, bmpImage, CPS.LOC_X, CPS.LOC_Y, CPS.MAX_WIDTH, CPS.MAX_WIDTH)
+            bmpImage.Dispose()
             returnValue = True
         ElseIf CPS.INFO = "RXNOS_2D" And Section = "HDR" Then
             Dim bmpImage As Image = GenerateQRCode("RXNOS_2D", CPS.MAX_WIDTH, True)
             Print_Boxed_Image(G, bmpImage, CPS.LOC_X, CPS.LOC_Y, CPS.MAX_WIDTH, CPS.MAX_WIDTH)
+            bmpImage.Dispose()
             returnValue = True
         ElseIf CPS.INFO = "PACK_2D" Then
             Dim bmpImage As Image = GenerateQRCode("PACK_2D", CPS.MAX_WIDTH, True)
             Print_Boxed_Image(G, bmpImage, CPS.LOC_X, CPS.LOC_Y, CPS.MAX_WIDTH, CPS.MAX_WIDTH)
+            bmpImage.Dispose()
             returnValue = True
         ElseIf CPS.INFO = "CELL_NO" And Section = "CELL" Then
             Dim response As String = "0"
@@ -166,6 +169,7 @@ Partial Public Class CS_Maker
             If Facility_Info.Facility_eMAR_Cie = "D" And My.Application.Info.Version.Major >= 10 Then
                 Dim bmpImage As Image = GenerateQRCode("EMAR_2D", CPS.MAX_WIDTH, True)
                 Print_Boxed_Image(G, bmpImage, CPS.LOC_X - CPS.MAX_WIDTH, CPS.LOC_Y, CPS.MAX_WIDTH, CPS.MAX_WIDTH)
+                bmpImage.Dispose()
                 returnValue = True
             End If
 
@@ -364,6 +368,7 @@ Partial Public Class CS_Maker
 
 
             Print_Information(G, ltp, printfont, CPS.LOC_X, CPS.LOC_Y, alignment, CPS.FORMAT, "EN")
+            returnValue = True
 
 
         ElseIf CPS.INFO = "TEXT" Then
@@ -417,7 +422,7 @@ Partial Public Class CS_Maker
                     If CPS.JUSTIFY = "BOX" Then
                         Print_logo_Cell(TP, Ypos, G, Intake_Time_Icons(TP))
                     Else
-                        Print_Image_Cust_Cell(CPS, TP, Ypos, G, Intake_Time_Icons(TP))
+                        Print_Image_Cust_Cell(CPS, Column, Ypos, G, Intake_Time_Icons(TP))
                     End If
 
                 ElseIf Config.Std.Int_Time_Type = "TEXT" Then
