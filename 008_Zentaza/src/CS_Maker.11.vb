@@ -186,6 +186,9 @@ Partial Public Class CS_Maker
                             form = Center_Orient
                             ' The BOX zone is the same rectangle painted before the loop.
                             Src = New Rectangle(Xpos_End(TP) - 90, 0, 90, 32) ' fixed box did not appear with grid
+                        Else
+                            If CPS_Line.JUSTIFY = "CENTER" Then form = Center_Orient
+                            Src = New Rectangle(CInt(dt.Rows(i).Cells(C_LocX).Value), CPS_Line.LOC_Y, CPS_Line.MAX_WIDTH, CInt(G.MeasureString("1", printfont).Height))
                         End If
                         G.FillRectangle(Brushes.LightYellow, Src)
                         G.DrawRectangle(Pens.LightGray, Src)
@@ -300,9 +303,9 @@ Partial Public Class CS_Maker
         Dim Format1 As String = ""
         ' Format index 0 means no format, except for 2D info, which keeps the combo text.
         If cb_format.SelectedIndex > 0 Then
-            If cb_format.Tag = "BARCODE" Or cb_format.Tag.ToString = "RX" Or
+            If cb_format.Tag = "BARCODE" Or cb_format.Tag.ToString = "RX" Or cb_format.Tag.ToString = "PHOTO_SIZE" Or
         cb_format.Tag.ToString.StartsWith("PATIENTNAME") Then
-                ' Barcode, RX and patient name formats are stored as their visible text.
+                ' Barcode, RX, photo size and patient name formats are stored as their visible text.
                 Format1 = cb_format.Text
             Else
                 ' Any other format is taken to be a date. Date_Format_Code must stay index-aligned
@@ -397,9 +400,8 @@ Partial Public Class CS_Maker
                 Dim NoMeds_Exist As Boolean = False
                 Dim Meds_Exist As Boolean = False
                 ' NO_MEDS and the med rows are exclusive because NO_MEDS suppresses the med lines.
-                ' The check only runs when MEDFONT or NO_MEDS is being added; adding MEDS skips
-                ' it.
-                If cbo_Info.Text = "MEDFONT" Or cbo_Info.Text = "NO_MEDS" Then
+                ' The check runs when MEDS, MEDFONT or NO_MEDS is being added.
+                If cbo_Info.Text = "MEDFONT" Or cbo_Info.Text = "MEDS" Or cbo_Info.Text = "NO_MEDS" Then
                     For Bctr As Integer = 0 To dgvBlist.RowCount - 1
                         If dgvBlist.Rows(Bctr).Cells(0).Value.ToString = "NO_MEDS" Then
                             NoMeds_Exist = True
@@ -410,7 +412,7 @@ Partial Public Class CS_Maker
                         End If
                     Next
                 End If
-                If ((cbo_Info.Text = "MEDFONT" And NoMeds_Exist) Or _
+                If (((cbo_Info.Text = "MEDFONT" Or cbo_Info.Text = "MEDS") And NoMeds_Exist) Or _
                     (cbo_Info.Text = "NO_MEDS" And Meds_Exist)) Then
 
                     MsgBox("NO_MEDS cannot be used with MEDS or MEDFONT")
