@@ -22,6 +22,7 @@ Partial Public Class CS_Maker
         Select Case TabControl1.SelectedIndex
 
             Case 0
+                If dgvTopHD.SelectedRows.Count = 0 Then Exit Sub
                 dgvTopHD.Rows.RemoveAt(dgvTopHD.SelectedRows(0).Index)
                 If dgvTopHD.RowCount > 0 Then
                     dgvTopHD.CurrentCell = dgvTopHD.Rows(0).Cells(0)
@@ -32,6 +33,7 @@ Partial Public Class CS_Maker
                 Redraw_Top_Hdr(sender, e)
 
             Case 1
+                If dgvHdr1.SelectedRows.Count = 0 Then Exit Sub
                 dgvHdr1.Rows.RemoveAt(dgvHdr1.SelectedRows(0).Index)
                 If dgvHdr1.RowCount > 0 Then
                     dgvHdr1.CurrentCell = dgvHdr1.Rows(0).Cells(0)
@@ -55,6 +57,7 @@ Partial Public Class CS_Maker
                 Redraw_Top_Grid(sender, e)
 
             Case 2
+                If dgvHDR2.SelectedRows.Count = 0 Then Exit Sub
                 dgvHDR2.Rows.RemoveAt(dgvHDR2.SelectedRows(0).Index)
                 If dgvHDR2.RowCount > 0 Then
                     dgvHDR2.CurrentCell = dgvHDR2.Rows(0).Cells(0)
@@ -76,6 +79,7 @@ Partial Public Class CS_Maker
                 Redraw_Top_Grid(sender, e)
 
             Case 3
+                If dgvBlist.SelectedRows.Count = 0 Then Exit Sub
                 dgvBlist.Rows.RemoveAt(dgvBlist.SelectedRows(0).Index)
                 If dgvBlist.RowCount > 0 Then
                     dgvBlist.CurrentCell = dgvBlist.Rows(0).Cells(0)
@@ -320,15 +324,19 @@ Partial Public Class CS_Maker
             ' not matter. This is the same rule Set_Already_Exists uses.
             Custom_SQL.Cmd.Parameters.AddWithValue("@SET_NAME", Set_Name.ToUpper.Trim)
             Try
-                Set_No = CInt(Custom_SQL.Cmd.ExecuteScalar)
+                Dim Found As Object = Custom_SQL.Cmd.ExecuteScalar
                 Custom_SQL.Cmd.Parameters.Clear()
 
-                ' Zone rows in CUSTOMSET are deleted before the SETS row that names them.
-                Custom_SQL.Cmd.CommandText = "DELETE FROM CUSTOMSET WHERE SET_NO = " & Set_No.ToString
-                Custom_SQL.Cmd.ExecuteNonQuery()
+                If Found IsNot Nothing AndAlso Not IsDBNull(Found) Then
+                    Set_No = CInt(Found)
 
-                Custom_SQL.Cmd.CommandText = "DELETE FROM SETS WHERE SET_NO = " & Set_No.ToString
-                Custom_SQL.Cmd.ExecuteNonQuery()
+                    ' Zone rows in CUSTOMSET are deleted before the SETS row that names them.
+                    Custom_SQL.Cmd.CommandText = "DELETE FROM CUSTOMSET WHERE SET_NO = " & Set_No.ToString
+                    Custom_SQL.Cmd.ExecuteNonQuery()
+
+                    Custom_SQL.Cmd.CommandText = "DELETE FROM SETS WHERE SET_NO = " & Set_No.ToString
+                    Custom_SQL.Cmd.ExecuteNonQuery()
+                End If
 
             Catch ex As Exception
                 Set_No = -1
