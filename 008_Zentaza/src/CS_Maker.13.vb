@@ -146,7 +146,8 @@ Partial Public Class CS_Maker
             If dgv.Name.ToString.ToUpper.Contains("HDR") Then
                 If Row_Idx = 0 Then
                     LeftBtn.Visible = False
-                ElseIf Row_Idx = dgv.RowCount - 1 Then
+                End If
+                If Row_Idx = dgv.RowCount - 1 Then
                     RightBtn.Visible = False
                 ElseIf dgv.SelectedRows(0).Cells(C_Info).Value = "RXAM" And Row_Idx >= dgv.RowCount - 4 Then
                     RightBtn.Visible = False
@@ -346,9 +347,9 @@ Partial Public Class CS_Maker
                     If Row_Idx = 0 Then
                         dgvHdr1.Rows(Row_Idx).Cells(C_LocX).Value = ValueInt
                     ElseIf Old_LocX > ValueInt Then
-                        ' A move to the left is refused once the preceding cell's width is 10 or
-                        ' less.
-                        If dgvHdr1.Rows(Row_Idx - 1).Cells(C_MaxWidth).Value <= 10 Then
+                        ' A move to the left is refused if it would leave the preceding cell's
+                        ' width below 10.
+                        If dgvHdr1.Rows(Row_Idx - 1).Cells(C_MaxWidth).Value - (Old_LocX - ValueInt) < 10 Then
                             MsgBox("Can't move Left, Preceding Cell must be at least of size 10")
                         Else
                             dgvHdr1.Rows(Row_Idx - 1).Cells(C_MaxWidth).Value -= Old_LocX - ValueInt
@@ -368,7 +369,7 @@ Partial Public Class CS_Maker
                     If Row_Idx = 0 Then
                         dgvHDR2.Rows(Row_Idx).Cells(C_LocX).Value = ValueInt
                     ElseIf Old_LocX > ValueInt Then
-                        If dgvHDR2.Rows(Row_Idx - 1).Cells(C_MaxWidth).Value <= 10 Then
+                        If dgvHDR2.Rows(Row_Idx - 1).Cells(C_MaxWidth).Value - (Old_LocX - ValueInt) < 10 Then
                             MsgBox("Can't move Left, Preceding Cell must be at least of size 10")
                         Else
                             dgvHDR2.Rows(Row_Idx - 1).Cells(C_MaxWidth).Value -= Old_LocX - ValueInt
@@ -421,7 +422,10 @@ Partial Public Class CS_Maker
 
     Private Sub Justify_Changed(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Change_Info_In_Cell(C_Justify, -1, cb_Justify.Text)
-        If cb_Justify.Text = "LEFT" Or cb_Justify.Text = "RIGHT" Then
+        If TabControl1.SelectedIndex = 1 Or TabControl1.SelectedIndex = 2 Then
+            HScrollBar1.Visible = True
+            VScrollBar1.Visible = False
+        ElseIf cb_Justify.Text = "LEFT" Or cb_Justify.Text = "RIGHT" Then
             HScrollBar1.Visible = True
             VScrollBar1.Visible = True
         ElseIf cb_Justify.Text = "BOX" Then
