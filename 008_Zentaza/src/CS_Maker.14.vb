@@ -164,7 +164,7 @@ Partial Public Class CS_Maker
             If dgv.Rows(i).Cells(C_Info).Value = "RXAM" Then
                 ' The row after the block (i+4) sorts ahead of RXAM, which moves the whole block
                 ' right.
-                dgv.Rows(i + 4).Cells(C_LocX).Value = dgv.Rows(i).Cells(C_LocX).Value - 1
+                If i + 4 < dgv.RowCount Then dgv.Rows(i + 4).Cells(C_LocX).Value = dgv.Rows(i).Cells(C_LocX).Value - 1
             ElseIf dgv.Rows(i + 1).Cells(C_Info).Value = "RXAM" Then
 
 
