@@ -44,8 +44,8 @@ Partial Public Class CS_Maker
                         For I As Integer = 0 To sender.RowCount - 1
                             If Not sender.Rows(I).Cells(C_Info).value.ToString.StartsWith("--") Then
 
-                                If (sender.Rows(e.RowIndex).Cells(0).value.ToString = "RXAM") And sender.Rows(e.RowIndex).Cells(C_MaxWidth).Value < 21 Then
-                                    sender.Rows(e.RowIndex).Cells(C_MaxWidth).Value = 21
+                                If (sender.Rows(I).Cells(0).value.ToString = "RXAM") And sender.Rows(I).Cells(C_MaxWidth).Value < 21 Then
+                                    sender.Rows(I).Cells(C_MaxWidth).Value = 21
                                 ElseIf sender.Rows(I).Cells(C_MaxWidth).Value < 10 Then
                                     sender.Rows(I).Cells(C_MaxWidth).Value = 10
                                 End If
@@ -63,6 +63,7 @@ Partial Public Class CS_Maker
 
                             ' The edited row's name is passed as NO_ADJUST_ROW, so the refit
                             ' leaves the user's new width alone.
+                            sender.Rows(e.RowIndex).Cells(C_MaxWidth).Value = Val
                             Adjust_810(CType(sender, DataGridView), False, sender.Rows(e.RowIndex).cells(0).value)
 
                         Else
@@ -80,6 +81,8 @@ Partial Public Class CS_Maker
 
                 End Try
 
+                RemoveHandler dgvHdr1.CellValidating, AddressOf dgvHDR2_CellValidating
+                RemoveHandler dgvHDR2.CellValidating, AddressOf dgvHDR2_CellValidating
                 AddHandler dgvHdr1.CellValidating, AddressOf dgvHDR2_CellValidating
                 AddHandler dgvHDR2.CellValidating, AddressOf dgvHDR2_CellValidating
 
@@ -234,7 +237,7 @@ Partial Public Class CS_Maker
 
             If Total <> 810 Then
 
-                ' RXNAME absorbs whatever difference is still left.
+                ' RXNAME absorbs whatever difference is still left, unless it is NO_ADJUST_ROW.
                 Reduction = Total - 810
 
                 'Adjust name to final Delta
@@ -243,7 +246,7 @@ Partial Public Class CS_Maker
 
                     Select Case dgv.Rows(I).Cells(0).value.ToString()
                         Case "RXNAME"
-                            dgv.Rows(I).Cells(C_MaxWidth).Value -= Reduction
+                            If NO_ADJUST_ROW <> "RXNAME" Then dgv.Rows(I).Cells(C_MaxWidth).Value -= Reduction
                     End Select
 
                 Next
