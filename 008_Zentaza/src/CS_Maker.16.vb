@@ -55,6 +55,7 @@ Partial Public Class CS_Maker
 
             e.DrawBackground()
             e.Graphics.DrawString(Font_Name, Tmp_Dsgn_Font, Brushes.Black, e.Bounds.X, e.Bounds.Y)
+            Tmp_Dsgn_Font.Dispose()
         End If
     End Sub
 
@@ -240,7 +241,8 @@ Sortie:
 
         ' The list is reloaded whether the import succeeded or not.
         Get_All_Custom_Sets()
-        FilterName.SelectedText = Set_Name
+        Dim Set_Index As Integer = FilterName.FindStringExact(Set_Name)
+        If Set_Index >= 0 Then FilterName.SelectedIndex = Set_Index
 
         Return Valid_Connect
     End Function
