@@ -158,7 +158,7 @@ Partial Public Class CS_Maker
         Else : If Unit = GraphicsUnit.World Then
                 Return New Font(FontName, Size, FntStyle)
             Else
-                xFont = New Font(FontName, Size, FntStyle, Unit, GdiCharSet, GdiVerticalFont).Clone
+                xFont = New Font(FontName, Size, FntStyle, Unit, GdiCharSet, GdiVerticalFont)
                 Return xFont
             End If
 
@@ -174,7 +174,7 @@ Partial Public Class CS_Maker
         ' Text in KO is redrawn in Arial Unicode MS at the same size and unit. It skips the
         ' barcode branches and the blank-text check, and disposes its temporary font here.
         If Lang = "KO" Then
-            Dim tempFont As Font = Set_New_Font("Arial Unicode MS", LeFont.Size, LeFont.Style, LeFont.Unit, LeFont.GdiCharSet, LeFont.GdiVerticalFont)
+            Dim tempFont As Font = New Font("Arial Unicode MS", LeFont.Size, LeFont.Style, LeFont.Unit, LeFont.GdiCharSet, LeFont.GdiVerticalFont)
             g.DrawString(Info, tempFont, Brushes.Black, Loc_X, Loc_y, PrintFormat)
             tempFont.Dispose()
             Exit Sub
@@ -363,6 +363,7 @@ Partial Public Class CS_Maker
         If Config.Common.Icon_AM.Trim.Length > 0 Then
             Try
                 Intake_Time_Icons(0) = Common.Get_DB_Image(Config.Common.Icon_AM)
+                If Intake_Time_Icons(0) Is Nothing Then Intake_Time_Icons(0) = CType(My.Resources.morning.Clone(), System.Drawing.Image)
             Catch ex As Exception
                 Intake_Time_Icons(0) = CType(My.Resources.morning.Clone(), System.Drawing.Image)
             End Try
@@ -375,6 +376,7 @@ Partial Public Class CS_Maker
         If Config.Common.Icon_PM.Trim.Length > 0 Then
             Try
                 Intake_Time_Icons(1) = Common.Get_DB_Image(Config.Common.Icon_PM)
+                If Intake_Time_Icons(1) Is Nothing Then Intake_Time_Icons(1) = CType(My.Resources.Noon.Clone(), System.Drawing.Image)
             Catch ex As Exception
                 Intake_Time_Icons(1) = CType(My.Resources.Noon.Clone(), System.Drawing.Image)
             End Try
@@ -387,6 +389,7 @@ Partial Public Class CS_Maker
         If Config.Common.Icon_SP.Trim.Length > 0 Then
             Try
                 Intake_Time_Icons(2) = Common.Get_DB_Image(Config.Common.Icon_SP)
+                If Intake_Time_Icons(2) Is Nothing Then Intake_Time_Icons(2) = CType(My.Resources.Evening.Clone(), System.Drawing.Image)
             Catch ex As Exception
                 Intake_Time_Icons(2) = CType(My.Resources.Evening.Clone(), System.Drawing.Image)
             End Try
@@ -398,6 +401,7 @@ Partial Public Class CS_Maker
         If Config.Common.Icon_HS.Trim.Length > 0 Then
             Try
                 Intake_Time_Icons(3) = Common.Get_DB_Image(Config.Common.Icon_HS)
+                If Intake_Time_Icons(3) Is Nothing Then Intake_Time_Icons(3) = CType(My.Resources.BedTime.Clone(), System.Drawing.Image)
             Catch ex As Exception
                 Intake_Time_Icons(3) = CType(My.Resources.BedTime.Clone(), System.Drawing.Image)
             End Try
@@ -409,6 +413,7 @@ Partial Public Class CS_Maker
         If Config.Common.Icon_PRN.Trim.Length > 0 Then
             Try
                 Intake_Time_Icons(4) = Common.Get_DB_Image(Config.Common.Icon_PRN)
+                If Intake_Time_Icons(4) Is Nothing Then Intake_Time_Icons(4) = My.Resources.prnicon
             Catch ex As Exception
                 Intake_Time_Icons(4) = My.Resources.prnicon
             End Try
