@@ -251,6 +251,7 @@ Partial Public Class CS_Maker
                 ' back to "S" before the redraw so the header and blisters draw in standard view;
                 ' other views are left untouched.
                 Cur_View = "S"
+                Redraw_Top_Hdr(sender, e)
                 Redraw_Blisters(sender, e)
             Else
                 ' Do Not touch View
@@ -483,6 +484,7 @@ Partial Public Class CS_Maker
 
             cb_format.Items.Clear()
             cb_format.Items.AddRange(lMedPHotoSize)
+            cb_format.Tag = "PHOTO_SIZE"
             cb_Justify.Visible = False
 
 
