@@ -70,7 +70,7 @@ Partial Public Class CS_Maker
                 ' Logo_press stops the default App_Logo from being drawn further down. With
                 ' facility eMAR type "D" and 2D enabled, the QR code is set 40 units left of the
                 ' logo, 30 wide.
-                If x.INFO = "ZENTAZA_LOGO" Or (x.INFO = "LOGO" And T_clr And PharmLogo.Tag.ToString.ToUpper.Trim = "App_Logo") Then
+                If x.INFO = "ZENTAZA_LOGO" Or (x.INFO = "LOGO" And T_clr And PharmLogo.Tag.ToString.ToUpper.Trim = "APP_LOGO") Then
                     Logo_press = True
                     If Facility_Info.Facility_eMAR_Cie = "D" And Facility_Info.Facility_eMAR_2D Then
                         Y = x
@@ -127,6 +127,7 @@ Partial Public Class CS_Maker
                 Dim Q_Guid = Guid.NewGuid
                 Dim IMA As Image = GenerateQRCode(Q_Guid.ToString, Y.MAX_WIDTH, True)
                 Print_Boxed_Image(ev, IMA, Y.LOC_X, Y.LOC_Y, Y.MAX_WIDTH, Y.MAX_WIDTH)
+                IMA.Dispose()
                 If Y.LOC_Y + Y.MAX_WIDTH > HdrLimit Then HdrLimit = Y.LOC_Y + Y.MAX_WIDTH
             End If
 
@@ -338,6 +339,7 @@ Partial Public Class CS_Maker
 
         Next
         YStart = Q_Top + 10
+        Med_No = TP
 
         printfont = CustomFont.GetInstance("Arial Narrow", 12, FontStyle.Regular)
         Dim MEDNamePresent As Boolean = False
