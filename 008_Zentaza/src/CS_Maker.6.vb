@@ -149,7 +149,7 @@ Partial Public Class CS_Maker
                                     DashPosi = -1
                                 End If
                                 CPS_Info.LOC_X = 800 + DashPosi
-                                print_rectangle = New Rectangle(TopHdr.Width - DashPosi, CPS_Info.LOC_Y, CPS_Info.MAX_WIDTH, e.Graphics.MeasureString("1", printfont).Height)
+                                print_rectangle = New Rectangle((TopHdr.Width + DashPosi) - CPS_Info.MAX_WIDTH, CPS_Info.LOC_Y, CPS_Info.MAX_WIDTH, e.Graphics.MeasureString("1", printfont).Height)
                                 LocCPS = CType(Right_Orient.Clone(), StringFormat)
                             End If
 
@@ -251,6 +251,7 @@ Partial Public Class CS_Maker
                 If PIC_print.INFO IsNot Nothing Then
                     Dim plot_Pic As Image = GenerateQRCode(Guid.NewGuid.ToString, PIC_print.MAX_WIDTH, True)
                     Print_Boxed_Image(e.Graphics, plot_Pic, PIC_print.LOC_X, PIC_print.LOC_Y, PIC_print.MAX_WIDTH, PIC_print.MAX_WIDTH) 'New Height for BARCode Plotting 
+                    If plot_Pic IsNot Nothing Then plot_Pic.Dispose()
                     If PIC_print.LOC_Y + PIC_print.MAX_WIDTH > Line_Req Then
                         Line_Req = PIC_print.LOC_Y + PIC_print.MAX_WIDTH
                     End If
@@ -487,9 +488,9 @@ Partial Public Class CS_Maker
         Dim Now1 As DateTime = Now
         Dim HH As String = ""
 
-        ' Only "EN" gets resolved labels. For any other Langue, HH stays empty and the fallback
-        ' below returns TP(TPNO). For EN, the fixed English defaults are then overridden by the
-        ' Languages entry whose Abbrev is "EN".
+        ' "EN" starts from fixed English defaults. For every Langue, the Languages entry whose
+        ' Abbrev matches then overrides HH; if none matches and HH is empty, the fallback
+        ' below returns TP(TPNO).
         If Langue = "EN" Then
             ' No special care for "As Received"
             HH = TP(TPNO)
@@ -518,80 +519,80 @@ Partial Public Class CS_Maker
                     HH = "BedTime"
                 End If
             End If
-            For Li As Integer = 0 To (Config.Common.Languages.Count - 1)
-                If Config.Common.Languages(Li).Abbrev.ToUpper = Langue Then
-                    If TPNO = 0 Then
-                        If Config.Common.Intake_Times(Intake_Index).AM_Long_Desc = As_Received_Desc Then
-                            HH = "07:00 AM"
-                        ElseIf Config.Common.Intake_Times(Intake_Index).AM_Long_Desc = Custom_Desc Then
-                            HH = TP(TPNO)
-                        ElseIf Config.Common.Intake_Times(Intake_Index).AM_Long_Desc = "Morning" Then
-                            ' The label comes from the slot's configured description, not its
-                            ' position. Example: AM set to "Evening" prints the language's
-                            ' SP_Long. Comparisons are case-sensitive, and any unmatched
-                            ' description uses the slot's own label.
-                            HH = Config.Common.Languages(Li).AM_Long
-                        ElseIf Config.Common.Intake_Times(Intake_Index).AM_Long_Desc = "Noon" Then
-                            HH = Config.Common.Languages(Li).PM_Long
-                        ElseIf Config.Common.Intake_Times(Intake_Index).AM_Long_Desc = "Evening" Then
-                            HH = Config.Common.Languages(Li).SP_Long
-                        ElseIf Config.Common.Intake_Times(Intake_Index).AM_Long_Desc = "Bedtime" Then
-                            HH = Config.Common.Languages(Li).HS_Long
-                        Else
-                            HH = Config.Common.Languages(Li).AM_Long
-                        End If
-                    ElseIf TPNO = 1 Then
-                        If Config.Common.Intake_Times(Intake_Index).PM_Long_Desc = As_Received_Desc Then
-                            HH = "12:00 PM"
-                        ElseIf Config.Common.Intake_Times(Intake_Index).PM_Long_Desc = Custom_Desc Then
-                            HH = TP(TPNO)
-                        ElseIf Config.Common.Intake_Times(Intake_Index).PM_Long_Desc = "Morning" Then
-                            HH = Config.Common.Languages(Li).AM_Long
-                        ElseIf Config.Common.Intake_Times(Intake_Index).PM_Long_Desc = "Noon" Then
-                            HH = Config.Common.Languages(Li).PM_Long
-                        ElseIf Config.Common.Intake_Times(Intake_Index).PM_Long_Desc = "Evening" Then
-                            HH = Config.Common.Languages(Li).SP_Long
-                        ElseIf Config.Common.Intake_Times(Intake_Index).PM_Long_Desc = "Bedtime" Then
-                            HH = Config.Common.Languages(Li).HS_Long
-                        Else
-                            HH = Config.Common.Languages(Li).PM_Long
-                        End If
-                    ElseIf TPNO = 2 Then
-                        If Config.Common.Intake_Times(Intake_Index).SP_Long_Desc = As_Received_Desc Then
-                            HH = "06:00 PM"
-                        ElseIf Config.Common.Intake_Times(Intake_Index).SP_Long_Desc = Custom_Desc Then
-                            HH = TP(TPNO)
-                        ElseIf Config.Common.Intake_Times(Intake_Index).SP_Long_Desc = "Morning" Then
-                            HH = Config.Common.Languages(Li).AM_Long
-                        ElseIf Config.Common.Intake_Times(Intake_Index).SP_Long_Desc = "Noon" Then
-                            HH = Config.Common.Languages(Li).PM_Long
-                        ElseIf Config.Common.Intake_Times(Intake_Index).SP_Long_Desc = "Evening" Then
-                            HH = Config.Common.Languages(Li).SP_Long
-                        ElseIf Config.Common.Intake_Times(Intake_Index).SP_Long_Desc = "Bedtime" Then
-                            HH = Config.Common.Languages(Li).HS_Long
-                        Else
-                            HH = Config.Common.Languages(Li).SP_Long
-                        End If
-                    ElseIf TPNO = 3 Then
-                        If Config.Common.Intake_Times(Intake_Index).HS_Long_Desc = As_Received_Desc Then
-                            HH = "10:00 PM"
-                        ElseIf Config.Common.Intake_Times(Intake_Index).HS_Long_Desc = Custom_Desc Then
-                            HH = TP(TPNO)
-                        ElseIf Config.Common.Intake_Times(Intake_Index).HS_Long_Desc = "Morning" Then
-                            HH = Config.Common.Languages(Li).AM_Long
-                        ElseIf Config.Common.Intake_Times(Intake_Index).HS_Long_Desc = "Noon" Then
-                            HH = Config.Common.Languages(Li).PM_Long
-                        ElseIf Config.Common.Intake_Times(Intake_Index).HS_Long_Desc = "Evening" Then
-                            HH = Config.Common.Languages(Li).SP_Long
-                        ElseIf Config.Common.Intake_Times(Intake_Index).HS_Long_Desc = "Bedtime" Then
-                            HH = Config.Common.Languages(Li).HS_Long
-                        Else
-                            HH = Config.Common.Languages(Li).HS_Long
-                        End If
+        End If
+        For Li As Integer = 0 To (Config.Common.Languages.Count - 1)
+            If Config.Common.Languages(Li).Abbrev.ToUpper = Langue Then
+                If TPNO = 0 Then
+                    If Config.Common.Intake_Times(Intake_Index).AM_Long_Desc = As_Received_Desc Then
+                        HH = "07:00 AM"
+                    ElseIf Config.Common.Intake_Times(Intake_Index).AM_Long_Desc = Custom_Desc Then
+                        HH = TP(TPNO)
+                    ElseIf Config.Common.Intake_Times(Intake_Index).AM_Long_Desc = "Morning" Then
+                        ' The label comes from the slot's configured description, not its
+                        ' position. Example: AM set to "Evening" prints the language's
+                        ' SP_Long. Comparisons are case-sensitive, and any unmatched
+                        ' description uses the slot's own label.
+                        HH = Config.Common.Languages(Li).AM_Long
+                    ElseIf Config.Common.Intake_Times(Intake_Index).AM_Long_Desc = "Noon" Then
+                        HH = Config.Common.Languages(Li).PM_Long
+                    ElseIf Config.Common.Intake_Times(Intake_Index).AM_Long_Desc = "Evening" Then
+                        HH = Config.Common.Languages(Li).SP_Long
+                    ElseIf Config.Common.Intake_Times(Intake_Index).AM_Long_Desc = "Bedtime" Then
+                        HH = Config.Common.Languages(Li).HS_Long
+                    Else
+                        HH = Config.Common.Languages(Li).AM_Long
+                    End If
+                ElseIf TPNO = 1 Then
+                    If Config.Common.Intake_Times(Intake_Index).PM_Long_Desc = As_Received_Desc Then
+                        HH = "12:00 PM"
+                    ElseIf Config.Common.Intake_Times(Intake_Index).PM_Long_Desc = Custom_Desc Then
+                        HH = TP(TPNO)
+                    ElseIf Config.Common.Intake_Times(Intake_Index).PM_Long_Desc = "Morning" Then
+                        HH = Config.Common.Languages(Li).AM_Long
+                    ElseIf Config.Common.Intake_Times(Intake_Index).PM_Long_Desc = "Noon" Then
+                        HH = Config.Common.Languages(Li).PM_Long
+                    ElseIf Config.Common.Intake_Times(Intake_Index).PM_Long_Desc = "Evening" Then
+                        HH = Config.Common.Languages(Li).SP_Long
+                    ElseIf Config.Common.Intake_Times(Intake_Index).PM_Long_Desc = "Bedtime" Then
+                        HH = Config.Common.Languages(Li).HS_Long
+                    Else
+                        HH = Config.Common.Languages(Li).PM_Long
+                    End If
+                ElseIf TPNO = 2 Then
+                    If Config.Common.Intake_Times(Intake_Index).SP_Long_Desc = As_Received_Desc Then
+                        HH = "06:00 PM"
+                    ElseIf Config.Common.Intake_Times(Intake_Index).SP_Long_Desc = Custom_Desc Then
+                        HH = TP(TPNO)
+                    ElseIf Config.Common.Intake_Times(Intake_Index).SP_Long_Desc = "Morning" Then
+                        HH = Config.Common.Languages(Li).AM_Long
+                    ElseIf Config.Common.Intake_Times(Intake_Index).SP_Long_Desc = "Noon" Then
+                        HH = Config.Common.Languages(Li).PM_Long
+                    ElseIf Config.Common.Intake_Times(Intake_Index).SP_Long_Desc = "Evening" Then
+                        HH = Config.Common.Languages(Li).SP_Long
+                    ElseIf Config.Common.Intake_Times(Intake_Index).SP_Long_Desc = "Bedtime" Then
+                        HH = Config.Common.Languages(Li).HS_Long
+                    Else
+                        HH = Config.Common.Languages(Li).SP_Long
+                    End If
+                ElseIf TPNO = 3 Then
+                    If Config.Common.Intake_Times(Intake_Index).HS_Long_Desc = As_Received_Desc Then
+                        HH = "10:00 PM"
+                    ElseIf Config.Common.Intake_Times(Intake_Index).HS_Long_Desc = Custom_Desc Then
+                        HH = TP(TPNO)
+                    ElseIf Config.Common.Intake_Times(Intake_Index).HS_Long_Desc = "Morning" Then
+                        HH = Config.Common.Languages(Li).AM_Long
+                    ElseIf Config.Common.Intake_Times(Intake_Index).HS_Long_Desc = "Noon" Then
+                        HH = Config.Common.Languages(Li).PM_Long
+                    ElseIf Config.Common.Intake_Times(Intake_Index).HS_Long_Desc = "Evening" Then
+                        HH = Config.Common.Languages(Li).SP_Long
+                    ElseIf Config.Common.Intake_Times(Intake_Index).HS_Long_Desc = "Bedtime" Then
+                        HH = Config.Common.Languages(Li).HS_Long
+                    Else
+                        HH = Config.Common.Languages(Li).HS_Long
                     End If
                 End If
-            Next
-        End If
+            End If
+        Next
         ' A blank or whitespace-only result falls back to the selected default or custom text.
         If HH.Trim.Length = 0 Then
             ' Value not configured, then use what is selected (default / custom)
