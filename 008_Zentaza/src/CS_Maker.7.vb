@@ -58,7 +58,7 @@ Partial Public Class CS_Maker
             BoxInfo.Height = CInt(BoxInfo.Height * (H1 / (H1 + H2)))
             BoxInfo.Y = BoxInfo.Y + 2
             ev.DrawString(Barcode_128, BarcodeFont, Brushes.Black, BoxInfo, PrintFormat)
-            If Data_Type = "NO_HR" Then Return
+            If Data_Type = "NO_HR" Then BarcodeFont.Dispose() : Return
             Dim drawformat As New StringFormat
             drawformat.LineAlignment = StringAlignment.Center
             drawformat.Alignment = StringAlignment.Center
@@ -116,7 +116,6 @@ Partial Public Class CS_Maker
             End If
             If TP = 5 Then
                 info = "1 As Needed"
-                Print_Formatted_Info(ev, info, printfont, Box, printformat, "")
             Else
                 info = Pill_No.ToString
             End If
