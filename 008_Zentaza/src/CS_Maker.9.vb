@@ -99,7 +99,7 @@ Partial Public Class CS_Maker
 
         ' This runs for every Pill_No. For example, "morning" becomes "Morning", while an all-caps
         ' value is left unchanged.
-        If Box_Ltp(Pill_No, Box_Loc).Trim.Length > 1 Then
+        If Box_Ltp(Pill_No, Box_Loc) IsNot Nothing AndAlso Box_Ltp(Pill_No, Box_Loc).Trim.Length > 1 Then
             Box_Ltp(Pill_No, Box_Loc) = Box_Ltp(Pill_No, Box_Loc).Substring(0, 1).ToUpper &
                                        Box_Ltp(Pill_No, Box_Loc).Substring(1, Box_Ltp(Pill_No, Box_Loc).Length - 1)
         End If
@@ -108,8 +108,8 @@ Partial Public Class CS_Maker
     End Sub
 
     Sub Establish_Header_Info(ev As Graphics, ByRef dgv As DataGridView, Pill As Integer)
+        Dim i As Integer
         Try
-            Dim i As Integer
             For i = 0 To dgv.RowCount - 1
                 ' The LocX values are converted to Integer so the sort is numeric; as text, "100"
                 ' would sort before "20".
@@ -118,21 +118,26 @@ Partial Public Class CS_Maker
             ' After this sort, row index i is the left-to-right column order that Box_Ltp(.., i)
             ' and HdrPos(i) rely on.
             dgv.Sort(dgv.Columns(C_LocX), System.ComponentModel.ListSortDirection.Ascending)
+        Catch ex As Exception
+        End Try
 
-            For i = 0 To dgv.Rows.Count - 1
+        For i = 0 To dgv.Rows.Count - 1
+            ' Each row has its own Try, so an error on one row doesn't stop the later rows. The
+            ' failed row's text is cleared rather than left from an earlier paint.
+            Try
                 ' Text is measured with this row's font at a fixed size 8, not the size it is
                 ' printed with.
                 printfont = Set_New_Font(dgv.Rows(i).Cells(C_Font_Nm).Value, 8, 0, GraphicsUnit.World, 0, False)
                 Box_Ltp(0, i) = dgv.Rows(i).Cells(C_Title).Value
                 If Pill > 0 Then
-                    ' Sample is passed as both Original and Data. An exception on any row ends the
-                    ' loop silently, so later rows keep their previous text.
+                    ' Sample is passed as both Original and Data.
                     Apply_HdrCaps_Rules(ev, dgv.Rows(i).Cells(C_Sample).Value, dgv.Rows(i).Cells(C_Sample).Value,
                                         i, Pill, dgv.Rows(i).Cells(C_CellWidth).Value, dgv.Rows(i).Cells(C_Format).Value)
                 End If
-            Next
-        Catch ex As Exception
-        End Try
+            Catch ex As Exception
+                Box_Ltp(Pill, i) = ""
+            End Try
+        Next
     End Sub
 
     Sub print_cells(ev As Graphics, Pill_No As Integer, ypos As Integer, Box_Height As Integer, dg As DataGridView)
@@ -275,6 +280,8 @@ Partial Public Class CS_Maker
         Next
 
         ypos += Box_dimension.Height
+        StringCenter.Dispose()
+        StringWordwrap.Dispose()
     End Sub
 
 End Class
