@@ -34,7 +34,7 @@ Public Class Change_Store_Name
             Datastore_Select1.Conn.Close()
 
         End If
-        If Store_No.Text = 0 Then
+        If Me.DialogResult = Windows.Forms.DialogResult.OK AndAlso Store_No.Text = 0 Then
             License = Common_Module.Common.Get_Current_License(Common_Module.Config.Common.Machine_GUID)
             ' Store 0 only: re-acceptance is skipped when the agreement was accepted by fax or
             ' never accepted (blank).
