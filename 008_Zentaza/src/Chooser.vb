@@ -26,11 +26,17 @@ Public Class Chooser
                 Dim userstate As String = "Async Mail"
                 ' SendAsync returns before delivery ends; later delivery errors arrive through the
                 ' SendCompleted event, not this Catch.
+                AddHandler smtp.SendCompleted, Sub(s As Object, args As System.ComponentModel.AsyncCompletedEventArgs)
+                                                   If args.Error IsNot Nothing Then
+                                                       MsgBox("Report not sent: " & args.Error.Message)
+                                                   Else
+                                                       MsgBox("Report Sent")
+                                                   End If
+                                               End Sub
                 smtp.SendAsync(message, userstate)
             Catch ex As Net.Mail.SmtpException
-
+                MsgBox("Report not sent: " & ex.Message)
             End Try
-            MsgBox("Report Sent")
         End If
     End Sub
     Private Sub but_Export2Excel_Click(sender As Object, e As EventArgs) Handles but_Export2Excel.Click

@@ -145,6 +145,7 @@ Public Class Admin_Tests
                                                                                                            Rows = MyProject.Forms.Chooser.dgv_List.Rows.Count
                                                                                                            Config_Tests.Click(MyProject.Forms.Chooser.Btn_Email)
                                                                                                            Mail_Tests.Wait_For(Function() File.Exists(Mail))
+                                                                                                           Mail_Tests.Wait_For(Function() False, 3) ' "Report Sent" comes when the delivery has ended, and is answered here
                                                                                                            MyProject.Forms.Chooser.Close()
                                                                                                        End Sub)
                                                         Config_Tests.Click(Sec.Rpt_Show_Btn)
