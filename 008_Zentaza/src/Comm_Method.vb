@@ -107,12 +107,18 @@ Public Class Comm_Method
             End If
 
         Catch ex As System.Exception
+            If Reader IsNot Nothing Then Reader.Close()
+            If Response IsNot Nothing Then Response.Close()
             Me.Invoke(d, New Object() {"Error : " & ex.Message, System.Drawing.Color.Red, Curr_Test})
 
         End Try
     End Sub
 
  
+    Private Sub Request_Timed_Out(ByVal State As Object, ByVal Timed_Out As Boolean)
+        If Timed_Out AndAlso State IsNot Nothing Then CType(State, WebRequest).Abort()
+    End Sub
+
     Private AsyncState As Object
     Private DataStream As Stream
     Private Reader As StreamReader
@@ -142,7 +148,8 @@ Public Class Comm_Method
             ' Close the Stream object.
             DataStream.Close()
 
-            Request.BeginGetResponse(New AsyncCallback(AddressOf Message_Done), AsyncState)
+            Dim Pending As IAsyncResult = Request.BeginGetResponse(New AsyncCallback(AddressOf Message_Done), AsyncState)
+            System.Threading.ThreadPool.RegisterWaitForSingleObject(Pending.AsyncWaitHandle, New System.Threading.WaitOrTimerCallback(AddressOf Request_Timed_Out), Request, Request.Timeout, True)
 
         Catch ex As WebException
             Dim d As New SetText_CallBack(AddressOf SetText)
@@ -150,7 +157,7 @@ Public Class Comm_Method
                 If ex.Status = WebExceptionStatus.ConnectFailure Then
                     Me.Invoke(d, New Object() {"Access Denied", System.Drawing.Color.Red, Curr_Test})
                 Else
-                    Me.Invoke(d, New Object() {ex.InnerException.InnerException.Message, System.Drawing.Color.Red, Curr_Test})
+                    Me.Invoke(d, New Object() {If(ex.InnerException.InnerException IsNot Nothing, ex.InnerException.InnerException.Message, ex.InnerException.Message), System.Drawing.Color.Red, Curr_Test})
                 End If
             Else
                 Me.Invoke(d, New Object() {ex.Message, System.Drawing.Color.Red, Curr_Test})
@@ -172,6 +179,7 @@ Public Class Comm_Method
                 Wait += 1
                 If Wait = 20 Then
                     MsgBox("Socket Thread Already in Progress")
+                    Me.Invoke(New SetText_CallBack(AddressOf SetText), New Object() {"Socket Thread Already in Progress", System.Drawing.Color.Red, Curr_Test})
                     Exit Sub
                 End If
             Loop
@@ -431,11 +439,6 @@ Public Class Comm_Method
             Me.Try_Socket.Enabled = Enable
             Me.Set_Socket.Enabled = Enable
         End If
-
-        Me.Set_NGrok.Enabled = Enable
-        Me.Set_PageKite.Enabled = Enable
-        Me.Set_NGrok2.Enabled = Enable
-        Me.Set_Socket.Enabled = Enable
 
         If (Me.Socket_Result.Text.Trim.Length > 0) And (Me.Socket_Result.ForeColor = Color.Green) Then
             Me.Set_Socket.Visible = True
