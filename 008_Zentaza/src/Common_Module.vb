@@ -493,8 +493,8 @@ Module Common_Module
                 Cn.Cmd.CommandText = "SELECT VALUEINT FROM INT_TIMES WHERE ITEM = 'INTAKE NAME' AND VALUECHAR = 'Zentaza' "
 
                 Try
-                    Disp_Time = Cn.Cmd.ExecuteScalar
-                    If Disp_Time.Equals(DBNull.Value) Then Disp_Time = -1
+                    Dim Scalar_Val As Object = Cn.Cmd.ExecuteScalar
+                    If Scalar_Val Is Nothing OrElse IsDBNull(Scalar_Val) Then Disp_Time = -1 Else Disp_Time = CInt(Scalar_Val)
                 Catch ex As Exception
                     Disp_Time = -1
                 End Try
@@ -503,7 +503,8 @@ Module Common_Module
                 Try
                     Cn.Cmd.ExecuteNonQuery()
                 Catch ex As Exception
-
+                    Prob = True
+                    MsgBox("Error Resetting Intake Time : " + ex.Message, MsgBoxStyle.Critical)
                 End Try
                 Cn.Conn.Close()
             End If
@@ -1033,7 +1034,7 @@ Module Common_Module
         Form1.OpenFileDialog1.AddExtension = False
 
         Dim Init_Dir As String = Form1.Patient_Photo_Dir.Text
-        If Cmn_NonSQL.Directory_Exists(Init_Dir, Config.Common.No_Ping) Then Form1.OpenFileDialog1.InitialDirectory = Init_Dir
+        If Cmn_NonSQL.Directory_Exists(Init_Dir, Config.Common.No_Ping) Then Form1.FolderBrowserDialog1.SelectedPath = Init_Dir
 
         If Form1.FolderBrowserDialog1.ShowDialog = DialogResult.OK Then
             Form1.Patient_Photo_Dir.Text = Cmn_NonSQL.ResolveToUNC(Form1.FolderBrowserDialog1.SelectedPath)
@@ -1721,12 +1722,17 @@ Module Common_Module
         Dim sText As String = oTabPage.Text
 
         If sender.SelectedIndex = e.Index Then
-            g.FillRectangle(New SolidBrush(Color.Tan), e.Bounds)
-            g.DrawString(sText, sender.Font, New SolidBrush(oTabPage.ForeColor), fRectangle, fStringFormat)
+            Using Back_Brush As New SolidBrush(Color.Tan), Fore_Brush As New SolidBrush(oTabPage.ForeColor)
+                g.FillRectangle(Back_Brush, e.Bounds)
+                g.DrawString(sText, sender.Font, Fore_Brush, fRectangle, fStringFormat)
+            End Using
         Else
-            e.Graphics.FillRectangle(New SolidBrush(Color.WhiteSmoke), e.Bounds)
+            Using Back_Brush As New SolidBrush(Color.WhiteSmoke)
+                e.Graphics.FillRectangle(Back_Brush, e.Bounds)
+            End Using
             oBrush = New SolidBrush(oTabPage.ForeColor)
             g.DrawString(sText, sender.Font, oBrush, fRectangleF2, fStringFormat)
+            oBrush.Dispose()
         End If
     End Sub
 
@@ -1782,14 +1788,17 @@ Module Common_Module
         If sender.SelectedIndex = e.Index Then
             oBrush = New SolidBrush(Color.Tan)
             g.FillRectangle(oBrush, e.Bounds)
+            oBrush.Dispose()
             oBrush = New SolidBrush(oTabPage.ForeColor)
             g.DrawString(sText, sender.Font, oBrush, fRectangleF2, fStringFormat)
         Else
             oBrush = New SolidBrush(Color.WhiteSmoke)
             g.FillRectangle(oBrush, e.Bounds)
+            oBrush.Dispose()
             oBrush = New SolidBrush(Color.Black)
             g.DrawString(sText, sender.Font, oBrush, fRectangleF2, fStringFormat)
         End If
+        oBrush.Dispose()
     End Sub
 
     ''' <summary>
