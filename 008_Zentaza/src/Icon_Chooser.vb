@@ -39,9 +39,8 @@ Public Class Icon_Chooser
                 Cons_List.Cmd.CommandText = "DELETE FROM CMN_CONFIG WHERE ITEM LIKE 'ICON %'"
                 Cons_List.Cmd.ExecuteNonQuery()
 
-                ' The commit ends the transaction here, so the delete stands on its own before any
-                ' insert runs.
-                Cons_List.Trx.Commit()
+                ' The transaction stays open so the delete and the inserts below are committed
+                ' together.
 
             Catch ex As Exception
                 Cons_List.Trx.Rollback()
@@ -77,7 +76,9 @@ Public Class Icon_Chooser
                                                     "VALUES ('ICON PRN','',0,'N')"
                 End If
                 Cons_List.Cmd.ExecuteNonQuery()
+                Cons_List.Trx.Commit()
             Catch ex As Exception
+                Cons_List.Trx.Rollback()
                 Form1.ToolStripStatusLabel1.Text = "Error Saving Icons !"
                 Form1.ToolStripStatusLabel1.ForeColor = Color.Red
                 GoTo Exit_Handler
@@ -111,11 +112,11 @@ Exit_Handler:
         AM_Sel.BackgroundImage.Tag = ""
         If Config.Common.Icon_AM.Trim.Length > 0 Then
 
-            ' A blank setting keeps the default; a path whose image cannot be found leaves the
-            ' button with no image.
+            ' A blank setting keeps the default; a path whose image cannot be found falls back
+            ' to the default icon.
             AM_Sel.BackgroundImage = Common.Get_DB_Image(Config.Common.Icon_AM)
 
-            If AM_Sel.BackgroundImage IsNot Nothing Then AM_Sel.BackgroundImage.Tag = Config.Common.Icon_AM
+            If AM_Sel.BackgroundImage IsNot Nothing Then AM_Sel.BackgroundImage.Tag = Config.Common.Icon_AM Else AM_Sel.BackgroundImage = My.Resources.morning : AM_Sel.BackgroundImage.Tag = ""
 
         End If
 
@@ -126,7 +127,7 @@ Exit_Handler:
 
             PM_Sel.BackgroundImage = Common.Get_DB_Image(Config.Common.Icon_PM)
 
-            If PM_Sel.BackgroundImage IsNot Nothing Then PM_Sel.BackgroundImage.Tag = Config.Common.Icon_PM
+            If PM_Sel.BackgroundImage IsNot Nothing Then PM_Sel.BackgroundImage.Tag = Config.Common.Icon_PM Else PM_Sel.BackgroundImage = My.Resources.Noon : PM_Sel.BackgroundImage.Tag = ""
 
         End If
 
@@ -136,7 +137,7 @@ Exit_Handler:
 
             SP_Sel.BackgroundImage = Common.Get_DB_Image(Config.Common.Icon_SP)
 
-            If SP_Sel.BackgroundImage IsNot Nothing Then SP_Sel.BackgroundImage.Tag = Config.Common.Icon_SP
+            If SP_Sel.BackgroundImage IsNot Nothing Then SP_Sel.BackgroundImage.Tag = Config.Common.Icon_SP Else SP_Sel.BackgroundImage = My.Resources.Evening : SP_Sel.BackgroundImage.Tag = ""
 
         End If
 
@@ -147,7 +148,7 @@ Exit_Handler:
 
             HS_Sel.BackgroundImage = Common.Get_DB_Image(Config.Common.Icon_HS)
 
-            If HS_Sel.BackgroundImage IsNot Nothing Then HS_Sel.BackgroundImage.Tag = Config.Common.Icon_HS
+            If HS_Sel.BackgroundImage IsNot Nothing Then HS_Sel.BackgroundImage.Tag = Config.Common.Icon_HS Else HS_Sel.BackgroundImage = My.Resources.BedTime : HS_Sel.BackgroundImage.Tag = ""
 
         End If
 
@@ -176,7 +177,7 @@ Exit_Handler:
                 ' the default icon.
                 AM_Sel.BackgroundImage.Tag = img_path
                 ' The in-memory setting changes as soon as an icon is picked, before OK; Cancel
-                ' only closes the form.
+                ' puts back the saved settings.
                 Config.Common.Icon_AM = img_path
 
             Catch ex As Exception
@@ -311,6 +312,12 @@ Exit_Handler:
     End Sub
 
     Private Sub Cancel_Button_Click(sender As Object, e As EventArgs) Handles Cancel_Button.Click
+        ' Only the icon settings are read back; the rest of the configuration keeps the main
+        ' window's unsaved changes.
+        Dim Saved As Common.Non_SQL.Common_Config_Struc
+        Common.Exec_Load_Common_Config(Saved, -1)
+        Config.Common.Icon_AM = Saved.Icon_AM : Config.Common.Icon_PM = Saved.Icon_PM : Config.Common.Icon_SP = Saved.Icon_SP
+        Config.Common.Icon_HS = Saved.Icon_HS : Config.Common.Icon_PRN = Saved.Icon_PRN
         Me.Close()
     End Sub
 
