@@ -108,6 +108,7 @@ Partial Module Main_Module
     End Function
 
     Public Sub Facility_ID_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+        Call Remove_Facility_Handlers()
         ' With no facilities left, the form is cleared through the remove routine.
         If Facilities.Count = 0 Then
             Call Facility_Remove_Btn_Click(Form1, Nothing)
