@@ -16,7 +16,7 @@ Partial Module Main_Module
                 ' index-aligned with Config.Common.Printer_List.
                 Init_Config.Printer_List.RemoveAt(i)
                 Form1.Printer_List.Items.RemoveAt(Form1.Printer_List.SelectedIndex)
-                Form1.Printer_List.SelectedIndex = 0
+                If Form1.Printer_List.Items.Count > 0 Then Form1.Printer_List.SelectedIndex = 0
                 ' Exit is required because RemoveAt shifts later items while the loop bound was
                 ' fixed at the start.
                 Exit For
@@ -103,24 +103,23 @@ Partial Module Main_Module
                 Form1.Abbreviation_DGV.Rows(Form1.Abbreviation_DGV.SelectedRows(0).Index).Cells(4).Value =
                                             Abbreviations.Not_First_Word.Checked.ToString.Substring(0, 1)
 
+                ' The list entry is matched by the Abbrev_No in column 2, not by grid position. This
+                ' runs only when the dialog returned OK.
+                For i = 0 To Abbreviation_List.Count - 1
+                    If Abbreviation_List(i).Abbrev_No = CInt(Form1.Abbreviation_DGV.Rows(Form1.Abbreviation_DGV.SelectedRows(0).Index).Cells(2).Value) Then
+                        Dim myAbbrev As Abbreviations_Struc
+                        myAbbrev = Abbreviation_List(i)
+                        myAbbrev.Search_Term = Abbreviations.Search_Term.Text
+                        myAbbrev.Abbrev = Abbreviations.Form_Abbrev.Text
+                        myAbbrev.Not_On_First_Word = Abbreviations.Not_First_Word.Checked
+                        myAbbrev.Whole_Word_Only = Abbreviations.Whole_Words.Checked
+                        ' Abbreviations_Struc is a value type, so the edited copy has to be put back
+                        ' at the same index to take effect.
+                        Abbreviation_List.RemoveAt(i)
+                        Abbreviation_List.Insert(i, myAbbrev)
+                    End If
+                Next
             End If
-
-            ' The list entry is matched by the Abbrev_No in column 2, not by grid position. This
-            ' runs whether or not the dialog returned OK.
-            For i = 0 To Abbreviation_List.Count - 1
-                If Abbreviation_List(i).Abbrev_No = CInt(Form1.Abbreviation_DGV.Rows(Form1.Abbreviation_DGV.SelectedRows(0).Index).Cells(2).Value) Then
-                    Dim myAbbrev As Abbreviations_Struc
-                    myAbbrev = Abbreviation_List(i)
-                    myAbbrev.Search_Term = Abbreviations.Search_Term.Text
-                    myAbbrev.Abbrev = Abbreviations.Form_Abbrev.Text
-                    myAbbrev.Not_On_First_Word = Abbreviations.Not_First_Word.Checked
-                    myAbbrev.Whole_Word_Only = Abbreviations.Whole_Words.Checked
-                    ' Abbreviations_Struc is a value type, so the edited copy has to be put back
-                    ' at the same index to take effect.
-                    Abbreviation_List.RemoveAt(i)
-                    Abbreviation_List.Insert(i, myAbbrev)
-                End If
-            Next
 
             Validate_Change_In_Config(True)
             Set_Abbrev_buttons()
