@@ -196,6 +196,7 @@ Partial Module Main_Module
         Dim Tmp_Int_Times_Struct As Common.Non_SQL.Int_Times_Struc
         Dim LogId As Integer
         Dim Tmp_Struct As Common.Non_SQL.Config_Change_Struct
+        Dim Saved_Ok As Boolean
 
 
         Int_Times_Change_List.Clear()
@@ -387,7 +388,9 @@ Partial Module Main_Module
             Next
 
             If Del_Cmds.Count > 0 Or Upd_Cmds.Count > 0 Then
+                Saved_Ok = False
                 If Common.OpenConnection2(pSQLio.Conn, Common.Config_DataBase, True, True) = True Then
+                    Saved_Ok = True
                     ' All deletes run and commit in their own transaction before any update or
                     ' insert. A re-added item is therefore not removed by a delete for the same
                     ' intake time.
@@ -446,24 +449,32 @@ Partial Module Main_Module
 
                             Catch ex As Exception
                                 MsgBox("Error Saving Config : " & ex.Message & pSQLio.Cmd.CommandText)
-
+                                Saved_Ok = False
+                                Exit For
                             End Try
 
                         Next
-                        pSQLio.Trx.Commit()
+                        If Saved_Ok = True Then
+                            pSQLio.Trx.Commit()
+                        Else
+                            pSQLio.Trx.Rollback()
+                        End If
 
                     End If
                     pSQLio.Conn.Close()
                 End If
 
-                ' The log and reload happen only when at least one command was built.
-                LogId = Common.Insert_Config_Log(Cfg_Mgr.Cfg_Name, pUserProfile.Logon_User_Id, -1)
-                Common.Insert_Config_Log_Details(LogId, Int_Times_Change_List, -1)
-                Common.Update_Config_Chg_Tstmp("C", -1)
-                Form1.ToolStripStatusLabel1.Text = "Intake Times Saved successfully in Database...."
+                ' The log and reload happen only when at least one command was built and the save
+                ' succeeded.
+                If Saved_Ok = True Then
+                    LogId = Common.Insert_Config_Log(Cfg_Mgr.Cfg_Name, pUserProfile.Logon_User_Id, -1)
+                    Common.Insert_Config_Log_Details(LogId, Int_Times_Change_List, -1)
+                    Common.Update_Config_Chg_Tstmp("C", -1)
+                    Form1.ToolStripStatusLabel1.Text = "Intake Times Saved successfully in Database...."
 
-                ReLoad_Config(Curr_Cfg_No)
-                Int_Times_Change_List.Clear()
+                    ReLoad_Config(Curr_Cfg_No)
+                    Int_Times_Change_List.Clear()
+                End If
 
             End If
 
