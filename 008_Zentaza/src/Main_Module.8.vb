@@ -121,6 +121,7 @@ Partial Module Main_Module
         ' The timer runs only for a positive logoff value. Zero or a negative value disables it.
         If Config.Common.Security_Auto_Logoff > 0 Then
             Auto_Logoff_Timer.Enabled = True
+            RemoveHandler Auto_Logoff_Timer.Elapsed, AddressOf Auto_Logoff_Timer_Tick
             AddHandler Auto_Logoff_Timer.Elapsed, AddressOf Auto_Logoff_Timer_Tick
         Else
             Auto_Logoff_Timer.Enabled = False
