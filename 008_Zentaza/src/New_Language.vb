@@ -33,7 +33,8 @@ Public Class New_Language
 
         If AM.Text.Trim.Length < 1 Or PM.Text.Trim.Length < 1 Or SP.Text.Trim.Length < 1 Or
             HS.Text.Trim.Length < 1 Or unused.Text.Trim.Length < 1 Or
-            PRN.Text.Trim.Length < 1 Or Lang.SelectedIndex = 0 Or Err_Msg.Text.Trim.Length > 0 Then
+            PRN.Text.Trim.Length < 1 Or Lang.SelectedIndex = 0 Or Err_Msg.Text.Trim.Length > 0 Or
+            (Lang.SelectedIndex = Lang.Items.Count - 1 And Lng_Name.Text.Trim.Length < 1) Then
             OK_Button.Enabled = False
             Dow_btn.Enabled = False
             Month_Btn.Enabled = False
@@ -56,9 +57,9 @@ Public Class New_Language
         LNG1.HS_Long = HS.Text.Replace(":", "&colon")
         LNG1.PRN_Text = PRN.Text.Replace(":", "&colon")
         LNG1.Unused_Text = unused.Text.Replace(":", "&colon")
-        ' A non-blank Lng_Name means the "-- Other --" path. Otherwise the abbreviation is
+        ' Selecting the last item means the "-- Other --" path. Otherwise the abbreviation is
         ' whatever the selection handler left in LNG1.
-        If Lng_Name.Text.Trim.Length > 0 Then
+        If Lang.SelectedIndex = Lang.Items.Count - 1 Then
             'new Language
             LNG1.Full = Lng_Name.Text.Replace(":", "&colon")
             ' The textbox forces lower case, but the stored abbreviation is upper case. The
