@@ -37,7 +37,7 @@ Public Class New_SIG
             End If
         Next
 
-        If SIG_Instr.Text.Trim.Length < 2 Or SIG_Abbrev.Text.Length < 2 Or Already_Defined.Visible Then
+        If SIG_Instr.Text.Trim.Length < 3 Or SIG_Abbrev.Text.Length < 2 Or Already_Defined.Visible Then
             OK_Button.Enabled = False
         End If
 
