@@ -14,7 +14,7 @@ Partial Public Class Secure_Access
     Private Sub PasswordTextBox_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles PasswordTextBox.TextChanged
         ' OK is enabled only when the typed text exactly matches the expected value. Until then
         ' the dialog can only be left by Cancel.
-        If PasswordTextBox.Text = "<ADMIN_PASSWORD>" Then OK.Enabled = True
+        OK.Enabled = (PasswordTextBox.Text = "<ADMIN_PASSWORD>")
     End Sub
 
     Private Sub Admin_Login_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
