@@ -1,7 +1,7 @@
 Imports Xunit
 Imports Common
 
-' Issue 46 mends of SQL_Cls.4, .5, SQL_CLS.8 and .12, run on the code's own databases.
+' Issue 46 mends of SQL_Cls.4, .5, .7, SQL_CLS.8 and .12, run on the code's own databases.
 Public Class G2_Mend_Tests
 
     Private Shared Sub Exec(ByVal Cmn As SQL_Cls, ByVal DB As String, ByVal Sql As String)
@@ -77,6 +77,22 @@ Public Class G2_Mend_Tests
 
         Assert.Equal({"0|0|0"}, Query(Cmn, Cmn.Archive_DataBase,
                      "SELECT (SELECT COUNT(*) FROM HIST_SERIAL), (SELECT COUNT(*) FROM VFA_PAGES), (SELECT COUNT(*) FROM VFA_BLISTER)"))
+    End Sub
+
+    ' The service's move of old history to the archive: a pack page keeps its FILENO as stored, so
+    ' it still matches its printout's FILENAME in the archive.
+    <Fact>
+    Public Sub Archive_Move_Keeps_Page_File_Number()
+        Dim Cmn = New_Common()
+        Assert.Empty(Cmn.Validate_SQlite_Database(Cmn.History_DataBase))
+        Assert.Empty(Cmn.Validate_SQlite_Database(Cmn.Archive_DataBase))
+        Dim Old As String = "2020-01-01 10:00:00.00"
+        Exec(Cmn, Cmn.History_DataBase, "INSERT INTO HISTORY (NAME, FILENAME, LABEL_TYPE, CALL_TSTMP) VALUES ('DOE', 'F1.PDF', 'STD', '" & Old & "')")
+        Exec(Cmn, Cmn.History_DataBase, "INSERT INTO VFA_PAGES (FILENO, PACK_GUID, TSTAMP) VALUES ('F1.PDF', 'P1', '" & Old & "')")
+
+        Cmn.Move_History_To_Archive(185, 0, Cmn.MySQL_Auth.Port)
+
+        Assert.Equal({"F1.PDF"}, Query(Cmn, Cmn.Archive_DataBase, "SELECT T1.FILENO FROM VFA_PAGES T1, HISTORY T2 WHERE T1.FILENO = T2.FILENAME"))
     End Sub
 
     ' Drug Database records a newly added NDC with Sent = False: it does not read as sent, and a
