@@ -110,6 +110,26 @@ Public Class Reprint_Tests
         Rpt.Close()
     End Sub
 
+    ' Job 3: the detailed activity report covers the whole end day, up to midnight.
+    <Fact>
+    Public Sub Activity_Detail_Covers_The_Last_Hour_Of_The_End_Day()
+        TestData.Start()
+        Dim Tstmp As String = Format(Today.AddHours(23).AddMinutes(30), "yyyy-MM-dd HH:mm:ss")
+        TestData.Add_Printout(Tstmp, {})
+        Test_DB.Exec(Reprint_Module.Common.History_DataBase, "INSERT INTO VFA_PAGES (PACK_GUID, TSTAMP, ADD_HDR) VALUES ('P1', '" & Tstmp & "', '0');" &
+            "INSERT INTO VFA_BLISTER (MED_GUID, PACK_GUID) VALUES ('M1', 'P1');" &
+            "INSERT INTO HIST_MEDS (GUID, RX_NO, NDC_NO, DRUG_NAME, CALL_TSTMP) VALUES ('M1', 'RX1', '12345678901', 'ASPIRIN', '" & Tstmp & "')")
+        Dim Rpt = Global.Reprint.My.MyProject.Forms.Activity_Rpt
+        Rpt.Show()
+        Dim Tmr = TestData.Close_Boxes()
+        Rpt.Detailed_Rpt.PerformClick()
+        Tmr.Dispose()
+        Dim Rows = Global.Reprint.My.MyProject.Forms.Chooser.dgv_List.Rows.Cast(Of DataGridViewRow).Select(Function(R) String.Join("|", R.Cells.Cast(Of DataGridViewCell).Take(3).Select(Function(C) If(C.Value, "").ToString))).ToList
+        Assert.Empty(TestData.Boxes)
+        Assert.Contains("|SMITH, JOHN|RX1", Rows)
+        Rpt.Close()
+    End Sub
+
     ' Job 5: an unhandled error is sent to the Zentaza web service (here the stand-in server) as an
     ' UNHANDLED_6.0 task carrying the program, message, method and stack.
     <Fact>
