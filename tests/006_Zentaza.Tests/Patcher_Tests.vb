@@ -72,4 +72,17 @@ Public Class Patcher_Tests
         Assert.Equal("Error with Patching !  Original Files restored.", F.SuccessFul_Update.Text)
         F.Dispose()
     End Sub
+
+    ' A file of the list that is not a patch (name;folder;size) is installed first; when a later patch
+    ' fails, it is restored with the rest.
+    <Fact>
+    Public Sub A_Failed_Patch_Also_Restores_The_Other_Files()
+        File.WriteAllText(Path.Combine(Module1.ProgramDir, "Extra.txt"), "old 3")
+        File.WriteAllText(Path.Combine(Served, "Extra.txt"), "new 3")
+        Dim F As Form1 = Run_Patcher("Extra.txt;PROG;5|" & Serve("RptConfig", "new 2", 1))
+        Assert.Equal("old 3", File.ReadAllText(Path.Combine(Module1.ProgramDir, "Extra.txt")))
+        Assert.Equal("old 2", File.ReadAllText(Path.Combine(Module1.ProgramDir, "RptConfig.exe")))
+        Assert.Equal("Error with Patching !  Original Files restored.", F.SuccessFul_Update.Text)
+        F.Dispose()
+    End Sub
 End Class
