@@ -55,6 +55,9 @@ Public Class Thread_Unhandled
             Unhandled_Events.Add("Successfully Sent Unhandled Data to Server " & Config.Common.Comm_Method)
 
         Catch ex As Exception
+            If Reader IsNot Nothing Then Reader.Close()
+            If DataStream IsNot Nothing Then DataStream.Close()
+            If Response IsNot Nothing Then Response.Close()
             Log_Unhandled("Error :" & ex.Message)
             Unhandled_Events.Add("Error sending Unhandled Data to Server " & Config.Common.Comm_Method & " : " & ex.Message)
             Common.Send_Error(System.Reflection.MethodBase.GetCurrentMethod().Name, Config.Common.Comm_Method, ex.Message)
@@ -63,6 +66,10 @@ Public Class Thread_Unhandled
         ' Every outcome ends here, so the event log is written once the reply is handled.
         Dispose()
 
+    End Sub
+
+    Private Sub Unhandled_Timeout(ByVal State As Object, ByVal TimedOut As Boolean)
+        If TimedOut Then CType(State, WebRequest).Abort()
     End Sub
 
     Public Sub Do_Work_Web_Unhandled() Handles Thread_Web.DoWork
@@ -77,8 +84,8 @@ Public Class Thread_Unhandled
             Request.ContentLength = Byte1.Length
             Request.Method = "POST"
 
-            ' This is 30 seconds. It limits the synchronous GetRequestStream call; it does not
-            ' limit BeginGetResponse.
+            ' This is 30 seconds, for GetRequestStream and, through Unhandled_Timeout, for the
+            ' reply.
             Request.Timeout = 30000
 
             DataStream = Request.GetRequestStream
@@ -86,7 +93,8 @@ Public Class Thread_Unhandled
             DataStream.Close()
             ' The worker returns at once, and Unhandled_Completed disposes this object later, so
             ' nothing here may dispose it on success.
-            Request.BeginGetResponse(AddressOf Unhandled_Completed, AsyncState)
+            Dim Pending As IAsyncResult = Request.BeginGetResponse(AddressOf Unhandled_Completed, AsyncState)
+            Threading.ThreadPool.RegisterWaitForSingleObject(Pending.AsyncWaitHandle, AddressOf Unhandled_Timeout, Request, Request.Timeout, True)
 
         Catch ex As WebException
             Common.Save_Local_Web_Exception(ThreadName, System.Reflection.MethodBase.GetCurrentMethod().Name, ex, Config.Common.Zentaza_Service_URL)
