@@ -52,11 +52,18 @@ Public Class Thread_Unhandled
             RaiseEvent Thread_Completed()
             Unhandled_Events.Add("Successfully Sent Unhandled Data to Server " & Config.Common.Comm_Method)
         Catch ex As Exception
+            If Reader IsNot Nothing Then Reader.Close()
+            If DataStream IsNot Nothing Then DataStream.Close()
+            If Response IsNot Nothing Then Response.Close()
             Log_Unhandled("Error :" & ex.Message)
             Unhandled_Events.Add("Error sending Unhandled Data to Server " & Config.Common.Comm_Method & " : " & ex.Message)
             Common_Module.Common.Send_Error(System.Reflection.MethodInfo.GetCurrentMethod.Name, Config.Common.Comm_Method, ex.Message)
         End Try
         Dispose()
+    End Sub
+
+    Private Sub Unhandled_Timeout(ByVal State As Object, ByVal TimedOut As Boolean)
+        If TimedOut Then CType(State, WebRequest).Abort()
     End Sub
 
 
@@ -78,7 +85,8 @@ Public Class Thread_Unhandled
             DataStream.Close()
             ' No Dispose here on success, because Unhandled_Completed disposes once the response
             ' arrives.
-            Request.BeginGetResponse(New AsyncCallback(AddressOf Unhandled_Completed), AsyncState)
+            Dim Pending As IAsyncResult = Request.BeginGetResponse(New AsyncCallback(AddressOf Unhandled_Completed), AsyncState)
+            Threading.ThreadPool.RegisterWaitForSingleObject(Pending.AsyncWaitHandle, AddressOf Unhandled_Timeout, Request, Request.Timeout, True)
         Catch wex As WebException
             Common_Module.Common.Save_Local_Web_Exception(ThreadName, System.Reflection.MethodInfo.GetCurrentMethod.Name, wex, Config.Common.Zentaza_Service_URL)
             Unhandled_Events.Add("Error sending Unhandled Data to Server " & Config.Common.Comm_Method & " : " & wex.Message)
