@@ -158,11 +158,18 @@ Public Class Thread_Error
             End If
 
         Catch ex As Exception
+            If Reader IsNot Nothing Then Reader.Close()
+            If DataStream IsNot Nothing Then DataStream.Close()
+            If Response IsNot Nothing Then Response.Close()
             Log_Events.Add("Error sending Errors to " & Config.Common.Zentaza_Service_URL & " : " & ex.Message)
         End Try
         ' Runs on the response callback thread. Dispose writes the trace and frees both workers.
         Dispose()
 
+    End Sub
+
+    Private Sub Error_Timeout(ByVal State As Object, ByVal TimedOut As Boolean)
+        If TimedOut Then CType(State, WebRequest).Abort()
     End Sub
 
     Sub Do_Work_Web_Error_WS() Handles Thread_Web.DoWork
@@ -178,13 +185,14 @@ Public Class Thread_Error
             Request.ContentType = "text/xml; charset=utf-8"
             Request.ContentLength = xmitArr.Length
             Request.Method = "POST"
-            ' 30000 ms applies to the synchronous GetRequestStream call. It does not bound
-            ' BeginGetResponse, which is asynchronous.
+            ' 30000 ms applies to the synchronous GetRequestStream call and, through
+            ' Error_Timeout, to the reply.
             Request.Timeout = 30000
             DataStream = Request.GetRequestStream()
             DataStream.Write(xmitArr, 0, xmitArr.Length)
             DataStream.Close()
-            Request.BeginGetResponse(New AsyncCallback(AddressOf Error_Completed), AsyncState)
+            Dim Pending As IAsyncResult = Request.BeginGetResponse(New AsyncCallback(AddressOf Error_Completed), AsyncState)
+            ThreadPool.RegisterWaitForSingleObject(Pending.AsyncWaitHandle, AddressOf Error_Timeout, Request, Request.Timeout, True)
 
 
         Catch ex As Exception
