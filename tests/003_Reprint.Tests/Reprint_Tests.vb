@@ -57,6 +57,42 @@ Public Class Reprint_Tests
         Assert.DoesNotContain(Lines, Function(L) L.Contains("ASPIRIN"))
     End Sub
 
+    ' Job 2, chosen meds of two printouts: unchecking one patient leaves the other's meds to print.
+    <Fact>
+    Public Sub Med_Selection_Keeps_OK_For_The_Patient_Still_Checked()
+        TestData.Start()
+        TestData.Add_Printout("2026-12-10 10:00:00.00", {"M1,ASPIRIN,81 MG,WHITE ROUND,,,,,12345678901"})
+        Test_DB.Exec(Reprint_Module.Common.History_DataBase, "INSERT INTO HISTORY (NAME, DATERANGE, FILENAME, LABEL_TYPE, CALL_TSTMP, CALLER, F_LINE, FACILITY, PAPERTYPE, PAPERSIZE, CONFIG, VERSION, BIRTHDATE) " &
+             "VALUES ('DOE, JANE', '12/01 - 12/07', 'F2.PDF', 'STD', '2026-12-11 10:00:00.00', 'WS1', 'F2,DOE,JANE,,1960-02-02', 'FAC1', 'Blister', 'Letter', 'C1', '', '1960-02-02');" &
+             "INSERT INTO HIST_FILEDATA_ROOT (FILE_SEQ, FILENAME) VALUES (2, 'F2.PDF');" &
+             "INSERT INTO HIST_FILEDATA (SEQ, FILE_SEQ, DATA) VALUES (10, 2, 'F2,DOE,JANE,,1960-02-02');" &
+             "INSERT INTO HIST_FILEDATA (SEQ, FILE_SEQ, DATA) VALUES (11, 2, 'M2,TYLENOL,325 MG,WHITE OVAL,,,,,22345678901')")
+        Reprint_Module.Timer1_Tick(Nothing, Nothing)
+        Global.Reprint.My.MyProject.Forms.Reprint.DataGridView2.SelectAll()
+        Dim OK_Kept As Boolean = False
+        ' A closed dialog is only hidden and raises Shown once, so each test takes a new one.
+        Global.Reprint.My.MyProject.Forms.Med_Selection = Nothing
+        Dim Sel = Global.Reprint.My.MyProject.Forms.Med_Selection
+        Dim Choose As EventHandler = Sub()
+                                         Dim Doe = Sel.TreeView1.Nodes.Cast(Of TreeNode).First(Function(N) N.Text.StartsWith("DOE"))
+                                         Dim Smith = Sel.TreeView1.Nodes.Cast(Of TreeNode).First(Function(N) N.Text.StartsWith("SMITH"))
+                                         Doe.Checked = True
+                                         Smith.Checked = True
+                                         Smith.Checked = False
+                                         OK_Kept = Sel.OK_Button.Enabled
+                                         If OK_Kept Then Sel.OK_Button.PerformClick() Else Sel.Cancel_Button.PerformClick()
+                                     End Sub
+        AddHandler Sel.Shown, Choose
+        Reprint_Module.Printall_Btn_Click(Nothing, Nothing)
+        RemoveHandler Sel.Shown, Choose
+
+        Global.Reprint.My.MyProject.Forms.Med_Selection = Nothing
+        Assert.True(OK_Kept)
+        Dim Lines = TestData.Job_Lines(Global.Common.Non_SQL.DispReprint)
+        Assert.Contains(Lines, Function(L) L.Contains("TYLENOL"))
+        Assert.DoesNotContain(Lines, Function(L) L.Contains("ASPIRIN"))
+    End Sub
+
     ' Job 2, serial number list: a printout whose pack pages carry serials (their FILENO is the
     ' printout's file name) gives the list job: marker, patient line, one header per serial, its meds.
     <Fact>
