@@ -271,6 +271,7 @@ Partial Public Class SQL_Cls : Implements IDisposable
                         System.Threading.Thread.Sleep(3000)
                         ' ServiceController caches Status, so a new instance is made to read the
                         ' current state.
+                        SC.Dispose()
                         SC = New System.ServiceProcess.ServiceController("Zentaza_HL7_Service")
                         If SC.Status = ServiceProcess.ServiceControllerStatus.Running Then
                             Log_HL7_Debug("Service successfully started", 1)
