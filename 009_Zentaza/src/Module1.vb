@@ -302,32 +302,36 @@ Module Module1
             End Try
         Next
 1:      Try
-            Dim ctrl As ServiceProcess.ServiceController = New ServiceProcess.ServiceController("Zentaza_Service")
-            If ctrl.Status.Equals(ServiceProcess.ServiceControllerStatus.Running) Or ctrl.Status.Equals(ServiceProcess.ServiceControllerStatus.StartPending) Then
-                ctrl.Stop()
-            End If
+            Using ctrl As ServiceProcess.ServiceController = New ServiceProcess.ServiceController("Zentaza_Service")
+                If ctrl.Status.Equals(ServiceProcess.ServiceControllerStatus.Running) Or ctrl.Status.Equals(ServiceProcess.ServiceControllerStatus.StartPending) Then
+                    ctrl.Stop()
+                End If
+            End Using
         Catch ex As Exception
             Try
-                Dim ctrl1 As ServiceProcess.ServiceController = New ServiceProcess.ServiceController("ZentazaService")
-                If ctrl1.Status.Equals(ServiceProcess.ServiceControllerStatus.Running) Or ctrl1.Status.Equals(ServiceProcess.ServiceControllerStatus.StartPending) Then
-                    ctrl1.Stop()
-                End If
+                Using ctrl1 As ServiceProcess.ServiceController = New ServiceProcess.ServiceController("ZentazaService")
+                    If ctrl1.Status.Equals(ServiceProcess.ServiceControllerStatus.Running) Or ctrl1.Status.Equals(ServiceProcess.ServiceControllerStatus.StartPending) Then
+                        ctrl1.Stop()
+                    End If
+                End Using
             Catch ex1 As Exception
             End Try
         End Try
 2:      Try
-            Dim ctrl As ServiceProcess.ServiceController = New ServiceProcess.ServiceController("Zentaza_HL7_Service")
-            If ctrl.Status.Equals(ServiceProcess.ServiceControllerStatus.Running) Or ctrl.Status.Equals(ServiceProcess.ServiceControllerStatus.StartPending) Then
-                ctrl.Stop()
-            End If
+            Using ctrl As ServiceProcess.ServiceController = New ServiceProcess.ServiceController("Zentaza_HL7_Service")
+                If ctrl.Status.Equals(ServiceProcess.ServiceControllerStatus.Running) Or ctrl.Status.Equals(ServiceProcess.ServiceControllerStatus.StartPending) Then
+                    ctrl.Stop()
+                End If
+            End Using
         Catch ex As Exception
 
         End Try
 3:      Try
-            Dim ctrl As ServiceProcess.ServiceController = New ServiceProcess.ServiceController("Zentaza_HL7_Socket_Listener")
-            If ctrl.Status.Equals(ServiceProcess.ServiceControllerStatus.Running) Or ctrl.Status.Equals(ServiceProcess.ServiceControllerStatus.StartPending) Then
-                ctrl.Stop()
-            End If
+            Using ctrl As ServiceProcess.ServiceController = New ServiceProcess.ServiceController("Zentaza_HL7_Socket_Listener")
+                If ctrl.Status.Equals(ServiceProcess.ServiceControllerStatus.Running) Or ctrl.Status.Equals(ServiceProcess.ServiceControllerStatus.StartPending) Then
+                    ctrl.Stop()
+                End If
+            End Using
         Catch ex As Exception
 
         End Try
