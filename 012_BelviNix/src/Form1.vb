@@ -275,6 +275,7 @@ Public Class Form1
       End If
     Catch ex As Exception
     End Try
+    If currentMyZentazaService IsNot Nothing Then currentMyZentazaService.Dispose()
     If My.Computer.FileSystem.FileExists(ProgramDir & "\DispBatch.exe") OrElse My.Computer.FileSystem.FileExists(ProgramDir2 & "\DispBatch.exe") OrElse Get_Version_from_Register().Trim.Length > 0 Then
       Zentaza_Installer_Process.StartInfo.FileName = "msiexec.exe"
       ' This is the same product code whose uninstall key Get_Version_from_Register reads. /qn
@@ -333,6 +334,7 @@ Public Class Form1
     Catch ex As Exception
       Uninstall_package = False
     End Try
+    If currentMyZentazaService IsNot Nothing Then currentMyZentazaService.Dispose()
     Zentaza_Installer_Process.Dispose()
   End Function
   Sub Kill_Zentaza()
