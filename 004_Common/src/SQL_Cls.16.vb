@@ -133,13 +133,13 @@ Partial Public Class SQL_Cls
                 ' column shifts every later index.
                 Med_Struc.IDNO = Sql_Cons.Rdr.Item(0)
                 Med_Struc.Med_No = Sql_Cons.Rdr.Item(1)
-                ' CR/LF pairs are flattened to spaces so each field stays on one line.
-                Med_Struc.RXNO = Sql_Cons.Rdr.Item(2).Replace(vbCrLf, " ").Replace(vbCrLf, " ")
+                ' Line breaks, paired or lone, are flattened to spaces so each field stays on one line.
+                Med_Struc.RXNO = Sql_Cons.Rdr.Item(2).Replace(vbCrLf, " ").Replace(vbCr, " ").Replace(vbLf, " ")
                 Med_Struc.NDC = Sql_Cons.Rdr.Item(3)
-                Med_Struc.NAME = Sql_Cons.Rdr.Item(4).Replace(vbCrLf, " ").Replace(vbCrLf, " ")
-                Med_Struc.DESCRIPTION = Sql_Cons.Rdr.Item(5).Replace(vbCrLf, " ").Replace(vbCrLf, " ")
-                Med_Struc.MANUFACTURER = Sql_Cons.Rdr.Item(6).Replace(vbCrLf, " ").Replace(vbCrLf, " ")
-                Med_Struc.PRESCRIBER = Sql_Cons.Rdr.Item(7).Replace(vbCrLf, " ").Replace(vbCrLf, " ")
+                Med_Struc.NAME = Sql_Cons.Rdr.Item(4).Replace(vbCrLf, " ").Replace(vbCr, " ").Replace(vbLf, " ")
+                Med_Struc.DESCRIPTION = Sql_Cons.Rdr.Item(5).Replace(vbCrLf, " ").Replace(vbCr, " ").Replace(vbLf, " ")
+                Med_Struc.MANUFACTURER = Sql_Cons.Rdr.Item(6).Replace(vbCrLf, " ").Replace(vbCr, " ").Replace(vbLf, " ")
+                Med_Struc.PRESCRIBER = Sql_Cons.Rdr.Item(7).Replace(vbCrLf, " ").Replace(vbCr, " ").Replace(vbLf, " ")
 
                 Try
                     Med_Struc.REFILLS = Sql_Cons.Rdr.Item(8).ToString
@@ -149,25 +149,25 @@ Partial Public Class SQL_Cls
                 End Try
             End If
 
-            Med_Struc.INSTRUCTIONS = Sql_Cons.Rdr.Item(9).Replace(vbCrLf, " ").Replace(vbCrLf, " ")
+            Med_Struc.INSTRUCTIONS = Sql_Cons.Rdr.Item(9).Replace(vbCrLf, " ").Replace(vbCr, " ").Replace(vbLf, " ")
             Med_Struc.INTAKE_Code = Sql_Cons.Rdr.Item(10)
             Med_Struc.DRUG_FORM = Sql_Cons.Rdr.Item(11)
-            Med_Struc.Side_Effects = Sql_Cons.Rdr.Item(12).Replace(vbCrLf, " ").Replace(vbCrLf, " ")
+            Med_Struc.Side_Effects = Sql_Cons.Rdr.Item(12).Replace(vbCrLf, " ").Replace(vbCr, " ").Replace(vbLf, " ")
             Med_Struc.PRN_QTY = Sql_Cons.Rdr.Item(13)
             Med_Struc.ON_HOLD = Sql_Cons.Rdr.Item(14)
             Med_Struc.HOLD_DATE = Cmn_NonSQL.Return_Date(Sql_Cons.Rdr.Item(15))
-            Med_Struc.BRAND_NAME = Sql_Cons.Rdr.Item(16).Replace(vbCrLf, " ").Replace(vbCrLf, " ")
-            Med_Struc.IMPRINT = Sql_Cons.Rdr.Item(17).Replace(vbCrLf, " ").Replace(vbCrLf, " ")
+            Med_Struc.BRAND_NAME = Sql_Cons.Rdr.Item(16).Replace(vbCrLf, " ").Replace(vbCr, " ").Replace(vbLf, " ")
+            Med_Struc.IMPRINT = Sql_Cons.Rdr.Item(17).Replace(vbCrLf, " ").Replace(vbCr, " ").Replace(vbLf, " ")
             Med_Struc.AM_RECEIVED = Sql_Cons.Rdr.Item(18)
             Med_Struc.PM_RECEIVED = Sql_Cons.Rdr.Item(19)
             Med_Struc.SP_RECEIVED = Sql_Cons.Rdr.Item(20)
             Med_Struc.HS_RECEIVED = Sql_Cons.Rdr.Item(21)
             Med_Struc.START_DATE = Cmn_NonSQL.Return_Date(Sql_Cons.Rdr.Item(22))
             Med_Struc.END_DATE = Cmn_NonSQL.Return_Date(Sql_Cons.Rdr.Item(23))
-            Med_Struc.MAIN_INDICATION = Sql_Cons.Rdr.Item(24).Replace(vbCrLf, " ").Replace(vbCrLf, " ")
-            Med_Struc.RX_NOTE = Sql_Cons.Rdr.Item(25).Replace(vbCrLf, " ").Replace(vbCrLf, " ")
+            Med_Struc.MAIN_INDICATION = Sql_Cons.Rdr.Item(24).Replace(vbCrLf, " ").Replace(vbCr, " ").Replace(vbLf, " ")
+            Med_Struc.RX_NOTE = Sql_Cons.Rdr.Item(25).Replace(vbCrLf, " ").Replace(vbCr, " ").Replace(vbLf, " ")
             Med_Struc.SPC_PROCESS = Sql_Cons.Rdr.Item(26)
-            Med_Struc.GENERIC = Sql_Cons.Rdr.Item(27).Replace(vbCrLf, " ").Replace(vbCrLf, " ")
+            Med_Struc.GENERIC = Sql_Cons.Rdr.Item(27).Replace(vbCrLf, " ").Replace(vbCr, " ").Replace(vbLf, " ")
             Med_Struc.PROFILE_ONLY = Sql_Cons.Rdr.Item(28)
             Med_Struc.Manual_Input = Sql_Cons.Rdr.Item(29).ToString
             ' The HOA values are cleared rather than read, so indexes 30 to 33 are skipped.
@@ -176,15 +176,15 @@ Partial Public Class SQL_Cls
             Med_Struc.SP_HOA = ""
             Med_Struc.HS_HOA = ""
             Med_Struc.Orig_Rx_Date = Cmn_NonSQL.Return_Date(Sql_Cons.Rdr.Item(34))
-            Med_Struc.Cautionary_Statement = Sql_Cons.Rdr.Item(35).Replace(vbCrLf, " ").Replace(vbCrLf, " ")
+            Med_Struc.Cautionary_Statement = Sql_Cons.Rdr.Item(35).Replace(vbCrLf, " ").Replace(vbCr, " ").Replace(vbLf, " ")
             Med_Struc.Presc_ID = Sql_Cons.Rdr.Item(36)
             ' PRESCRIBER is selected twice; this trimmed read overwrites the value set from index
             ' 7.
-            Med_Struc.PRESCRIBER = Sql_Cons.Rdr.Item(37).ToString.Trim.Replace(vbCrLf, " ").Replace(vbCrLf, " ")
-            Med_Struc.Lng_Instr = Sql_Cons.Rdr.Item(38).ToString.Trim.Replace(vbCrLf, " ").Replace(vbCrLf, " ")
-            Med_Struc.Custom1 = Sql_Cons.Rdr.Item(39).ToString.Trim.Replace(vbCrLf, " ").Replace(vbCrLf, " ")
-            Med_Struc.Custom2 = Sql_Cons.Rdr.Item(40).ToString.Trim.Replace(vbCrLf, " ").Replace(vbCrLf, " ")
-            Med_Struc.Custom3 = Sql_Cons.Rdr.Item(41).ToString.Trim.Replace(vbCrLf, " ").Replace(vbCrLf, " ")
+            Med_Struc.PRESCRIBER = Sql_Cons.Rdr.Item(37).ToString.Trim.Replace(vbCrLf, " ").Replace(vbCr, " ").Replace(vbLf, " ")
+            Med_Struc.Lng_Instr = Sql_Cons.Rdr.Item(38).ToString.Trim.Replace(vbCrLf, " ").Replace(vbCr, " ").Replace(vbLf, " ")
+            Med_Struc.Custom1 = Sql_Cons.Rdr.Item(39).ToString.Trim.Replace(vbCrLf, " ").Replace(vbCr, " ").Replace(vbLf, " ")
+            Med_Struc.Custom2 = Sql_Cons.Rdr.Item(40).ToString.Trim.Replace(vbCrLf, " ").Replace(vbCr, " ").Replace(vbLf, " ")
+            Med_Struc.Custom3 = Sql_Cons.Rdr.Item(41).ToString.Trim.Replace(vbCrLf, " ").Replace(vbCr, " ").Replace(vbLf, " ")
             Med_Struc.Treatment = Sql_Cons.Rdr.Item(42).ToString.Trim
 
             If Sql_Cons.Rdr IsNot Nothing Then Sql_Cons.Rdr.Close()
