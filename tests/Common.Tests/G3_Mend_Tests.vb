@@ -61,4 +61,32 @@ Public Class G3_Mend_Tests
         Assert.Equal("TAKE ONE DAILY", Merged.INSTRUCTIONS)
     End Sub
 
+    ' 003's serial list (old format) for a patient's printout filled twice with the same PRN med:
+    ' each fill writes its own F, HDR and M lines once, with that fill's serial.
+    <Fact>
+    Public Sub Serial_List_Writes_Each_PRN_Fill_Once()
+        TestData.New_DataDir(True)
+        Dim Cmn As New SQL_Cls(Nothing)
+        Cmn.Validate_SQlite_Database(Cmn.History_DataBase)
+        Cmn.Validate_SQlite_Database(Cmn.Drug_DataBase)
+        For Each Fill In {"1", "2"}
+            Dim Tstmp As String = "2026-12-0" & Fill & " 10:00:00.00"
+            Exec(Cmn, Cmn.History_DataBase, "INSERT INTO HISTORY (NAME, LABEL_TYPE, FILENAME, F_LINE, FACILITY, CALL_TSTMP) VALUES ('SMITH, JOHN', 'PRN', 'F1.PDF', 'F1,SMITH,JOHN', 'FAC1', '" & Tstmp & "')")
+            Exec(Cmn, Cmn.History_DataBase, "INSERT INTO HIST_SERIAL (CALL_TSTMP, SERIAL, SHEET_NO) VALUES ('" & Tstmp & "', 'S" & Fill & "', 1)")
+            Exec(Cmn, Cmn.History_DataBase, "INSERT INTO HIST_DETAIL (CALL_TSTMP, DATERANGE, SERIAL, PRN_DRUG_NAME, PRN_NB_CELLS) VALUES ('" & Tstmp & "', 'As Needed', 'S" & Fill & "', 'ASPIRIN', 7)")
+            Exec(Cmn, Cmn.History_DataBase, "INSERT INTO HIST_SOFTFILE (CALL_TSTAMP, LINE, SEQ) VALUES ('" & Tstmp & "', 'F1,SMITH,JOHN', 1), ('" & Tstmp & "', 'M1,ASPIRIN,TAB,81 MG', 2)")
+        Next
+        Dim Entry As New SQL_Cls.SNList_Data_Struc
+        Entry.Patient = "SMITH, JOHN"
+        Entry.PRTFile = "F1.PDF"
+        Dim Output As String = IO.Path.Combine(SQL_Cls.DataDir, "SNLIST.TXT")
+
+        Assert.True(Cmn.SNList_File_Generate_Old(New List(Of SQL_Cls.SNList_Data_Struc) From {Entry}, Output, Cmn.History_DataBase))
+
+        Dim Lines = New Non_SQL().AES_Decrypt(IO.File.ReadAllText(Output)).Split({vbCrLf}, StringSplitOptions.None)
+        Assert.Equal({"HDR:### SMITH, JOHN### PRN### FAC1### S1 ### 7### M1,ASPIRIN,TAB,81 MG", "HDR:### SMITH, JOHN### PRN### FAC1### S2 ### 7### M1,ASPIRIN,TAB,81 MG"},
+                     Lines.Where(Function(L) L.StartsWith("HDR")))
+        Assert.Equal(2, Lines.Count(Function(L) L.StartsWith("M1")))
+    End Sub
+
 End Class
