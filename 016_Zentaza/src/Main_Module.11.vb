@@ -230,14 +230,17 @@ Partial Module Main_Module
         If sender.SelectedIndex = e.Index Then
             br = New SolidBrush(Color.Tan)
             g.FillRectangle(br, e.Bounds)
+            br.Dispose()
             br = New SolidBrush(tp.ForeColor)
             g.DrawString(strTitle, sender.Font, br, CR, sf)
         Else
             br = New SolidBrush(Color.White)
             g.FillRectangle(br, e.Bounds)
+            br.Dispose()
             br = New SolidBrush(tp.ForeColor)
             g.DrawString(strTitle, sender.Font, br, r, sf)
         End If
+        br.Dispose()
 
     End Sub
 
