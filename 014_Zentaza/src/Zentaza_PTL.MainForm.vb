@@ -157,6 +157,7 @@ Partial Public Class Form1
         'Turn on the inactivity logoff
         If Config.Common.Security_Auto_Logoff > 0 Then
             Auto_Logoff_Timer.Enabled = True
+            RemoveHandler Auto_Logoff_Timer.Elapsed, AddressOf Auto_Logoff_Timer_Tick
             AddHandler Auto_Logoff_Timer.Elapsed, AddressOf Auto_Logoff_Timer_Tick
             pUserProfile = usrProfile.Validate_Authentification("LOGON", Config.Common.Machine_GUID)
             Set_All_change_Handlers(Me, AddressOf Main_Info_Changed, AddressOf Main_Info_Changed,
