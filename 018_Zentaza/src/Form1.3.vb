@@ -81,6 +81,7 @@ Partial Public Class Form1
             ' Elapsed is raised on this window's thread, so Auto_Logoff is made and shown there.
             Auto_Logoff_Timer.SynchronizingObject = Me
             Auto_Logoff_Timer.Enabled = True
+            RemoveHandler Auto_Logoff_Timer.Elapsed, AddressOf Auto_Logoff_Timer_Tick
             AddHandler Auto_Logoff_Timer.Elapsed, AddressOf Auto_Logoff_Timer_Tick
             pUserProfile = usrProfile.Validate_Authentification("LOGON")
 
