@@ -662,19 +662,21 @@ Public Class Form1
         Next
         'Stop the main Zentaza Service
         Try
-            Dim srvController As New ServiceController("Zentaza_Service")
-            If (srvController.Status.Equals(ServiceProcess.ServiceControllerStatus.Running) Or srvController.Status.Equals(ServiceProcess.ServiceControllerStatus.StartPending)) Then
-                srvController.Stop()
-                srvController.WaitForStatus(ServiceProcess.ServiceControllerStatus.Stopped)
-            End If
-
-        Catch ex As Exception
-            Try
-                Dim srvController As New ServiceController("ZentazaService")
+            Using srvController As New ServiceController("Zentaza_Service")
                 If (srvController.Status.Equals(ServiceProcess.ServiceControllerStatus.Running) Or srvController.Status.Equals(ServiceProcess.ServiceControllerStatus.StartPending)) Then
                     srvController.Stop()
                     srvController.WaitForStatus(ServiceProcess.ServiceControllerStatus.Stopped)
                 End If
+            End Using
+
+        Catch ex As Exception
+            Try
+                Using srvController As New ServiceController("ZentazaService")
+                    If (srvController.Status.Equals(ServiceProcess.ServiceControllerStatus.Running) Or srvController.Status.Equals(ServiceProcess.ServiceControllerStatus.StartPending)) Then
+                        srvController.Stop()
+                        srvController.WaitForStatus(ServiceProcess.ServiceControllerStatus.Stopped)
+                    End If
+                End Using
 
             Catch ex3 As Exception
             End Try
@@ -682,22 +684,24 @@ Public Class Form1
 
         'Stop Zentaza HL7 Service
         Try
-            Dim srvController As New ServiceController("Zentaza_HL7_Service")
-            If (srvController.Status.Equals(ServiceProcess.ServiceControllerStatus.Running) Or srvController.Status.Equals(ServiceProcess.ServiceControllerStatus.StartPending)) Then
-                srvController.Stop()
-                srvController.WaitForStatus(ServiceProcess.ServiceControllerStatus.Stopped)
-            End If
+            Using srvController As New ServiceController("Zentaza_HL7_Service")
+                If (srvController.Status.Equals(ServiceProcess.ServiceControllerStatus.Running) Or srvController.Status.Equals(ServiceProcess.ServiceControllerStatus.StartPending)) Then
+                    srvController.Stop()
+                    srvController.WaitForStatus(ServiceProcess.ServiceControllerStatus.Stopped)
+                End If
+            End Using
 
         Catch ex2 As Exception
         End Try
 
         'Stop Zentaza HL7 socket Listener Service
         Try
-            Dim srvController As New ServiceController("Zentaza_HL7_Socket_Listener")
-            If (srvController.Status.Equals(ServiceProcess.ServiceControllerStatus.Running) Or srvController.Status.Equals(ServiceProcess.ServiceControllerStatus.StartPending)) Then
-                srvController.Stop()
-                srvController.WaitForStatus(ServiceProcess.ServiceControllerStatus.Stopped)
-            End If
+            Using srvController As New ServiceController("Zentaza_HL7_Socket_Listener")
+                If (srvController.Status.Equals(ServiceProcess.ServiceControllerStatus.Running) Or srvController.Status.Equals(ServiceProcess.ServiceControllerStatus.StartPending)) Then
+                    srvController.Stop()
+                    srvController.WaitForStatus(ServiceProcess.ServiceControllerStatus.Stopped)
+                End If
+            End Using
 
         Catch ex2 As Exception
         End Try
