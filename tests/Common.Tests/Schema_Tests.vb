@@ -4,28 +4,6 @@ Imports Common
 ' The shipped DISPDDL definitions through the code's own schema path (017/009 DB_Update_Only).
 Public Class Schema_Tests
 
-    Private Shared Sub Exec(ByVal Cmn As SQL_Cls, ByVal DB As String, ByVal Sql As String)
-        Dim Cnx As New SQL_Cls.SQL_Connectors(1)
-        Assert.True(Cmn.OpenConnection2(Cnx.Conn, DB, False, True))
-        Cnx.Cmd.CommandText = Sql
-        Cnx.Cmd.ExecuteNonQuery()
-        Cnx.Dispose()
-    End Sub
-
-    Private Shared Function Query(ByVal Cmn As SQL_Cls, ByVal DB As String, ByVal Sql As String) As List(Of String)
-        Dim Cnx As New SQL_Cls.SQL_Connectors(1)
-        Dim Rows As New List(Of String)
-        Assert.True(Cmn.OpenConnection2(Cnx.Conn, DB, False, True))
-        Cnx.Cmd.CommandText = Sql
-        Cnx.Rdr = Cnx.Cmd.ExecuteReader
-        While Cnx.Rdr.Read
-            Rows.Add(Cnx.Rdr(0).ToString & If(Cnx.Rdr.FieldCount > 1, "." & Cnx.Rdr(1).ToString, ""))
-        End While
-        Cnx.Rdr.Close()
-        Cnx.Dispose()
-        Return Rows
-    End Function
-
     ' 017's DB update on an empty DataDir: every database and table DDL_DEF lists is created
     ' (STDSETS and the downloaded MASTER_DRUG are data no validation names), patients are mirrored into
     ' DISPRESTORE, MEDS gets its key and CFG_MGR its main configuration.
@@ -40,13 +18,13 @@ Public Class Schema_Tests
         Next
         Assert.Empty(Errors)
 
-        Dim Defined = Query(Cmn, Cmn.DDL_DataBase, "SELECT DISTINCT DB_NAME, TB_NAME FROM DDL_DEF WHERE DB_NAME NOT IN ('STDSETS', 'MASTER_DRUG')")
+        Dim Defined = TestData.Query(Cmn, Cmn.DDL_DataBase, "SELECT DISTINCT DB_NAME, TB_NAME FROM DDL_DEF WHERE DB_NAME NOT IN ('STDSETS', 'MASTER_DRUG')")
         Assert.True(Defined.Count > 60)
         Assert.Empty(Defined.Where(Function(T) Not Cmn.SQLite_Table_Exists(T.Split("."c)(0), T.Split("."c)(1))))
         Assert.True(Cmn.SQLite_Table_Exists("DISPRESTORE", "PATIENT"))
-        Assert.Equal({"0.MAIN CONFIG"}, Query(Cmn, Cmn.Config_DataBase, "SELECT CONFIG_NO, NAME FROM CFG_MGR"))
+        Assert.Equal({"0.MAIN CONFIG"}, TestData.Query(Cmn, Cmn.Config_DataBase, "SELECT CONFIG_NO, NAME FROM CFG_MGR"))
 
-        Assert.Equal({"MEDS.1"}, Query(Cmn, Cmn.Manual_Interface_DataBase,
+        Assert.Equal({"MEDS.1"}, TestData.Query(Cmn, Cmn.Manual_Interface_DataBase,
                      "SELECT name, instr(sql, 'PRIMARY KEY (IDNO,PILL_NO)') > 0 FROM sqlite_master WHERE name = 'MEDS'"))
     End Sub
 
@@ -56,14 +34,14 @@ Public Class Schema_Tests
     Public Sub DB_Update_Applies_Renames_Added_Columns_And_Drops()
         TestData.New_DataDir(True)
         Dim Cmn As New SQL_Cls(Nothing)
-        Exec(Cmn, Cmn.Error_DataBase, "CREATE TABLE WEB_ERROR (THREAD VARCHAR(100), METHOD VARCHAR(100), ARGS VARCHAR(500))")
-        Exec(Cmn, Cmn.Error_DataBase, "INSERT INTO WEB_ERROR VALUES ('Main', 'Load', 'Boom')")
-        Exec(Cmn, Cmn.Error_DataBase, "CREATE TABLE OLD_ERRORS (MSG VARCHAR(100))")
-        Exec(Cmn, Cmn.DDL_DataBase, "INSERT INTO COLNAME_CHG (DB_NAME, TB_NAME, OLD_COL_NAME, NEW_COL_NAME) VALUES ('DISPERR','WEB_ERROR','ARGS','ARG')")
-        Exec(Cmn, Cmn.DDL_DataBase, "INSERT INTO DROPTB (DB_NAME, TB_NAME) VALUES ('DISPERR','OLD_ERRORS')")
+        TestData.Exec(Cmn, Cmn.Error_DataBase, "CREATE TABLE WEB_ERROR (THREAD VARCHAR(100), METHOD VARCHAR(100), ARGS VARCHAR(500))")
+        TestData.Exec(Cmn, Cmn.Error_DataBase, "INSERT INTO WEB_ERROR VALUES ('Main', 'Load', 'Boom')")
+        TestData.Exec(Cmn, Cmn.Error_DataBase, "CREATE TABLE OLD_ERRORS (MSG VARCHAR(100))")
+        TestData.Exec(Cmn, Cmn.DDL_DataBase, "INSERT INTO COLNAME_CHG (DB_NAME, TB_NAME, OLD_COL_NAME, NEW_COL_NAME) VALUES ('DISPERR','WEB_ERROR','ARGS','ARG')")
+        TestData.Exec(Cmn, Cmn.DDL_DataBase, "INSERT INTO DROPTB (DB_NAME, TB_NAME) VALUES ('DISPERR','OLD_ERRORS')")
 
         Assert.Empty(Cmn.Validate_SQlite_Database(Cmn.Error_DataBase))
-        Assert.Equal({"Boom.0"}, Query(Cmn, Cmn.Error_DataBase, "SELECT ARG, CNT FROM WEB_ERROR"))
+        Assert.Equal({"Boom.0"}, TestData.Query(Cmn, Cmn.Error_DataBase, "SELECT ARG, CNT FROM WEB_ERROR"))
         Assert.True(Cmn.DBMS_DB_Field_Exist(Cmn.Error_DataBase, "WEB_ERROR", "TO_TSTMP"))
         Assert.True(Cmn.SQLite_Table_Exists(Cmn.Error_DataBase, "OTH_ERROR"))
 

@@ -20,4 +20,28 @@ Public Class TestData
         End If
         Return Dir
     End Function
+
+    ' Runs one statement on DB.
+    Public Shared Sub Exec(ByVal Cmn As Common.SQL_Cls, ByVal DB As String, ByVal Sql As String)
+        Dim Cnx As New Common.SQL_Cls.SQL_Connectors(1)
+        Assert.True(Cmn.OpenConnection2(Cnx.Conn, DB, False, True))
+        Cnx.Cmd.CommandText = Sql
+        Cnx.Cmd.ExecuteNonQuery()
+        Cnx.Dispose()
+    End Sub
+
+    ' The rows of a query, each row's columns joined by ".".
+    Public Shared Function Query(ByVal Cmn As Common.SQL_Cls, ByVal DB As String, ByVal Sql As String) As List(Of String)
+        Dim Cnx As New Common.SQL_Cls.SQL_Connectors(1)
+        Dim Rows As New List(Of String)
+        Assert.True(Cmn.OpenConnection2(Cnx.Conn, DB, False, True))
+        Cnx.Cmd.CommandText = Sql
+        Cnx.Rdr = Cnx.Cmd.ExecuteReader
+        While Cnx.Rdr.Read
+            Rows.Add(String.Join(".", Enumerable.Range(0, Cnx.Rdr.FieldCount).Select(Function(i) Cnx.Rdr(i).ToString)))
+        End While
+        Cnx.Rdr.Close()
+        Cnx.Dispose()
+        Return Rows
+    End Function
 End Class

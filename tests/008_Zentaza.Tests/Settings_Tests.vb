@@ -4,9 +4,9 @@ Imports Zentaza
 Imports Zentaza.My
 Imports System.Windows.Forms
 
-' Mends of issue 46 in TelbeTo (group g7), each shown on the job it belongs to, started as
+' Facility settings, intake icons and the report mail of TelbeTo, each on its own job, started as
 ' Config_Tests starts it.
-Public Class G7_Mend_Tests
+Public Class Settings_Tests
 
     Private Shared ReadOnly Property F As Form1
         Get

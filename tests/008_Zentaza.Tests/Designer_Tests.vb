@@ -6,7 +6,7 @@ Imports System.Windows.Forms
 ' Job 15, the label designer (CS_Maker), started as Config_Tests starts it: it opens with an intake-time
 ' icon whose file is gone, its editor follows the field chosen, and its grid buttons work at the ends
 ' of a grid.
-Public Class G6_Mend_Tests
+Public Class Designer_Tests
 
     ' An icon chosen from a file that was later moved: the designer opens with the built-in icon.
     <Fact>
