@@ -142,19 +142,7 @@ Partial Public Class Non_SQL
 		If fullName.Contains(",") Then
 			Dim splitName() As String = fullName.Split(","c)
 			If splitName.Length = 2 Then
-				Dim lastPart = splitName(0).Trim()
-				Dim firstMiddlePart As String = splitName(1).Trim()
-
-				parts.LastName = CapitalizeEach(lastPart)
-
-				Dim firstMiddle() As String = firstMiddlePart.Split(" "c)
-				parts.FirstName = Capitalize(firstMiddle(0))
-				If parts.FirstName.Length = 1 Then parts.FirstName &= "."
-				If firstMiddle.Length > 1 Then
-					parts.MiddleNames = String.Join(" ", firstMiddle.Skip(1).Select(Function(p) Capitalize(p)))
-					parts.MiddleInitials = String.Join(" ", firstMiddle.Skip(1).Select(Function(p) p(0) & ".")).Replace(
-						"..", ".")
-				End If
+				SetLastFirstMiddle(parts, splitName(0).Trim(), splitName(1).Trim())
 
 				Return FinalizeNameParts(parts)
 			ElseIf splitName.Length > 2 Then
@@ -214,15 +202,7 @@ Partial Public Class Non_SQL
 
 
 				ElseIf segments.Count = 2 Then
-					parts.LastName = CapitalizeEach(segments(0))
-					Dim firstMiddleSeg() As String = segments(1).Split(" "c)
-					parts.FirstName = Capitalize(firstMiddleSeg(0))
-					If parts.FirstName.Length = 1 Then parts.FirstName &= "."
-					If firstMiddleSeg.Length > 1 Then
-						parts.MiddleNames = String.Join(" ", firstMiddleSeg.Skip(1).Select(Function(p) Capitalize(p)))
-						parts.MiddleInitials = String.Join(" ", firstMiddleSeg.Skip(1).Select(Function(p) p(0) & ".")).Replace(
-							"..", ".")
-					End If
+					SetLastFirstMiddle(parts, segments(0), segments(1))
 				Else
 					parts.FirstName = CapitalizeEach(input)
 				End If
@@ -313,6 +293,20 @@ Partial Public Class Non_SQL
 		End If
 
 	End Function
+
+	' "Last, First Middle": the last name, then the first and middle names of the part after the comma.
+	Private Sub SetLastFirstMiddle(parts As NameParts, lastPart As String, firstMiddlePart As String)
+		parts.LastName = CapitalizeEach(lastPart)
+
+		Dim firstMiddle() As String = firstMiddlePart.Split(" "c)
+		parts.FirstName = Capitalize(firstMiddle(0))
+		If parts.FirstName.Length = 1 Then parts.FirstName &= "."
+		If firstMiddle.Length > 1 Then
+			parts.MiddleNames = String.Join(" ", firstMiddle.Skip(1).Select(Function(p) Capitalize(p)))
+			parts.MiddleInitials = String.Join(" ", firstMiddle.Skip(1).Select(Function(p) p(0) & ".")).Replace(
+				"..", ".")
+		End If
+	End Sub
 
 	Private Function FinalizeNameParts(parts As NameParts) As NameParts
 		'Capitalization: ' Calls CapitalizeEach; fixes double periods; capitalizes middle initial.

@@ -14,8 +14,9 @@ Public Class More_Tests
         End Get
     End Property
 
-    ' Answers (Yes or OK) every message box that the code opens while Act runs and returns their texts.
-    Private Shared Function Messages(ByVal Act As Action) As List(Of String)
+    ' Answers (Yes or OK) every message box that the code opens while Act runs, and until Done holds
+    ' when it is given, and returns their texts.
+    Friend Shared Function Messages(ByVal Act As Action, Optional ByVal Done As Func(Of List(Of String), Boolean) = Nothing) As List(Of String)
         Dim Seen As New List(Of String)
         Dim T As New Timer With {.Interval = 50}
         AddHandler T.Tick, Sub()
@@ -31,6 +32,7 @@ Public Class More_Tests
         T.Start()
         Try
             Act()
+            If Done IsNot Nothing Then Mail_Tests.Wait_For(Function() Done(Seen))
         Finally
             T.Stop()
         End Try

@@ -14,30 +14,6 @@ Public Class Settings_Tests
         End Get
     End Property
 
-    ' Answers (OK) every message box that opens while Act runs and until Done holds, and returns their texts.
-    Private Shared Function Messages(ByVal Act As Action, ByVal Done As Func(Of List(Of String), Boolean)) As List(Of String)
-        Dim Seen As New List(Of String)
-        Dim T As New Timer With {.Interval = 50}
-        AddHandler T.Tick, Sub()
-                               For Each Frm As Form In Application.OpenForms.Cast(Of Form).ToList
-                                   Dim Fld = Frm.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                                   If Fld Is Nothing OrElse Not Frm.Visible Then Continue For
-                                   Dim Btn = Frm.Controls.OfType(Of Button).FirstOrDefault(Function(B) B.Text.Replace("&", "") = "OK")
-                                   If Btn Is Nothing Then Continue For
-                                   Seen.Add(CStr(Fld.GetValue(Frm)))
-                                   Btn.PerformClick()
-                               Next
-                           End Sub
-        T.Start()
-        Try
-            Act()
-            Mail_Tests.Wait_For(Function() Done(Seen))
-        Finally
-            T.Stop()
-        End Try
-        Return Seen
-    End Function
-
     ' Switching between two facilities shows each with its own settings: the fields of the one shown
     ' before are not saved into the one being loaded.
     <Fact>
@@ -120,7 +96,7 @@ Public Class Settings_Tests
                                            Sel.email.Text = "ops@pharmacy.example"
                                            Sel.OK_Button.PerformClick()
                                        End Sub)
-            Dim Told = Messages(Sub() Config_Tests.Click(Rpt.Btn_Email), Function(Seen) Seen.Any(Function(M) M.StartsWith("Report not sent")))
+            Dim Told = More_Tests.Messages(Sub() Config_Tests.Click(Rpt.Btn_Email), Function(Seen) Seen.Any(Function(M) M.StartsWith("Report not sent")))
             Rpt.Close()
             Assert.Contains(Told, Function(M) M.StartsWith("Report not sent"))
             Assert.DoesNotContain("Report Sent", Told)

@@ -125,8 +125,7 @@ Public Class Data_Tests
     ' keeps that role, and a built-in user's link to a renumbered role follows the role.
     <Fact>
     Public Sub Renumber_Security_ID_Keeps_User_Role_Links()
-        TestData.New_DataDir(True)
-        Dim Cmn As New SQL_Cls(Nothing)
+        Dim Cmn = New_Common()
         TestData.Exec(Cmn, SQL_Cls.SECURITY_DB, "INSERT INTO USERS (USER_ID, LOGON_USER_ID) VALUES (1, 'admin'), (5, 'jane')")
         TestData.Exec(Cmn, SQL_Cls.SECURITY_DB, "INSERT INTO ROLES (ROLE_ID, ROLE_NAME) VALUES (2, 'Pharmacist'), (7, 'Technician')")
         TestData.Exec(Cmn, SQL_Cls.SECURITY_DB, "INSERT INTO USER_BY_ROLES (USER_ID, ROLE_ID) VALUES (5, 2), (1, 7)")
@@ -141,8 +140,7 @@ Public Class Data_Tests
     ' holding a lone line feed or carriage return comes back on one line.
     <Fact>
     Public Sub Search_Med_Flattens_Lone_Line_Breaks()
-        TestData.New_DataDir(True)
-        Dim Cmn As New SQL_Cls(Nothing)
+        Dim Cmn = New_Common()
         Cmn.Validate_SQlite_Database(Cmn.Manual_Interface_DataBase)
         TestData.Exec(Cmn, Cmn.Manual_Interface_DataBase, "INSERT INTO MEDS (IDNO, PILL_NO, NAME, INSTRUCTIONS) VALUES (1, 1, 'ASPIRIN' || char(10) || '81 MG', 'TAKE ONE' || char(13) || 'DAILY')")
         Dim Line As Non_SQL.Med_Info_Struc = New Non_SQL().Reset_Med_Info()
@@ -160,8 +158,7 @@ Public Class Data_Tests
     ' each fill writes its own F, HDR and M lines once, with that fill's serial.
     <Fact>
     Public Sub Serial_List_Writes_Each_PRN_Fill_Once()
-        TestData.New_DataDir(True)
-        Dim Cmn As New SQL_Cls(Nothing)
+        Dim Cmn = New_Common()
         Cmn.Validate_SQlite_Database(Cmn.History_DataBase)
         Cmn.Validate_SQlite_Database(Cmn.Drug_DataBase)
         For Each Fill In {"1", "2"}
@@ -188,8 +185,7 @@ Public Class Data_Tests
     ' one on the third try logs on; three wrong ones in a row block the user, with the blocked event.
     <Fact>
     Public Sub Logon_Allows_The_Set_Number_Of_Tries()
-        TestData.New_DataDir(True)
-        Dim Cmn As New SQL_Cls(Nothing)
+        Dim Cmn = New_Common()
         TestData.Exec(Cmn, SQL_Cls.SECURITY_DB, "INSERT INTO USERS (USER_ID, LOGON_USER_ID, USER_NAME, PASSWORD, FAILED_ATTEMPTS) VALUES (5, 'NURSE', 'Ann Smith', 'Secret1', 0)")
         Dim Rules As Non_SQL.Common_Config_Struc
         Rules.Security_Revoke_Tries = 3
@@ -219,8 +215,7 @@ Public Class Data_Tests
     ' like any other missing column.
     <Fact>
     Public Sub DB_Update_Adds_A_Column_Whose_Name_Ends_Another()
-        TestData.New_DataDir(True)
-        Dim Cmn As New SQL_Cls(Nothing)
+        Dim Cmn = New_Common()
         TestData.Exec(Cmn, Cmn.History_DataBase, "CREATE TABLE HISTORY (CALL_TSTMP VARCHAR(25), FILENAME VARCHAR(255))")
         TestData.Exec(Cmn, Cmn.History_DataBase, "INSERT INTO HISTORY VALUES ('2026-01-02 10:00:00.00', 'Batch.txt')")
 
@@ -232,8 +227,7 @@ Public Class Data_Tests
     ' which has MEDS to rebuild, keeps those rows and says so.
     <Fact>
     Public Sub DB_Update_Keeps_Rows_Left_In_TEMPZZ()
-        TestData.New_DataDir(True)
-        Dim Cmn As New SQL_Cls(Nothing)
+        Dim Cmn = New_Common()
         TestData.Exec(Cmn, Cmn.Manual_Interface_DataBase, "CREATE TABLE MEDS (IDNO INTEGER, PILL_NO INTEGER, NAME VARCHAR(100))")
         TestData.Exec(Cmn, Cmn.Manual_Interface_DataBase, "INSERT INTO MEDS VALUES (1, 1, 'ASPIRIN')")
         TestData.Exec(Cmn, Cmn.Manual_Interface_DataBase, "CREATE TABLE TEMPZZ (IDNO INTEGER, PILL_NO INTEGER, NAME VARCHAR(100))")
@@ -248,8 +242,7 @@ Public Class Data_Tests
     ' load, so TABLET is abbreviated before TAB can cut it.
     <Fact>
     Public Sub Config_Load_Puts_Longer_Abbreviations_First()
-        TestData.New_DataDir(True)
-        Dim Cmn As New SQL_Cls(Nothing)
+        Dim Cmn = New_Common()
         TestData.Exec(Cmn, Cmn.Config_DataBase, "INSERT INTO CMN_CONFIG (ITEM, VALUECHAR, VALUEINT, KEEP) VALUES ('ABBREVIATION','TAB|T|F|F',1,'Y')")
         TestData.Exec(Cmn, Cmn.Config_DataBase, "INSERT INTO CMN_CONFIG (ITEM, VALUECHAR, VALUEINT, KEEP) VALUES ('ABBREVIATION','TABLET|TAB|F|F',2,'Y')")
         Dim Cfg As Non_SQL.Common_Config_Struc
