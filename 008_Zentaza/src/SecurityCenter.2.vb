@@ -11,6 +11,8 @@ Partial Public Class SecurityCenter
         Dim RESP As MsgBoxResult
         Dim USER_REC As Users_Struc
         Dim i As Integer
+        Dim Found As Boolean = False
+        Dim Del_Err As Boolean = False
         Dim Conn As SQL_Connectors
 
         RESP = MsgBox("WARNING: All roles and permissions will be removed. Do you realy want to delete the User Id?", MsgBoxStyle.YesNo)
@@ -24,6 +26,7 @@ Partial Public Class SecurityCenter
         For i = 0 To Users_lst.Count - 1
             If Users_lst(i).Logon_User_Id = ComboBox1.SelectedItem.ToString Then
                 USER_REC = Users_lst(i)
+                Found = True
                 Users_lst.RemoveAt(i)
                 ' The combo index is taken from SelectedIndex, not from i, because the combo is
                 ' sorted and starts with " Select ...", so its order differs from Users_lst. Exit
@@ -33,6 +36,8 @@ Partial Public Class SecurityCenter
                 Exit For
             End If
         Next
+
+        If Not Found Then Exit Sub
 
         ' Remove Roels
         Conn = New SQL_Connectors(1)
@@ -45,6 +50,7 @@ Partial Public Class SecurityCenter
             Try
                 Conn.Cmd.ExecuteNonQuery()
             Catch ex As Exception
+                Del_Err = True
                 MsgBox("Database Error : " & ex.Message)
             End Try
 
@@ -53,6 +59,7 @@ Partial Public Class SecurityCenter
             Try
                 Conn.Cmd.ExecuteNonQuery()
             Catch ex As Exception
+                Del_Err = True
                 MsgBox("Database Error : " & ex.Message)
             End Try
 
@@ -64,8 +71,10 @@ Partial Public Class SecurityCenter
         Load_UserRoleTab_component()
         ' The log entry reads UserName_TB.Text, so it has to come before the text box is cleared
         ' below.
-        PP.Log_Security_Event(PP.Log_Delete_User, ADMIN_USER, "SECURITY CONSOLE", UserName_TB.Text)
-        Msg_TB.Text = "User Deleted successfully"
+        If Not Del_Err Then
+            PP.Log_Security_Event(PP.Log_Delete_User, ADMIN_USER, "SECURITY CONSOLE", UserName_TB.Text)
+            Msg_TB.Text = "User Deleted successfully"
+        End If
         UserName_TB.Text = ""
         Email_TB.Text = ""
         Conn.Dispose()
@@ -554,7 +563,8 @@ Partial Public Class SecurityCenter
                     ' The new id is one above the current maximum but never below 101, so ids up
                     ' to 100 are never handed out here: a maximum of 57 gives 101, and a maximum
                     ' of 140 gives 141.
-                    NewRole = Conn.Cmd.ExecuteScalar()
+                    Dim MaxId As Object = Conn.Cmd.ExecuteScalar()
+                    If Not IsDBNull(MaxId) Then NewRole = MaxId
                     If NewRole < 100 Then NewRole = 100
                     NewRole += 1
                 Catch ex As Exception
@@ -580,13 +590,13 @@ Partial Public Class SecurityCenter
 
 
             Read_All_Security_Items()
+            ' The log entry reads New_Role_TB.Text, so it has to come before Load_RoleTab_component
+            ' clears the text box.
+            PP.Log_Security_Event(PP.Log_New_Role, ADMIN_USER, "SECURITY CONSOLE", New_Role_TB.Text)
             ' Reload order matters: Read_All_Security_Items refills the lists that the tab loaders
             ' read.
             Load_RoleTab_component(New_Role_TB.Text.ToUpper.ToString)
             Load_UserRoleTab_component()
-            ' The log entry reads New_Role_TB.Text, so it has to come before the text box is
-            ' cleared on the next line.
-            PP.Log_Security_Event(PP.Log_New_Role, ADMIN_USER, "SECURITY CONSOLE", New_Role_TB.Text)
             New_Role_TB.Text = ""
             Msg_TB.Text = "Successful: Role Created. Please select Functions to assign."
 
@@ -602,9 +612,8 @@ Partial Public Class SecurityCenter
             Load_UserRoleTab_component()
         ElseIf Main_TabContol.SelectedTab.Name = "ROLES" Then
             Load_RoleTab_component()
-            ' This requires at least one role in Role_LB, because index 0 is selected
-            ' unconditionally.
-            Role_LB.SelectedIndex = 0
+            ' Index 0 is selected only when Role_LB holds at least one role.
+            If Role_LB.Items.Count > 0 Then Role_LB.SelectedIndex = 0
         End If
         Msg_TB.Text = ""
     End Sub
