@@ -44,6 +44,9 @@ Partial Public Class SecurityCenter
                                 .Cmd.ExecuteNonQuery()
                             Catch ex As Exception
                                 MsgBox("Database Error : " & ex.Message)
+                                .Conn.Close()
+                                .Dispose()
+                                Exit Sub
                             End Try
                             .Conn.Close()
                         End If
@@ -95,6 +98,9 @@ Partial Public Class SecurityCenter
                         .Conn.Close()
                     Catch ex As Exception
                         MsgBox("Database Error : " & ex.Message)
+                        .Conn.Close()
+                        .Dispose()
+                        Exit Sub
                     End Try
                 End If
                 .Dispose()
