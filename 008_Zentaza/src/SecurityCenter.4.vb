@@ -219,9 +219,9 @@ Partial Public Class SecurityCenter
             ' roles never qualifies.
             SQL_Connectors.Cmd.CommandText += "AND FUNC_NAME IN ('LOGON','CONFIGURATION','MANAGE_SECURITY') "
             SQL_Connectors.Cmd.CommandText += "GROUP BY A.USER_ID "
-            ' Rows are counted per user after the join. A user whose roles give all three
-            ' functions counts at least 3.
-            SQL_Connectors.Cmd.CommandText += "HAVING COUNT(*) >= 3 "
+            ' Distinct function names are counted per user, so only a user whose roles give all
+            ' three functions reaches 3.
+            SQL_Connectors.Cmd.CommandText += "HAVING COUNT(DISTINCT FUNC_NAME) >= 3 "
             Try
                 SQL_Connectors.Rdr = SQL_Connectors.Cmd.ExecuteReader()
                 While SQL_Connectors.Rdr.Read()
@@ -281,16 +281,16 @@ Partial Public Class SecurityCenter
         If Common.OpenConnection2(SQL_Connectors.Conn, Global.Common.SQL_Cls.SECURITY_DB, True, True) Then
             SQL_Connectors.Cmd.CommandText = Query
             SQL_Connectors.Rdr = SQL_Connectors.Cmd.ExecuteReader()
+            Chooser.dgv_List.Rows.Clear()
+            Chooser.dgv_List.ColumnCount = SQL_Connectors.Rdr.FieldCount
+            For C As Integer = 0 To SQL_Connectors.Rdr.FieldCount - 1
+                Chooser.dgv_List.Columns(C).HeaderText = SQL_Connectors.Rdr.GetName(C).Trim()
+                Chooser.dgv_List.Columns(C).Name = SQL_Connectors.Rdr.GetName(C).Trim()
+                ' Auto-sizing is off while filling so columns are not resized on every added
+                ' row.
+                Chooser.dgv_List.Columns(C).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
+            Next
             If SQL_Connectors.Rdr.HasRows Then
-                Chooser.dgv_List.Rows.Clear()
-                Chooser.dgv_List.ColumnCount = SQL_Connectors.Rdr.FieldCount
-                For C As Integer = 0 To SQL_Connectors.Rdr.FieldCount - 1
-                    Chooser.dgv_List.Columns(C).HeaderText = SQL_Connectors.Rdr.GetName(C).Trim()
-                    Chooser.dgv_List.Columns(C).Name = SQL_Connectors.Rdr.GetName(C).Trim()
-                    ' Auto-sizing is off while filling so columns are not resized on every added
-                    ' row.
-                    Chooser.dgv_List.Columns(C).AutoSizeMode = DataGridViewAutoSizeColumnMode.None
-                Next
                 While SQL_Connectors.Rdr.Read()
                     ' Rows were cleared above, so the row just added is at index Row_Cnt.
                     Chooser.dgv_List.Rows.Add()
@@ -309,7 +309,9 @@ Partial Public Class SecurityCenter
         For J As Integer = 0 To Chooser.dgv_List.ColumnCount - 2
             Chooser.dgv_List.Columns(J).AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
         Next
-        Chooser.dgv_List.Columns(Chooser.dgv_List.ColumnCount - 1).AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
+        If Chooser.dgv_List.ColumnCount > 0 Then
+            Chooser.dgv_List.Columns(Chooser.dgv_List.ColumnCount - 1).AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
+        End If
         Chooser.ShowDialog()
     End Sub
     Private Sub Rpt_Show_Btn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Rpt_Show_Btn.Click
@@ -339,7 +341,7 @@ Partial Public Class SecurityCenter
             If Check_Logon_errors() Then
                 Query = "Select USER_NAME, TSTMP, FUNCTN, LOG_EVENT, MSG  FROM LOGS T1, USERS T2 WHERE LOG_EVENT In (1,2) "
                 Query += " And TSTMP >= '" + Format(Rpt_From_TimePicker.Value, "yyyy-MM-dd HH:mm:ss") + "' AND TSTMP < '" + Format(Rpt_To_TimePicker.Value.AddDays(1), "yyyy-MM-dd") + "'"
-                Query += " AND USER_NAME = '" + ComboBox2.Text.Replace("'", "''") + "' AND T1.USERID = T2.USER_ID "
+                Query += " AND T1.USERID = T2.USER_ID "
                 Chooser.Report_Name.Text = "Logon Errors from " + Format(Rpt_From_TimePicker.Value, "MM/dd/yyyy") + " to " + Format(Rpt_To_TimePicker.Value, "MM/dd/yyyy")
                 Run_Report(Query)
             End If
@@ -347,7 +349,7 @@ Partial Public Class SecurityCenter
             If Check_Access_Revoked() Then
                 Query = "SELECT USER_NAME, TSTMP, FUNCTN, LOG_EVENT, MSG  FROM LOGS T1, USERS T2 WHERE LOG_EVENT = 3 "
                 Query += " And TSTMP >= '" + Format(Rpt_From_TimePicker.Value, "yyyy-MM-dd HH:mm:ss") + "' AND TSTMP < '" + Format(Rpt_To_TimePicker.Value.AddDays(1), "yyyy-MM-dd") + "'"
-                Query += " AND USER_NAME = '" + ComboBox2.Text.Replace("'", "''") + "' AND T1.USERID = T2.USER_ID "
+                Query += " AND T1.USERID = T2.USER_ID "
                 Chooser.Report_Name.Text = "Security Access Revoked from " + Format(Rpt_From_TimePicker.Value, "MM/dd/yyyy") + " to " + Format(Rpt_To_TimePicker.Value, "MM/dd/yyyy")
                 Run_Report(Query)
             End If
