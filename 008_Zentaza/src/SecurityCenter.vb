@@ -81,6 +81,9 @@ Partial Public Class SecurityCenter
                     D1.Cmd.ExecuteNonQuery()
                 Catch ex As Exception
                     MsgBox("Database Error : " & ex.Message)
+                    D1.Conn.Close()
+                    D1.Dispose()
+                    Exit Sub
                 End Try
                 D1.Conn.Close()
             End If
@@ -142,7 +145,8 @@ Partial Public Class SecurityCenter
         If Common.OpenConnection2(D1.Conn, SQL_Cls.SECURITY_DB, True, True) Then
             D1.Cmd.CommandText = "SELECT MAX(USER_ID) FROM USERS "
             Try
-                User_Id = CInt(D1.Cmd.ExecuteScalar)
+                Dim Max_Obj As Object = D1.Cmd.ExecuteScalar
+                If Max_Obj IsNot Nothing AndAlso Not IsDBNull(Max_Obj) Then User_Id = CInt(Max_Obj)
                 If User_Id < 100 Then User_Id = 100
                 User_Id = User_Id + 1
             Catch ex As Exception
@@ -164,6 +168,9 @@ Partial Public Class SecurityCenter
                 D1.Cmd.ExecuteNonQuery()
             Catch ex As Exception
                 MsgBox("Database Error : " & ex.Message)
+                D1.Conn.Close()
+                D1.Dispose()
+                Exit Sub
             End Try
             D1.Conn.Close()
         End If
