@@ -58,6 +58,8 @@ Partial Public Class Static_WSID
 		Else
 			message.Attachments.Dispose()
 		End If
+		message.Dispose()
+		DirectCast(Sender, SmtpClient).Dispose()
 		Msg.Visible = False
 		Send_Mail.Enabled = True
 
@@ -97,6 +99,11 @@ Partial Public Class Static_WSID
 			AddHandler smtp.SendCompleted, AddressOf Async_Message_Completed
 			smtp.SendAsync(message, userState)
 		Catch ex As SmtpException
+			MsgBox("Error Sending info to Zentaza : " & ex.Message & vbCrLf & vbCrLf & "Please copy to Clipboard and send email to support@vendor-support.example")
+			Msg.Visible = False
+			Send_Mail.Enabled = True
+			message.Dispose()
+			smtp.Dispose()
 		End Try
 	End Sub
 
