@@ -85,15 +85,16 @@ Public Class Unhandled
     Private Sub Unhandled_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Icon = Common.Get_App_Icon(False)
         Me.ControlBox = True
-        ' The timer stays off until sending starts, so the close button only unlocks on its own
-        ' when a send is under way.
+        ' The timer stays off until sending starts. With no send, the close button is unlocked
+        ' at once.
         Timer_File.Enabled = False
         OK_Button.Enabled = False
 
         ' Turns the pharmacy number held in Store_No into its index in Pharm_Info. With no match
         ' Store_No stays as it is, and with several matches the last one wins.
+        Dim Pharm_No As Integer = Store_No
         For i As Integer = 0 To Config.Common.Pharm_Info.Count - 1
-            If Config.Common.Pharm_Info(i).Pharm_No = Store_No Then
+            If Config.Common.Pharm_Info(i).Pharm_No = Pharm_No Then
                 Store_No = i
             End If
         Next
@@ -157,6 +158,8 @@ Public Class Unhandled
             End If
             Thr.Send_Unhandled("TelbeTo", Exc_Message, "", InExc_Message, BaseExc_Message, methodMessage, Ex.Exception.StackTrace)
 
+        Else
+            OK_Button.Enabled = True
         End If
     End Sub
 
