@@ -26,12 +26,12 @@ Public Class WebFileDownloader
             ' Reset so that each new download reports progress from zero.
             Last_Progress = 0
             Net.ServicePointManager.SecurityProtocol = SecurityProtocolType.Tls12
-            WC.Headers.Add("Accept-Language", "en-US")
-            WC.Headers.Add("Accept", "text/html, application/xhtml+xml, */*")
-            WC.Headers.Add("User-Agent", "Mozilla/5.0 (compatible; MSIE 9.0; Windows NT 6.1; Trident/5.0)")
+            WC.Headers.Set("Accept-Language", "en-US")
+            WC.Headers.Set("Accept", "text/html, application/xhtml+xml, */*")
+            WC.Headers.Set("User-Agent", "Mozilla/5.0 (compatible; MSIE 9.0; Windows NT 6.1; Trident/5.0)")
             ' A malformed URL throws here and is reported through FileDownloadFailed.
             Dim SourceURI As New Uri(URL)
-            WC.DownloadFileAsync(SourceURI, Location)
+            WC.DownloadFileAsync(SourceURI, Location, URL.Substring(URL.LastIndexOf("/") + 1))
         Catch ex As Exception
             RaiseEvent FileDownloadFailed(ex, URL.Substring(URL.LastIndexOf("/") + 1))
         End Try
@@ -46,9 +46,9 @@ Public Class WebFileDownloader
         Try
             Last_Progress = 0
             Net.ServicePointManager.SecurityProtocol = SecurityProtocolType.Tls12
-            WC.Headers.Add("Accept-Language", "en-US")
-            WC.Headers.Add("Accept", "text/html, application/xhtml+xml, */*")
-            WC.Headers.Add("User-Agent", "Mozilla/5.0 (compatible; MSIE 9.0; Windows NT 6.1; Trident/5.0)")
+            WC.Headers.Set("Accept-Language", "en-US")
+            WC.Headers.Set("Accept", "text/html, application/xhtml+xml, */*")
+            WC.Headers.Set("User-Agent", "Mozilla/5.0 (compatible; MSIE 9.0; Windows NT 6.1; Trident/5.0)")
             WC.DownloadFile(URL, Location)
             RaiseEvent FileDownloadComplete()
         Catch wex As WebException
@@ -59,7 +59,13 @@ Public Class WebFileDownloader
     End Sub
 
     Public Sub Download_Complete(sender As Object, e As System.ComponentModel.AsyncCompletedEventArgs) Handles WC.DownloadFileCompleted
-        RaiseEvent FileDownloadComplete()
+        If e.Error IsNot Nothing Then
+            RaiseEvent FileDownloadFailed(e.Error, CStr(e.UserState))
+        ElseIf e.Cancelled Then
+            RaiseEvent FileDownloadFailed(New OperationCanceledException(), CStr(e.UserState))
+        Else
+            RaiseEvent FileDownloadComplete()
+        End If
     End Sub
 
     Public Sub Download_Complete2(sender As Object, e As System.ComponentModel.AsyncCompletedEventArgs) Handles WC.DownloadDataCompleted
