@@ -89,7 +89,7 @@ Public Class Color_Sel
             Next
         End If
         
-        If Me.Error_Txt.Text.Trim.Length > 0 Then
+        If Me.Error_Txt.Text.Trim.Length > 0 Or Me.New_Set_Name.Text.Trim.Length = 0 Then
             Me.New_Set_Btn.Enabled = False
         Else
             Me.New_Set_Btn.Enabled = Common_Module.Can_Edit
