@@ -21,7 +21,7 @@ Public Class eMAil_Selector
     Private Sub email_TextChanged(sender As Object, e As EventArgs) Handles email.TextChanged
         Dim email = Me.email 'Setup a quicker link , without too much typing :)
         Dim email_X = email.Text
-        Dim email_Valid = Regex.IsMatch(email_X, "\b[A-Za-z0-9._%+-]+@[A-Za-z0-9.-]+\.[A-Za-z]{2,10}\b")
+        Dim email_Valid = Regex.IsMatch(email_X.Trim, "\A[A-Za-z0-9._%+-]+@[A-Za-z0-9.-]+\.[A-Za-z]{2,10}\z")
         If (email_Valid = False) Then
             email.BackColor = Color.LightCoral '--- If we have invalid input by the user, change text box color to LightCoral.
             OK_Button.Enabled = False ' --- Disable the "OK" button and wait for the user to enter a valid email address
