@@ -242,7 +242,7 @@ Public Class DB_Update_Only
                 End If
             Next
 
-            Error_Box.SelectedIndex = 0
+            If Error_Box.Items.Count > 0 Then Error_Box.SelectedIndex = 0
             ' The button is enabled only when errors are shown, otherwise the window closes
             ' itself.
             Button1.Enabled = True
