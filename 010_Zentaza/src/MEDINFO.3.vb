@@ -267,9 +267,9 @@ Partial Public Class MedInfo
             objConnectors.Rdr = objConnectors.Cmd.ExecuteReader()
             ' Only the first matching row is used. With no row, the three fields stay blank.
             If objConnectors.Rdr.Read Then
-                Custom1.Text = CStr(objConnectors.Rdr.Item(0))
-                Custom2.Text = CStr(objConnectors.Rdr.Item(1))
-                Custom3.Text = CStr(objConnectors.Rdr.Item(2))
+                Custom1.Text = objConnectors.Rdr.Item(0).ToString
+                Custom2.Text = objConnectors.Rdr.Item(1).ToString
+                Custom3.Text = objConnectors.Rdr.Item(2).ToString
             End If
             objConnectors.Rdr.Close()
             objConnectors.Conn.Close()
@@ -335,7 +335,7 @@ Partial Public Class MedInfo
                     Rx_CSA_Schedule.Add(objConnectors.Rdr.Item(11).ToString)
                     Rx_Imprint.Add(objConnectors.Rdr.Item(12).ToString)
                     ' An exception here skips the inner Try and reaches the outer Catch. That
-                    ' Catch only closes the reader, so no message is shown and nothing is
+                    ' Catch closes the reader and shows the error message, and nothing is
                     ' selected.
                     Photo_ID.Add(CInt(objConnectors.Rdr.Item(13)))
                     Manual_Status.Add(objConnectors.Rdr.Item(14).ToString)
@@ -377,6 +377,7 @@ Partial Public Class MedInfo
                     objConnectors.Rdr.Close()
                 Catch
                 End Try
+                MsgBox(ex.Message, MsgBoxStyle.Exclamation)
             End Try
             objConnectors.Conn.Close()
         End If
