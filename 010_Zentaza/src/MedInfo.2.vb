@@ -241,12 +241,13 @@ Partial Public Class MedInfo
             End If
         End If
 
-        ' A 10-digit code ignores res for saving and asks its own question. res still decides
-        ' below whether the fields are cleared.
+        ' A 10-digit code ignores the earlier answer and asks its own question. Its answer, kept in
+        ' res, also decides below whether the fields are cleared.
         If NDC_Code.Text.Length = 10 Then
-            If MsgBox("You are about to save a NDC with 10 Digits !! " & vbCrLf & vbCrLf _
+            res = MsgBox("You are about to save a NDC with 10 Digits !! " & vbCrLf & vbCrLf _
                    & "Make sure there are no conflicts with other 9 or 11 digit NDC's" & vbCrLf & vbCrLf _
-                   & "Are you sure you want ot continue ? ", MsgBoxStyle.Critical + MsgBoxStyle.YesNo, "Unusual NDC Length") = MsgBoxResult.Yes Then
+                   & "Are you sure you want ot continue ? ", MsgBoxStyle.Critical + MsgBoxStyle.YesNo, "Unusual NDC Length")
+            If res = MsgBoxResult.Yes Then
                 Update_Drug_Desc_10digits()
             End If
         Else
@@ -401,6 +402,7 @@ Partial Public Class MedInfo
                 brush = Brushes.Black
             End If
             e.Graphics.DrawString(CStr(Med_Combo.Items.Item(e.Index).ToString), aFont, brush, e.Bounds)
+            If aFont IsNot e.Font Then aFont.Dispose()
         Else
 
             brush = Brushes.Black
@@ -460,6 +462,7 @@ Repeat_Family_Search:
             End If
             Sc.Cmd.CommandText = Sc.Cmd.CommandText & " ORDER BY NDC_NO"
 
+            Try
             Sc.Rdr = Sc.Cmd.ExecuteReader()
             While Sc.Rdr.Read()
 
@@ -503,8 +506,7 @@ Repeat_Family_Search:
                 RX_Generic.Add(Sc.Rdr(10).ToString)
                 Rx_CSA_Schedule.Add(Sc.Rdr(11).ToString)
                 Rx_Imprint.Add(Sc.Rdr(12).ToString)
-                ' PHOTO_ID must be a non-null integer. CType throws on DBNull, and the reader is
-                ' then left open.
+                ' PHOTO_ID must be a non-null integer. CType throws on DBNull.
                 Photo_ID.Add(CType(Sc.Rdr(13), Integer))
                 Manual_Status.Add(Sc.Rdr(14).ToString)
                 Rx_Caution.Add(Sc.Rdr(15).ToString)
@@ -515,21 +517,27 @@ Repeat_Family_Search:
             End While
             Sc.Rdr.Close()
 
-            ' Match_STR holds the value from the last row read only. When that row is 'T' and
-            ' every 'T' row has the same drug name, the whole 9-digit family is reset to 'N'.
-            If Match_STR <> "" And Found_11 Then
+            ' Match_11 is set once any row is 'T'. When every 'T' row has the same drug name,
+            ' the whole 9-digit family is reset to 'N'.
+            If Match_11 <> "" And Found_11 Then
                 ' Deaclare that corresponding 9 NDC are N and prepare to reload screen for display
                 Sc.Cmd.CommandText = " UPDATE NDC SET MATCH11 = 'N' WHERE NDC_NO like '" & NDC_Code.Text.Substring(0, 9).Replace("'", "''") & "%'"
                 Sc.Cmd.ExecuteNonQuery()
             End If
 
             Sc.Conn.Close()
+            Catch
+                If Sc.Rdr IsNot Nothing AndAlso Not Sc.Rdr.IsClosed Then Sc.Rdr.Close()
+                Sc.Conn.Close()
+                Sc.Dispose()
+                Throw
+            End Try
 
         End If
 
-        ' After the reset no row is 'T', so the second pass leaves Match_STR empty and the search
+        ' After the reset no row is 'T', so the second pass leaves Match_11 empty and the search
         ' repeats at most once.
-        If Match_STR <> "" And Found_11 Then
+        If Match_11 <> "" And Found_11 Then
             GoTo Repeat_Family_Search
         End If
 
