@@ -326,7 +326,7 @@ Partial Public Class MedInfo
                 Command_Insert = Command_Insert & Drug_Form.Text.Replace("'", "''") & "','" & Drug_Desc.Text.Trim.Replace("'", "''") & "','"
                 Command_Insert = Command_Insert & Drug_Batch.Text.Trim.Replace("'", "''") & "','" & Drug_Expiry.Text.Trim.Replace("'", "''") & "','"
                 Command_Insert = Command_Insert & Drug_Side_effects.Text.Trim.Replace("'", "''") & "','" & Current_Time_Stamp & "','" & Drug_Brand.Text.Trim.Replace("'", "''") & "','"
-                Command_Insert = Command_Insert & Drug_Generic.Text.Trim.Replace("'", "''") & "','" & Drug_Mfg.Text.Trim.Replace("'", "''") & "','" & Special_Process & "','M','"
+                Command_Insert = Command_Insert & Drug_Generic.Text.Trim.Replace("'", "''") & "','" & Drug_Mfg.Text.Trim.Replace("'", "''") & "','" & Special_Process.Replace("'", "''") & "','M','"
                 Command_Insert = Command_Insert & CSA_Schedules.Text.Substring(0, 1) & "','" & Hazard_Drug.Text.Substring(0, 1) & "','" & Drug_Imprint.Text.Trim.Replace("'", "''") & "','" & Caution_Statements.Text.Trim.Replace("'", "''") & "','"
                 Command_Insert = Command_Insert & OTC.Checked.ToString.ToUpper.Substring(0, 1) & "','T',"
 
@@ -375,7 +375,7 @@ Partial Public Class MedInfo
                     ' 'F' below, because this branch only runs when OTC is unchecked.
                     SQL_Command_Upd = SQL_Command_Upd & "','','"
                     SQL_Command_Upd = SQL_Command_Upd & Drug_Side_effects.Text.Trim.Replace("'", "''") & "','" & Current_Time_Stamp & "','" & Drug_Brand.Text.Trim.Replace("'", "''") & "','"
-                    SQL_Command_Upd = SQL_Command_Upd & Drug_Generic.Text.Trim.Replace("'", "''") & "','" & Drug_Mfg.Text.Trim.Replace("'", "''") & "','" & Special_Process & "','M','"
+                    SQL_Command_Upd = SQL_Command_Upd & Drug_Generic.Text.Trim.Replace("'", "''") & "','" & Drug_Mfg.Text.Trim.Replace("'", "''") & "','" & Special_Process.Replace("'", "''") & "','M','"
                     SQL_Command_Upd = SQL_Command_Upd & CSA_Schedules.Text.Substring(0, 1) & "','" & Hazard_Drug.Text.Substring(0, 1) & "','" & Drug_Imprint.Text.Trim.Replace("'", "''") & "','" & Caution_Statements.Text.Trim.Replace("'", "''") & "','"
                     SQL_Command_Upd = SQL_Command_Upd & "F','T',"
 
@@ -534,7 +534,7 @@ Skip_Process:
 
         ' This runs after the connection is disposed, and only when an 11-character code was
         ' inserted without error.
-        If Not Command_Insert.Trim.Length = 0 And Not SQL_Error Then
+        If Not Command_Insert.Trim.Length = 0 And Not SQL_Error And Not Validation_Only Then
             If NDC_Code.Text.Length = 11 Then
                 If Not Medinfo_Module.Common.NDC_Already_Sent(NDC_Code.Text) Then
                     Medinfo_Module.Common.Flag_NDC_Already_Sent(NDC_Code.Text, False)
