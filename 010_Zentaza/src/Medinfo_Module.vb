@@ -47,7 +47,7 @@ Module Medinfo_Module
          Hex_Image = BitConverter.ToString(memStr.ToArray()).Replace("-", "")
 
       End Using
-      New_Photo_ID = Common.Save_Pill_Photo(MedInfo.NDC_Code.Text, Hex_Image)
+      New_Photo_ID = Common.Save_Pill_Photo(NDC_NO, Hex_Image)
 
       ' A negative ID means the save failed, so nothing is sent, shown or marked.
       If New_Photo_ID >= 0 Then
@@ -69,8 +69,10 @@ Module Medinfo_Module
 
       Dim Conn1 As New SQL_Cls.SQL_Connectors(1)
 
+      Try
       If Common.OpenConnection2(Conn1.Conn, Common.Drug_DataBase, True, True) Then
 
+         Try
          NDC_Rec = Common.Read_NDC(MedInfo.NDC_Code.Text)
          If NDC_Rec.Valid_Search Then
             Conn1.Cmd.CommandText = "UPDATE NDC SET "
@@ -89,9 +91,13 @@ Module Medinfo_Module
             Conn1.Cmd.Parameters.AddWithValue("@NDC_PREFIX", MedInfo.NDC_Code.Text.Substring(0, 9) & "%")
             Conn1.Cmd.ExecuteNonQuery()
          End If
+         Finally
          Conn1.Conn.Close()
+         End Try
       End If
+      Finally
       Conn1.Dispose()
+      End Try
    End Sub
 
    Public Sub Reset_Auto_Logoff_Timer()
