@@ -10,6 +10,7 @@ Public Class PrintAll_Dialog
         Dim Local_SQL As New Common.SQL_Cls.SQL_Connectors(1)  ' 1 is to define connector conn & cmd second optional 
 
         Dim Temp_File_Line = New List(Of String) From {}
+        Dim Load_Failed = False
         If Medinfo_Module.Common.OpenConnection2(Local_SQL.Conn, Medinfo_Module.Common.History_DataBase, True, True) Then
             Temp_File_Line.Add("T BTCHEXP")
             Dim Row_Cnt_Per_ID = 0
@@ -50,6 +51,10 @@ Public Class PrintAll_Dialog
                         ' the same command.
                         Local_SQL.Rdr.Close()
                     Catch ex As Exception
+                        If Local_SQL.Rdr IsNot Nothing AndAlso Not Local_SQL.Rdr.IsClosed Then Local_SQL.Rdr.Close()
+                        MsgBox("Unable to read records for " & DataGridView2.Rows(X).Cells(1).Value.ToString & " - " & ex.Message)
+                        Load_Failed = True
+                        Exit For
                     End Try
                 End If
             Next
@@ -59,7 +64,7 @@ Public Class PrintAll_Dialog
         ' record.
         If Temp_File_Line.Count = 1 Then
             MsgBox("No records found. ")
-        Else
+        ElseIf Not Load_Failed Then
             Try
                 Dim Temp = ""
                 Dim file As System.IO.StreamWriter
@@ -67,7 +72,7 @@ Public Class PrintAll_Dialog
                     Temp += Temp_File_Line(X) & ControlChars.CrLf        ' Save all as drug records
                 Next
                 file = New System.IO.StreamWriter(Global.Common.SQL_Cls.DataDir & Global.Common.Non_SQL.DispManual, False)
-                file.Write(Cmn_NonSQL.AES_Encrypt(Temp.TrimEnd(ControlChars.CrLf)))
+                file.Write(Cmn_NonSQL.AES_Encrypt(Temp.TrimEnd(ControlChars.Cr, ControlChars.Lf)))
                 file.Close()
                 file.Dispose()
             Catch ex As Exception
