@@ -82,9 +82,12 @@ Public Class QR_Scan
 			Try
 				' A date that fails to parse falls into the Catch and leaves Expiry blank.
 				If pill_Match_2.Length = 4 Then
-					Expiry.Text = Format$(DateTime.ParseExact(pill_Match_2, "yyMM", Nothing), "MM/dd/yyyy")
+					Expiry.Text = Format$(DateTime.ParseExact("20" & pill_Match_2, "yyyyMM", Nothing), "MM/dd/yyyy")
+				ElseIf pill_Match_2.Length = 6 AndAlso pill_Match_2.EndsWith("00") Then
+					' Day 00 stands for the last day of the month.
+					Expiry.Text = Format$(DateTime.ParseExact("20" & pill_Match_2.Substring(0, 4), "yyyyMM", Nothing).AddMonths(1).AddDays(-1), "MM/dd/yyyy")
 				ElseIf pill_Match_2.Length = 6 Then
-					Expiry.Text = Format$(DateTime.ParseExact(pill_Match_2, "yyMMdd", Nothing), "MM/dd/yyyy")
+					Expiry.Text = Format$(DateTime.ParseExact("20" & pill_Match_2, "yyyyMMdd", Nothing), "MM/dd/yyyy")
 				Else
 					Expiry.Text = ""
 				End If
