@@ -55,7 +55,7 @@ Module RxNav_Module
         End If
         If Shape_lst.Count = 0 Then
             Shape_lst.Add(New FormColorItem With {.Code = "C48335", .Item_Value = "BULLET"})
-            Shape_lst.Add(New FormColorItem With {.Code = "C48336", .Item_Value = "OVAL"})
+            Shape_lst.Add(New FormColorItem With {.Code = "C48336", .Item_Value = "CAPSULE"})
             Shape_lst.Add(New FormColorItem With {.Code = "C48337", .Item_Value = "CLOVER"})
             Shape_lst.Add(New FormColorItem With {.Code = "C48338", .Item_Value = "DIAMOND"})
             Shape_lst.Add(New FormColorItem With {.Code = "C48339", .Item_Value = "DOUBLE CIRCLE"})
@@ -93,7 +93,13 @@ Module RxNav_Module
             SQL.Cmd.CommandText = "DELETE FROM NDC WHERE NDC_NO = @NDC_NO"
             SQL.Cmd.Parameters.Clear()
             SQL.Cmd.Parameters.AddWithValue("@NDC_NO", row.NDC_No)
-            SQL.Cmd.ExecuteNonQuery()
+            Try
+                SQL.Cmd.ExecuteNonQuery()
+            Catch
+                SQL.Conn.Close()
+                SQL.Dispose()
+                Throw
+            End Try
 
             Try
                 SQL.Cmd.CommandText = "INSERT INTO NDC (NDC_NO, DRUG_NAME, DRUG_FORM, DRUG_DESC, LAST_UPDT, " &
@@ -416,7 +422,7 @@ Module RxNav_Module
         ' status stays "?" until the loop reaches the master NDC. Because the list is sorted
         ' descending, rows with higher NDC numbers are inserted before it.
         For x = 0 To Lst.Count - 1
-            If Lst(x).NDCNO = ndc11 Then
+            If Lst(x).NDCNO = ndc11 AndAlso status <> "N" Then
                 status = "Y"
             End If
             CSA = Get_CSA(Get_RxNav_Property(RxCUI_url_1 & Lst(x).rXCUI & "/property?propName=SCHEDULE", "propValue"))
@@ -490,10 +496,9 @@ Module RxNav_Module
             If row.Imprint.Trim <> "" Then
                 If row.Imprint.ToUpper.Contains("[OR]") Then
                     Dim OrPos As Integer = row.Imprint.ToUpper.IndexOf("[OR]")
-                    ' This keeps the text before "[OR]" less one more character, e.g. "SB215 [OR]
-                    ' X" has OrPos 6 and yields "SB215". If "[OR]" starts the string, OrPos - 1 is
-                    ' -1 and Substring throws.
-                    row.Desc &= " Txt: " & row.Imprint.Substring(0, OrPos - 1)
+                    ' This keeps the text before "[OR]" without trailing spaces, e.g. "SB215 [OR]
+                    ' X" has OrPos 6 and yields "SB215".
+                    row.Desc &= " Txt: " & row.Imprint.Substring(0, OrPos).TrimEnd()
                     Verified &= "I"
                 Else
                     row.Desc &= " Txt: " & row.Imprint
@@ -577,7 +582,7 @@ Module RxNav_Module
                 If row.Imprint.Trim <> "" Then
                     If row.Imprint.ToUpper.Contains("[OR]") Then
                         Dim OrPos As Integer = row.Imprint.ToUpper.IndexOf("[OR]")
-                        row.Desc &= " Txt: " & row.Imprint.Substring(0, OrPos - 1)
+                        row.Desc &= " Txt: " & row.Imprint.Substring(0, OrPos).TrimEnd()
                     Else
                         row.Desc &= " Txt: " & row.Imprint
                     End If
@@ -714,7 +719,7 @@ Module RxNav_Module
     ''' </summary>
     Private Function Get_CSA(ByVal str As String) As String
         'C48672 shows up as the DEA number
-        str = str.Trim
+        str = If(str, "").Trim
         'https://ncithesaurus.nci.nih.gov/ncitbrowser/ConceptReport.jsp?dictionary=NCI_Thesaurus&code=C48675
         Select Case str
             Case "C48672" : Return "1"
@@ -754,8 +759,7 @@ Module RxNav_Module
     '<propName>COLOR</propName>     <propValue>C48329</propValue>
     Private Function Get_Shape(str As String) As String
         For x = 0 To Shape_lst.Count - 1
-            ' The code must match exactly and case-sensitively, and unknown codes give "". C48336
-            ' and C48345 both map to OVAL, so the name does not lead back to one code.
+            ' The code must match exactly and case-sensitively, and unknown codes give "".
             If Shape_lst(x).Code = str Then
                 Return Shape_lst(x).Item_Value.Trim
             End If
