@@ -67,10 +67,12 @@ Public Class Thread_Unhandled
             FileVersionInfo.GetVersionInfo(Application.ExecutablePath).FileMajorPart.ToString
         Xmit_Stats = Cmn_NonSQL.Reset_Xmit_Stats()
         Xmit_Stats.Task = "UNHANDLED_6.0"
+        Dim Pharm_City As String = ""
         Try
             Xmit_Stats.Pharm_Name = Config.Common.Pharm_Info(0).Pharm_Name
             Xmit_Stats.Pharm_Phone = Config.Common.Pharm_Info(0).Pharm_Phone
             Xmit_Stats.DEA = Config.Common.Pharm_Info(0).Pharm_DEA
+            Pharm_City = Config.Common.Pharm_Info(0).Pharm_City
         Catch
             Xmit_Stats.Pharm_Name = ""
             Xmit_Stats.Pharm_Phone = ""
@@ -96,10 +98,10 @@ Public Class Thread_Unhandled
         End If
         ' Fields are joined by "|", with "{/}" between the machine block and the error block. Any
         ' "##" in caller-supplied text becomes "~~" before sending.
-        Xmit_Stats.Parameters = Config.Common.Interface_Name & "|" & Config.Common.Pharm_Info(0).Pharm_City & "|" & Prog_Version & "|" &
+        Xmit_Stats.Parameters = Config.Common.Interface_Name & "|" & Pharm_City & "|" & Prog_Version & "|" &
             My.Computer.Name & "{/}" & Sender.Replace("##", "~~") & "|" & Msg.Replace("##", "~~") & "|" & Print_Caller.Replace("##", "~~") &
             "| |" & xbase.Replace("##", "~~") & "|" & TargetSite.Replace("##", "~~") &
-            "|" & Stack.Replace("##", "~~") & "|" & Format(Now, "yyyy-MM-dd HH:mm:ss")
+            "|" & If(Stack, "").Replace("##", "~~") & "|" & Format(Now, "yyyy-MM-dd HH:mm:ss")
 
         Try
             ' A blank method or one starting with "W" tries the web first. If web is disabled
@@ -182,13 +184,14 @@ Public Class Thread_Unhandled
                 Using byteContent As New ByteArrayContent(Encoding.UTF8.GetBytes(Encoded_Msg))
                     byteContent.Headers.ContentType = New MediaTypeHeaderValue("text/xml")
                     byteContent.Headers.ContentType.CharSet = "utf-8"
-                    Dim response As HttpResponseMessage = Await httpClient.PostAsync(Config.Common.Zentaza_Service_URL, byteContent, cts.Token)
+                    Using response As HttpResponseMessage = Await httpClient.PostAsync(Config.Common.Zentaza_Service_URL, byteContent, cts.Token)
 
                     If response.IsSuccessStatusCode Then
                         Unhandled_Events.Add("✅ Successfull sending data with " & Config.Common.Zentaza_Service_URL)
                     Else
                         Unhandled_Events.Add("❌ HTTP Error " & response.StatusCode & ": " & response.ReasonPhrase)
                     End If
+                    End Using
                 End Using
             End Using
         Catch ex As TaskCanceledException
