@@ -7,6 +7,9 @@ Imports System.Drawing
 ''' </summary>
 Public Class WebCam
    Public Initial_Image As Drawing.Image
+
+   ' Copies the frame held in the capture buffer to the clipboard (WM_CAP_START + 30).
+   Private Const WM_CAP_EDIT_COPY As Integer = &H400 + 30
    Dim hHwnd As Integer
    Dim iDevice As Integer
 
@@ -126,7 +129,7 @@ Public Class WebCam
       'the window isn't closed before of an Application.Exit
       On Error Resume Next
 
-      If Close_Cam.Enabled Then
+      If Close_Cam.Visible Then
          ClosePreviewWindow()
       End If
 
@@ -210,6 +213,7 @@ Public Class WebCam
       Dim oImage As Image
 
       SendMessage(hHwnd, WM_CAP_GRAB_FRAME_NOSTOP, 0, 0)
+      SendMessage(hHwnd, WM_CAP_EDIT_COPY, 0, 0)
 
       'Retrieve the Image from the clipboard and convert it
       'to the bitmap format
