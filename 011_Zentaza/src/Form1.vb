@@ -244,7 +244,8 @@ Public Class Form1
     End Sub
 
     Private Sub Close_Timer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Close_Timer.Elapsed
-        Close_Form()
+        Close_Timer.Stop()
+        Me.BeginInvoke(New Action(AddressOf Close_Form))
     End Sub
 
     Sub Close_Form()
