@@ -102,10 +102,12 @@ Public Class Main
         Try
             Start_it = New Thread_Start
             ' For example, the arguments "5.2 B7 CS" give "Zentaza_Installer_5.2.msi". With no
-            ' arguments, the exception is caught and nothing starts.
+            ' arguments, the error is shown and the program ends.
             Start_it.Start_Install("Zentaza_Installer_" + My.Application.CommandLineArgs(0) + ".msi")
 
         Catch ex As Exception
+            MsgBox("Installation could not be started: " & ex.Message, MsgBoxStyle.Critical)
+            End
         End Try
     End Sub
     Public Function This_Installer_Version(Installer_Type As String) As String
