@@ -149,13 +149,13 @@ Public Class RunningApp
         ' Each of the nine rows that goes unused takes 30 px off the height. For example, 5 apps
         ' gives (9 - 5) * 30 = 120 px shorter. Label3 and Button1 are anchored to the bottom, so
         ' they move up with it.
-        Me.Size -= New System.Drawing.Size(0, (9 - Running_Apps.Count) * 30)
+        Me.Size -= New System.Drawing.Size(0, Math.Max(0, 9 - Running_Apps.Count) * 30)
         Set_Running_Apps_And_Icons()
         Timer1.Start()
     End Sub
 
     Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
-        ' The timer is stopped during the check and restarted at the end, so the next check comes
+        ' The timer is stopped during the check and restarted at the end unless every app has closed, so the next check comes
         ' a full interval after this one finishes.
         Timer1.Stop()
         Dim i As Integer
@@ -187,9 +187,7 @@ Public Class RunningApp
             If Running_Apps(i).Running Then bAllClosed = False
         Next
 
-        If bAllClosed Then Me.Close()
-
-        Timer1.Start()
+        If bAllClosed Then Me.Close() Else Timer1.Start()
     End Sub
 
 
