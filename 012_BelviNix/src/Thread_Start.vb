@@ -16,11 +16,11 @@ Public Class Thread_Start
         ' The relative log path resolves against the current directory msiexec inherits.
         SetupProc.StartInfo.Arguments = " /i """ & MSI_File & """ /l*v ""Zentaza_Installer.log"""
         SetupProc.StartInfo.FileName = "msiexec.exe"
-        SetupProc.StartInfo.RedirectStandardOutput = True
-        SetupProc.StartInfo.RedirectStandardError = True
+        SetupProc.StartInfo.RedirectStandardOutput = False
+        SetupProc.StartInfo.RedirectStandardError = False
         SetupProc.StartInfo.CreateNoWindow = True
-        SetupProc.StartInfo.UseShellExecute = False
-        SetupProc.StartInfo.Verb = "runas /user:administrator"
+        SetupProc.StartInfo.UseShellExecute = True
+        SetupProc.StartInfo.Verb = "runas"
         Try
             SetupProc.Start()
             ' Raised as soon as msiexec starts; nothing waits for the install or checks its exit
@@ -29,6 +29,8 @@ Public Class Thread_Start
         Catch ex As Exception
             ' Raised when Start throws for any reason, not only a missing package.
             RaiseEvent Package_Not_Found()
+        Finally
+            SetupProc.Dispose()
         End Try
 
     End Sub
