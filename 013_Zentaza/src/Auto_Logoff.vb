@@ -12,6 +12,7 @@ Public Class Auto_Logoff
 
         ' Abort tells the caller the countdown ran out, while Cancel returns OK.
         If Result = 0 Then
+            Timer1.Stop()
             Me.DialogResult = Windows.Forms.DialogResult.Abort
             Me.Close()
         End If
@@ -53,6 +54,7 @@ Public Class Auto_Logoff
             Seconds.Text = Timer_Secs.ToString
 
             If Timer_Secs = 0 Then
+                Timer1.Stop()
                 Me.DialogResult = Windows.Forms.DialogResult.Abort
                 Me.Close()
             End If
