@@ -53,8 +53,10 @@ Public Class DrugInfo
             'Cal Max Len
             Med_Edit.Visible = Can_Edit
             Med_Edit.Enabled = Can_Edit
-            BatchLen = TextRenderer.MeasureText(Rx_Batch.Text, New Font("Arial", 10, FontStyle.Regular)).Width
-            ExpLen = TextRenderer.MeasureText(Rx_Expiry.Text, New Font("Arial", 10, FontStyle.Regular)).Width
+            Using Measure_Font As New Font("Arial", 10, FontStyle.Regular)
+                BatchLen = TextRenderer.MeasureText(Rx_Batch.Text, Measure_Font).Width
+                ExpLen = TextRenderer.MeasureText(Rx_Expiry.Text, Measure_Font).Width
+            End Using
 
 
             Dim l As Point = Med_Edit.Location
@@ -132,10 +134,11 @@ Public Class DrugInfo
 
         ' Test if something changed in the Config
         If NDC_COde.Text.Trim.Length > 0 Then
+            Dim Read_Time As Date = Now
             Cfg_Change = Common.Get_Last_Config_Chg_Tstmp(Last_Tstamp_Config_Read, -1).ToList()
-            ' The read time is taken after the query, so the next tick asks only for changes newer
-            ' than this one.
-            Last_Tstamp_Config_Read = Now
+            ' The read time is taken before the query, so the next tick asks for changes newer
+            ' than the start of this one.
+            Last_Tstamp_Config_Read = Read_Time
             If Cfg_Change.Any(Function(xx) xx.Component = "D") Then
                 ' Database has been Updated by Drug Database Program, may need to re-read
                 NDC_List.Clear()
