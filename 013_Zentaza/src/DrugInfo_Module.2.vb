@@ -27,10 +27,11 @@ Partial Module DrugInfo_Module
         '
         DrugInfo.AM_Qty.Value = Format(DrugInfo.AM_Qty.Value, "#0.00")
         ' The value was just rounded to two decimals. Stepping up and then down by the control's
-        ' Increment leaves it unchanged only when it lies strictly inside the control's Minimum
-        ' and Maximum.
+        ' Increment changes it near the control's Maximum, so the entered value is put back.
+        Dim AM_Entered As Decimal = DrugInfo.AM_Qty.Value
         DrugInfo.AM_Qty.UpButton()
         DrugInfo.AM_Qty.DownButton()
+        DrugInfo.AM_Qty.Value = AM_Entered
         'VALIDATE AM_Qty
         If DrugInfo.AM_Qty.Value > 0 Then
             ' Convert.ToInt32 on a Decimal rounds to the nearest whole number, with halves going
@@ -44,7 +45,7 @@ Partial Module DrugInfo_Module
                 ' 1/3, 2/3 and 3/4. Exactly plus or minus 0.5 falls outside every rejected band,
                 ' so halves also pass. For example, 1.25 gives 0.25 and 1.67 gives -0.33
                 ' (accepted), while 1.1 gives 0.1 and 1.6 gives -0.4 (rejected).
-                If (Frctn > 0 And Frctn < 0.2) Or (Frctn >= 0.36 And Frctn < 0.5) Or (Frctn < -0.36 And Frctn > -0.49) Or (Frctn <= -0.01 And Frctn >= -0.2) Then
+                If (Frctn > 0 And Frctn < 0.2) Or (Frctn >= 0.36 And Frctn < 0.5) Or (Frctn < -0.36 And Frctn > -0.5) Or (Frctn <= -0.01 And Frctn >= -0.2) Then
                     AM_Valid = False
                     Intake_Error = "Fraction of pill not supported. Accepted is 1/4, 1/3, 1/2, 2/3,3/4."
                     DrugInfo.AM_Qty.BackColor = Color.LightCoral
@@ -199,15 +200,17 @@ CHECK_PM:
         End If
         '
         DrugInfo.Noon_Qty.Value = Format(DrugInfo.Noon_Qty.Value, "#0.00")
+        Dim PM_Entered As Decimal = DrugInfo.Noon_Qty.Value
         DrugInfo.Noon_Qty.UpButton()
         DrugInfo.Noon_Qty.DownButton()
+        DrugInfo.Noon_Qty.Value = PM_Entered
         'VALIDATE NN_Qty
         If DrugInfo.Noon_Qty.Value > 0 Then
             ' Same fraction rule and worked numbers as the morning quantity.
             FRACTION = Convert.ToInt32(DrugInfo.Noon_Qty.Value)
             If FRACTION <> DrugInfo.Noon_Qty.Value Then
                 Dim Frctn = Convert.ToDouble(DrugInfo.Noon_Qty.Value - FRACTION)
-                If (Frctn > 0 And Frctn < 0.2) Or (Frctn >= 0.36 And Frctn < 0.5) Or (Frctn < -0.36 And Frctn > -0.49) Or (Frctn <= -0.01 And Frctn >= -0.2) Then
+                If (Frctn > 0 And Frctn < 0.2) Or (Frctn >= 0.36 And Frctn < 0.5) Or (Frctn < -0.36 And Frctn > -0.5) Or (Frctn <= -0.01 And Frctn >= -0.2) Then
                     PM_Valid = False
                     Intake_Error = "Fraction of pill not supported. Accepted is 1/4, 1/3, 1/2, 2/3, 3/4."
                     DrugInfo.Noon_Qty.BackColor = Color.LightCoral
@@ -340,20 +343,22 @@ CHECK_EV:
         '
         '
         DrugInfo.Ev_Qty.Value = Format(DrugInfo.Ev_Qty.Value, "#0.00")
+        Dim EV_Entered As Decimal = DrugInfo.Ev_Qty.Value
         DrugInfo.Ev_Qty.UpButton()
         DrugInfo.Ev_Qty.DownButton()
+        DrugInfo.Ev_Qty.Value = EV_Entered
         'VALIDATE EV_Qty
         If DrugInfo.Ev_Qty.Value > 0 Then
             ' Same fraction rule as the morning quantity.
             FRACTION = Convert.ToInt32(DrugInfo.Ev_Qty.Value)
             If FRACTION <> DrugInfo.Ev_Qty.Value Then
                 Dim Frctn = Convert.ToDouble(DrugInfo.Ev_Qty.Value - FRACTION)
-                If (Frctn > 0 And Frctn < 0.2) Or (Frctn >= 0.36 And Frctn < 0.5) Or (Frctn < -0.36 And Frctn > -0.49) Or (Frctn <= -0.01 And Frctn >= -0.2) Then
+                If (Frctn > 0 And Frctn < 0.2) Or (Frctn >= 0.36 And Frctn < 0.5) Or (Frctn < -0.36 And Frctn > -0.5) Or (Frctn <= -0.01 And Frctn >= -0.2) Then
                     EV_Valid = False
                     DrugInfo.Ev_Qty.BackColor = Color.LightCoral
                     Intake_Error = "Fraction of pill not supported. Accepted is 1/4, 1/3, 1/2, 2/3, 3/4."
-                    ' This jump also skips the evening month-calendar step, because CHECK_BED sits
-                    ' after it.
+                    ' This jump still runs the evening month-calendar step, because CHECK_BED sits
+                    ' before it.
                     GoTo CHECK_BED
                 End If
             End If
@@ -454,13 +459,13 @@ CHECK_EV:
             End If
         End If
         '
+CHECK_BED:
         DrugInfo.MonthCalendar_SP.Visible = False
         If EV_C = True And Selected(0) = 7 Then
             DrugInfo.MonthCalendar_SP.Visible = True
             DrugInfo.DT_Ev.Visible = False
             DrugInfo.Mth_Ev.Visible = False
         End If
-CHECK_BED:
         '
         If EV_Valid = True And DrugInfo.Ev_Qty.Value > 0 And EV_QTY_EMpty = False Then
             If Selected(0) = 1 Or Selected(0) = 2 Or EV_X > 0 Then
@@ -478,15 +483,17 @@ CHECK_BED:
         End If
         '
         DrugInfo.Bed_Qty.Value = Format(DrugInfo.Bed_Qty.Value, "#0.00")
+        Dim BED_Entered As Decimal = DrugInfo.Bed_Qty.Value
         DrugInfo.Bed_Qty.UpButton()
         DrugInfo.Bed_Qty.DownButton()
+        DrugInfo.Bed_Qty.Value = BED_Entered
         'VALIDATE BED_Qty
         If DrugInfo.Bed_Qty.Value > 0 Then
             ' Same fraction rule as the morning quantity.
             FRACTION = Convert.ToInt32(DrugInfo.Bed_Qty.Value)
             If FRACTION <> DrugInfo.Bed_Qty.Value Then
                 Dim Frctn = Convert.ToDouble(DrugInfo.Bed_Qty.Value - FRACTION)
-                If (Frctn > 0 And Frctn < 0.2) Or (Frctn >= 0.36 And Frctn < 0.5) Or (Frctn < -0.36 And Frctn > -0.49) Or (Frctn <= -0.01 And Frctn >= -0.2) Then
+                If (Frctn > 0 And Frctn < 0.2) Or (Frctn >= 0.36 And Frctn < 0.5) Or (Frctn < -0.36 And Frctn > -0.5) Or (Frctn <= -0.01 And Frctn >= -0.2) Then
                     BED_Valid = False
                     Intake_Error = "Fraction of pill not supported. Accepted is 1/4, 1/3, 1/2, 2/3, 3/4."
                     DrugInfo.Bed_Qty.BackColor = Color.LightCoral
@@ -650,7 +657,7 @@ CHECK_DATES:
             FRACTION = Convert.ToInt32(DrugInfo.PRN_Qty.Value)
             If FRACTION <> DrugInfo.PRN_Qty.Value Then
                 Dim Frctn = Convert.ToDouble(DrugInfo.PRN_Qty.Value - FRACTION)
-                If (Frctn > 0 And Frctn < 0.2) Or (Frctn >= 0.36 And Frctn < 0.5) Or (Frctn < -0.36 And Frctn > -0.49) Or (Frctn <= -0.01 And Frctn >= -0.2) Then
+                If (Frctn > 0 And Frctn < 0.2) Or (Frctn >= 0.36 And Frctn < 0.5) Or (Frctn < -0.36 And Frctn > -0.5) Or (Frctn <= -0.01 And Frctn >= -0.2) Then
                     OKtoPrint = False
                     Intake_Error = "Fraction of pill not supported. Accepted is 1/4, 1/3, 1/2, 2/3, 3/4."
                     DrugInfo.PRN_Qty.BackColor = Color.LightCoral
