@@ -92,20 +92,20 @@ Partial Module DrugInfo_Module
             DrugInfo.End_Date.BackColor = Color.White
             DrugInfo.Start_Date.BackColor = Color.White
         End If
-        ' Runs after the range check and decides Start_Date's final colour. A Start_Date of 1 Jan
+        ' Runs after the range check and keeps its highlight. A Start_Date of 1 Jan
         ' 2100 counts as not provided.
         If DrugInfo.Start_Date.Value = #1/1/2100# Then
             Other_Text_Error = "Please provide a valid Start_Date"
             DrugInfo.Start_Date.BackColor = Color.Coral
-        Else
+        ElseIf DrugInfo.Start_Date.Value <= DrugInfo.End_Date.Value Then
             DrugInfo.Start_Date.BackColor = Color.White
         End If
-        ' Runs after the range check and decides End_Date's final colour. An End_Date of 1 Jan
+        ' Runs after the range check and keeps its highlight. An End_Date of 1 Jan
         ' 2100 counts as not provided.
         If DrugInfo.End_Date.Value = #1/1/2100# Then
             Other_Text_Error = "Please provide a valid End_Date"
             DrugInfo.End_Date.BackColor = Color.Coral
-        Else
+        ElseIf DrugInfo.Start_Date.Value <= DrugInfo.End_Date.Value Then
             DrugInfo.End_Date.BackColor = Color.White
         End If
         If DrugInfo.On_Hold_CB.Checked = True Then
@@ -305,8 +305,8 @@ Partial Module DrugInfo_Module
         ShowTabPage(tp, TabCtrl.TabPages.Count, TabCtrl)
     End Sub
     Public Sub ShowTabPage(ByVal tp As TabPage, ByVal index As Integer, ByVal TabCtrl As TabControl)
-        ' Adds the page at the end only if absent, so it never appears twice.
-        If Not TabCtrl.TabPages.Contains(tp) Then TabCtrl.TabPages.Add(tp)
+        ' Inserts the page at index only if absent, so it never appears twice.
+        If Not TabCtrl.TabPages.Contains(tp) Then TabCtrl.TabPages.Insert(index, tp)
     End Sub
 
 End Module
