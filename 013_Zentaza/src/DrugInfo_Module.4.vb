@@ -174,7 +174,7 @@ Partial Module DrugInfo_Module
             Selected_Dates_AM.Clear()
             Selected_Dates_HS.Clear()
             Selected_Dates_PM.Clear()
-            Selected_Dates_PM.Clear()
+            Selected_Dates_SP.Clear()
 
             DrugInfo.AM_xxdays.Visible = False
             DrugInfo.PM_xxdays.Visible = False
