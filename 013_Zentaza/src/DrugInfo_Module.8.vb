@@ -2,6 +2,13 @@ Imports System.Data.SQLite
 Imports Common.SQL_Cls
 Partial Module DrugInfo_Module
 
+    Private Function Lookup_Item_Text(Value As Object) As String
+        If IsDBNull(Value) Then
+            Return ""
+        End If
+        Return CStr(Value)
+    End Function
+
     Private Sub Lookup_NDC_Click(sender As Object, e As EventArgs)
         Dim MED_CNT As Integer = 0
 
@@ -57,26 +64,26 @@ Partial Module DrugInfo_Module
                 Do While NDC_Conn.Rdr.Read
                     ' Combo text is NDC-name-description. The typed NDC is matched against the
                     ' start of this text below.
-                    DrugInfo.Med_Combo.Items.Add(CStr(NDC_Conn.Rdr.Item(2)) & "-" & CStr(NDC_Conn.Rdr.Item(0)) & "-" & CStr(NDC_Conn.Rdr.Item(1)))
-                    DrugInfo_Module.Rx_Name.Add(CStr(NDC_Conn.Rdr.Item(0)))
+                    DrugInfo.Med_Combo.Items.Add(Lookup_Item_Text(NDC_Conn.Rdr.Item(2)) & "-" & Lookup_Item_Text(NDC_Conn.Rdr.Item(0)) & "-" & Lookup_Item_Text(NDC_Conn.Rdr.Item(1)))
+                    DrugInfo_Module.Rx_Name.Add(Lookup_Item_Text(NDC_Conn.Rdr.Item(0)))
                     ' An empty description falls back to the drug name, so Rx_Description always
                     ' has an entry for the row.
-                    If CStr(NDC_Conn.Rdr.Item(1)).Length > 0 Then
-                        DrugInfo_Module.Rx_Description.Add(CStr(NDC_Conn.Rdr.Item(1)))
+                    If Lookup_Item_Text(NDC_Conn.Rdr.Item(1)).Length > 0 Then
+                        DrugInfo_Module.Rx_Description.Add(Lookup_Item_Text(NDC_Conn.Rdr.Item(1)))
                     Else
-                        DrugInfo_Module.Rx_Description.Add(CStr(NDC_Conn.Rdr.Item(0)))
+                        DrugInfo_Module.Rx_Description.Add(Lookup_Item_Text(NDC_Conn.Rdr.Item(0)))
                     End If
-                    DrugInfo_Module.Rx_NDC.Add(CStr(NDC_Conn.Rdr.Item(2)))
-                    DrugInfo_Module.Rx_Form.Add(CStr(NDC_Conn.Rdr.Item(3)))
-                    DrugInfo_Module.RxBatch.Add(CStr(NDC_Conn.Rdr.Item(4)))
-                    DrugInfo_Module.RxExpiry.Add(CStr(NDC_Conn.Rdr.Item(5)))
-                    DrugInfo_Module.Rx_Side_Effects.Add(CStr(NDC_Conn.Rdr.Item(6)))
-                    DrugInfo_Module.Rx_Mfg.Add(CStr(NDC_Conn.Rdr.Item(7)))
-                    DrugInfo_Module.RX_Brand.Add(CStr(NDC_Conn.Rdr.Item(8)))
-                    DrugInfo_Module.RxGeneric.Add(CStr(NDC_Conn.Rdr.Item(9)))
-                    DrugInfo_Module.Rx_Spc_Process.Add(CStr(NDC_Conn.Rdr.Item(10)))
-                    DrugInfo_Module.RX_Imprint.Add(CStr(NDC_Conn.Rdr.Item(11)))
-                    DrugInfo_Module.RX_Caution.Add(CStr(NDC_Conn.Rdr.Item(12)))
+                    DrugInfo_Module.Rx_NDC.Add(Lookup_Item_Text(NDC_Conn.Rdr.Item(2)))
+                    DrugInfo_Module.Rx_Form.Add(Lookup_Item_Text(NDC_Conn.Rdr.Item(3)))
+                    DrugInfo_Module.RxBatch.Add(Lookup_Item_Text(NDC_Conn.Rdr.Item(4)))
+                    DrugInfo_Module.RxExpiry.Add(Lookup_Item_Text(NDC_Conn.Rdr.Item(5)))
+                    DrugInfo_Module.Rx_Side_Effects.Add(Lookup_Item_Text(NDC_Conn.Rdr.Item(6)))
+                    DrugInfo_Module.Rx_Mfg.Add(Lookup_Item_Text(NDC_Conn.Rdr.Item(7)))
+                    DrugInfo_Module.RX_Brand.Add(Lookup_Item_Text(NDC_Conn.Rdr.Item(8)))
+                    DrugInfo_Module.RxGeneric.Add(Lookup_Item_Text(NDC_Conn.Rdr.Item(9)))
+                    DrugInfo_Module.Rx_Spc_Process.Add(Lookup_Item_Text(NDC_Conn.Rdr.Item(10)))
+                    DrugInfo_Module.RX_Imprint.Add(Lookup_Item_Text(NDC_Conn.Rdr.Item(11)))
+                    DrugInfo_Module.RX_Caution.Add(Lookup_Item_Text(NDC_Conn.Rdr.Item(12)))
 
                     MED_CNT += 1
                     DrugInfo.Choose_Button.Enabled = Can_Edit
@@ -148,26 +155,26 @@ Partial Module DrugInfo_Module
                 Do While Name_Conn.Rdr.Read
                     ' Trimming applies to the combo text only. The lists keep the values as
                     ' stored.
-                    DrugInfo.Med_Combo.Items.Add(CStr(Name_Conn.Rdr.Item(1)).Trim & "-" & CStr(Name_Conn.Rdr.Item(0)).Trim & "-" & CStr(Name_Conn.Rdr.Item(2)).Trim)
-                    DrugInfo_Module.Rx_NDC.Add(CStr(Name_Conn.Rdr.Item(1)))
-                    Rx_Form.Add(CStr(Name_Conn.Rdr.Item(3)))
-                    RxBatch.Add(CStr(Name_Conn.Rdr.Item(4)))
-                    RxExpiry.Add(CStr(Name_Conn.Rdr.Item(5)))
-                    Rx_Side_Effects.Add(CStr(Name_Conn.Rdr.Item(6)))
-                    Rx_Mfg.Add(CStr(Name_Conn.Rdr.Item(7)))
-                    RX_Brand.Add(CStr(Name_Conn.Rdr.Item(8)))
-                    RxGeneric.Add(CStr(Name_Conn.Rdr.Item(9)))
-                    Rx_Spc_Process.Add(CStr(Name_Conn.Rdr.Item(10)))
-                    RX_Imprint.Add(CStr(Name_Conn.Rdr.Item(11)))
-                    RX_Caution.Add(CStr(Name_Conn.Rdr.Item(12)))
+                    DrugInfo.Med_Combo.Items.Add(Lookup_Item_Text(Name_Conn.Rdr.Item(1)).Trim & "-" & Lookup_Item_Text(Name_Conn.Rdr.Item(0)).Trim & "-" & Lookup_Item_Text(Name_Conn.Rdr.Item(2)).Trim)
+                    DrugInfo_Module.Rx_NDC.Add(Lookup_Item_Text(Name_Conn.Rdr.Item(1)))
+                    Rx_Form.Add(Lookup_Item_Text(Name_Conn.Rdr.Item(3)))
+                    RxBatch.Add(Lookup_Item_Text(Name_Conn.Rdr.Item(4)))
+                    RxExpiry.Add(Lookup_Item_Text(Name_Conn.Rdr.Item(5)))
+                    Rx_Side_Effects.Add(Lookup_Item_Text(Name_Conn.Rdr.Item(6)))
+                    Rx_Mfg.Add(Lookup_Item_Text(Name_Conn.Rdr.Item(7)))
+                    RX_Brand.Add(Lookup_Item_Text(Name_Conn.Rdr.Item(8)))
+                    RxGeneric.Add(Lookup_Item_Text(Name_Conn.Rdr.Item(9)))
+                    Rx_Spc_Process.Add(Lookup_Item_Text(Name_Conn.Rdr.Item(10)))
+                    RX_Imprint.Add(Lookup_Item_Text(Name_Conn.Rdr.Item(11)))
+                    RX_Caution.Add(Lookup_Item_Text(Name_Conn.Rdr.Item(12)))
                     ' If adding the name or description throws, reading stops with the rows
                     ' gathered so far.
                     Try
-                        DrugInfo_Module.Rx_Name.Add(CStr(Name_Conn.Rdr.Item(0)))
-                        If CStr(Name_Conn.Rdr.Item(2)).Trim.Length = 0 Then
-                            DrugInfo_Module.Rx_Description.Add(CStr(Name_Conn.Rdr.Item(0)))
+                        DrugInfo_Module.Rx_Name.Add(Lookup_Item_Text(Name_Conn.Rdr.Item(0)))
+                        If Lookup_Item_Text(Name_Conn.Rdr.Item(2)).Trim.Length = 0 Then
+                            DrugInfo_Module.Rx_Description.Add(Lookup_Item_Text(Name_Conn.Rdr.Item(0)))
                         Else
-                            DrugInfo_Module.Rx_Description.Add(CStr(Name_Conn.Rdr.Item(2)))
+                            DrugInfo_Module.Rx_Description.Add(Lookup_Item_Text(Name_Conn.Rdr.Item(2)))
                         End If
                     Catch ex As Exception
                         MsgBox("Too Many Matches found.  List limited to 1000", vbExclamation, "Limit Reached")
