@@ -155,6 +155,8 @@ Partial Module DrugInfo_Module
 
       Remove_All_DrugInfo_Change_Handlers() '21Dec2021
 
+      Save_Current_Intake_Data()
+
       Last_Scrolling_Index = DrugInfo.DataGrid1.FirstDisplayedScrollingRowIndex
 
       Cur_Intake_No = DrugInfo.DataGrid1.SelectedRows(0).Index
