@@ -2,7 +2,7 @@ Public Class Export_Dialog
     Private Sub OK_Button_Click(sender As Object, e As EventArgs) Handles OK_Button.Click
         Dim SQL As New Common.SQL_Cls.SQL_Connectors(1)
         Dim export As String
-        Dim writer As System.IO.StreamWriter
+        Dim writer As System.IO.StreamWriter = Nothing
         Dim ib As Integer
         Dim ie As Integer
         Dim elem_count As Integer
@@ -38,9 +38,12 @@ Public Class Export_Dialog
             Try
                 If Common.OpenConnection2(SQL.Conn, Common.Manual_Interface_DataBase, True, True) Then
                     ib = 0 'patient backup counter
-                    ' The cell-click handler keeps row selection in step with the ticks, so this
-                    ' is the progress-bar denominator.
-                    elem_count = DataGridView2.SelectedRows.Count 'for progress bar
+                    ' The ticked rows are the patients to export, so their count is the
+                    ' progress-bar denominator.
+                    elem_count = 0 'for progress bar
+                    For Each r As DataGridViewRow In DataGridView2.Rows
+                        If r.Cells(0).Value = 1 Then elem_count = elem_count + 1
+                    Next
                     'General patient info backup first
                     For ie = 0 To DataGridView2.Rows.Count - 1
                         ' The tick column holds the integers 0 and 1, not booleans, as set at load
@@ -73,7 +76,7 @@ Public Class Export_Dialog
                                 SQL.Cmd.CommandText &= " Select FIRSTNAME, LASTNAME, T1.PID, BIRTHDATE, T1.IDNO, ADRESS1, ADRESS2, CITY, STATE, ZIP, PHONE, BIRTHNAME, Location, FACILITY_ID, LANGUAGE,"
                                 SQL.Cmd.CommandText &= " COMMENT, DIAGNOSIS, OTHER_INFO, ALLERGIES, SEX, PATIENT_DOCTOR, LAST_DISP_DATE, INTAKE_TIMES, CUSTOM_SET, LOCKED, LAST_TSTMP,"
                                 SQL.Cmd.CommandText &= " '','-1','-1','','','','','','','','','','','','','',T1.AM_RECEIVED, T1.PM_RECEIVED, T1.SP_RECEIVED, T1.HS_RECEIVED, '','','','','','','','','','', "
-                                SQL.Cmd.CommandText &= " T1.SUSPEND, T1.CONFIG_NAME, '', '', '','N','N','08:00','12:00','16:00','20:00','','-1','', "
+                                SQL.Cmd.CommandText &= " T1.SUSPEND, T1.CONFIG_NAME, '', '', T1.CALLER,'N','N','08:00','12:00','16:00','20:00','','-1','', "
                                 SQL.Cmd.CommandText &= " T1.LAST_IMPORT_DATE, T1.PATIENT_DR_ID, '','','','','',''"
                                 SQL.Cmd.CommandText &= " FROM PATIENT T1"
                                 SQL.Cmd.CommandText &= " WHERE T1.IDNO = @IDNO"
@@ -107,6 +110,7 @@ Public Class Export_Dialog
                                 End While
                                 SQL.Rdr.Close()
                             Catch ex As Exception
+                                If SQL.Rdr IsNot Nothing AndAlso Not SQL.Rdr.IsClosed Then SQL.Rdr.Close()
                                 MsgBox("Error exporting Data : " & ex.Message)
                             End Try
                             ' Photo Backup
@@ -178,6 +182,8 @@ Public Class Export_Dialog
                         End If
                     Next
                     SQL.Conn.Close()
+                Else
+                    Throw New InvalidOperationException("Database connection could not be opened")
                 End If
 
                 'set the backup as success at the end 
@@ -190,6 +196,9 @@ Public Class Export_Dialog
                     writer.Dispose()
                 Catch ex As Exception
                     MsgBox(ex.Message)
+                    Throw
+                Finally
+                    If writer IsNot Nothing Then writer.Dispose()
                 End Try
                 s2.Clear()
                 Export_B.ProgressBar1.Value = 100
