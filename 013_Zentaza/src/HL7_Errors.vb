@@ -87,8 +87,9 @@ Public Class HL7_Errors
 
             If e.ColumnIndex = 0 Then
                 If DataGridView1.Rows(e.RowIndex).Cells(0).Value = "Ignore" Then
-                    For x As Integer = 0 To DataGridView1.RowCount - 1
-                        DataGridView1.Rows(x).Cells(0).Style.BackColor = Color.LightGray
+                    DataGridView1.Rows(e.RowIndex).Cells(0).Style.BackColor = Color.LightGray
+                    For i As Integer = 1 To DataGridView1.ColumnCount - 1
+                        DataGridView1.Rows(e.RowIndex).Cells(i).Style.Font = Nothing
                     Next
                     DataGridView1.Rows(e.RowIndex).Cells(0).Value = ("Action...")
                 Else
