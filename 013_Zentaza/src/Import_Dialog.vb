@@ -30,7 +30,7 @@ Public Class Import_Dialog
         Clipboard.Clear()
         Dim Prt_Msg As String = ""
         For idx As Integer = 0 To Warning_Lst.Items.Count - 1
-            Prt_Msg &= Warning_Lst.Items(idx).ToString & vbLf & vbCr
+            Prt_Msg &= Warning_Lst.Items(idx).ToString & vbCrLf
         Next
         Clipboard.SetText(Prt_Msg)
     End Sub
@@ -48,7 +48,7 @@ Public Class Import_Dialog
         Dim Med_Rec As Med_Info_Struc
         Dim act_record_ct As Integer
         Dim Import_Action As String
-        Dim Last_IDNO As Integer
+        Dim Last_IDNO As String
         Dim Rec_Ct As Integer = 0
         Dim RC As Import_Return_Struc
 
@@ -84,6 +84,7 @@ Public Class Import_Dialog
         Record_Ct = 0
         act_record_ct = 0
         Grouping_ID = ""
+        Try
         Do
             s = sFile.ReadLine
             If s IsNot Nothing Then
@@ -103,8 +104,10 @@ Public Class Import_Dialog
                 End If
             End If
         Loop Until sFile.EndOfStream
+        Finally
         sFile.Close()
         sFile.Dispose()
+        End Try
 
         ' For an empty file, the second pass is skipped and only a message is shown.
         If Record_Ct > 0 Then
@@ -112,7 +115,8 @@ Public Class Import_Dialog
             act_record_ct = 0
             ProgressBar1.Value = 0
             sFile = New System.IO.StreamReader(Import_Parms.Import_File)
-            Last_IDNO = 0
+            Try
+            Last_IDNO = Nothing
             IDNOS.Clear()
 
             ' The patient and med records are reset only once, before the loop. A field that a
@@ -233,7 +237,7 @@ Public Class Import_Dialog
                     If sParts.Length >= 42 Then
                         .HOLD_DATE = Cmn_NonSQL.Return_Date(sParts(41), New Date(2099, 12, 31))
                     End If
-                    If sParts.Length >= 51 Then
+                    If sParts.Length >= 54 Then
                         Patient_Rec.AM_Rcv_Time = sParts(42).Replace(Replace_Chapeau, "^")
                         Patient_Rec.PM_Rcv_Time = sParts(43).Replace(Replace_Chapeau, "^")
                         Patient_Rec.SP_Rcv_Time = sParts(44).Replace(Replace_Chapeau, "^")
@@ -302,9 +306,13 @@ Public Class Import_Dialog
 
                         .Cautionary_Statement = sParts(69).Replace(Replace_Chapeau, "^")
                     End If
-                    If sParts.Length >= 74 Then
+                    If sParts.Length >= 76 Then
                         Patient_Rec.LAST_Import = Cmn_NonSQL.Return_Date(sParts(70), New Date(2000, 1, 1))
-                        Patient_Rec.PATIENT_DR_ID = CInt(sParts(71))
+                        Try
+                            Patient_Rec.PATIENT_DR_ID = CInt(sParts(71))
+                        Catch ex As Exception
+                            Patient_Rec.PATIENT_DR_ID = Cmn_NonSQL.Reset_PAtient_Info().PATIENT_DR_ID
+                        End Try
                         .Lng_Instr = sParts(72).Replace(Replace_Chapeau, "^")
                         .Custom1 = sParts(73).Replace(Replace_Chapeau, "^")
                         .Custom2 = sParts(74).Replace(Replace_Chapeau, "^")
@@ -334,7 +342,7 @@ Public Class Import_Dialog
                 ' Lines with the same IDNO field in a row share one patient. Only the first line
                 ' of each run reads the patient fields and saves the patient, and later lines only
                 ' add meds.
-                If Last_IDNO <> sParts(4) Then
+                If Last_IDNO Is Nothing OrElse Last_IDNO <> sParts(4) Then
                     Last_IDNO = sParts(4)
                     ' When the patient changes, the previous patient's meds not saved in this
                     ' import are deleted. The first line is skipped because there is no previous
@@ -343,10 +351,12 @@ Public Class Import_Dialog
                         RC = Common.Delete_Orphan_Meds(Patient_Rec.IDNO, Med_Nos, pUserProfile.Logon_User_Id)
                     End If
                     Med_Nos.Clear()
+                    Rec_Ct = 0
                     With Patient_Rec
                         .FirstName = sParts(0).Replace(Replace_Chapeau, "^")
                         .LastName = sParts(1).Replace(Replace_Chapeau, "^")
                         .FileNo = sParts(2).Replace(Replace_Chapeau, "^")
+                        If (sParts(3).Trim.Length = 0) Then sParts(3) = "01/01/1900"
                         .BIRTHDATE = Format(Cmn_NonSQL.Return_Date(sParts(3), New Date(2099, 12, 31)), "yyyy-MM-dd")
                         ' Only the "I" import type keeps the file's IDNO. Otherwise -1 is passed,
                         ' and after the search -1 means no patient was found.
@@ -445,7 +455,6 @@ Public Class Import_Dialog
 
                         If (Import_Parms.New_Patient_Create Or Import_Parms.Existing_Patient_Info_Replace) Then   'need to check do we do pat record or not
                             'OK to do patient record
-                            If (sParts(3).Trim.Length = 0) Then sParts(3) = "01/01/1900"
 
                             If Import_Action = "INSERT" Then
                                 ' A new patient keeps the file's IDNO for the "I" type and
@@ -498,10 +507,11 @@ Public Class Import_Dialog
                     Med_Rec = Common.Search_Med(Med_Rec, Config.Common.Interface_Name)
                 End If
 
-                ' With Replace_All_Meds, every med is inserted and the ignore options below do not
-                ' apply, because the existing meds were already deleted.
+                ' With Replace_All_Meds, every med is inserted, except on patient-only lines or
+                ' without a patient, and the ignore options below do not apply, because the
+                ' existing meds were already deleted.
                 If Import_Parms.Replace_All_Meds Then
-                    Import_Action = "INSERT"
+                    Import_Action = If(Med_Rec.Med_No = -2 Or Patient_Rec.IDNO = -1, "IGNORE", "INSERT")
                     Med_Rec.IDNO = Patient_Rec.IDNO
                 Else
                     If Med_Rec.Med_No = -2 Then
@@ -559,6 +569,7 @@ Public Class Import_Dialog
                             ' Med_Nos keeps the meds saved for this patient, so the orphan delete
                             ' leaves them alone.
                             Med_Nos.Add(Med_Rec.Med_No)
+                            If Rec_Ct = 0 Then Rec_Ct = Common.Insert_Log(Patient_Rec.IDNO, Patient_Rec.LastName & ", " & Patient_Rec.FirstName, pUserProfile.Logon_User_Id, "MANUAL IMPORT")
                             If Import_Action = "INSERT" Then
                                 Med_Insert.Text += 1
                                 Common.Insert_Log_Details(Rec_Ct, "IMPORT NEW MED", "", Prt_detail, Prt_detail)
@@ -602,8 +613,10 @@ Next_Record:
 
             IDNOS.Clear()
 
+            Finally
             sFile.Close()
             sFile.Dispose()
+            End Try
         Else
             MsgBox("Import File is empty")
         End If
