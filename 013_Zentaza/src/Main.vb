@@ -108,25 +108,37 @@ Public Class Main
                             Try
                                 cn.Cmd.ExecuteNonQuery()
                             Catch ex As Exception
-                                Exit For
+                                cn.Trx.Rollback()
+                                MsgBox("Delete failed for patient IDNO " & DataGridView2.SelectedRows(J).Cells("IDNO").Value.ToString)
+                                Continue For
                             End Try
 
                             cn.Cmd.CommandText = " DELETE FROM PATIENT_EXTRA WHERE IDNO = " & CInt(DataGridView2.SelectedRows(J).Cells("IDNO").Value).ToString
                             Try
                                 cn.Cmd.ExecuteNonQuery()
                             Catch ex As Exception
-                                Exit For
+                                cn.Trx.Rollback()
+                                MsgBox("Delete failed for patient IDNO " & DataGridView2.SelectedRows(J).Cells("IDNO").Value.ToString)
+                                Continue For
                             End Try
 
                             cn.Cmd.CommandText = " DELETE FROM MED_GROUPING WHERE IDNO = " & CInt(DataGridView2.SelectedRows(J).Cells("IDNO").Value).ToString
                             Try
                                 cn.Cmd.ExecuteNonQuery()
                             Catch ex As Exception
-                                Exit For
+                                cn.Trx.Rollback()
+                                MsgBox("Delete failed for patient IDNO " & DataGridView2.SelectedRows(J).Cells("IDNO").Value.ToString)
+                                Continue For
                             End Try
 
                             cn.Cmd.CommandText = " DELETE FROM PATIENT_PHOTOS WHERE IDNO = " & CInt(DataGridView2.SelectedRows(J).Cells("IDNO").Value).ToString
-                            cn.Cmd.ExecuteNonQuery()
+                            Try
+                                cn.Cmd.ExecuteNonQuery()
+                            Catch ex As Exception
+                                cn.Trx.Rollback()
+                                MsgBox("Delete failed for patient IDNO " & DataGridView2.SelectedRows(J).Cells("IDNO").Value.ToString)
+                                Continue For
+                            End Try
                             'Always Delete all patient's meds
                             Common.Read_Current_Meds(DataGridView2.SelectedRows(J).Cells("IDNO").Value, Old_Meds_Info)
 
@@ -135,6 +147,9 @@ Public Class Main
                                 cn.Cmd.ExecuteNonQuery()
                                 cn.Trx.Commit()
                             Catch ex As Exception
+                                cn.Trx.Rollback()
+                                MsgBox("Delete failed for patient IDNO " & DataGridView2.SelectedRows(J).Cells("IDNO").Value.ToString)
+                                Continue For
                             End Try
                             Dim Pat_Name As String
                             Dim log_idno As Integer
@@ -296,6 +311,7 @@ Restart_Remove:
         Dim Old_Suspend_Status As String
         Dim cn As SQL_Connectors = New SQL_Connectors(1)
         Dim New_Suspend_Status As String = "N"
+        Dim Status_Changed As Boolean = False
         IDNO = DataGridView2.SelectedRows(0).Cells("IDNO").Value
         Old_Suspend_Status = DataGridView2.SelectedRows(0).Cells("SUSPEND").Value
         ' Checked mirrors the current state at menu opening, so clicking an unchecked item
@@ -309,6 +325,7 @@ Restart_Remove:
                 Try
                     cn.Cmd.CommandText = "UPDATE PATIENT SET SUSPEND = '" & New_Suspend_Status & "' WHERE IDNO = '" & IDNO.ToString & "'"
                     cn.Cmd.ExecuteNonQuery()
+                    Status_Changed = True
                     DataGridView2.SelectedRows(0).Cells("SUSPEND").Value = New_Suspend_Status
                     ' Repainting reapplies the active-only filter, so a newly suspended patient
                     ' can drop out of view.
@@ -319,13 +336,15 @@ Restart_Remove:
                 cn.Conn.Close()
             End If
             cn.Dispose()
-            Dim Pat_Name As String
-            Dim log_idno As Integer
-            Pat_Name = DataGridView2.SelectedRows(0).Cells("LASTNAME").Value.ToString() & ", " & DataGridView2.SelectedRows(0).Cells("FIRSTNAME").Value.ToString()
-            log_idno = Main_Module.Common.Insert_Log(IDNO, Pat_Name, pUserProfile.Logon_User_Id, "MANUAL INT")
-            ' A log id of -1 means the log header was not written, so no detail row is added.
-            If log_idno <> -1 Then
-                Main_Module.Common.Insert_Log_Details(log_idno, "SUSPENDED", Old_Suspend_Status, New_Suspend_Status, Pat_Name)
+            If Status_Changed Then
+                Dim Pat_Name As String
+                Dim log_idno As Integer
+                Pat_Name = DataGridView2.SelectedRows(0).Cells("LASTNAME").Value.ToString() & ", " & DataGridView2.SelectedRows(0).Cells("FIRSTNAME").Value.ToString()
+                log_idno = Main_Module.Common.Insert_Log(IDNO, Pat_Name, pUserProfile.Logon_User_Id, "MANUAL INT")
+                ' A log id of -1 means the log header was not written, so no detail row is added.
+                If log_idno <> -1 Then
+                    Main_Module.Common.Insert_Log_Details(log_idno, "SUSPENDED", Old_Suspend_Status, New_Suspend_Status, Pat_Name)
+                End If
             End If
 
 
