@@ -136,9 +136,11 @@ Public Class Mass_NDC_Chg
                         sc.Cmd.CommandText &= " WHERE T1.IDNO = T2.IDNO"
                         sc.Cmd.CommandText &= "  AND T1.IDNO = @IDNO"
                         sc.Cmd.CommandText &= "  AND  NDC = @NDC"
+                        sc.Cmd.CommandText &= "  AND  TRIM(RXNO) = @RXNO"
                         sc.Cmd.Parameters.Clear()
                         sc.Cmd.Parameters.AddWithValue("@IDNO", DataGridView1.Rows(I).Cells(1).Value.ToString)
-                        sc.Cmd.Parameters.AddWithValue("@NDC", Srch_NDC)
+                        sc.Cmd.Parameters.AddWithValue("@NDC", Srch_NDC.Trim.ToUpper)
+                        sc.Cmd.Parameters.AddWithValue("@RXNO", DataGridView1.Rows(I).Cells(3).Value.ToString)
                         sc.Rdr = sc.Cmd.ExecuteReader
                         Dim Old As Common.Non_SQL.NDCData_Struc
                         If sc.Rdr.Read Then
@@ -156,8 +158,8 @@ Public Class Mass_NDC_Chg
                             Old.Batch = sc.Rdr.Item(9).ToString.Trim & ", " & sc.Rdr.Item(10).ToString.Trim
                             Old.Expiry = sc.Rdr.Item(11)
                         Else
-                            ' When no row matches, the old values are blank, so the log still gets
-                            ' written with empty old fields.
+                            ' When no row matches, the old values are blank; the update below then
+                            ' changes no row and writes no log.
                             Old.NDC_No = ""
                             Old.Name = ""
                             Old.Desc = ""
@@ -188,9 +190,10 @@ Public Class Mass_NDC_Chg
                         sc.Cmd.CommandText &= " GENERIC_NAME = @GENERIC_NAME,"
                         sc.Cmd.CommandText &= " IMPRINT = @IMPRINT"
                         sc.Cmd.CommandText &= " WHERE IDNO = @IDNO"
-                        ' The NDC condition limits the change to the searched drug; the patient's
-                        ' other meds keep their values.
+                        ' The NDC and Rx conditions limit the change to the ticked prescription;
+                        ' the patient's other meds keep their values.
                         sc.Cmd.CommandText &= "  AND  NDC        = @NDC"
+                        sc.Cmd.CommandText &= "  AND  TRIM(RXNO) = @RXNO"
                         sc.Cmd.Parameters.Clear()
                         sc.Cmd.Parameters.AddWithValue("@NEW_NDC", MedInfo.NDC_Code.Text)
                         sc.Cmd.Parameters.AddWithValue("@NAME", MedInfo.Drug_Name.Text)
@@ -202,21 +205,27 @@ Public Class Mass_NDC_Chg
                         sc.Cmd.Parameters.AddWithValue("@GENERIC_NAME", MedInfo.Drug_Generic.Text)
                         sc.Cmd.Parameters.AddWithValue("@IMPRINT", MedInfo.Drug_Imprint.Text)
                         sc.Cmd.Parameters.AddWithValue("@IDNO", DataGridView1.Rows(I).Cells(1).Value.ToString)
-                        sc.Cmd.Parameters.AddWithValue("@NDC", Srch_NDC)
+                        sc.Cmd.Parameters.AddWithValue("@NDC", Srch_NDC.Trim.ToUpper)
+                        sc.Cmd.Parameters.AddWithValue("@RXNO", DataGridView1.Rows(I).Cells(3).Value.ToString)
 
                         Try
                             Rec_Cnt = sc.Cmd.ExecuteNonQuery
-                            DataGridView1.Rows(I).Cells(4).Value = MedInfo.Drug_Name.Text
-                            DataGridView1.Rows(I).Cells(4).Style.BackColor = Color.Green
+                            If Rec_Cnt > 0 Then
+                                DataGridView1.Rows(I).Cells(4).Value = MedInfo.Drug_Name.Text
+                                DataGridView1.Rows(I).Cells(4).Style.BackColor = Color.Green
+                            End If
                             ' Unticking updated rows means a second Apply does not process them
                             ' again. Green marks a changed cell; red on Rx No marks a failed
                             ' update.
                             DataGridView1.Rows(I).Cells(0).Value = 0
 
-                            DataGridView1.Rows(I).Cells(5).Value = MedInfo.Drug_Desc.Text
-                            DataGridView1.Rows(I).Cells(5).Style.BackColor = Color.Green
+                            If Rec_Cnt > 0 Then
+                                DataGridView1.Rows(I).Cells(5).Value = MedInfo.Drug_Desc.Text
+                                DataGridView1.Rows(I).Cells(5).Style.BackColor = Color.Green
+                            End If
                             DataGridView1.Rows(I).Cells(0).Value = 0
                         Catch ex As Exception
+                            Rec_Cnt = 0
                             DataGridView1.Rows(I).Cells(3).Style.BackColor = Color.Red
                             DataGridView1.Rows(I).Cells(0).Value = 0
                         End Try
@@ -227,7 +236,7 @@ Public Class Mass_NDC_Chg
                             ' Empty parts are skipped.
                             Dim Mess As String = ""
                             If Srch_NDC.Trim.Length > 0 Then
-                                Mess &= "NDC:" & Srch_NDC
+                                Mess &= "NDC:" & Srch_NDC.Trim.ToUpper
                             End If
                             If Old.Name.Trim.Length > 0 Then
                                 Mess &= "  Med:" & Old.Name.Trim
