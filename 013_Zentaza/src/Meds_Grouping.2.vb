@@ -128,7 +128,7 @@ Partial Public Class Meds_Grouping
             '-------- Open Connection --------------
             If Common.OpenConnection2(Conn.Conn, Common.Manual_Interface_DataBase) Then
                 ' The delete runs inside a transaction on the manual interface database and is
-                ' committed after the Try block.
+                ' committed inside the Try block.
                 Conn.Trx = Conn.Conn.BeginTransaction
                 Conn.Cmd.Transaction = Conn.Trx
                 Conn.Cmd.CommandText = " DELETE FROM MED_GROUPING "
@@ -137,11 +137,19 @@ Partial Public Class Meds_Grouping
                 Conn.Cmd.Parameters.AddWithValue("@IDNO", IDNO)
                 Try
                     Conn.Cmd.ExecuteNonQuery()
+                    Conn.Trx.Commit()
                 Catch ex As Exception
-                    ' A failed delete is shown to the user and the code carries on.
+                    ' A failed delete is rolled back, shown to the user, and nothing is reset.
+                    Try
+                        Conn.Trx.Rollback()
+                    Catch
+                    End Try
                     MsgBox(ex.Message, vbCritical)
+                    Conn.Conn.Close()
+                    Conn.Dispose()
+                    Set_Buttons()
+                    Exit Sub
                 End Try
-                Conn.Trx.Commit()
                 '------------------------------------
                 Int_Time_GR1.SelectedIndex = 0
                 Int_Time_GR2.SelectedIndex = 0
