@@ -35,7 +35,7 @@ Public Class Merge
 
     Private Sub Select_Import_File_Click(sender As System.Object, e As System.EventArgs) Handles Select_Import_File.Click
         Reset_Auto_Logoff_Timer()
-        Dim openDato As New CommonOpenFileDialog()
+        Using openDato As New CommonOpenFileDialog()
         openDato.Filters.Add(New CommonFileDialogFilter("EXPORT Files", "EXPORT ZENTAZA*.dat") With {.ShowExtensions = True})
         openDato.InitialDirectory = DataDir
         openDato.Title = "Select an Export File...."
@@ -44,6 +44,7 @@ Public Class Merge
             ' On cancel the earlier path is kept.
             Import_File.Text = openDato.FileName.ToString()
         End If
+        End Using
     End Sub
 
     Private Sub TextBox1_TextChanged(sender As System.Object, e As System.EventArgs) Handles Import_File.TextChanged
