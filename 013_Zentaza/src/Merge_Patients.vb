@@ -86,14 +86,14 @@ Public Class Merge_Patients
                             ElseIf Med_Info1.NDC = Med_Info2.NDC And Med_Info1.INTAKE_Code = Med_Info2.INTAKE_Code And Med_Info1.NDC.Trim.Length > 0 Then
                                 ' The source copy wins here. It is moved under a new pill number,
                                 ' and the target's existing copy is deleted by its Med_No.
-                                If Med_Info1.RXNO > Med_Info2.RXNO Then
+                                If If(IsNumeric(Med_Info1.RXNO) And IsNumeric(Med_Info2.RXNO), Val(Med_Info1.RXNO) > Val(Med_Info2.RXNO), Med_Info1.RXNO > Med_Info2.RXNO) Then
                                     Cmd_List.Add("UPDATE MEDS Set IDNO = " & IDNO_List.Item(IDNO_List.Count - 2).ToString & ", PILL_NO = |NEXT_PILL|" & IDNO_List.Item(IDNO_List.Count - 2).ToString & "| WHERE IDNO = " & IDNO_List.Item(IDNO_List.Count - 1).ToString & " And PILL_NO = " & Cmn_SQL.Rdr(0).ToString)
                                     Cmd_List.Add("DELETE FROM MEDS WHERE IDNO = " & IDNO_List.Item(IDNO_List.Count - 2).ToString & " And PILL_NO = " & Med_Info2.Med_No.ToString)
                                 Else
                                     Cmd_List.Add("DELETE FROM MEDS WHERE IDNO = " & IDNO_List.Item(IDNO_List.Count - 1).ToString & " And PILL_NO = " & Cmn_SQL.Rdr(0).ToString)
                                 End If
                             ElseIf Med_Info1.NDC.Trim.Length = 0 And Med_Info1.NAME = Med_Info2.NAME And Med_Info1.INTAKE_Code = Med_Info2.INTAKE_Code Then
-                                If Med_Info1.RXNO > Med_Info2.RXNO Then
+                                If If(IsNumeric(Med_Info1.RXNO) And IsNumeric(Med_Info2.RXNO), Val(Med_Info1.RXNO) > Val(Med_Info2.RXNO), Med_Info1.RXNO > Med_Info2.RXNO) Then
                                     Cmd_List.Add("UPDATE MEDS Set IDNO = " & IDNO_List.Item(IDNO_List.Count - 2).ToString & ", PILL_NO = |NEXT_PILL|" & IDNO_List.Item(IDNO_List.Count - 2).ToString & "| WHERE IDNO = " & IDNO_List.Item(IDNO_List.Count - 1).ToString & " And PILL_NO = " & Cmn_SQL.Rdr(0).ToString)
                                     Cmd_List.Add("DELETE FROM MEDS WHERE IDNO = " & IDNO_List.Item(IDNO_List.Count - 2).ToString & " And PILL_NO = " & Med_Info2.Med_No.ToString)
                                 Else
