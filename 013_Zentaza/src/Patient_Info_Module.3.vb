@@ -33,6 +33,7 @@ Partial Module Patient_Info_Module
         Dim Reply As DialogResult = DialogResult.OK
         Dim New_MedsInfo As Boolean = False
 
+        Try
         ' Nothing is read or written unless the connection opens, and Reply then stays OK.
         If Main_Module.Common.OpenConnection2(SQL_Connectors1.Conn, Main_Module.Common.Manual_Interface_DataBase, True, True) Then
             ' This read happens before any write, so the field comparisons and the old values in
@@ -68,9 +69,8 @@ Partial Module Patient_Info_Module
                 ' Drops the final comma: "3,7,12," -> "3,7,12". New_MedsInfo guarantees at least
                 ' one entry, so the IN list is never empty.
                 Meds_List = Meds_List.TrimEnd(",")
-                ' The delete runs in its own transaction and is committed at once, before the
-                ' patient write and the med inserts start. If a later step fails, these MEDS rows
-                ' stay deleted while the reinserts in the second transaction are never committed.
+                ' The delete opens the transaction that also holds the patient write and the med
+                ' inserts, so it is committed only together with them at the end.
                 SQL_Connectors1.Trx = SQL_Connectors1.Conn.BeginTransaction
                 SQL_Connectors1.Cmd.Transaction = SQL_Connectors1.Trx
 
@@ -80,21 +80,20 @@ Partial Module Patient_Info_Module
                 ' then written back in full by the med loop. DELETE rows are not written back. NEW
                 ' rows only match if that PILL_NO already exists for this patient.
                 SQL_Connectors1.Cmd.CommandText &= " AND PILL_NO IN (" & Meds_List.ToString & ")"
-                SQL_Connectors1.Cmd.ExecuteNonQuery()
                 Try
-                    SQL_Connectors1.Trx.Commit()
+                    SQL_Connectors1.Cmd.ExecuteNonQuery()
                 Catch ex As Exception
                     MsgBox(ex.Message, MsgBoxStyle.Critical)
-                    ' A failed commit stops the save: the patient write and the med inserts are
+                    ' A failed delete stops the save: the patient write and the med inserts are
                     ' skipped and the connectors are disposed.
                     GoTo End_Loop
                 End Try
 
             End If
 
-            ' This transaction holds the patient INSERT or UPDATE and every med insert, and it is
-            ' committed only at the end.
-            SQL_Connectors1.Trx = SQL_Connectors1.Conn.BeginTransaction
+            ' This transaction, opened here unless the delete above already opened it, holds the
+            ' patient INSERT or UPDATE and every med insert, and it is committed only at the end.
+            If Not New_MedsInfo Then SQL_Connectors1.Trx = SQL_Connectors1.Conn.BeginTransaction
             SQL_Connectors1.Cmd.Transaction = SQL_Connectors1.Trx
 
             ' Action "New" falls through to the INSERT, and any other value builds an UPDATE of
@@ -302,11 +301,11 @@ Write_Rec:
             End If
 
             ' A changed PATIENT_DR_ID adds an empty name. This makes the UPDATE run and the log
-            ' header get written, but no detail row or grid cell follows. CInt needs numeric text
-            ' here. The INSERT path uses Val instead, which reads leading digits and gives 0 for
+            ' header get written, but no detail row or grid cell follows. Val is used here as on
+            ' the INSERT path, which reads leading digits and gives 0 for
             ' none: "12abc" -> 12, "" -> 0.
-            If CInt(PatientInfo.Patient_Dr_ID.Text.Trim) <> Old_Patient_Info.PATIENT_DR_ID Then _
-                SQL_Connectors1.Cmd.CommandText &= "PATIENT_DR_ID = " & CInt(PatientInfo.Patient_Dr_ID.Text.Trim).ToString & "," : _
+            If CInt(Val(PatientInfo.Patient_Dr_ID.Text.Trim)) <> Old_Patient_Info.PATIENT_DR_ID Then _
+                SQL_Connectors1.Cmd.CommandText &= "PATIENT_DR_ID = " & CInt(Val(PatientInfo.Patient_Dr_ID.Text.Trim)).ToString & "," : _
                 All_Fields.Add("")
 
             If PatientInfo.Intake_Times.Text.Trim <> Old_Patient_Info.INTAKE_TIMES Then
@@ -368,8 +367,8 @@ Writing_Pat_Info:
                     End If
                 Catch ex As Exception
                     ' On failure the second transaction is never committed, so neither the patient
-                    ' row nor any med row from this save is stored. The MEDS delete above has
-                    ' already been committed.
+                    ' row nor any med row from this save is stored, and the MEDS delete above is
+                    ' not kept either.
                     MsgBox(ex.Message.ToString)
                     GoTo End_Loop
                 End Try
@@ -442,7 +441,7 @@ Writing_Pat_Info:
                     ' Med_Index is 1-based, so each row is read at Med_Index - 1. NEW and EDIT
                     ' rows are inserted, anything starting with DELETE is only logged, and any
                     ' other status is left alone.
-                    Dim Med_Action As String = PatientInfo.Med_GridView.Rows(Med_Index - 1).Cells("STATUS").Value.ToString.Trim.ToUpper
+                    Dim Med_Action As String = Convert.ToString(PatientInfo.Med_GridView.Rows(Med_Index - 1).Cells("STATUS").Value).Trim.ToUpper
 
                     If Med_Action = "NEW" Or Med_Action = "EDIT" Then
 
@@ -552,8 +551,8 @@ Writing_Pat_Info:
                         Med_Record.Custom2 = PatientInfo.Med_GridView.Rows(Med_Index - 1).Cells("CUSTOM2").Value.ToString
                         Med_Record.Custom3 = PatientInfo.Med_GridView.Rows(Med_Index - 1).Cells("CUSTOM3").Value.ToString
                         ' If an insert fails, the jump leaves the second transaction uncommitted.
-                        ' The patient write and the med rows inserted before this one are then not
-                        ' stored, while the earlier delete already is.
+                        ' The patient write, the med rows inserted before this one and the earlier
+                        ' delete are then not stored.
                         Try
                             SQL_Connectors1.Cmd.ExecuteNonQuery()
                             Data_Updated = True
@@ -615,10 +614,10 @@ Writing_Pat_Info:
                                     Main_Module.Common.Insert_Log_Details(Index, "TREATMENT", Old_Meds_Info(Med_Pointer).Treatment, PatientInfo.Med_GridView.Rows(Med_Index - 1).Cells("TREATMENT").Value.ToString, DescTxt)
                                     Main_Module.Common.Insert_Log_Details(Index, "MANUAL INPUT", Old_Meds_Info(Med_Pointer).Manual_Input, PatientInfo.Med_GridView.Rows(Med_Index - 1).Cells("MANUAL_INPUT").Value.ToString, DescTxt)
                                     ' The hold date is logged only while ON_HOLD reads TRUE in any
-                                    ' case. CDate then needs the HOLD_DATE cell to hold a
-                                    ' parseable date.
+                                    ' case. The HOLD_DATE cell is read the same way as for the
+                                    ' stored value.
                                     If PatientInfo.Med_GridView.Rows(Med_Index - 1).Cells("ON_HOLD").Value.ToString.ToUpper = "TRUE" Then
-                                        Main_Module.Common.Insert_Log_Details(Index, "RX HOLD DATE", Format(Old_Meds_Info(Med_Pointer).HOLD_DATE, "MM/dd/yyyy"), Format(CDate(PatientInfo.Med_GridView.Rows(Med_Index - 1).Cells("HOLD_DATE").Value.ToString), "MM/dd/yyyy"), DescTxt)
+                                        Main_Module.Common.Insert_Log_Details(Index, "RX HOLD DATE", Format(Old_Meds_Info(Med_Pointer).HOLD_DATE, "MM/dd/yyyy"), Format(Cmn_NonSQL.Return_Date(PatientInfo.Med_GridView.Rows(Med_Index - 1).Cells("HOLD_DATE").Value), "MM/dd/yyyy"), DescTxt)
                                     End If
                                     Main_Module.Common.Insert_Log_Details(Index, "RX BRAND", Old_Meds_Info(Med_Pointer).BRAND_NAME, PatientInfo.Med_GridView.Rows(Med_Index - 1).Cells("BRAND_NAME").Value.ToString, DescTxt)
                                     Main_Module.Common.Insert_Log_Details(Index, "RX START DATE", Format(Old_Meds_Info(Med_Pointer).START_DATE, "yyyy-MM-dd"), Format(Cmn_NonSQL.Return_Date(PatientInfo.Med_GridView.Rows(Med_Index - 1).Cells("START_DATE").Value.ToString, #12/31/2099#), "yyyy-MM-dd"), DescTxt)
@@ -657,11 +656,13 @@ Writing_Pat_Info:
             SQL_Connectors1.Conn.Close()
 
         End If
+        Finally
+            SQL_Connectors1.Dispose()
+        End Try
 
-' The normal path and every failure jump land here, so the connectors are disposed on each of
-' them.
+' The normal path and every failure jump land here, and the Finally above disposes the
+' connectors on each of them.
 End_Loop:
-        SQL_Connectors1.Dispose()
         ' Returns OK, or Retry when an existing patient was saved with no row selected in the main
         ' grid.
         Return Reply
