@@ -71,7 +71,9 @@ Partial Module Patient_Info_Module
             graphicsHandle.DrawImage(image, 0, 0, newWidth, newHeight)
         End Using
         ' The original is returned unless the result is narrower, so images are never enlarged.
-        If newImage.Size.Width < image.Size.Width Then Return newImage Else Return image
+        If newImage.Size.Width < image.Size.Width Then Return newImage
+        newImage.Dispose()
+        Return image
     End Function
 
 #End Region ' Photo committed
