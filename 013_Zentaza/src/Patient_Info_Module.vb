@@ -382,17 +382,23 @@ Partial Module Patient_Info_Module
     Public Function Get_Button_Info() As String
         Dim MyConnectors As New SQL_Connectors(1)
         Get_Button_Info = ""
-        If Common.OpenConnection2(MyConnectors.Conn, Common.Manual_Interface_DataBase, True, True) Then
-            ' IDNO is an Integer, so the concatenated text can only contain digits and a sign.
-            MyConnectors.Cmd.CommandText = " SELECT COUNT(*) FROM MED_GROUPING WHERE IDNO = " & IDNO.ToString
-            If CInt(MyConnectors.Cmd.ExecuteScalar) > 0 Then Get_Button_Info = Get_Button_Info & "G"
-            MyConnectors.Cmd.CommandText = " SELECT LENGTH(DAYCARE) FROM PATIENT WHERE IDNO = " & IDNO.ToString
-            If CInt(MyConnectors.Cmd.ExecuteScalar) > 0 Then Get_Button_Info = Get_Button_Info & "D"
-            MyConnectors.Cmd.CommandText = " SELECT COUNT(*) FROM PATIENT_EXTRA WHERE IDNO = " & IDNO.ToString
-            If CInt(MyConnectors.Cmd.ExecuteScalar) > 0 Then Get_Button_Info = Get_Button_Info & "E"
-            MyConnectors.Conn.Close()
-        End If
-        ' Dispose runs whether or not the connection opened.
-        MyConnectors.Dispose()
+        Try
+            If Common.OpenConnection2(MyConnectors.Conn, Common.Manual_Interface_DataBase, True, True) Then
+                Try
+                    ' IDNO is an Integer, so the concatenated text can only contain digits and a sign.
+                    MyConnectors.Cmd.CommandText = " SELECT COUNT(*) FROM MED_GROUPING WHERE IDNO = " & IDNO.ToString
+                    If CInt(MyConnectors.Cmd.ExecuteScalar) > 0 Then Get_Button_Info = Get_Button_Info & "G"
+                    MyConnectors.Cmd.CommandText = " SELECT IFNULL(LENGTH(DAYCARE), 0) FROM PATIENT WHERE IDNO = " & IDNO.ToString
+                    If CInt(MyConnectors.Cmd.ExecuteScalar) > 0 Then Get_Button_Info = Get_Button_Info & "D"
+                    MyConnectors.Cmd.CommandText = " SELECT COUNT(*) FROM PATIENT_EXTRA WHERE IDNO = " & IDNO.ToString
+                    If CInt(MyConnectors.Cmd.ExecuteScalar) > 0 Then Get_Button_Info = Get_Button_Info & "E"
+                Finally
+                    MyConnectors.Conn.Close()
+                End Try
+            End If
+        Finally
+            ' Dispose runs whether or not the connection opened.
+            MyConnectors.Dispose()
+        End Try
     End Function
 End Module
