@@ -16,6 +16,7 @@ Public Class Post_Import
         ' height through Dialog5_SizeChanged.
         TreeView1.Size = New Size(TreeView1.Size.Width, TreeView1.Size.Height - 50)
         ProgressBar1.Visible = True
+        Me.Enabled = False
 
         Records_Found = 0
         ' Counted up front as the progress-bar denominator. Only meds under a checked patient are
@@ -65,6 +66,8 @@ Public Class Post_Import
             Del_SQL_Cmd.Conn.Close()
         End If
         Del_SQL_Cmd.Dispose()
+        Me.Enabled = True
+        TreeView1.Height = Me.Height - 40
 
         ' Rebuilds the tree from the database so deleted rows and resolved patients drop out. This
         ' also hides the progress bar again.
@@ -160,10 +163,10 @@ Public Class Post_Import
                 Med_Cmd.Cmd.CommandText += " select name AS DUP, count(*) as nb "
                 Med_Cmd.Cmd.CommandText += " from meds"
                 Med_Cmd.Cmd.CommandText += " where idno = @IDNO and"
-                Med_Cmd.Cmd.CommandText += "       ndc not in ( select nDC AS DUP from meds"
-                Med_Cmd.Cmd.CommandText += "                    where idno = @IDNO"
+                Med_Cmd.Cmd.CommandText += "       (ndc is null or ndc not in ( select nDC AS DUP from meds"
+                Med_Cmd.Cmd.CommandText += "                    where idno = @IDNO and ndc > ''"
                 Med_Cmd.Cmd.CommandText += "                    group by nDC"
-                Med_Cmd.Cmd.CommandText += "                    having count(*) >= 2) "
+                Med_Cmd.Cmd.CommandText += "                    having count(*) >= 2)) "
                 Med_Cmd.Cmd.CommandText += "      group by name"
                 Med_Cmd.Cmd.CommandText += "      having count(*) >= 2"
                 Med_Cmd.Cmd.CommandText += " UNION"
@@ -180,10 +183,10 @@ Public Class Post_Import
                     ReDim Meds(CInt(Med_Cmd.Cmd.ExecuteScalar() - 1))
                     Med_Cmd.Cmd.CommandText = " select name AS DUP, count(*) as nb from meds"
                     Med_Cmd.Cmd.CommandText += " where idno = @IDNO And "
-                    Med_Cmd.Cmd.CommandText += "       ndc not in ( select nDC AS DUP from meds"
-                    Med_Cmd.Cmd.CommandText += "                    where idno = @IDNO"
+                    Med_Cmd.Cmd.CommandText += "       (ndc is null or ndc not in ( select nDC AS DUP from meds"
+                    Med_Cmd.Cmd.CommandText += "                    where idno = @IDNO and ndc > ''"
                     Med_Cmd.Cmd.CommandText += "                    group by nDC"
-                    Med_Cmd.Cmd.CommandText += "                    having count(*) >= 2)"
+                    Med_Cmd.Cmd.CommandText += "                    having count(*) >= 2))"
                     Med_Cmd.Cmd.CommandText += "       group by name"
                     Med_Cmd.Cmd.CommandText += "       having count(*) >= 2"
                     Med_Cmd.Cmd.CommandText += " UNION"
@@ -197,7 +200,8 @@ Public Class Post_Import
                     Do While Med_Cmd.Rdr.Read()
                         Med_Cmd2.Cmd.CommandText = " select name, ndc, rxno, instructions,pill_no, idno"
                         Med_Cmd2.Cmd.CommandText += " from meds"
-                        Med_Cmd2.Cmd.CommandText += " where (name = @DUP or ndc = @DUP)"
+                        Med_Cmd2.Cmd.CommandText += " where (ndc = @DUP or name = @DUP and (ndc is null or ndc not in ( select nDC from meds"
+                        Med_Cmd2.Cmd.CommandText += "      where idno = @IDNO and ndc > '' group by nDC having count(*) >= 2)))"
                         Med_Cmd2.Cmd.CommandText += " and idno = @IDNO"
                         ' Rows sharing an ndc or name come out together with the highest rxno
                         ' first. Flag_Meds_To_Delete leaves the first row of each run unchecked,
@@ -230,6 +234,10 @@ Public Class Post_Import
                     Loop
                     Med_Cmd.Rdr.Close()
                 Catch ex As Exception
+                    If Not IsNothing(Med_Cmd2.Rdr) AndAlso Not Med_Cmd2.Rdr.IsClosed Then Med_Cmd2.Rdr.Close()
+                    If Not IsNothing(Med_Cmd.Rdr) AndAlso Not Med_Cmd.Rdr.IsClosed Then Med_Cmd.Rdr.Close()
+                    Meds = Nothing
+                    MsgBox(Patient_Cmd.Rdr(0) & ", " & Patient_Cmd.Rdr(1) & ": " & ex.Message)
                 End Try
 
                 If Not IsNothing(Meds) Then
@@ -240,6 +248,7 @@ Public Class Post_Import
                         T1.Tag = "PATIENT"
                         Me.TreeView1.Nodes.Add(T1)
                     Catch ex As Exception
+                        MsgBox(Patient_Cmd.Rdr(0) & ", " & Patient_Cmd.Rdr(1) & ": " & ex.Message)
                     End Try
                 End If
 
@@ -364,7 +373,7 @@ Public Class Post_Import
 
         For K = 0 To Med_Exclude.CheckedItems.Count - 1
             For M = 0 To Node.Nodes.Count - 1
-                If Node.Nodes(M).Text.StartsWith(Med_Exclude.CheckedItems(K).ToString) Then
+                If Node.Nodes(M).Text.StartsWith(Med_Exclude.CheckedItems(K).ToString & ", ") Then
                     Node.Nodes(M).BackColor = Color.OrangeRed
                 End If
             Next
@@ -477,7 +486,7 @@ Public Class Post_Import
         For L = 0 To Med_Exclude.CheckedItems.Count - 1
             For N = 0 To TreeView1.Nodes.Count - 1
                 For M = 0 To TreeView1.Nodes(N).Nodes.Count - 1
-                    If TreeView1.Nodes(N).Nodes(M).Text.StartsWith(Med_Exclude.CheckedItems(L).ToString) Then
+                    If TreeView1.Nodes(N).Nodes(M).Text.StartsWith(Med_Exclude.CheckedItems(L).ToString & ", ") Then
                         TreeView1.Nodes(N).Nodes(M).BackColor = Color.OrangeRed
                         ' An excluded med is also unchecked, and its patient's check is recomputed
                         ' just below.
