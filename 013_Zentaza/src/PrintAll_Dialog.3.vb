@@ -1,4 +1,5 @@
 Imports System.Data.SQLite
+Imports System.Linq
 Imports Common.SQL_Cls
 
 Partial Public Class PrintAll_Dialog
@@ -76,8 +77,8 @@ Partial Public Class PrintAll_Dialog
             If Not Pat_Day_List.Exists(Function(x) x = Pat_Day) Then Pat_Day_List.Add(Pat_Day)
         Next
         ' So now we just pick the one with the biggest number of days 
-        If Pat_Day_List.Count = 1 Then      ' Obvious we use that value. Rather than cross fingers all day 
-            Get_Num_Days_From_IDNOS = Pat_Day_List(0)
+        If Pat_Day_List.Count >= 1 Then      ' Use the largest value. Rather than cross fingers all day 
+            Get_Num_Days_From_IDNOS = Pat_Day_List.Max()
         Else
             Load_Required_Config(Current_config.Cfg_Name, "")     ' Got list of configurations, now look for the most days
             If Config.Std.Monthly_Fill Then         ' Note that we don't check the patient config here
