@@ -21,7 +21,9 @@ Partial Public Class PrintAll_Dialog
                 Else
                     PrintAll_DGV.Rows(I).Cells(Type_Label).Value = 0
                     ' YELLOW MARKS MDC AND MVR AS UNAVAILABLE WITHOUT A LABEL. THEIR VALUES ARE
-                    ' NOT CLEARED HERE, SO THEY ARE STILL COUNTED IN THE CHECK BELOW.
+                    ' CLEARED HERE TOO, SINCE THEY CANNOT BE TICKED WITHOUT A LABEL.
+                    PrintAll_DGV.Rows(I).Cells("MDC").Value = 0
+                    PrintAll_DGV.Rows(I).Cells("MVR").Value = 0
                     PrintAll_DGV.Rows(I).Cells("MDC").Style.BackColor = Color.LightYellow
                     PrintAll_DGV.Rows(I).Cells("MVR").Style.BackColor = Color.LightYellow
 
