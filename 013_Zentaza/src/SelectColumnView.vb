@@ -89,7 +89,7 @@ Public Class SelectColumnView
             For k = 0 To Print_Cols.Count - 1
                 For j = 0 To PrintAll_Dialog.PrintAll_DGV.ColumnCount - 1
                     ' Columns without a DataPropertyName are never offered.
-                    If PrintAll_Dialog.PrintAll_DGV.Columns(j).DataPropertyName IsNot Nothing Then
+                    If Not String.IsNullOrEmpty(PrintAll_Dialog.PrintAll_DGV.Columns(j).DataPropertyName) Then
                         If Print_Cols(k).Colname.ToUpper = PrintAll_Dialog.PrintAll_DGV.Columns(j).Name.ToUpper() Then
                             If Print_Cols(k).Col_loc = -1 Then
                                 sourcelst.Rows.Add(j, PrintAll_Dialog.PrintAll_DGV.Columns(j).HeaderText)
