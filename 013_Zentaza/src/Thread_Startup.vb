@@ -134,7 +134,7 @@ Public Class Thread_Startup
                                 Prev_Med.DESCRIPTION = NDC_Data.Desc.ToUpper
                                 Cntr += 1
                             End If
-                            If NDC_Data.Form.Trim.Length > 0 And NDC_Data.Form.ToUpper <> lSQL.Rdr(6).ToString.ToUpper Then
+                            If NDC_Data.Form.Trim.Length > 0 And NDC_Data.Form.Trim.ToUpper <> lSQL.Rdr(6).ToString.ToUpper Then
                                 If Cntr > 0 Then Diffs &= ","
                                 Diffs &= " DRUG_FORM = '" & NDC_Data.Form.Trim.Replace("'", "''") & "' "
                                 Cur_Med.DRUG_FORM = lSQL.Rdr(6).ToString.ToUpper
@@ -201,6 +201,7 @@ Public Class Thread_Startup
                 ' every row has been processed.
                 lSQL.Trx = lSQL.Conn.BeginTransaction
                 lSQL.Cmd.Transaction = lSQL.Trx
+                Try
 
                 For idx = 0 To DB_Updt.Count - 1
                     lSQL.Cmd.CommandText = DB_Updt(idx).CmdText
@@ -229,6 +230,9 @@ Public Class Thread_Startup
                     End If
                 Next
                 lSQL.Trx.Commit()
+                Catch ex As Exception
+                    lSQL.Trx.Rollback()
+                End Try
             End If
             lSQL.Conn.Close()
         End If
