@@ -94,6 +94,9 @@ Public Class View_Log_Search_Dlg
             Res = Res.TrimEnd(","c)
 
             Conn.Conn.Close()
+        Else
+            Res = ""
+            Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
         End If
         Conn.Dispose()
 
