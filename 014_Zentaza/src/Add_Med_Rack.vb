@@ -39,7 +39,7 @@ Public Class Add_Med_Rack
                     ' next to each other.
                     For i As Integer = 0 To DataGridView1.Rows.Count - 1 Step 1
                         If DataGridView1.Rows(i).Cells(1).Value.ToString.Trim.Length >= 9 Then
-                            If Config.Common.PTL_NDC_Level = 9 Then
+                            If Config.Common.PTL_NDC_Level = 9 AndAlso SQL.Rdr(0).ToString.Length >= 9 Then
                                 If DataGridView1.Rows(i).Cells(1).Value.ToString.Substring(0, 9) = SQL.Rdr(0).ToString.Substring(0, 9) Then
                                     Already_In = True
                                     Exit For
@@ -54,7 +54,7 @@ Public Class Add_Med_Rack
                         ' prefix is compared; otherwise the full NDC is. -1 means no drawer holds
                         ' it.
                         For i As Integer = 0 To PTL_Rack.Count - 1 Step 1
-                            If Config.Common.PTL_NDC_Level = 9 Then
+                            If Config.Common.PTL_NDC_Level = 9 AndAlso SQL.Rdr(0).ToString.Length >= 9 Then
                                 If PTL_Rack(i).NDC = SQL.Rdr(0).ToString.Substring(0, 9) Then
                                     What_Flag = PTL_Rack(i).Drawer_No
                                     Exit For
@@ -182,6 +182,9 @@ Public Class Add_Med_Rack
         ' The grid is read-only, so clicking the check box does not tick it; this handler toggles
         ' 0 and 1 itself. It then recounts the ticks so Confirm is enabled only while at least one
         ' row is ticked.
+        If e.RowIndex < 0 OrElse e.ColumnIndex <> 0 Then
+            Exit Sub
+        End If
         If DataGridView1.Rows(e.RowIndex).Cells(0).Value = 0 Then
             DataGridView1.Rows(e.RowIndex).Cells(0).Value = 1
         Else
