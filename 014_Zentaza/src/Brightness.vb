@@ -17,10 +17,10 @@ Public Class Brightness
             ' Deleting before inserting keeps a single PTL_BRIGHT row.
             Conn_Config_DataBase.Cmd.CommandText = "DELETE FROM LCL_CONFIG WHERE ITEM = 'PTL_BRIGHT'"
             Conn_Config_DataBase.Cmd.ExecuteNonQuery()
-            Conn_Config_DataBase.Trx.Commit()
 
             Conn_Config_DataBase.Cmd.CommandText = "INSERT INTO LCL_CONFIG (ITEM, VALUECHAR, VALUEINT, KEEP) " & "VALUES ('PTL_BRIGHT',''," & Brightness_Level.Value.ToString & ",'" & "Y" & "')"
             Conn_Config_DataBase.Cmd.ExecuteNonQuery()
+            Conn_Config_DataBase.Trx.Commit()
 
             Conn_Config_DataBase.Conn.Close()
         End If
