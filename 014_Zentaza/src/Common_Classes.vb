@@ -68,6 +68,7 @@ Public Class Rack_Flash
     ''' </summary>
     Public Sub Flash_Them(ByVal Device_No As Integer)
         The_Device = Device_No
+        Thread.WorkerSupportsCancellation = True
         Thread.RunWorkerAsync()
     End Sub
     Public Sub Run_Thread() Handles Thread.DoWork
