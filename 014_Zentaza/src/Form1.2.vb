@@ -48,7 +48,7 @@ Partial Public Class Form1
             Status_Camera.Text = "Camera"
             Status_Camera.ForeColor = Color.Red
             Status_Camera.BackColor = Color.DarkGray
-            Status_Pump.Font = CType(Not_connected_Font.Clone(), Font)
+            Status_Camera.Font = CType(Not_connected_Font.Clone(), Font)
             CameraCalibrationToolStripMenuItem.Visible = True
         Else
             Status_Camera.Text = ""
@@ -463,7 +463,7 @@ Partial Public Class Form1
             If NDC_No.Trim.Length >= 9 Then
                 If Not Result.Text.Contains("NDC : " & NDC_No & " - Not found in any Drawer") And Result_Msg_Not.Trim.Length = 0 Then
                     Result.Text &= vbCrLf & "NDC : " & NDC_No & " - Not found in any Drawer"
-                Else
+                ElseIf Result_Msg_Not.Trim.Length > 0 And Not Result.Text.Contains(Result_Msg_Not) Then
                     ' When a drawer held the NDC with the wrong unit type, the incompatibility
                     ' line is shown instead of "Not found".
                     Result.Text &= vbCrLf & Result_Msg_Not
