@@ -23,7 +23,6 @@ Partial Public Class Form1
             ' this runs.
             LocalSQL.Cmd.CommandText = "DELETE FROM LCL_CONFIG WHERE ITEM = 'PTL_RACK_NDC' AND VALUEINT=" & Rack_Info.Drawer_No.ToString
             LocalSQL.Cmd.ExecuteNonQuery()
-            LocalSQL.Trx.Commit()
             LocalSQL.Cmd.CommandText = "INSERT INTO LCL_CONFIG (ITEM, VALUECHAR, VALUEINT, KEEP) VALUES ('PTL_RACK_NDC',@VALUECHAR," & Rack_Info.Drawer_No.ToString & ",'Y')"
             LocalSQL.Cmd.Parameters.Clear()
             Dim ValueChar = LocalSQL.Cmd.CreateParameter()
@@ -34,6 +33,7 @@ Partial Public Class Form1
             ValueChar.Value = Rack_Info.NDC & "|" & Rack_Info.Vacuum_Strength.ToString & "|" & Rack_Info.Unit & "|" & Rack_Info.Barcode & "|" & Rack_Info.Batch & "|" & Format(Rack_Info.Expiry, "MM/yyyy") & "|" & Rack_Info.Pill_Bottle
             LocalSQL.Cmd.Parameters.Add(ValueChar)
             LocalSQL.Cmd.ExecuteNonQuery()
+            LocalSQL.Trx.Commit()
             LocalSQL.Conn.Close()
         End If
         ' Runs whether or not the connection opened.
@@ -57,11 +57,11 @@ Partial Public Class Form1
             NdcParam.Value = Rack_Info.NDC.ToString
             LocalSQL.Cmd.Parameters.Add(NdcParam)
             LocalSQL.Cmd.ExecuteNonQuery()
-            LocalSQL.Trx.Commit()
             ' The @NDC parameter added for the DELETE stays on the command and supplies VALUECHAR
             ' here, so it must not be cleared between the two statements.
             LocalSQL.Cmd.CommandText = "INSERT INTO LCL_CONFIG (ITEM, VALUECHAR, VALUEINT, KEEP) VALUES ('PTL_PUMPSPEED_NDC',@NDC," & Rack_Info.Vacuum_Strength.ToString & ",'Y')"
             LocalSQL.Cmd.ExecuteNonQuery()
+            LocalSQL.Trx.Commit()
             LocalSQL.Conn.Close()
         End If
         LocalSQL.Dispose()
@@ -155,7 +155,7 @@ Partial Public Class Form1
 
     Private Sub DGV_Patient_CellMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles DGV_Patient.CellMouseClick
         ' Only header clicks (row index -1) change the sort.
-        If e.RowIndex <> -1 Then Exit Sub
+        If e.RowIndex <> -1 Or e.ColumnIndex < 0 Then Exit Sub
 
         If Patient_Sort = DGV_Patient.Columns(e.ColumnIndex).Name Then
             If Patient_Sort_Order = "A" Then
@@ -212,7 +212,9 @@ Partial Public Class Form1
                 Dim P As System.Drawing.Point = Pump_On_Off_Text.Location
                 P.X = 76
                 Pump_On_Off_Text.Location = P
+                RemoveHandler Fan_Speed.ValueChanged, AddressOf Fan_Speed_ValueChanged
                 Fan_Speed.Value = 0
+                AddHandler Fan_Speed.ValueChanged, AddressOf Fan_Speed_ValueChanged
                 Fan_Speed.Enabled = False
                 Pump_GroupBox.Visible = True
             Else
