@@ -51,7 +51,7 @@ Public Class MedInfo
                 SQL_Conn1.Cmd.CommandText &= "  OR NDC_NO = @NDC_Full"
                 SQL_Conn1.Cmd.CommandText &= " GROUP BY DRUG_NAME, DRUG_DESC, DRUG_FORM, DRUG_BATCH, " &
                 "DRUG_EXPIRY, SIDE_EFFECTS, DRUG_MFG, BRAND_NAME, SPC_PROCESS, GENERIC_NAME, CSA_SCHEDULE, IMPRINT, CAUTION"
-                SQL_Conn1.Cmd.CommandText &= " ORDER BY NDC_NO"
+                SQL_Conn1.Cmd.CommandText &= " ORDER BY MAX(NDC_NO)"
                 ' Depends on Set_buttons enabling Lookup_NDC only for 9 to 11 characters, since
                 ' Substring(0, 9) throws on shorter text.
                 SQL_Conn1.Cmd.Parameters.AddWithValue("@NDC_Short", NDC_Code.Text.Substring(0, 9))
@@ -93,7 +93,7 @@ Public Class MedInfo
                 End If
 
             Catch ex As Exception
-
+                MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Lookup Error")
             End Try
 
             SQL_Conn1.Conn.Close()
@@ -205,6 +205,7 @@ Public Class MedInfo
 
                 SQL_Conn1.Rdr.Close()
             Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Lookup Error")
                 ' The reader is unset if ExecuteReader failed, so this close is guarded.
                 Try
                     SQL_Conn1.Rdr.Close()
