@@ -38,7 +38,7 @@ Public Class PTL_Class
     ''' <summary>
     ''' Returns the first character of the board's reply, " " if the board stays silent, and
     ''' Nothing (Chr(0)) if the index is negative or any open or setup step fails. The device is
-    ''' closed only on the reply path.
+    ''' closed on every path after it has been opened.
     ''' </summary>
     Public Function Test_Device(Device_Index As Int32) As Char
         Dim Read_Byte As String = ""
@@ -50,29 +50,35 @@ Public Class PTL_Class
             End If
             FT_Status = SafeNativeMethods.FT_ResetDevice(FT_Handle)
             If FT_Status <> 0 Then
+                Close_Device()
                 Return Nothing
             End If
             ' Mask 3 purges both the receive and the transmit buffers, so stale bytes do not
             ' pass as a reply.
             FT_Status = SafeNativeMethods.FT_Purge(FT_Handle, 3)
             If FT_Status <> 0 Then
+                Close_Device()
                 Return Nothing
             End If
             FT_Status = SafeNativeMethods.FT_SetBaudRate(FT_Handle, Baud_Rate)
             If FT_Status <> 0 Then
+                Close_Device()
                 Return Nothing
             End If
             ' 8 data bits, 1 stop bit, no parity. Flow control below is none.
             FT_Status = SafeNativeMethods.FT_SetDataCharacteristics(FT_Handle, 8, 0, 0)
             If FT_Status <> 0 Then
+                Close_Device()
                 Return Nothing
             End If
             FT_Status = SafeNativeMethods.FT_SetFlowControl(FT_Handle, 0, 0, 0)
             If FT_Status <> 0 Then
+                Close_Device()
                 Return Nothing
             End If
             FT_Status = SafeNativeMethods.FT_SetRts(FT_Handle)
             If FT_Status <> 0 Then
+                Close_Device()
                 Return Nothing
             End If
             System.Threading.Thread.Sleep(Device_Wait_Time_Other)
@@ -122,31 +128,37 @@ Public Class PTL_Class
             FT_Status = SafeNativeMethods.FT_ResetDevice(FT_Handle)
             If FT_Status <> 0 Then
                 RaiseEvent PTL_Device_Error("Cannot Reset Device", Device_Index, FT_Status)
+                Close_Device()
                 Return (False)
             End If
             FT_Status = SafeNativeMethods.FT_Purge(FT_Handle, 3)
             If FT_Status <> 0 Then
                 RaiseEvent PTL_Device_Error("Cannot Purge Buffers", Device_Index, FT_Status)
+                Close_Device()
                 Return (False)
             End If
             FT_Status = SafeNativeMethods.FT_SetBaudRate(FT_Handle, Baud_Rate)
             If FT_Status <> 0 Then
                 RaiseEvent PTL_Device_Error("Cannot Set Baud Rate", Device_Index, FT_Status)
+                Close_Device()
                 Return (False)
             End If
             FT_Status = SafeNativeMethods.FT_SetDataCharacteristics(FT_Handle, 8, 0, 0)
             If FT_Status <> 0 Then
                 RaiseEvent PTL_Device_Error("Cannot Set Data Characteristics", Device_Index, FT_Status)
+                Close_Device()
                 Return (False)
             End If
             FT_Status = SafeNativeMethods.FT_SetFlowControl(FT_Handle, 0, 0, 0)
             If FT_Status <> 0 Then
                 RaiseEvent PTL_Device_Error("Cannot Set Flow Control", Device_Index, FT_Status)
+                Close_Device()
                 Return (False)
             End If
             FT_Status = SafeNativeMethods.FT_SetRts(FT_Handle)
             If FT_Status <> 0 Then
                 RaiseEvent PTL_Device_Error("Cannot Set RTS", Device_Index, FT_Status)
+                Close_Device()
                 Return (False)
             End If
         Else
@@ -227,11 +239,11 @@ Public Class PTL_Class
                     If a = 49 Then
                         ' Drains the board's reply to the full frame.
                         Read_Device()
+                        Device_Cleared = True
                     End If
                 Next
                 Close_Device()
             End If
-            Device_Cleared = True
         End If
     End Sub
     ''' <summary>
