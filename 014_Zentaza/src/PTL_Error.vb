@@ -113,6 +113,7 @@ Public Class PTL_Error
                 Status_Error.Text = ""
                 Detail_Lbl.Visible = False
                 Retry.Visible = False
+                Form1.PTL_Pump.Close_Device()
                 Return
             Else
                 MsgBox("Still Cannot Connect")
