@@ -597,10 +597,10 @@ Public Class Pill_Rack
         If Result = Windows.Forms.DialogResult.OK Then
             Dim found As Boolean = False
             For i As Integer = 0 To PTL_Rack.Count - 1
-                ' At width 9 the searched code must have at least 9 characters for Substring.
+                ' At width 9 a code shorter than 9 characters matches no drawer.
                 ' Every match shows its own message, and the last match stays selected.
-                If (PTL_Rack.Item(i).NDC = MedInfo.NDC_Code.Text.Trim.Substring(0, 9) And Config.Common.PTL_NDC_Level = 9) Or _
-                   (PTL_Rack.Item(i).NDC = MedInfo.NDC_Code.Text.Trim And Config.Common.PTL_NDC_Level = 11) Then
+                If (Config.Common.PTL_NDC_Level = 9 AndAlso MedInfo.NDC_Code.Text.Trim.Length >= 9 AndAlso PTL_Rack.Item(i).NDC = MedInfo.NDC_Code.Text.Trim.Substring(0, 9)) OrElse _
+                   (Config.Common.PTL_NDC_Level = 11 AndAlso PTL_Rack.Item(i).NDC = MedInfo.NDC_Code.Text.Trim) Then
                     Drawer_No.SelectedIndex = PTL_Rack.Item(i).Drawer_No - 1
                     found = True
                     MsgBox("NDC Found in Drawer #" & PTL_Rack.Item(i).Drawer_No.ToString)
@@ -789,10 +789,13 @@ Public Class Pill_Rack
         ev.HasMorePages = False
 
         ' The drawn size comes from DrawImage, not from the size passed to the encoder.
-        ev.Graphics.DrawImage(GenerateQRCode(Last_Barcode, 20), 17, 0, 45, 45)
+        Using QR_Image As Image = GenerateQRCode(Last_Barcode, 20)
+            ev.Graphics.DrawImage(QR_Image, 17, 0, 45, 45)
+        End Using
 
         ev.Graphics.DrawString(Ask_Barcode_Sub_Info.Drug_Name.Text, Label_Font, Brushes.Black, 40, 46, sf)
         ev.Graphics.DrawString(Ask_Barcode_Sub_Info.Drug_Strength.Text, Label_Font, Brushes.Black, 40, 58, sf)
+        Label_Font.Dispose()
 
     End Sub
     ''' <summary>
