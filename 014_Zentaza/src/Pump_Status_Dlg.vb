@@ -16,7 +16,16 @@ Public Class Pump_Status_Dlg
                 Try
                     Ret = Form1.PTL_Pump.Read_Device
                 Catch ex As Exception
-
+                    Ret = ""
+                    Pump_On_Off.Text = "--"
+                    Pressure_Txt.Text = "--"
+                    Maintenance_Text.Text = "N/A"
+                    Sleep_Mode.Text = "N/A"
+                    Sleep_Mode.ForeColor = Color.Black
+                    OverHeat_Image.Visible = False
+                    OverHeat_Temp_Lbl.Visible = False
+                    Temperature_Lbl.Visible = True
+                    Temperature_Lbl.Text = "-- °F"
                 End Try
                 Form1.PTL_Pump.Close_Device()
                 If Ret.Trim().Length > 0 Then
