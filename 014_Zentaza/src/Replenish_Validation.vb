@@ -206,10 +206,10 @@ Public Class Replenish_Validation
 
             If Lookup_Pill_Bottle.Trim.Length > 0 Then
 
-                ' This needs Lookup_Barcode to be at least nine characters long, or Substring
-                ' throws.
-                If (Pill_Bottle.Text = Lookup_Pill_Bottle) Or (Lookup_Barcode.Substring(0, 9) = NDC_9a) _
-                   Or (Lookup_Barcode.Substring(0, 9) = NDC_9b) Or (Lookup_Barcode.Substring(0, 9) = NDC_9c) Then
+                ' The NDC comparisons are made only when Lookup_Barcode is at least nine characters
+                ' long.
+                If (Pill_Bottle.Text = Lookup_Pill_Bottle) OrElse (Lookup_Barcode.Length >= 9 AndAlso ((Lookup_Barcode.Substring(0, 9) = NDC_9a) _
+                   Or (Lookup_Barcode.Substring(0, 9) = NDC_9b) Or (Lookup_Barcode.Substring(0, 9) = NDC_9c))) Then
 
                     Valid_Bottle = True
                     SendKeys.Flush()
