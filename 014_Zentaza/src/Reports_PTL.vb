@@ -277,6 +277,11 @@ Public Class Reports_PTL
     ''' </summary>
     Public Sub New_Print_Document()
     
+        For Each Entry As Report_Info_Struc In Report_Info_List
+            If Entry.Font_Info IsNot Nothing Then Entry.Font_Info.Dispose()
+            If Entry.LineFormat IsNot Nothing Then Entry.LineFormat.Dispose()
+            If Entry.Color IsNot Nothing Then Entry.Color.Dispose()
+        Next
         Report_Info_List.Clear()
         PrintDocument1.Dispose()
         PrintDocument1 = New Drawing.Printing.PrintDocument
@@ -1214,6 +1219,11 @@ Public Class Reports_PTL
     Public Sub Calcpage_About_To_Expire(sender As Object, ByRef ev As System.Drawing.Printing.PrintPageEventArgs) 'Draws the Drug Information onto the Print Page
 
         Dim Ypos As Single = Print_Header(ev, "Pill Rack Meds to Expire within 90 Days")
+        Dim Listed As Integer = 0
+        Dim To_List As Integer = 0
+        For Cntr As Integer = 1 To NDC_Rack_List.Count
+            If NDC_Rack_List(Cntr - 1).Expiry.Date < Now.AddDays(90).Date Then To_List += 1
+        Next
         Dim Amt_Per_Row As Integer = 46
         Dim MedyPos As Integer = 65
         Dim MedxPos As Integer = 5
@@ -1263,15 +1273,16 @@ Public Class Reports_PTL
 
                 Print_Boxed_Image_Soft(ev, MedPhoto, Box1.X, Box1.Y, Box1.Width, Box1.Height, "")
                 MedyPos += Box1.Width
+                Listed += 1
 
-                If Cntr = NDC_Rack_List.Count Then Exit For
+                If Listed = To_List Then Exit For
 
-                If Cntr Mod Amt_Per_Row = 0 Then
+                If Listed Mod Amt_Per_Row = 0 Then
                     PageNo += 1
                     MedxPos = 5
                     MedyPos = 65
-                    Print_Header(ev, "Pill Rack Setup")
-                ElseIf Cntr Mod 23 = 0 Then
+                    Print_Header(ev, "Pill Rack Meds to Expire within 90 Days")
+                ElseIf Listed Mod 23 = 0 Then
                     MedxPos += 400
                     MedyPos = 65
                 End If
@@ -1393,14 +1404,11 @@ Public Class Reports_PTL
                 Ypos += 15
                 PreNDC = SQL.Rdr.Item(3).ToString
 
-                If Ypos >= 1000 And AddToXpos = 400 Then
+                If Ypos >= 1000 Then
                     PageNo += 1
                     Ypos = Print_Header(ev, "Lot Number Usage")
                     Ypos = Print_Header2_Batch_Usage(ev, Ypos)
                     AddToXpos = 0
-                ElseIf Ypos >= 1000 And AddToXpos = 0 Then
-                    AddToXpos = 400
-                    Ypos = OrigYpos
                 End If
 
             End While
