@@ -55,6 +55,7 @@ Public Class Show_Photo
                     If Drug_SQL_Con.Rdr.Item(1).ToString.Trim.Length > 0 Then
                         Temp_image = Cmn_NonSQL.Return_Image(UnZip(Drug_SQL_Con.Rdr.Item(1).ToString))
                         Label1.Text = "Photo #2 - In Blister Pack"
+                        PictureBox1.Tag = "V"
                     End If
                 End If
                 PictureBox1.BackgroundImage = Temp_image
@@ -108,7 +109,9 @@ Public Class Show_Photo
             ' refer to it.
             Using g As Graphics = Graphics.FromImage(CropImage)
                 Dim Crop1 = Config.Common.Camera_Calibration
-                g.DrawImage(camImage, New Rectangle(0, 0, Config.Common.Camera_Calibration.Width, Config.Common.Camera_Calibration.Height), Crop1, GraphicsUnit.Pixel)
+                SyncLock Me
+                    g.DrawImage(camImage, New Rectangle(0, 0, Config.Common.Camera_Calibration.Width, Config.Common.Camera_Calibration.Height), Crop1, GraphicsUnit.Pixel)
+                End SyncLock
 
                 PictureBox1.Tag = "P"
                 PictureBox1.BackgroundImage = CropImage
@@ -191,7 +194,7 @@ Public Class Show_Photo
                             Photo_SQL_Con.Cmd.CommandText &= "@PACK_GUID,"
                             Photo_SQL_Con.Cmd.CommandText &= "@PACK_ID,"
                             Photo_SQL_Con.Cmd.CommandText &= "@MED_GUID,"
-                            Photo_SQL_Con.Cmd.CommandText &= "1,"
+                            Photo_SQL_Con.Cmd.CommandText &= "@BOARD_SEQ,"
                             Photo_SQL_Con.Cmd.CommandText &= "@PHOTO1,"
                             Photo_SQL_Con.Cmd.CommandText &= "@PHOTO2)"
                             Photo_SQL_Con.Cmd.Parameters.Clear()
@@ -199,6 +202,7 @@ Public Class Show_Photo
                             Photo_SQL_Con.Cmd.Parameters.AddWithValue("@PACK_GUID", If(Pack_GUID, ""))
                             Photo_SQL_Con.Cmd.Parameters.AddWithValue("@PACK_ID", If(Pack_ID, ""))
                             Photo_SQL_Con.Cmd.Parameters.AddWithValue("@MED_GUID", If(Med_GUID, ""))
+                            Photo_SQL_Con.Cmd.Parameters.AddWithValue("@BOARD_SEQ", If(Board_SEQ, "1"))
                             Photo_SQL_Con.Cmd.Parameters.AddWithValue("@PHOTO1", Photo1_Text)
                             Photo_SQL_Con.Cmd.Parameters.AddWithValue("@PHOTO2", Photo2_Text)
                             Photo_SQL_Con.Cmd.ExecuteNonQuery()
@@ -257,7 +261,12 @@ Close_Connection:
 
                 ms.Position = 0
                 Using zip_ = New IO.Compression.GZipStream(ms, IO.Compression.CompressionMode.Decompress)
-                    zip_.Read(Buffer, 0, Buffer.Length)
+                    Dim Offset As Integer = 0
+                    Dim Count As Integer = 1
+                    While Offset < Buffer.Length And Count > 0
+                        Count = zip_.Read(Buffer, Offset, Buffer.Length - Offset)
+                        Offset += Count
+                    End While
                 End Using
                 Return System.Text.Encoding.Unicode.GetString(Buffer, 0, Buffer.Length)
             End Using
@@ -266,8 +275,11 @@ Close_Connection:
         End Try
     End Function
     Private Sub Validate_Photo1(sender As Object, e As EventArgs) Handles Validate_Btn.Click
-        ' The dialog closes with OK whatever Save_PTL_Photo returns.
-        Save_PTL_Photo(Me.Take_Photo_No)
+        ' The dialog closes with OK only when Save_PTL_Photo succeeds.
+        If Save_PTL_Photo(Me.Take_Photo_No) = False Then
+            MsgBox("Error saving Image")
+            Exit Sub
+        End If
         Me.DialogResult = Windows.Forms.DialogResult.OK
         Me.Close()
     End Sub
@@ -332,7 +344,12 @@ Close_Connection:
     ''' </summary>
     Public Sub CAPTURAR_Event(sender As Object, eventArgs As NewFrameEventArgs)
         Try
-            camImage = DirectCast(eventArgs.Frame.Clone(), Bitmap)
+            Dim Old_Image As Bitmap
+            SyncLock Me
+                Old_Image = camImage
+                camImage = DirectCast(eventArgs.Frame.Clone(), Bitmap)
+            End SyncLock
+            If Old_Image IsNot Nothing Then Old_Image.Dispose()
             eventArgs.Frame.Dispose()
         Catch e As Exception
             'Do Nothing, will catch it next time      
