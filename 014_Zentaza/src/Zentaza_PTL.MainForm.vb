@@ -537,7 +537,7 @@ Partial Public Class Form1
             Set_Med_Tot_Qty()
             BGW = New BG_Flash
             If Labels_28_Or_32 = "28" Then
-                BGW.Flash_Them("CYAN BLINK", PTL28.Device_No, "32")
+                BGW.Flash_Them("CYAN BLINK", PTL28.Device_No, "28")
 
             Else
                 BGW.Flash_Them("CYAN BLINK", PTL32.Device_No, "32")
@@ -581,6 +581,7 @@ Partial Public Class Form1
         ' above.
         If Common.OpenConnection2(cSQLConnector.Conn, Common.Config_DataBase, True, True) Then
 
+            Try
             cSQLConnector.Cmd.CommandText = "SELECT VALUECHAR, VALUEINT FROM LCL_CONFIG WHERE ITEM = 'PTL_RACK_NDC'"
             cSQLConnector.Rdr = cSQLConnector.Cmd.ExecuteReader()
             While cSQLConnector.Rdr.Read() = True
@@ -656,6 +657,10 @@ Partial Public Class Form1
             cSQLConnector.Rdr.Close()
 
             cSQLConnector.Conn.Close()
+            Finally
+                If cSQLConnector.Rdr IsNot Nothing AndAlso Not cSQLConnector.Rdr.IsClosed Then cSQLConnector.Rdr.Close()
+                cSQLConnector.Conn.Close()
+            End Try
         End If
         cSQLConnector.Dispose()
     End Sub
