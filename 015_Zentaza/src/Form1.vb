@@ -98,6 +98,7 @@ Public Class Form1
                     Else
                         Install_Icon.Image = Download_Icon.ErrorImage
                         Install_Icon.Visible = True
+                        Error_Box.Items.Add("Error Installing the latest Med Photos")
                     End If
 
                     Common.DoEvents()
@@ -163,6 +164,7 @@ Public Class Form1
             _Downloader.DownloadFile(Global.Common.Non_SQL.Server_URL("https://www.vendor-downloads.example/download/MASTER_DRUG_PHOTOS.zip"), Common.DataDir & "\PILL_PHOTOS.zip")
         Catch ex As Exception
             Error_Box.Items.Add("Error Downloading the latest Zentaza Package")
+            Set_buttons()
         End Try
 
     End Sub
@@ -367,7 +369,7 @@ Public Class Form1
                         End If
 
                     Catch ex As Exception
-
+                        Replicate_Master_DB = False
                     End Try
                     SQL.Conn.Close()
                     LIT.Conn.Close()
