@@ -259,10 +259,10 @@ Partial Module Main_Module
         ' report type, then one "M" line for each medication.
         Dim MAR_Data As String = "P" & vbNewLine
 
-        ' Form1.Config_List.Text goes in as a single comma-separated field. A configuration name
-        ' with a comma in it would move every later field along.
+        ' Form1.Config_List.Text goes in as a single comma-separated field. A comma in the
+        ' configuration name is written as "&comma" so it stays one field.
         MAR_Data += "FID_12345,BLOW,JOE,,1990/11/16,111 STREET RD.,,THATCITY,CA,12345,,2018-05-08,7,EN,,Preview Facility,,,,M,,,," &
-                    "Morning,Noon,Evening,BedTime,," & Form1.Config_List.Text & "," & vbNewLine
+                    "Morning,Noon,Evening,BedTime,," & Form1.Config_List.Text.Replace(",", "&comma") & "," & vbNewLine
         ' This line is the only thing that picks the report type. The preview handlers differ
         ' mainly here and in their sample medications.
         MAR_Data += "T MAR" & vbNewLine
