@@ -16,11 +16,13 @@ Partial Module Main_Module
         Dim SQL As New SQL_Cls.SQL_Connectors(1)
         Dim Lite As New SQL_Cls.SQLite_Connectors(1)
 
-        If Common.OpenConnection2(SQL.Conn, Common.Config_DataBase, True, True) Then
-            If Common.OpenConnection2(Lite.Conn, Common.Config_DataBase, True, True) Then
+        Dim SQL_Ok As Boolean = Common.OpenConnection2(SQL.Conn, Common.Config_DataBase, True, True)
+        Dim Lite_Ok As Boolean = Common.OpenConnection2(Lite.Conn, Common.Config_DataBase, True, True)
+        If SQL_Ok Or Lite_Ok Then
                 ' Every row restores VALUECHAR, VALUEINT and KEEP together, matched by ITEM and,
                 ' where present, CONFIG_NO.
                 For x = 0 To Original_Preview_Values.Count - 1
+                    If (Original_Preview_Values(x).Engine = "STD" And Not SQL_Ok) Or (Original_Preview_Values(x).Engine <> "STD" And Not Lite_Ok) Then Continue For
                     If Original_Preview_Values(x).Engine = "STD" Then
                         ' The table name comes only from the snapshot, which sets it to REPORTING,
                         ' CONFIG or LCL_CONFIG.
@@ -57,9 +59,8 @@ Partial Module Main_Module
                         Lite.Cmd.ExecuteNonQuery()
                     End If
                 Next
-                Lite.Conn.Close()
-            End If
-            SQL.Conn.Close()
+                If Lite_Ok Then Lite.Conn.Close()
+                If SQL_Ok Then SQL.Conn.Close()
         End If
         SQL.Dispose()
         Lite.Dispose()
