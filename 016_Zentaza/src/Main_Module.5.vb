@@ -236,6 +236,7 @@ Partial Module Main_Module
 
         Dim Parts() As String
         Dim Log_No As Integer
+        Dim Save_Ok As Boolean = True
 
         Form1.Save_Btn.Enabled = False
         Form1.OK_Button.Enabled = False
@@ -289,12 +290,18 @@ Partial Module Main_Module
                                 Rpt_Cntrl.Cmd.ExecuteNonQuery()
                             Catch ex As Exception
                                 MsgBox("Error Saving Config : " & ex.Message & Rpt_Cntrl.Cmd.CommandText)
+                                Save_Ok = False
+                                Exit For
                             End Try
                         Next
-                        Rpt_Cntrl.Trx.Commit()
+                        If Save_Ok Then
+                            Rpt_Cntrl.Trx.Commit()
+                        Else
+                            Rpt_Cntrl.Trx.Rollback()
+                        End If
                     End If
 
-                    If Upd_Lst.Count > 0 Then
+                    If Upd_Lst.Count > 0 And Save_Ok Then
                         Rpt_Cntrl.Trx = Rpt_Cntrl.Conn.BeginTransaction
                         Rpt_Cntrl.Cmd.Transaction = Rpt_Cntrl.Trx
                         RowsAffected = 0
@@ -321,27 +328,39 @@ Partial Module Main_Module
                                 End If
                             Catch ex As Exception
                                 MsgBox("Error Saving Config : " & ex.Message & Rpt_Cntrl.Cmd.CommandText)
+                                Save_Ok = False
+                                Exit For
                             End Try
                         Next
-                        Rpt_Cntrl.Trx.Commit()
+                        If Save_Ok Then
+                            Rpt_Cntrl.Trx.Commit()
+                        Else
+                            Rpt_Cntrl.Trx.Rollback()
+                        End If
                     End If
                     Rpt_Cntrl.Conn.Close()
+                Else
+                    Save_Ok = False
                 End If
             End If
 
             ' The change timestamp and log are written after the save, using the same change list
             ' that was queued during comparison.
-            Common.Update_Config_Chg_Tstmp("A", -1)
-            Config_Mgr = Common.Get_Config_Mgr(Curr_Cfg_No, -1)
+            If Save_Ok Then
+                Common.Update_Config_Chg_Tstmp("A", -1)
+                Config_Mgr = Common.Get_Config_Mgr(Curr_Cfg_No, -1)
 
-            Log_No = Common.Insert_Config_Log(Config_Mgr.Cfg_Name, "", -1)
+                Log_No = Common.Insert_Config_Log(Config_Mgr.Cfg_Name, "", -1)
 
-            Common.Insert_Config_Log_Details(Log_No, Config_Change_List, -1)
+                Common.Insert_Config_Log_Details(Log_No, Config_Change_List, -1)
+            End If
 
         End If
-        ' The queues are always cleared, even when nothing was queued.
-        Save_Cfg_Cmds.Clear()
-        Config_Change_List.Clear()
+        ' The queues are cleared unless the save failed, even when nothing was queued.
+        If Save_Ok Then
+            Save_Cfg_Cmds.Clear()
+            Config_Change_List.Clear()
+        End If
         Rpt_Cntrl.Dispose()
 
 
