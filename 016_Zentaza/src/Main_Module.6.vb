@@ -41,8 +41,8 @@ Partial Module Main_Module
         '*******************************************************************************************************************
         Compare_Config(Config.Rpt.HDR2_Top_1_Image, "HDR2 TOP1 IMAGE", Form1.HDR2_Top_Image.Text.Trim().ToString, Dflt.HDR2_Top_1_Image, "2nd Header")
         Compare_Config(Config.Rpt.HDR2_Bot_Image, "HDR2 BOT IMAGE", Form1.HDR2_Bot_Image.Text.Trim().ToString, Dflt.HDR2_Bot_Image, "2nd Header")
-        Compare_Config(Config.Rpt.HDR2_Bot_Font, "HDR2 FONT BOT", Config.Rpt.HDR2_Bot_Font, Dflt.HDR2_Bot_Font, "2nd Header")
-        Compare_Config(Config.Rpt.HDR2_Top_Font, "HDR2 FONT TOP", Config.Rpt.HDR2_Top_Font, Dflt.HDR2_Top_Font, "2nd Header")
+        Compare_Config(Initial_Config.Rpt.HDR2_Bot_Font, "HDR2 FONT BOT", Config.Rpt.HDR2_Bot_Font, Dflt.HDR2_Bot_Font, "2nd Header")
+        Compare_Config(Initial_Config.Rpt.HDR2_Top_Font, "HDR2 FONT TOP", Config.Rpt.HDR2_Top_Font, Dflt.HDR2_Top_Font, "2nd Header")
         Dim SaveStr As String                         '---Top Repeat on following pages
         ' One-letter code: "P" when the page option is checked, "S" otherwise. The same SaveStr is
         ' reused for the bottom option and both orientations, so each use must assign it before
@@ -148,7 +148,7 @@ Partial Module Main_Module
         Compare_Config(Config.Rpt.MAR_Prescriber, "MAR PRESCRIBER", (Form1.MAR_Prescriber.Checked).ToString, Dflt.MAR_Prescriber, "MAR")
         Compare_Config(Config.Rpt.MAR_Start_End_Dates, "MAR START END DATES", (Form1.MAR_Start_ENd_Dates.Checked).ToString, Dflt.MAR_Start_End_Dates, "MAR")
         Compare_Config(Config.Rpt.MAR_Drug_Desc, "MAR DRUG DESC", (Form1.MAR_Drug_Desc.Checked).ToString, Dflt.MAR_Drug_Desc, "MAR")
-        Compare_Config(Config.Rpt.MAR_PRN_Separate_Page, "MAR PRN SEPARATE PAGE", (Form1.MAR_All_PRN_Separate_Page.Checked).ToString, Dflt.MOR_PRN_Separate_Page, "MAR")
+        Compare_Config(Config.Rpt.MAR_PRN_Separate_Page, "MAR PRN SEPARATE PAGE", (Form1.MAR_All_PRN_Separate_Page.Checked).ToString, Dflt.MAR_PRN_Separate_Page, "MAR")
         Compare_Config(Config.Rpt.MAR_EACH_PRN_Separate_Page, "MAR EACH PRN SEPARATE PAGE", (Form1.MAR_Each_PRN_SeparatePage.Checked).ToString, Dflt.MAR_EACH_PRN_Separate_Page, "MAR")
 
         Compare_Config(Config.Rpt.MAR_PRN_With_Others, "MAR PRN WITH OTHERS", (Form1.MAR_PRN_With_Others.Checked).ToString, Dflt.MAR_PRN_With_Others, "MAR")
@@ -573,7 +573,7 @@ Partial Module Main_Module
         Compare_Config(Config.Rpt.MOR_Med_Photos, "MOR MED PHOTOS", (Form1.MOR_Med_Photos.Checked).ToString, Dflt.MOR_Med_Photos, "Observation Rcd")
         Compare_Config(Config.Rpt.MOR_Med_Qty, "MOR MED QTY", (Form1.MOR_Med_Qty.Checked).ToString, Dflt.MOR_Med_Qty, "Observation Rcd")   '48
         Compare_Config(Config.Rpt.MOR_Morning, "MOR MORNING", Form1.MOR_Morning.Text, Dflt.MOR_Morning, "Observation Rcd")
-        Compare_Config(Config.Rpt.MOR_NB_Title, "MOR NB TITLE", Form1.MAR_NB_Group_Title.Text.Trim, Dflt.MOR_NB_Title, "Observation Rcd")
+        Compare_Config(Config.Rpt.MOR_NB_Title, "MOR NB TITLE", Form1.MOR_NB_Group_Title.Text.Trim, Dflt.MOR_NB_Title, "Observation Rcd")
         Compare_Config(Config.Rpt.MOR_NDC, "MOR NDC", (Form1.MOR_NDC.Checked).ToString, Dflt.MOR_NDC, "Observation Rcd")
         Compare_Config(Config.Rpt.MOR_No_PRN, "MOR NO PRN", (Form1.MOR_No_PRN.Checked).ToString, Dflt.MOR_No_PRN, "Observation Rcd")
         Compare_Config(Config.Rpt.MOR_Non_Blister_ALL_Separate, "MOR NON BLISTER ALL SEPARATE", (Form1.MOR_Non_Blister_All_Separate.Checked).ToString, Dflt.MOR_Non_Blister_ALL_Separate, "Observation Rcd")  '53 12/19/24
