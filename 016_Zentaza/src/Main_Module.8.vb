@@ -159,6 +159,11 @@ Partial Module Main_Module
             AddHandler ctrl_item.RowsRemoved, AddressOf Config_Changed
             ctrl_counter += 1
         Next
+        ctrl_Temp_List.Clear()
+        For Each ctrl_item As DateTimePicker In Main_Module.FindControlRecursive(ctrl_Temp_List, Form1, GetType(DateTimePicker))
+            AddHandler ctrl_item.ValueChanged, AddressOf Config_Changed
+            ctrl_counter += 1
+        Next
         ctrl_counter += 1
     End Sub
     Public Sub Remove_All_change_Handlers()
