@@ -107,31 +107,35 @@ Public Class Backup_Setup
 
             Dim SC_SQL As New SQL_Cls.SQL_Connectors(1)
             Dim ID As Integer
-            If Me.Common.OpenConnection2(SC_SQL.Conn, Me.Common.Config_DataBase, True, True) Then
-                SC_SQL.Trx = SC_SQL.Conn.BeginTransaction
-                SC_SQL.Cmd.Transaction = SC_SQL.Trx
-                For Cmd_Inc = 0 To Config_Deletes.Count - 1
-                    SC_SQL.Cmd.CommandText = Config_Deletes(Cmd_Inc)
-                    SC_SQL.Cmd.ExecuteNonQuery()
-                Next
-                SC_SQL.Trx.Commit()
-                SC_SQL.Trx = SC_SQL.Conn.BeginTransaction
-                SC_SQL.Cmd.Transaction = SC_SQL.Trx
-                For Cmd_Inc = 0 To Config_Inserts.Count - 1
-                    SC_SQL.Cmd.CommandText = Config_Inserts(Cmd_Inc)
-                    Try
+            Try
+                If Me.Common.OpenConnection2(SC_SQL.Conn, Me.Common.Config_DataBase, True, True) Then
+                    SC_SQL.Trx = SC_SQL.Conn.BeginTransaction
+                    SC_SQL.Cmd.Transaction = SC_SQL.Trx
+                    For Cmd_Inc = 0 To Config_Deletes.Count - 1
+                        SC_SQL.Cmd.CommandText = Config_Deletes(Cmd_Inc)
                         SC_SQL.Cmd.ExecuteNonQuery()
-                    Catch ex As Exception
-                        MsgBox("Error Saving Config : " & ex.Message & SC_SQL.Cmd.CommandText, MsgBoxStyle.OkOnly, "")
-                    End Try
-                Next
-                SC_SQL.Trx.Commit()
-                SC_SQL.Conn.Close()
-            End If
-            ' One log entry covers the whole save.
-            ID = Common.Insert_Config_Log("BACKUPS", Logon_User_ID, -1)
-            Common.Insert_Config_Log_Details(ID, Backup_Change_List, -1)
-            SC_SQL.Dispose()
+                    Next
+                    SC_SQL.Trx.Commit()
+                    SC_SQL.Trx = SC_SQL.Conn.BeginTransaction
+                    SC_SQL.Cmd.Transaction = SC_SQL.Trx
+                    For Cmd_Inc = 0 To Config_Inserts.Count - 1
+                        SC_SQL.Cmd.CommandText = Config_Inserts(Cmd_Inc)
+                        Try
+                            SC_SQL.Cmd.ExecuteNonQuery()
+                        Catch ex As Exception
+                            MsgBox("Error Saving Config : " & ex.Message & SC_SQL.Cmd.CommandText, MsgBoxStyle.OkOnly, "")
+                        End Try
+                    Next
+                    SC_SQL.Trx.Commit()
+                    SC_SQL.Conn.Close()
+                    ' One log entry covers the whole save.
+                    ID = Common.Insert_Config_Log("BACKUPS", Logon_User_ID, -1)
+                    Common.Insert_Config_Log_Details(ID, Backup_Change_List, -1)
+                End If
+            Finally
+                If SC_SQL.Conn IsNot Nothing Then SC_SQL.Conn.Close()
+                SC_SQL.Dispose()
+            End Try
 
         End If
 
@@ -279,6 +283,7 @@ Public Class Backup_Setup
         RemoveHandler Backup_Folder_Clear.Click, AddressOf Backup_Folder_Clear_Click
         RemoveHandler Backup_Folder_Select.Click, AddressOf Backup_Folder_Select_Click
         RemoveHandler Backup_Folder.TextChanged, AddressOf Backup_Data_Changed
+        RemoveHandler No_Backup.CheckedChanged, AddressOf Backup_Data_Changed
         Me.Close()
 
     End Sub
@@ -342,6 +347,7 @@ Public Class Backup_Setup
     Private Sub Backup_Setup_Load(sender As Object, e As EventArgs) Handles Me.Load
         Me.Icon = Me.Common.Get_App_Icon(False)
         Instance_Ports.Clear()
+        Backup_Change_List.Clear()
         Instance_Ports.AddRange(Me.Common.Find_All_MySQL_Instances)
         Me.Common.Exec_Load_Common_Config(Config, Instance_Ports(0).Port)
         Init_Folder = Config.Backup_Folder
