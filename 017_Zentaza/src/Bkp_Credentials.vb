@@ -32,6 +32,8 @@ Public Class Bkp_Credentials
             End If
 
             If Reload_Credentials Then
+                cred.Username = UserName
+                cred.Password = Password
                 If cred.Save() Then Return True
                 Return False
             End If
@@ -56,15 +58,27 @@ Public Class Bkp_Credentials
 
         'Mapping Network Drive (only if needed)
         If Valid_Credentials Then
-            SaveCredential(Backup_Setup.Backup_Folder.Text, Userid.Text, PasswordTextBox.Text)
+            If Not SaveCredential(Backup_Setup.Backup_Folder.Text, Userid.Text, PasswordTextBox.Text) Then
+                Error1.Text = "Unable to store the credentials for : " + Backup_Setup.Backup_Folder.Text
+                Exit Sub
+            End If
             Dim URIBackupVol As Uri = New Uri(Backup_Setup.Backup_Folder.Text)
             Dim targetHostName As String = URIBackupVol.Host
             Dim pngr As New Net.NetworkInformation.Ping
             Dim Return_Value As Net.NetworkInformation.PingReply
             Dim Return_Value2 As String
             ' Pings with a 1000 ms timeout; status 0 is IPStatus.Success.
-            Return_Value = pngr.Send(targetHostName, 1000)
-            If Return_Value.Status = 0 Then
+            Dim Host_Reachable As Boolean = False
+            Try
+                Return_Value = pngr.Send(targetHostName, 1000)
+                Host_Reachable = (Return_Value.Status = 0)
+            Catch ex As Exception
+                ' A local path has no host and is checked by the write test below.
+                Host_Reachable = (targetHostName.Length = 0)
+            Finally
+                pngr.Dispose()
+            End Try
+            If Host_Reachable Then
                 Try
                     ' Writing and deleting a test file shows the folder is writable under the
                     ' current logon; the drive is mapped with the entered credentials only if this
