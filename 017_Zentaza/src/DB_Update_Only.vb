@@ -172,7 +172,9 @@ Not_Yet_Finished:
                     End If
                 End If
             Next
-            Error_Box.SelectedIndex = 0
+            If Error_Box.Items.Count > 0 Then
+                Error_Box.SelectedIndex = 0
+            End If
             Button1.Enabled = True
             Show()
             Focus()
