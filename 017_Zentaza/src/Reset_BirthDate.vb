@@ -13,8 +13,8 @@ Imports UAC_Module
 Public Class Reset_BirthDate
 
     ''' <summary>
-    ''' The update follows row selection, not the checkbox value, so every handler that changes one
-    ''' must change the other too.
+    ''' The update follows the checkbox value, and row selection mirrors it, so every handler that
+    ''' changes one must change the other too.
     ''' </summary>
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
 
@@ -24,7 +24,7 @@ Public Class Reset_BirthDate
 
             For b As Integer = 0 To DataGridView2.Rows.Count - 1
 
-                If DataGridView2.Rows(b).Selected Then
+                If CBool(DataGridView2.Rows(b).Cells(0).Value) Then
                     ' Keep this value in step with the new value written to the log details below.
                     Conn.Cmd.CommandText = " UPDATE PATIENT SET BIRTHDATE = '1900-01-01' WHERE IDNO = @IDNO"
                     Conn.Cmd.Parameters.Clear()
@@ -91,7 +91,7 @@ Public Class Reset_BirthDate
         Conn.Dispose()
 
         Me.DataGridView2.Sort(Me.DataGridView2.Columns(0), System.ComponentModel.ListSortDirection.Ascending)
-        ' Clearing the selection stops a default-selected first row from being reset unchosen.
+        ' Clearing the selection keeps a default-selected first row from looking chosen.
         Me.DataGridView2.ClearSelection()
     End Sub
 
