@@ -141,7 +141,6 @@ Public Class Thread_Set_Comm_Method
                         {UAC_Module.Cmn_NonSQL.URL_Ngrok, "WG1"},
                         {UAC_Module.Cmn_NonSQL.URL_Ngrok2, "WG2"}
                     }
-        log_events.Clear()
         ' Upper-casing lets lower-case flags count. "1", "2" and "P" disable the three web relays,
         ' and "S" disables the socket fallback.
         Dim DisabledWebs As String = UAC_Module.Config.Common.Comm_Method_Disabled.ToUpperInvariant()
