@@ -11,10 +11,7 @@ Public Class UAC_Archive
             X_SQL_Connectors.Cmd.ExecuteNonQuery()
             X_SQL_Connectors.Cmd.CommandText = "DELETE FROM CMN_CONFIG WHERE ITEM = 'ARCHIVE PERIOD'"
             X_SQL_Connectors.Cmd.ExecuteNonQuery()
-            X_SQL_Connectors.Trx.Commit()
             'Update database
-            X_SQL_Connectors.Trx = X_SQL_Connectors.Conn.BeginTransaction()
-            X_SQL_Connectors.Cmd.Transaction = X_SQL_Connectors.Trx
             ' Deleting first leaves one row per item. The value is whole days from 7 to 93, as set
             ' by the NumericUpDown limits.
             X_SQL_Connectors.Cmd.CommandText = "INSERT INTO CMN_CONFIG (ITEM, VALUECHAR, VALUEINT, KEEP) " & _
