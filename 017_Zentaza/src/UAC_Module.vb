@@ -92,7 +92,7 @@ Module UAC_Module
                 If Refresh_DB.ShowDialog = DialogResult.Yes Then
                     Try
                         My_Process.StartInfo.FileName = (ProgramDir & "\Pill_Photos_Updater.exe").Replace("\", IO.Path.DirectorySeparatorChar)
-                        My_Process.StartInfo.Arguments = UAC_Port.ToString
+                        My_Process.StartInfo.Arguments = PortNo.ToString
                         My_Process.StartInfo.Verb = "runas"
                         My_Process.Start()
                     Catch ex As Exception
@@ -559,9 +559,9 @@ Module UAC_Module
                 SQL.Cmd.Transaction = SQL.Trx
                 SQL.Cmd.CommandText = "DELETE FROM CONFIG WHERE ITEM = 'PROFILE SIGNOFF'"
                 SQL.Cmd.ExecuteNonQuery()
-                SQL.Trx.Commit()
                 SQL.Cmd.CommandText = "INSERT INTO CONFIG (ITEM, VALUECHAR, VALUEINT, KEEP, CONFIG_NO) VALUES ('PROFILE SIGNOFF','" & Profile_Signoff.ToString & "',0,'N',0)"
                 SQL.Cmd.ExecuteNonQuery()
+                SQL.Trx.Commit()
             End If
             SQL.Conn.Close()
         End If
@@ -617,9 +617,7 @@ Module UAC_Module
             Error_List.Add("Can't add Full Control to Data Dir")
         End If
 
-        If AddFileSecurity(DataDir & "\News", My_NT.ToString(), "FullControl") Then
-            Do_Set_Privileges = True
-        Else
+        If Not AddFileSecurity(DataDir & "\News", My_NT.ToString(), "FullControl") Then
             Do_Set_Privileges = False
             Error_List.Add("Can't add Full Control to News Folder")
         End If
@@ -651,7 +649,7 @@ Module UAC_Module
             Try
                 Dim MySecurity As System.Security.AccessControl.DirectorySecurity = MyDirInfo.GetAccessControl
                 MySecurity.AddAccessRule(New System.Security.AccessControl.FileSystemAccessRule(username, System.Security.AccessControl.FileSystemRights.FullControl, System.Security.AccessControl.InheritanceFlags.ObjectInherit, System.Security.AccessControl.PropagationFlags.InheritOnly, System.Security.AccessControl.AccessControlType.Allow))
-                MySecurity.AddAccessRule(New System.Security.AccessControl.FileSystemAccessRule(username, System.Security.AccessControl.FileSystemRights.FullControl, System.Security.AccessControl.InheritanceFlags.None, System.Security.AccessControl.PropagationFlags.InheritOnly, System.Security.AccessControl.AccessControlType.Allow))
+                MySecurity.AddAccessRule(New System.Security.AccessControl.FileSystemAccessRule(username, System.Security.AccessControl.FileSystemRights.FullControl, System.Security.AccessControl.InheritanceFlags.None, System.Security.AccessControl.PropagationFlags.None, System.Security.AccessControl.AccessControlType.Allow))
                 MySecurity.AddAccessRule(New System.Security.AccessControl.FileSystemAccessRule(username, System.Security.AccessControl.FileSystemRights.FullControl, System.Security.AccessControl.InheritanceFlags.ContainerInherit, System.Security.AccessControl.PropagationFlags.InheritOnly, System.Security.AccessControl.AccessControlType.Allow))
 
                 MyDirInfo.SetAccessControl(MySecurity)
@@ -803,14 +801,21 @@ Module UAC_Module
                         Try
                             SQL2.Cmd.ExecuteNonQuery()
                         Catch ex As Exception
+                            Copy_Manual_Config = False
                         End Try
                     Loop
-                    SQL2.Trx.Commit()
+                    If Copy_Manual_Config Then
+                        SQL2.Trx.Commit()
+                    Else
+                        SQL2.Trx.Rollback()
+                    End If
                     SQL.Rdr.Close()
-                    SQL.Cmd.CommandText = " DELETE FROM CONFIG WHERE ITEM LIKE 'MAN INT M%' "
-                    SQL.Cmd.CommandText &= " OR ITEM LIKE 'MAN INT P%' "
-                    SQL.Cmd.CommandText &= " OR ITEM LIKE 'MAN INT V%' "
-                    SQL.Cmd.ExecuteNonQuery()
+                    If Copy_Manual_Config Then
+                        SQL.Cmd.CommandText = " DELETE FROM CONFIG WHERE ITEM LIKE 'MAN INT M%' "
+                        SQL.Cmd.CommandText &= " OR ITEM LIKE 'MAN INT P%' "
+                        SQL.Cmd.CommandText &= " OR ITEM LIKE 'MAN INT V%' "
+                        SQL.Cmd.ExecuteNonQuery()
+                    End If
 
                 Else
                     Copy_Manual_Config = False
@@ -893,7 +898,7 @@ Module UAC_Module
             If Version(0) = "5" Or Version(0) = "10" Then
                 Do_Work_Flg = True
             Else
-                If Version(1) < "3" Then
+                If Val(Version(1)) < 3 Then
                     Do_Work_Flg = True
                 End If
             End If
@@ -960,9 +965,10 @@ Module UAC_Module
                 cnt = -1
             End Try
             If cnt = 0 Then
+                Dim SR As StreamReader = Nothing
                 Try
                     If My.Computer.FileSystem.FileExists(DataDir & "\SIG_SQL.TXT") Then
-                        Dim SR As New StreamReader(DataDir & "\SIG_SQL.TXT")
+                        SR = New StreamReader(DataDir & "\SIG_SQL.TXT")
                         SQL.Trx = SQL.Conn.BeginTransaction
                         SQL.Cmd.Transaction = SQL.Trx
                         Do While Not SR.EndOfStream
@@ -979,7 +985,8 @@ Module UAC_Module
                         End Try
                     End If
                 Catch ex As Exception
-                    SQL.Trx.Rollback()
+                    If SR IsNot Nothing Then SR.Close()
+                    If SQL.Trx IsNot Nothing Then SQL.Trx.Rollback()
                     Create_SIGS_In_Config = False
                 End Try
             End If
@@ -1004,9 +1011,10 @@ Module UAC_Module
         End If
         Dim Sql_List As New List(Of String)
         If cnt < 2100 AndAlso My.Computer.FileSystem.FileExists(DataDir & "\SIG_CONVERT.TXT") Then
+            Dim SR As StreamReader = Nothing
             Try
 
-                Dim SR As New StreamReader(DataDir & "\SIG_CONVERT.TXT")
+                SR = New StreamReader(DataDir & "\SIG_CONVERT.TXT")
                 If Common.OpenConnection_Port(SQL.Conn, Common.Stats_DataBase, PortNo) = True Then
                     Do While Not SR.EndOfStream
                         Module_Sig_Convert_Data = Split(SR.ReadLine, "|")
@@ -1041,6 +1049,7 @@ Module UAC_Module
                 End If
             Catch ex As Exception
             End Try
+            If SR IsNot Nothing Then SR.Close()
         End If
         SQL.Dispose()
     End Function
@@ -1157,7 +1166,8 @@ Module UAC_Module
             End Try
         End If
 
-        If Config.Common.Version <> "" And Config.Common.Version < My.Application.Info.Version.ToString Then
+        Dim Old_Vers As Version = Nothing
+        If Config.Common.Version <> "" AndAlso Version.TryParse(Config.Common.Version, Old_Vers) AndAlso Old_Vers < My.Application.Info.Version Then
             SubDirName = DataDir & "\Backup " & Config.Common.Version
             If Not My.Computer.FileSystem.DirectoryExists(SubDirName) Then
                 Try
