@@ -24,6 +24,9 @@ Public Class Auto_Logoff
         Me.DialogResult = DialogResult.OK
         Close()
     End Sub
+    Private Sub Auto_Logoff_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
+        Timer1.Stop()
+    End Sub
     Private Sub Auto_Logoff_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
         Timer1.Start()
         ' Reset on every Shown so a reused dialog restarts the full countdown.
