@@ -12,11 +12,15 @@ Public Class Calibrate_Dialog
 
     Public Sub CAPTURAR(ByVal sender As Object, ByVal eventArgs As NewFrameEventArgs)
         Try
-            ' Disposes the previous frame before replacing it, so each frame does not leave a
-            ' bitmap behind.
-            If PictureBox1.Image IsNot Nothing Then PictureBox1.Image.Dispose()
             ' Cloned because the frame bitmap belongs to the capture source.
-            PictureBox1.Image = CType(eventArgs.Frame.Clone(), Image)
+            Dim Frame As Image = CType(eventArgs.Frame.Clone(), Image)
+            ' The picture box is only touched on the UI thread, between paints.
+            PictureBox1.BeginInvoke(New MethodInvoker(Sub()
+                                                          ' Disposes the previous frame before replacing it, so each frame does not leave a
+                                                          ' bitmap behind.
+                                                          If PictureBox1.Image IsNot Nothing Then PictureBox1.Image.Dispose()
+                                                          PictureBox1.Image = Frame
+                                                      End Sub))
         Catch ex As System.Exception
         End Try
     End Sub
@@ -78,6 +82,7 @@ Public Class Calibrate_Dialog
             ' There is no early exit, so when several cameras match, the last one wins.
             If Camera_List(i).Camera_GUID = Config.Common.Camera_GUID Then
                 Cameras_Avail.SelectedIndex = i
+                Camera_Index = i
             End If
         Next i
 
@@ -130,10 +135,13 @@ Public Class Calibrate_Dialog
         ' Zero matches none of the radio values, so the call below always sees a change and
         ' restarts the camera at the chosen resolution.
         Curr_Resolution = 0 'This forces a resolution switch, if an actual change took place then the existing calibration is converted 
-        ' Called directly because the CheckedChanged handlers are attached only after this call.
+        ' Called directly; it attaches the CheckedChanged handlers itself when it finishes.
         Ultra_4K_CheckedChanged(Me, Nothing)
 
         'Start the New handler last
+        RemoveHandler Ultra_HD.CheckedChanged, AddressOf Ultra_4K_CheckedChanged
+        RemoveHandler HD.CheckedChanged, AddressOf Ultra_4K_CheckedChanged
+        RemoveHandler Full_HD.CheckedChanged, AddressOf Ultra_4K_CheckedChanged
         AddHandler Ultra_HD.CheckedChanged, AddressOf Ultra_4K_CheckedChanged
         AddHandler HD.CheckedChanged, AddressOf Ultra_4K_CheckedChanged
         AddHandler Full_HD.CheckedChanged, AddressOf Ultra_4K_CheckedChanged
@@ -203,18 +211,19 @@ Public Class Calibrate_Dialog
     Private Sub pictureBox1_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox1.MouseUp
         If IsMouseDown Then
             EndLocation = e.Location
+            GetRectangle()
             IsMouseDown = False
+
+            'Convert the Screen Pixels to the Real Camera Image Pixels
+            CropRect.X = CInt((CropRect.X / PictureBox1.Width) * Camera_List(Camera_Index).Frame_Width)
+            CropRect.Width = CInt((CropRect.Width / PictureBox1.Width) * Camera_List(Camera_Index).Frame_Width)
+
+            CropRect.Y = CInt((CropRect.Y / PictureBox1.Height) * Camera_List(Camera_Index).Frame_Height)
+            CropRect.Height = CInt((CropRect.Height / PictureBox1.Height) * Camera_List(Camera_Index).Frame_Height)
 
             Set_Buttons()
 
             If CropRect.Width > 0 And OK_Button.Enabled Then
-
-                'Convert the Screen Pixels to the Real Camera Image Pixels
-                CropRect.X = CInt((CropRect.X / PictureBox1.Width) * Camera_List(Camera_Index).Frame_Width)
-                CropRect.Width = CInt((CropRect.Width / PictureBox1.Width) * Camera_List(Camera_Index).Frame_Width)
-
-                CropRect.Y = CInt((CropRect.Y / PictureBox1.Height) * Camera_List(Camera_Index).Frame_Height)
-                CropRect.Height = CInt((CropRect.Height / PictureBox1.Height) * Camera_List(Camera_Index).Frame_Height)
 
                 Common.Save_Local_Config_Element("CAMERA_CALIBRATION", CropRect.X.ToString & "|" & CropRect.Y.ToString & "|" & CropRect.Width.ToString & "|" & CropRect.Height.ToString, 0, "Y", "Public", True)
                 StartLocation = New Point(0, 0)
@@ -234,6 +243,11 @@ Public Class Calibrate_Dialog
         End If
         ' RemoveHandler on a handler that was never added does nothing.
         RemoveHandler Cameras_Avail.SelectedIndexChanged, AddressOf Cameras_Avail_SelectedIndexChanged
+    End Sub
+
+    Private Sub Calibrate_Dialog_Disposed(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Disposed
+        Pen1.Dispose()
+        Pen2.Dispose()
     End Sub
 
     Private Sub Ultra_4K_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs)
@@ -265,10 +279,13 @@ Public Class Calibrate_Dialog
                 Select Case Camera_Resolution
                     Case 1
                         HD.Checked = True
+                        Curr_Resolution = 1
                     Case 2
                         Full_HD.Checked = True
+                        Curr_Resolution = 2
                     Case 3
                         Ultra_HD.Checked = True
+                        Curr_Resolution = 3
                 End Select
 
                 ' The box height must be set first, because the crop conversion divides by the box
