@@ -163,6 +163,7 @@ Partial Module Main_Module
                 Dim Result2 As Integer = 0
 
                 If Common.OpenConnection2(SQL.Conn, Common.History_DataBase, True, True) Then
+                    Try
                     ' The Pack_Set_Guids entry is spliced straight into IN (...), so it must
                     ' already be a comma-separated list of quoted GUIDs.
                     SQL.Cmd.CommandText = "UPDATE VFA_PAGES SET FILLED = 'Y' WHERE PACK_GUID IN (" & Pack_Set_Guids(Curr_Pack_Set) & ")"
@@ -182,7 +183,9 @@ Partial Module Main_Module
                     SQL.Cmd.Parameters.AddWithValue("@BirthDate", Form1.DGV_Patient.SelectedRows(0).Cells("BirthDate").Value.ToString)
                     SQL.Cmd.Parameters.AddWithValue("@LabelType", Form1.DGV_Patient.SelectedRows(0).Cells("Lbl_type").Value.ToString)
                     Dim Groups_Filled As Integer = CInt(SQL.Cmd.ExecuteScalar)
-                    SQL.Conn.Close()
+                    Finally
+                        SQL.Conn.Close()
+                    End Try
                 End If
                 ' Selecting the pack set again below reloads DGV_Med without its quantities, so the
                 ' quantities for the rack stats are kept first.
@@ -244,7 +247,7 @@ Partial Module Main_Module
                             SQL.Cmd.CommandText &= "'',-1,'',@MedName,"
                             SQL.Cmd.CommandText &= "@NDC,"
                             SQL.Cmd.CommandText &= "@PatientName,"
-                            SQL.Cmd.CommandText &= QTY.ToString & ","
+                            SQL.Cmd.CommandText &= QTY.ToString(System.Globalization.CultureInfo.InvariantCulture) & ","
                             ' TSTAMP records the date only, with no time of day.
                             SQL.Cmd.CommandText &= "'" & Format(Now, "yyyy-MM-dd") & "',"
                             SQL.Cmd.CommandText &= "'Public')"
@@ -260,7 +263,7 @@ Partial Module Main_Module
                             SQL.Cmd.CommandText &= "@MedName,"
                             SQL.Cmd.CommandText &= "@NDC,"
                             SQL.Cmd.CommandText &= "@PatientName,"
-                            SQL.Cmd.CommandText &= QTY.ToString & ","
+                            SQL.Cmd.CommandText &= QTY.ToString(System.Globalization.CultureInfo.InvariantCulture) & ","
                             SQL.Cmd.CommandText &= "'" & Format(Now, "yyyy-MM-dd") & "',"
                             SQL.Cmd.CommandText &= "'Public')"
                             SQL.Cmd.Parameters.AddWithValue("@Batch", PTL_Drawer.Batch)
