@@ -225,12 +225,10 @@ Partial Module Main_Module
                 Lcl_SQL.Cmd.CommandText = "DELETE FROM LCL_CONFIG WHERE ITEM IN ('PTL_SORT', 'PTL_SORT_ORDER')"
                 Try
                     Lcl_SQL.Cmd.ExecuteNonQuery()
-                    Lcl_SQL.Trx.Commit()
                 Catch ex As Exception
                     Lcl_SQL.Trx.Rollback() : IsOk = False
                 End Try
                 If IsOk Then
-                    Lcl_SQL.Trx = Lcl_SQL.Conn.BeginTransaction
                     Try
                         Lcl_SQL.Cmd.CommandText =
                         "INSERT INTO LCL_CONFIG  (ITEM, VALUECHAR, VALUEINT, KEEP) " & " " &
@@ -249,8 +247,9 @@ Partial Module Main_Module
                         Lcl_SQL.Cmd.Parameters.Clear()
 
                     Catch ex As Exception : MsgBox("Error Saving Sort Values")
+                        Lcl_SQL.Trx.Rollback() : IsOk = False
                     End Try
-                    Lcl_SQL.Trx.Commit()
+                    If IsOk Then Lcl_SQL.Trx.Commit()
                 End If
                 Lcl_SQL.Conn.Close()
             End If
