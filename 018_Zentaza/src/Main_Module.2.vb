@@ -152,10 +152,8 @@ Partial Module Main_Module
                                     ' Can be negative when the start date falls before the print
                                     ' start. E.g. a start date two days before gives -2.
                                     P_Day_Nbr = (SpecDate_String - start_print_Date).TotalDays
-                                    ' Replaces the last character already in s1 with 0. On the
-                                    ' first cell s1 is still empty, so Substring gets length -1,
-                                    ' throws, and the Catch returns False.
-                                    If P_Day_Nbr > NbDays Then s1 = s1.Substring(0, s1.Length - 1) & "0"   'Date past the NDC
+                                    ' A start date past the print window records this cell as 0.
+                                    If P_Day_Nbr > NbDays Then s2 = "0"   'Date past the NDC
                                 Catch ex As Exception
                                     intakeQty_adj = -1
                                     Return Not intakeQty_adj
@@ -377,7 +375,7 @@ Partial Module Main_Module
                                 Next
                             End If
 
-                            If CSng(s2) > 0 Then
+                            If CSng(s2) > 0 AndAlso Not f(j).IndexOf("DY") > 0 Then
                                 If Form1.Pack_Set_CB.Text.Contains("Split") Then     'Split, so add the split at each line
                                     Dim f3() As String = Split(Form1.Pack_Set_CB.Text, "-")
                                     SIG.Add(s & " - " & f3(0))
@@ -568,11 +566,13 @@ Partial Module Main_Module
                                 Intake = f(j).IndexOf("(")
                                 P_Day_Nbr = f(j).IndexOf(")")
                             Loop
+                            If CSng(s2) > 0 Then
                             If Form1.Pack_Set_CB.Text.Contains("Split") Then     'Split, so add the split at each line
                                 Dim f3() As String = Split(Form1.Pack_Set_CB.Text, "-")
                                 SIG.Add(s & " - " & f3(0))
                             Else
                                 SIG.Add(s.Trim.TrimEnd(","c))
+                            End If
                             End If
                             For k = 0 To Max_Days
                                 ' Every column is rewritten from the weekday table, whatever row j
