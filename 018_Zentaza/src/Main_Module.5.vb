@@ -129,6 +129,9 @@ Partial Module Main_Module
                 C = "F"
             Else
                 RB_Qty = Pill_Days(TP, Journee)
+                PTL_Matrix(Matrix_Jour, Matrix_Col) = False
+                PTL_Matrix(Matrix_Jour, Matrix_Col + 16) = False
+                PTL_Matrix(Matrix_Jour, Matrix_Col + 32) = False
                 For OBJ = 0 To Qty_To_Color.Count - 1
                     If Qty_To_Color.Item(OBJ).Qty = 99 Then
                         Select Case Qty_To_Color.Item(OBJ).Color.Substring(0, 1).ToUpper
@@ -152,6 +155,11 @@ Partial Module Main_Module
                                 PTL_Matrix(Matrix_Jour, Matrix_Col + 16) = False
                                 PTL_Matrix(Matrix_Jour, Matrix_Col + 32) = True
                                 C = "M"
+                            Case "C"
+                                PTL_Matrix(Matrix_Jour, Matrix_Col) = False
+                                PTL_Matrix(Matrix_Jour, Matrix_Col + 16) = True
+                                PTL_Matrix(Matrix_Jour, Matrix_Col + 32) = True
+                                C = "C"
                             Case "Y"
                                 PTL_Matrix(Matrix_Jour, Matrix_Col) = True
                                 PTL_Matrix(Matrix_Jour, Matrix_Col + 16) = True
