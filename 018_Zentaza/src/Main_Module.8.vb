@@ -35,6 +35,8 @@ Partial Module Main_Module
                 Get_Out = False
             End If
             Inst.Conn.Close()
+        Else
+            Get_Out = False
         End If
         If Get_Out Then
             Dim Prev_M_Line As Common.Non_SQL.M_Line_Struc = Cmn_NonSQL.Reset_M_Line
@@ -82,11 +84,11 @@ Partial Module Main_Module
             Else
                 Form1.Pack_filled.Visible = True
             End If
-            Inst.Dispose()
             Form1.DGV_Med.ClearSelection()
 
             Trigger_MedChange = True
         End If
+        Inst.Dispose()
         Return Get_Out
     End Function
     Function Fix_FileData_for_PackSet_V6_Based_On_GUID(ByVal FileNo As String, ByVal M_Line As Common.Non_SQL.M_Line_Struc, ByVal File_Seq As String) As Boolean
@@ -118,13 +120,13 @@ Partial Module Main_Module
                 Inst.Cmd.CommandText &= " and DATA like '%" & Replace(M_Line.Guid, "'", "''") & "%'"
                 Inst.Cmd.Parameters.Clear()
                 Inst.Cmd.Parameters.AddWithValue("@File_Seq", Sql_Number_Value(File_Seq))
-                Updated = Inst.Cmd.ExecuteNonQuery()
+                Updated += Inst.Cmd.ExecuteNonQuery()
             Next
             Inst.Conn.Close()
         End If
 
         Inst.Dispose()
-        ' Updated holds the row count of the last UPDATE only. It stays 0 when no GUID matched or
+        ' Updated holds the total row count of all UPDATEs. It stays 0 when no GUID matched or
         ' the connection failed.
         Return Updated > 0
     End Function
@@ -277,6 +279,7 @@ Partial Module Main_Module
                     If Curr_PK.Trim.Length = 0 Then Curr_PK = "Standard"
                     ct = 1
                     Start_RW = Inst.Rdr(2)
+                    Last_RW = Inst.Rdr(2)
                 Else
                     ct += 1
                     Data &= ",'" & Inst.Rdr(0) & "'"
