@@ -55,14 +55,6 @@ Public Class Manual_NDC
             NDC_9a = NDC_10.Substring(0, 9)
             NDC_9b = "0" + NDC_10.Substring(0, 8)
             NDC_9c = NDC_10.Substring(0, 5) + "0" + NDC_10.Substring(5, 3)
-        ElseIf Regex.IsMatch(Pill_Bottle.Text, Reg_UPC3) Then
-            Reg_Match = New Regex(Reg_UPC3)
-            Match_UPC = Reg_Match.Match(Pill_Bottle.Text)
-            ' Takes the whole text, not the match, so leading non-digits shift the candidates.
-            NDC_10 = Pill_Bottle.Text
-            NDC_9a = NDC_10.Substring(0, 9)
-            NDC_9b = "0" + NDC_10.Substring(0, 8)
-            NDC_9c = NDC_10.Substring(0, 5) + "0" + NDC_10.Substring(5, 3)
         ElseIf Regex.IsMatch(Pill_Bottle.Text, Reg_UPC) Then
             Reg_Match = New Regex(Reg_UPC)
             Match_UPC = Reg_Match.Match(Pill_Bottle.Text)
@@ -70,6 +62,14 @@ Public Class Manual_NDC
             NDC_10 = NDC_10.Substring(0, 10)
             NDC_9a = NDC_10.Substring(0, 9)
             NDC_9b = NDC_10.Substring(0, 9)
+            NDC_9c = NDC_10.Substring(0, 5) + "0" + NDC_10.Substring(5, 3)
+        ElseIf Regex.IsMatch(Pill_Bottle.Text, Reg_UPC3) Then
+            Reg_Match = New Regex(Reg_UPC3)
+            Match_UPC = Reg_Match.Match(Pill_Bottle.Text)
+            ' Takes the matched digits, so leading non-digits do not shift the candidates.
+            NDC_10 = Match_UPC.Groups(1).Value.ToString
+            NDC_9a = NDC_10.Substring(0, 9)
+            NDC_9b = "0" + NDC_10.Substring(0, 8)
             NDC_9c = NDC_10.Substring(0, 5) + "0" + NDC_10.Substring(5, 3)
         End If
 
