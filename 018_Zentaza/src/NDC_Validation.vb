@@ -91,10 +91,10 @@ Public Class NDC_Validation
             NDC_9b = "0" + NDC_10.Substring(0, 8)
             ' "1234567890" gives 9a "123456789", 9b "012345678" and 9c "123450678".
             NDC_9c = NDC_10.Substring(0, 5) + "0" + NDC_10.Substring(5, 3)
-        ElseIf System.Text.RegularExpressions.Regex.IsMatch(Pill_Bottle.Text, Reg_UPC3) Then
+        ElseIf System.Text.RegularExpressions.Regex.IsMatch(Pill_Bottle.Text, Reg_UPC3) AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(Pill_Bottle.Text, Reg_UPC) Then
             Reg = New Regex(Reg_UPC3)
             matches = Reg.Match(Pill_Bottle.Text)
-            NDC_10 = Pill_Bottle.Text
+            NDC_10 = matches.Groups(1).Value.ToString
             NDC_9a = NDC_10.Substring(0, 9)
             NDC_9b = "0" + NDC_10.Substring(0, 8)
             NDC_9c = NDC_10.Substring(0, 5) + "0" + NDC_10.Substring(5, 3)
