@@ -26,6 +26,7 @@ Public Class Photo_Display
         Dim Nb_Photo As Integer = 0
         Dim Pack_GUID As String = ""
         Dim Final_Pack As Boolean = False
+        Try
         PictureBox1.BackgroundImage = My.Resources.No_Image
         PictureBox2.Visible = True
         Label_Photo2.Visible = True
@@ -56,7 +57,7 @@ Public Class Photo_Display
             SQL_Con.Rdr = SQL_Con.Cmd.ExecuteReader()
             While SQL_Con.Rdr.Read
                 Nb_Photo += 1
-                If SQL_Con.Rdr(2) = 99 Then
+                If SQL_Con.Rdr(2) = 99 AndAlso (Photo_No = -1 Or Nb_Photo = Photo_No) Then
                     Final_Pack = True
                 End If
                 If SQL_Con.Rdr(0).ToString.Trim.Length > 0 Then
@@ -109,7 +110,7 @@ Public Class Photo_Display
                         End If
                         PictureBox2.Tag = "V"
                     End If
-                Else
+                ElseIf Photo_No = -1 Or Nb_Photo = Photo_No Then
                     PictureBox2.Visible = False
                     Label_Photo2.Visible = False
                     Del_photo2.Visible = False
@@ -145,6 +146,11 @@ Public Class Photo_Display
             End If
             SQL_Con.Conn.Close()
         End If
+        Finally
+            If SQL_Con.Rdr IsNot Nothing AndAlso Not SQL_Con.Rdr.IsClosed Then SQL_Con.Rdr.Close()
+            SQL_Con.Conn.Close()
+            SQL_Con.Dispose()
+        End Try
         If Photo_No > 0 Then
             If Photo_No = 1 Then
                 Prev_Btn.Visible = False
@@ -157,7 +163,6 @@ Public Class Photo_Display
                 Next_Btn.Visible = True
             End If
         End If
-        SQL_Con.Dispose()
         Me.Focus()
     End Sub
     Public Shared Function UnZip(compressedText As String) As String
@@ -169,7 +174,12 @@ Public Class Photo_Display
                 Dim buffer(dataLength - 1) As Byte
                 memoryStream.Position = 0
                 Using gZipStream As New GZipStream(memoryStream, CompressionMode.Decompress)
-                    gZipStream.Read(buffer, 0, buffer.Length)
+                    Dim Total_Read As Integer = 0
+                    Dim Bytes_Read As Integer = 1
+                    While Total_Read < buffer.Length AndAlso Bytes_Read > 0
+                        Bytes_Read = gZipStream.Read(buffer, Total_Read, buffer.Length - Total_Read)
+                        Total_Read += Bytes_Read
+                    End While
                 End Using
                 Return Encoding.Unicode.GetString(buffer, 0, buffer.Length)
             End Using
