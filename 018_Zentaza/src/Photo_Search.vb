@@ -84,7 +84,7 @@ Public Class Photo_Search
                 ' HIST_MEDS is joined only when a drug or Rx filter, or the ORDER BY at the end,
                 ' needs its DRUG_NAME or RX_NO columns.
                 If Drug_Name.Text.Trim.Length > 0 Or Rx_No.Text.Trim.Length > 0 Then
-                    SQL.Cmd.CommandText = " SELECT DISTINCT NAME, DATERANGE, T1.CALL_TSTMP, T3.PACK_ID, COUNT(DISTINCT PHOTO1)  " '99 represents full pack photo
+                    SQL.Cmd.CommandText = " SELECT DISTINCT NAME, DATERANGE, T1.CALL_TSTMP, T3.PACK_GUID, COUNT(DISTINCT PHOTO1)  " '99 represents full pack photo
                     SQL.Cmd.CommandText = SQL.Cmd.CommandText & " FROM HISTORY T1, HIST_MEDS T2, HIST_PTL_PHOTO T3"
                     SQL.Cmd.CommandText = SQL.Cmd.CommandText & " WHERE T1.CALL_TSTMP = T2.CALL_TSTMP"
                     SQL.Cmd.CommandText = SQL.Cmd.CommandText & " AND T2.CALL_TSTMP = T3.CALL_TSTAMP"
@@ -117,7 +117,7 @@ Public Class Photo_Search
                         SQL.Cmd.Parameters.AddWithValue("@PackGuid", Me.Pack_ID.Text.Trim())
                     End If
                 End If
-                SQL.Cmd.CommandText = SQL.Cmd.CommandText & " GROUP BY NAME, DATERANGE, CALL_TSTMP, T3.PACK_ID"
+                SQL.Cmd.CommandText = SQL.Cmd.CommandText & " GROUP BY NAME, DATERANGE, T1.CALL_TSTMP, T3.PACK_ID"
                 If Drug_Name.Text.Trim.Length > 0 Or Rx_No.Text.Trim.Length > 0 Then
                     SQL.Cmd.CommandText = SQL.Cmd.CommandText & " ORDER BY NAME, DRUG_NAME, T1.CALL_TSTMP"
                 Else
