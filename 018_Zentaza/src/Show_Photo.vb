@@ -77,9 +77,9 @@ Public Class Show_Photo
                         ' while the Tag is still "".
                         PictureBox1.Tag = "V"
                     End If
-                    If CType(SQL.Rdr(1), String).Trim.Length > 0 And CType(SQL.Rdr(2), Integer) = 99 Then
+                    If CType(SQL.Rdr(0), String).Trim.Length > 0 And CType(SQL.Rdr(2), Integer) = 99 Then
                         Label1.Text = "Final Pack Photo"
-                    ElseIf CType(SQL.Rdr(1), String).Trim.Length > 0 Then
+                    ElseIf CType(SQL.Rdr(0), String).Trim.Length > 0 Then
                         Label1.Text = "Photo #1 - In Sliding tray"
                     Else
                         Label1.Text = ""
@@ -192,6 +192,12 @@ capture_again:
                 End If
             End If
         Catch ex As Exception
+            Camera_try += 1
+            If Camera_try >= 5 Then
+                Data_Loading.Hide()
+                MsgBox("Camera Disconnected.  Exiting")
+                GoTo Close_Photo
+            End If
         End Try
         If Not camImage Is Nothing Then
             If Data_Loading.Visible Then Data_Loading.Hide()
@@ -229,6 +235,7 @@ capture_again:
                 End If
                 camImage = Nothing
                 Common.DoEvents()
+                AddHandler PhotoCapture.NewFrame, AddressOf CAPTURAR_Event
                 GoTo capture_again
             End Try
         Else
@@ -284,11 +291,16 @@ Close_Photo:
                         bytes = Nothing
 
                         Rec_affected = 0
-                        ' With Board_SEQ 99 no update runs, so Rec_affected stays 0 and the insert
-                        ' below always runs.
-                        If Board_SEQ < 99 Then
+                        ' With Board_SEQ 99 the update targets the pack-level row, so the insert
+                        ' below runs only when that row does not exist yet.
+                        If Board_SEQ <= 99 Then
                             SQL.Cmd.Parameters.Clear()
-                            If Photo_No = 1 Then
+                            If Board_SEQ = 99 Then
+                                SQL.Cmd.CommandText = "UPDATE HIST_PTL_PHOTO SET PHOTO1 = @PHOTO,"
+                                SQL.Cmd.CommandText += " PHOTO1_RES = @RES"
+                                SQL.Cmd.CommandText += " WHERE PACK_GUID = @PACK_GUID AND BOARD_SEQ = 99"
+                                SQL.Cmd.Parameters.AddWithValue("@PHOTO", Ph1)
+                            ElseIf Photo_No = 1 Then
                                 SQL.Cmd.CommandText = "UPDATE HIST_PTL_PHOTO SET PHOTO1 = @PHOTO,"
                                 SQL.Cmd.CommandText += " PHOTO1_RES = @RES"
                                 SQL.Cmd.CommandText += " WHERE MED_GUID IN " & Med_GUIDS & " AND PACK_GUID = @PACK_GUID"
@@ -414,7 +426,12 @@ Connections_Close:
 
                 ms.Position = 0
                 Using zipStream As New GZipStream(ms, CompressionMode.Decompress)
-                    zipStream.Read(buffer, 0, buffer.Length)
+                    Dim total As Integer = 0
+                    Dim n As Integer
+                    Do
+                        n = zipStream.Read(buffer, total, buffer.Length - total)
+                        total += n
+                    Loop While n > 0 AndAlso total < buffer.Length
                 End Using
 
                 Return System.Text.Encoding.Unicode.GetString(buffer, 0, buffer.Length)
@@ -424,7 +441,10 @@ Connections_Close:
         End Try
     End Function
     Private Sub Validate_Photo1(sender As Object, e As EventArgs) Handles Validate_Btn.Click
-        Me.Save_PTL_Photo(CInt(Take_Photo_No))
+        If Not Me.Save_PTL_Photo(CInt(Take_Photo_No)) Then
+            MsgBox("Photo could not be saved.")
+            Exit Sub
+        End If
         DialogResult = Windows.Forms.DialogResult.OK
         Close()
     End Sub
