@@ -76,10 +76,12 @@ Public Class Thread_Unhandled
         Xmit_Stats = Cmn_NonSQL.Reset_Xmit_Stats
         Xmit_Stats.Task = "UNHANDLED_6.0"
         ' A missing first pharmacy entry blanks these fields instead of stopping the report.
+        Dim Pharm_City_Name As String = ""
         Try
             Xmit_Stats.Pharm_Name = Config.Common.Pharm_Info(0).Pharm_Name
             Xmit_Stats.Pharm_Phone = Config.Common.Pharm_Info(0).Pharm_Phone
             Xmit_Stats.DEA = Config.Common.Pharm_Info(0).Pharm_DEA
+            Pharm_City_Name = Config.Common.Pharm_Info(0).Pharm_City
         Catch ex As Exception
             Xmit_Stats.Pharm_Name = ""
             Xmit_Stats.Pharm_Phone = ""
@@ -107,13 +109,13 @@ Public Class Thread_Unhandled
 
 
         ' Header fields come before "{/}"; the blank "| |" field keeps later positions fixed.
-        Xmit_Stats.Parameters = Config.Common.Interface_Name & "|" & Config.Common.Pharm_Info(0).Pharm_City & "|" & version & "|" & My.Computer.Name & "{/}" &
+        Xmit_Stats.Parameters = Config.Common.Interface_Name & "|" & Pharm_City_Name & "|" & version & "|" & My.Computer.Name & "{/}" &
                                     Sender.Replace("##", "~~") & "|" &
                                     Msg.Replace("##", "~~") & "|" &
                                     Print_Caller.Replace("##", "~~") & "| |" &
                                     InnerExceptionString.Replace("##", "~~") & "|" &
                                     TargetSite.Replace("##", "~~") & "|" &
-                                    Stack.Replace("##", "~~") & "|" &
+                                    If(Stack, "").Replace("##", "~~") & "|" &
                                     Format(Now, "yyyy-MM-dd HH:mm:ss")
 
         Try
