@@ -280,6 +280,7 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub Set_Robot_Filled_Status(ByVal Filled_Status As String, ByVal Message_Me As Boolean)
         Dim conn As New SQL_Connectors(1)
+        Try
         Common.Insert_Talvoria_Log(pUserProfile.Logon_User_Id, Single_Pack_ID, "", Pack_filled.Text, -1)
         If Common.OpenConnection2(conn.Conn, Common.History_DataBase, True, True) = True Then
             ' Values go in as parameters, so the status and guid need no quoting.
@@ -347,7 +348,9 @@ Partial Public Class Form1
 
         End If
 
-        conn.Dispose()
+        Finally
+            conn.Dispose()
+        End Try
 
     End Sub
 End Class
