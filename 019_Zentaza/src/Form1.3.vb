@@ -28,7 +28,8 @@ Partial Public Class Form1
         ' Their counts are written into every line below, so this pass must finish before any line
         ' is built.
         For i As Integer = 0 To DGV_Med.RowCount - 1
-            Dim MedLine As M_Line_Struc = Common.Read_M_Line(DGV_Med.Rows(i).Cells("Mline").Value, False)
+            For Each M_Str As String In Split(DGV_Med.Rows(i).Cells("Mline").Value, "||")
+            Dim MedLine As M_Line_Struc = Common.Read_M_Line(M_Str, False)
             For B As Integer = 0 To VFA_DATA(0).Blisters.Count - 1
                 If Not Slot_Number.Exists(Function(x) x = VFA_DATA(0).Blisters(B).Int_Time_Text) Then
                     Slot_Number.Add(VFA_DATA(0).Blisters(B).Int_Time_Text)
@@ -44,6 +45,7 @@ Partial Public Class Form1
                         Med_Desc.Add(MedLine.RX_Name & MedLine.Rx_NDCNo)
                     End If
                 Next
+            Next
             Next
         Next
 
@@ -259,24 +261,26 @@ Partial Public Class Form1
             ' The name carries the pack ID and a timestamp to the second. Two writes for the same
             ' pack in the same second get the same name, and this constructor overwrites the
             ' existing file.
-            Dim sw As New StreamWriter(Config.Common.Yuy_In_Loc & "\Zentaza_" & VFA_DATA(0).PACK_ID.ToString & "_" & Format(Now, "yyyyMMddHHmmss") & ".txt")
+            Using sw As New StreamWriter(Config.Common.Yuy_In_Loc & "\Zentaza_" & VFA_DATA(0).PACK_ID.ToString & "_" & Format(Now, "yyyyMMddHHmmss") & ".txt")
             For i As Integer = 0 To Printable_Lines.Count - 1
                 If Printable_Lines(i).Trim.Length > 0 Then sw.WriteLine(Printable_Lines(i).ToString)
             Next
             sw.Close()
             sw.Dispose()
+            End Using
 
             ' The pack is marked as sent only after the robot file is closed.
             Set_Robot_Filled_Status("S", Message_Me)
             If Cmn_NonSQL.Is_Zentaza_Employee() Then
                 ' A failure of this extra local copy is ignored and does not undo the sent status.
                 Try
-                    Dim sw_Temp As New StreamWriter("C:\Zentaza\" & VFA_DATA(0).PACK_ID.ToString & "_" & Format(Now, "yyyyMMddHHmmss") & ".txt")
+                    Using sw_Temp As New StreamWriter("C:\Zentaza\" & VFA_DATA(0).PACK_ID.ToString & "_" & Format(Now, "yyyyMMddHHmmss") & ".txt")
                     For i As Integer = 0 To Printable_Lines.Count - 1
                         If Printable_Lines(i).Trim.Length > 0 Then sw_Temp.WriteLine(Printable_Lines(i).ToString)
                     Next
                     sw_Temp.Close()
                     sw_Temp.Dispose()
+                    End Using
                 Catch ex As Exception
 
                 End Try
@@ -336,6 +340,7 @@ Partial Public Class Form1
         R1.Height -= 3
 
         e.Graphics.DrawRectangle(fc_pen, e.Bounds)
+        fc_pen.Dispose()
         ' The first matching word wins. An item containing both "Filled" and "Partial" is drawn
         ' green.
         If cmb.Items(e.Index).Contains("Filled") Then
@@ -377,12 +382,12 @@ Partial Public Class Form1
         ' The status starts as not connected. It changes only when the robot's input folder
         ' exists, which is the only connection check made.
         Status_Robot.ForeColor = Color.Red
-        Status_Robot.Font = Not_connected_Font.Clone
+        Status_Robot.Font = Not_connected_Font
         Status_Robot.BackColor = Color.DarkGray
         If My.Computer.FileSystem.DirectoryExists(Config.Common.Yuy_In_Loc) Then
             Status_Robot.ForeColor = Color.DarkGreen
             Status_Robot.BackColor = Color.Yellow
-            Status_Robot.Font = Connected_Font.Clone
+            Status_Robot.Font = Connected_Font
         End If
 
         AddHandler Port_Timer.Tick, AddressOf Port_Timer_Tick
