@@ -116,7 +116,7 @@ Public Class Basic_Config
 
         Try
 
-            If Not Regex.IsMatch(Dflt_Ph_Email.Text, "\b[A-Za-z0-9._%+-]+@[A-Za-z0-9.-]+\.[A-Za-z]{2,10}\b") Then
+            If Not Regex.IsMatch(Dflt_Ph_Email.Text.Trim, "\A[A-Za-z0-9._%+-]+@[A-Za-z0-9.-]+\.[A-Za-z]{2,10}\z") Then
                 Dflt_Ph_Email.BackColor = Color.Coral
                 Button1.Enabled = False
             Else

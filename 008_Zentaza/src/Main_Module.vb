@@ -158,7 +158,7 @@ Partial Module Main_Module
     ''' whether or not they pass.
     ''' </summary>
     Public Sub PharmInfo_Changed(sender As Object, e As EventArgs)
-        If Not Regex.IsMatch(Form1.Dflt_Ph_Email.Text, "\b[A-Za-z0-9._%+-]+@[A-Za-z0-9.-]+\.[A-Za-z]{2,10}\b") Then
+        If Not Regex.IsMatch(Form1.Dflt_Ph_Email.Text.Trim, "\A[A-Za-z0-9._%+-]+@[A-Za-z0-9.-]+\.[A-Za-z]{2,10}\z") Then
             Form1.Dflt_Ph_Email.BackColor = Color.LightCoral
         Else
             Form1.Dflt_Ph_Email.BackColor = Color.White

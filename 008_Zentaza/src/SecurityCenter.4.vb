@@ -90,7 +90,7 @@ Partial Public Class SecurityCenter
         If Email_TB.Text.Trim.Length > 0 Then
             ' An empty address is not checked because the address is optional; Set_Create_Button
             ' only blocks Create when a non-blank address fails the pattern.
-            If Not System.Text.RegularExpressions.Regex.IsMatch(Email_TB.Text, "\b[A-Za-z0-9._%+-]+@[A-Za-z0-9.-]+\.[A-Za-z]{2,10}\b") Then
+            If Not System.Text.RegularExpressions.Regex.IsMatch(Email_TB.Text.Trim, "\A[A-Za-z0-9._%+-]+@[A-Za-z0-9.-]+\.[A-Za-z]{2,10}\z") Then
                 Email_TB.BackColor = Color.Coral
             Else
                 Email_TB.BackColor = Color.White
@@ -123,7 +123,7 @@ Partial Public Class SecurityCenter
         '//---- Validate the Create Button
         If Not System.Text.RegularExpressions.Regex.IsMatch(Userid2_TB.Text, "[A-Za-z0-9]{2,30}") Or UserName_TB.Text.Trim.Length = 0 Then
             Create_User_Btn.Enabled = False
-        ElseIf Email_TB.Text.Trim.Length > 0 And Not System.Text.RegularExpressions.Regex.IsMatch(Email_TB.Text, "\b[A-Za-z0-9._%+-]+@[A-Za-z0-9.-]+\.[A-Za-z]{2,10}\b") Then
+        ElseIf Email_TB.Text.Trim.Length > 0 And Not System.Text.RegularExpressions.Regex.IsMatch(Email_TB.Text.Trim, "\A[A-Za-z0-9._%+-]+@[A-Za-z0-9.-]+\.[A-Za-z]{2,10}\z") Then
             Create_User_Btn.Enabled = False
         Else
             Create_User_Btn.Enabled = True

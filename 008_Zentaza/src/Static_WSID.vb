@@ -112,7 +112,7 @@ Partial Public Class Static_WSID
 		Dim email As String
 		Do
 			email = InputBox("Your email address", "Return email")
-			If System.Text.RegularExpressions.Regex.IsMatch(email, "\b[A-Za-z0-9._%+-]+@[A-Za-z0-9.-]+\.[A-Za-z]{2,10}\b") Then
+			If System.Text.RegularExpressions.Regex.IsMatch(email.Trim, "\A[A-Za-z0-9._%+-]+@[A-Za-z0-9.-]+\.[A-Za-z]{2,10}\z") Then
 				Send_Data(email)
 				Exit Sub
 			Else
