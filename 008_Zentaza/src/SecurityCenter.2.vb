@@ -584,6 +584,9 @@ Partial Public Class SecurityCenter
                     Conn.Conn.Close()
                 Catch ex As Exception
                     MsgBox("Database Error : " & ex.Message)
+                    Conn.Conn.Close()
+                    Conn.Dispose()
+                    Exit Sub
                 End Try
                 Conn.Dispose()
             End If
