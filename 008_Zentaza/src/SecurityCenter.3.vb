@@ -386,7 +386,7 @@ Partial Public Class SecurityCenter
         Read_All_Security_Items()
         Load_RoleTab_component("")
         Load_UserRoleTab_component()
-        Role_LB.SelectedIndex = 0
+        If Role_LB.Items.Count > 0 Then Role_LB.SelectedIndex = 0
 
         PP.Log_Security_Event(PP.Log_Delete_Role, ADMIN_USER, "SECURITY CONSOLE", role.Role_Name)
 
