@@ -32,10 +32,14 @@ Public Class Chooser
                                                    Else
                                                        MsgBox("Report Sent")
                                                    End If
+                                                   message.Dispose()
+                                                   smtp.Dispose()
                                                End Sub
                 smtp.SendAsync(message, userstate)
             Catch ex As Net.Mail.SmtpException
                 MsgBox("Report not sent: " & ex.Message)
+                message.Dispose()
+                smtp.Dispose()
             End Try
         End If
     End Sub
