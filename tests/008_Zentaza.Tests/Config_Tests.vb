@@ -298,6 +298,26 @@ Public Class Config_Tests
         Answering("", Sub() Click(F.Security_Menu))
         Assert.True(Can_Create)
         Assert.Equal("John Doe", Query("DISPSECU", "SELECT USER_NAME FROM USERS WHERE LOGON_USER_ID = 'jdoe'"))
+        Assert.Equal(101L, Query("DISPSECU", "SELECT USER_ID FROM USERS WHERE LOGON_USER_ID = 'jdoe'")) ' the first user on an empty table
+    End Sub
+
+    ' The Roles tab opens on a table with no roles, and the first role gets id 101 and is logged by name.
+    <Fact>
+    Public Sub Security_Center_Creates_The_First_Role()
+        Start()
+        On_Open(Of SecurityCenter)(Sub(Sec)
+                                       Sec.Use_Security.Checked = True
+                                       Answering("", Sub()
+                                                         Sec.Main_TabContol.SelectedTab = Sec.ROLES
+                                                         Sec.New_Role_TB.Text = "Pharmacist"
+                                                         Click(Sec.New_Role_Btn)
+                                                         Sec.Use_Security.Checked = False
+                                                         Sec.Close()
+                                                     End Sub)
+                                   End Sub)
+        Answering("", Sub() Click(F.Security_Menu))
+        Assert.Equal(101L, Query("DISPSECU", "SELECT ROLE_ID FROM ROLES WHERE ROLE_NAME = 'PHARMACIST'"))
+        Assert.Equal(1L, Query("DISPSECU", "SELECT COUNT(*) FROM LOGS WHERE MSG = 'Pharmacist'"))
     End Sub
 
     <Fact>
