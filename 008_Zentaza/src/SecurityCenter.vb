@@ -175,13 +175,14 @@ Partial Public Class SecurityCenter
             D1.Conn.Close()
         End If
 
-        ' Refresh the Users listview and treeview
+        ' Refresh the Users listview and treeview. Load_UserTab_component clears UserName_TB, so
+        ' the name for the log entry is read first.
+        Dim New_User_Name As String = UserName_TB.Text
         Read_All_Security_Items()
         Load_UserTab_component()
         Load_UserRoleTab_component()
 
         ' Pass success message and clear all input fields
-        Dim New_User_Name As String = UserName_TB.Text
         Userid2_TB.Text = ""
         UserName_TB.Text = ""
         Email_TB.Text = ""
