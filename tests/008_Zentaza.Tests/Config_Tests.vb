@@ -299,6 +299,7 @@ Public Class Config_Tests
         Assert.True(Can_Create)
         Assert.Equal("John Doe", Query("DISPSECU", "SELECT USER_NAME FROM USERS WHERE LOGON_USER_ID = 'jdoe'"))
         Assert.Equal(101L, Query("DISPSECU", "SELECT USER_ID FROM USERS WHERE LOGON_USER_ID = 'jdoe'")) ' the first user on an empty table
+        Assert.Equal(1L, Query("DISPSECU", "SELECT COUNT(*) FROM LOGS WHERE MSG = 'John Doe'"))
     End Sub
 
     ' The Roles tab opens on a table with no roles, and the first role gets id 101 and is logged by name.
