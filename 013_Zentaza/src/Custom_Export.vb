@@ -410,8 +410,8 @@ Public Class Custom_Export
                     chr_Str = "%tab%"
             End Select
             Try
-                ' If the connection does not open, no query runs and an empty file is still
-                ' written and reported as a success.
+                ' If the connection does not open, no file is written and the export is reported
+                ' as failed.
                 If Common.OpenConnection2(Sql_Conn.Conn, Common.Manual_Interface_DataBase, True, True) Then
                     Dim P_IDNOS As String = "("
                     Dim Cnt As Integer = 0
@@ -544,18 +544,19 @@ Public Class Custom_Export
                         Sql_Conn.Rdr.Close()
                     Catch ex As Exception
                     End Try
+                Else
+                    Throw New InvalidOperationException("Database connection could not be opened")
                 End If
                 Sql_Conn.Conn.Close()
                 Try
-                    ' A failed write only shows a message, and the success marker below is still
-                    ' shown.
-                    Dim vFile As New System.IO.StreamWriter(Export_File)
-                    vFile.Write(txt.ToString)
-                    vFile.Close()
-                    vFile.Dispose()
+                    ' A failed write shows a message and the export is reported as failed.
+                    Using vFile As New System.IO.StreamWriter(Export_File)
+                        vFile.Write(txt.ToString)
+                    End Using
                     txt.Clear()
                 Catch ex As Exception
                     MsgBox(ex.Message)
+                    Throw
                 End Try
                 Export_B.ProgressBar1.Value = 100
                 Export_B.Backup_Success.Visible = True
