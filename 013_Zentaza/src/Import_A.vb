@@ -168,7 +168,7 @@ Public Class Import_A
 
     Private Sub Select_Import_File_Click(sender As Object, e As EventArgs) Handles Select_Import_File.Click
         Reset_Auto_Logoff_Timer()
-        Dim OpenFileDialog1 As New Microsoft.WindowsAPICodePack.Dialogs.CommonOpenFileDialog
+        Using OpenFileDialog1 As New Microsoft.WindowsAPICodePack.Dialogs.CommonOpenFileDialog
         If Imp_CSV.Checked Then
             OpenFileDialog1.Filters.Add(New Microsoft.WindowsAPICodePack.Dialogs.CommonFileDialogFilter("CSV Files", "*.dat;*.txt;*.csv") With {.ShowExtensions = True})
         Else
@@ -183,6 +183,7 @@ Public Class Import_A
         If OpenFileDialog1.ShowDialog() = Microsoft.WindowsAPICodePack.Dialogs.CommonFileDialogResult.Ok Then
             Import_File.Text = OpenFileDialog1.FileName.ToString
         End If
+        End Using
     End Sub
 
     Private Sub TextBox1_TextChanged(sender As Object, e As EventArgs) Handles Import_File.TextChanged
