@@ -64,4 +64,33 @@ Public Class Patient_Tests
         Assert.Contains("NEW PATIENT|Jones, Mary", Log)
     End Sub
 
+    ' Issue 48: an existing patient saved with a blank doctor ID and an edited med keeps the med.
+    <Fact>
+    Public Sub Blank_Doctor_Id_Save_Keeps_Edited_Med()
+        TestData.Start()
+        TestData.Add_Patient(5, "SMITH", "JOHN")
+        Test_DB.Exec(Main_Module.Common.Manual_Interface_DataBase, "INSERT INTO MEDS (IDNO, PILL_NO, RXNO, NDC, NAME, INTAKE_TIME, SPC_PROCESS, START_DATE, END_DATE) VALUES (5,1,'RX1','11111111111','ASPIRIN','1;0;0;0','STD','2020-01-01','2099-12-31')")
+        Patient_Info_Module.Load_Patient_Form("Edit", 5)
+        Patient_Info_Module.PatientInfo.Med_GridView.Rows(0).Cells("STATUS").Value = "EDIT"
+        Patient_Info_Module.PatientInfo.Patient_Dr_ID.Text = ""
+        Patient_Info_Module.Save_Patient_DB()
+        Assert.Equal({"1|ASPIRIN"}, Test_DB.Query(Main_Module.Common.Manual_Interface_DataBase, "SELECT PILL_NO, NAME FROM MEDS WHERE IDNO = 5"))
+        Assert.Equal({"0"}, Test_DB.Query(Main_Module.Common.Manual_Interface_DataBase, "SELECT PATIENT_DR_ID FROM PATIENT WHERE IDNO = 5"))
+    End Sub
+
+    ' Issue 48: merging same-name patients keeps the copy of a med with the higher Rx number (10 over 9).
+    <Fact>
+    Public Sub Merge_Keeps_Higher_Rx_Number()
+        TestData.Start()
+        TestData.Add_Patient(1, "DOE", "JANE")
+        TestData.Add_Patient(2, "DOE", "JANE")
+        Test_DB.Exec(Main_Module.Common.Manual_Interface_DataBase, "INSERT INTO MEDS (IDNO, PILL_NO, RXNO, NDC, NAME, INTAKE_TIME) VALUES (1,1,'9','11111111111','ASPIRIN','1;0;0;0'), (2,1,'10','11111111111','ASPIRIN','1;0;0;0')")
+        Dim Dlg As New Merge_Patients
+        Dlg.Show()
+        Dlg.TreeView1.Nodes(0).Checked = True
+        Dlg.OK_Button.PerformClick()
+        Assert.Equal({"1|10"}, Test_DB.Query(Main_Module.Common.Manual_Interface_DataBase, "SELECT IDNO, RXNO FROM MEDS"))
+        Dlg.Close()
+    End Sub
+
 End Class
