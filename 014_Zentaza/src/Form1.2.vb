@@ -533,16 +533,14 @@ Partial Public Class Form1
             Cmd_Local.Cmd.CommandText = "DELETE FROM LCL_CONFIG WHERE ITEM = 'PTL_SIZE'"
             Cmd_Local.Cmd.ExecuteNonQuery()
 
-            ' The commit covers only the DELETE, so the INSERT runs outside it. If the INSERT
-            ' fails, no PTL_SIZE row remains and the next load keeps the designer size.
-            Cmd_Local.Trx.Commit()
-
             'Write New Size Record
             Cmd_Local.Cmd.CommandText = "INSERT INTO LCL_CONFIG (ITEM, VALUECHAR, VALUEINT, KEEP) VALUES ('PTL_SIZE','" & _
                 Me.Size.Width.ToString & "|" & Me.Size.Height.ToString & "|" & Me.Location.X.ToString & "|" & Me.Location.Y.ToString & "',0,'Y')"
             ' The value is stored as width|height|x|y, for example "1024|768|10|20".
             ' Load_ScreenSize needs exactly these 4 parts.
             Cmd_Local.Cmd.ExecuteNonQuery()
+            ' The DELETE and the INSERT commit together, so a failed INSERT keeps the old size.
+            Cmd_Local.Trx.Commit()
 
             Cmd_Local.Conn.Close()
         End If

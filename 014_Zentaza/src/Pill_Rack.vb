@@ -75,17 +75,14 @@ Public Class Pill_Rack
 
         If Common.OpenConnection2(PTL_Conn.Conn, Common.Config_DataBase, True, True) Then
             PTL_Conn.Trx = PTL_Conn.Conn.BeginTransaction
-            ' The old rows are deleted and committed in their own transaction. The inserts below
-            ' run in a second one.
+            ' The old rows are deleted in the same transaction as the inserts below.
             PTL_Conn.Cmd.CommandText = "DELETE FROM LCL_CONFIG WHERE ITEM = 'PTL_RACK_NDC'"
             PTL_Conn.Cmd.ExecuteNonQuery()
 
             PTL_Conn.Cmd.CommandText = "DELETE FROM LCL_CONFIG WHERE ITEM = 'PTL_NDC_LEVEL'"
             PTL_Conn.Cmd.ExecuteNonQuery()
-            PTL_Conn.Trx.Commit()
 
 
-            PTL_Conn.Trx = PTL_Conn.Conn.BeginTransaction
             For j As Integer = 0 To PTL_Rack.Count - 1
                 PTL_Conn.Cmd.CommandText = "INSERT INTO LCL_CONFIG " & _
                             "(ITEM, VALUECHAR, VALUEINT, KEEP) " & _

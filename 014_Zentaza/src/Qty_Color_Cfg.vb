@@ -28,16 +28,13 @@ Public Class Qty_Color_Cfg
 
         If Common.OpenConnection2(Hand_Cn.Conn, Common.Config_DataBase, True, True) Then
 
-            ' The delete is committed on its own before any insert runs. The inserts below are not
-            ' part of this transaction, so a failing insert leaves the keys without rows.
+            ' The delete and the inserts below commit together, so a failing insert keeps the old rows.
             Hand_Cn.Trx = Hand_Cn.Conn.BeginTransaction()
 
             Hand_Cn.Cmd.CommandText = "DELETE FROM LCL_CONFIG WHERE ITEM IN (@QTY_ITEM,@USE_ITEM)"
             Hand_Cn.Cmd.Parameters.AddWithValue("@QTY_ITEM", Item_Prefix & "_QTY_COLOR")
             Hand_Cn.Cmd.Parameters.AddWithValue("@USE_ITEM", Item_Prefix & "_COLOR_USE")
             Hand_Cn.Cmd.ExecuteNonQuery()
-
-            Hand_Cn.Trx.Commit()
 
             ' Stays empty when no radio button is checked, for example when the stored mode
             ' matched none of the four at load.
@@ -92,6 +89,7 @@ Public Class Qty_Color_Cfg
             Hand_Cn.Cmd.Parameters.AddWithValue("@VALUECHAR", "99^^" & ComboBox7.Text)
             Hand_Cn.Cmd.Parameters.AddWithValue("@QTY_ITEM", Item_Prefix & "_QTY_COLOR")
             Hand_Cn.Cmd.ExecuteNonQuery()
+            Hand_Cn.Trx.Commit()
 
             ' If the connection cannot be opened nothing is written, and the form still closes
             ' below.
