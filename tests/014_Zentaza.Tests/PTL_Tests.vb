@@ -67,6 +67,18 @@ Public Class PTL_Tests
         Assert.Equal("72°F", D.Temperature_Lbl.Text)
         D.Close()
     End Sub
+    ' Job 4: with the pump on, picking the med sets its pump speed (drawer 45's vacuum 2);
+    ' switching the pump off leaves that speed as stored.
+    <Fact>
+    Public Sub Pump_Off_Keeps_The_Med_Pump_Speed()
+        Dev.Make_Devices("B,C,R,P")
+        Dim F = TestData.Start_With_Pack(Rack_Setup)
+        F.Pump_On_Off.Value = 1
+        Pick_Med(F)
+        Assert.Equal(2, F.Fan_Speed.Value)
+        F.Pump_On_Off.Value = 0
+        Assert.Equal("123456789|2|F|12345678901||12/2027|", Test_DB.Query(Main_Module.Common.Config_DataBase, "SELECT VALUECHAR FROM LCL_CONFIG WHERE ITEM = 'PTL_RACK_NDC'").Single)
+    End Sub
     ' Job 5: the 32-cell board tester's "one by one" lights one cell per frame, moving on each
     ' frame, until it is stopped.
     <Fact>
@@ -138,6 +150,40 @@ Public Class PTL_Tests
         RemoveHandler R.VisibleChanged, Refill
         RemoveHandler V.VisibleChanged, Scan
         Assert.Equal({"45|123456789|0LOT8|01/2029", "45|123456789|LOT7|12/2027"}, Test_DB.Query(Main_Module.Common.History_DataBase, "SELECT DRAWER_NO || '|' || NDC || '|' || BATCH || '|' || EXPIRY FROM HIST_PTL_RACK ORDER BY BATCH"))
+    End Sub
+
+    ' Job 3: a drawer with a pill bottle but no drawer label is replenished on the scan of its
+    ' bottle alone.
+    <Fact>
+    Public Sub Replenish_Takes_The_Bottle_Scan_Of_A_Drawer_Without_Label()
+        Dev.Make_Devices("B,C,R,P")
+        Const Bottle As String = "0100312345678906" & "10AB1" & "17271231"
+        Dim F = TestData.Start_With_Pack(Rack_Setup.Replace("|12345678901||12/2027|'", "|||12/2027|" & Bottle & "'"))
+        Dim P = Zentaza.My.MyProject.Forms.Pill_Rack
+        Dim V = Zentaza.My.MyProject.Forms.Replenish_Validation
+        Dim R = Zentaza.My.MyProject.Forms.Replenish
+        Dim Scanned As Exception = Nothing
+        Dim Scan As EventHandler = Sub()
+                                       If Not V.Visible Then Return
+                                       Scanned = Record.Exception(Sub() V.Pill_Bottle.Text = Bottle)
+                                       If V.Visible Then V.Cancel_Button.PerformClick()
+                                   End Sub
+        Dim Refill As EventHandler = Sub() If R.Visible Then R.OK_Button.PerformClick()
+        Dim Open As EventHandler = Sub()
+                                       If Not P.Visible Then Return
+                                       P.Drawer_No.SelectedIndex = 44
+                                       P.Replenish_Button.PerformClick()
+                                       P.Cancel_Button.PerformClick()
+                                   End Sub
+        AddHandler V.VisibleChanged, Scan
+        AddHandler R.VisibleChanged, Refill
+        AddHandler P.VisibleChanged, Open
+        F.PillRackToolStripMenuItem.PerformClick()
+        RemoveHandler P.VisibleChanged, Open
+        RemoveHandler R.VisibleChanged, Refill
+        RemoveHandler V.VisibleChanged, Scan
+        Assert.Null(Scanned)
+        Assert.Equal({"45|123456789"}, Test_DB.Query(Main_Module.Common.History_DataBase, "SELECT DRAWER_NO || '|' || NDC FROM HIST_PTL_RACK"))
     End Sub
 
     ' Picks the pack's med as a user does, scanning drawer 45's label when asked.
