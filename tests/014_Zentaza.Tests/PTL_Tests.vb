@@ -157,7 +157,7 @@ Public Class PTL_Tests
     <Fact>
     Public Sub Replenish_Takes_The_Bottle_Scan_Of_A_Drawer_Without_Label()
         Dev.Make_Devices("B,C,R,P")
-        Const Bottle As String = "0100312345678906" & "10AB1" & "17271231"
+        Const Bottle As String = "0100312345678906" & "10CD2" & "17271231"
         Dim F = TestData.Start_With_Pack(Rack_Setup.Replace("|12345678901||12/2027|'", "|||12/2027|" & Bottle & "'"))
         Dim P = Zentaza.My.MyProject.Forms.Pill_Rack
         Dim V = Zentaza.My.MyProject.Forms.Replenish_Validation
