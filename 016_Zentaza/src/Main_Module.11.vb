@@ -49,7 +49,7 @@ Partial Module Main_Module
         ' Every preview writes to the same file and overwrites it, so only the last sample clicked
         ' is kept. The text is encrypted before it is written.
         sw3 = New StreamWriter(SQL_Cls.DataDir + Non_SQL.CfgPreview)
-        sw3.Write(Cmn_NonSQL.AES_Encrypt(str.TrimEnd(vbCrLf)))
+        sw3.Write(Cmn_NonSQL.AES_Encrypt(str.TrimEnd(vbCrLf.ToCharArray())))
         sw3.Close()
         sw3.Dispose()
 
@@ -72,7 +72,7 @@ Partial Module Main_Module
         Dim sw3 As StreamWriter
 
         sw3 = New StreamWriter(SQL_Cls.DataDir + Non_SQL.CfgPreview)
-        sw3.Write(Cmn_NonSQL.AES_Encrypt(str.TrimEnd(vbCrLf)))
+        sw3.Write(Cmn_NonSQL.AES_Encrypt(str.TrimEnd(vbCrLf.ToCharArray())))
         sw3.Close()
         sw3.Dispose()
 
@@ -108,7 +108,7 @@ Partial Module Main_Module
         Dim sw3 As StreamWriter
 
         sw3 = New StreamWriter(SQL_Cls.DataDir + Non_SQL.CfgPreview)
-        sw3.Write(Cmn_NonSQL.AES_Encrypt(str.TrimEnd(vbCrLf)))
+        sw3.Write(Cmn_NonSQL.AES_Encrypt(str.TrimEnd(vbCrLf.ToCharArray())))
         sw3.Close()
         sw3.Dispose()
     End Sub
@@ -241,6 +241,7 @@ Partial Module Main_Module
             g.DrawString(strTitle, sender.Font, br, r, sf)
         End If
         br.Dispose()
+        sf.Dispose()
 
     End Sub
 
@@ -261,7 +262,7 @@ Partial Module Main_Module
     ''' matching grid is restyled.
     ''' </summary>
     Public Function Return_Font(in_Font As String) As String
-        Dim ret As String = ""
+        Dim ret As String = in_Font
 
         Form1.FontDialog1.AllowVerticalFonts = False
         Form1.FontDialog1.FontMustExist = True
