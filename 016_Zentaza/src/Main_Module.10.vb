@@ -296,7 +296,7 @@ Partial Module Main_Module
         Dim QOH_Data As String = "P" & vbNewLine
 
         QOH_Data += "FID_12345,BLOW,JOE,,1990/11/16,111 STREET RD.,,THATCITY,CA,12345,,2018-05-08,7,EN,,Preview Facility,,,,M,,,," &
-                    "Morning,Noon,Evening,BedTime,," & Form1.Config_List.Text & "," & vbNewLine
+                    "Morning,Noon,Evening,BedTime,," & Form1.Config_List.Text.Replace(",", "&comma") & "," & vbNewLine
         ' Same sample data as the MAR preview; only the report type line differs.
         QOH_Data += "T QOH" & vbNewLine
         QOH_Data += "M,LITHIUM CARB 300MG,CAP,PINK CAP,28,Take 2 capsules by mouth twice a day.,DR. PRESTON,PRN1,00054252731,0,1,Roxane,,,,,,,,,,,,,,28,,,54 463/54 463,,,Morning,Noon,Evening,Bedtime,," & vbNewLine
@@ -321,7 +321,7 @@ Partial Module Main_Module
         Dim MOR_Data As String = "P" & vbNewLine
 
         MOR_Data += "FID_12345,BLOW,JOE,,1990/11/16,111 STREET RD.,,THATCITY,CA,12345,,2018-05-08,7,EN,,Preview Facility,,,,M,,,," &
-                    "Morning,Noon,Evening,BedTime,," & Form1.Config_List.Text & "," & vbNewLine
+                    "Morning,Noon,Evening,BedTime,," & Form1.Config_List.Text.Replace(",", "&comma") & "," & vbNewLine
         ' Same sample data as the MAR preview; only the report type line differs.
         MOR_Data += "T MOR" & vbNewLine
         MOR_Data += "M,LITHIUM CARB 300MG,CAP,PINK CAP,28,Take 2 capsules by mouth twice a day.,DR. PRESTON,PRN1,00054252731,0,1,Roxane,,,,,,,,,,,,,,28,,,54 463/54 463,,,Morning,Noon,Evening,Bedtime,," & vbNewLine
@@ -347,7 +347,7 @@ Partial Module Main_Module
         Dim POS_Data As String = "P" & vbNewLine
 
         POS_Data += "FID_12345,BLOW,JOE,,1990/11/16,111 STREET RD.,,THATCITY,CA,12345,,2018-05-08,7,EN,,Preview Facility,,,,M,,,," &
-                    "Morning,Noon,Evening,BedTime,," & Form1.Config_List.Text & "," & vbNewLine
+                    "Morning,Noon,Evening,BedTime,," & Form1.Config_List.Text.Replace(",", "&comma") & "," & vbNewLine
         ' This set leaves out lithium, lists the medications in a different order, and gives
         ' minocycline a 1.5 morning dose.
         POS_Data += "T POS" & vbNewLine
@@ -372,7 +372,7 @@ Partial Module Main_Module
         Dim POC_Data As String = "P" & vbNewLine
 
         POC_Data += "FID_12345,BLOW,JOE,,1990/11/16,111 STREET RD.,,THATCITY,CA,12345,,2013-05-08,7,EN,,Preview Facility,,,,M,,,," &
-                    "Morning,Noon,Evening,BedTime,," & Form1.Config_List.Text & "," & vbNewLine
+                    "Morning,Noon,Evening,BedTime,," & Form1.Config_List.Text.Replace(",", "&comma") & "," & vbNewLine
         ' Uses the same medication set as the POS preview.
         POC_Data += "T POC" & vbNewLine
         POC_Data += "M,MINOCYCLINE 100MG,CAP,WHITE/GREEN CAP,14,Take 1 capsule by mouth twice a day. ,DR. ALDEN,1.5;0;0;1.0,00115701813,0,1,Global,,,,,,,,,,,,,,28,,,,,,,,,,," & vbNewLine
@@ -397,7 +397,7 @@ Partial Module Main_Module
         Dim Profile_Data As String = "P" & vbNewLine
 
         Profile_Data += "FID_12345,BLOW,JOE,,1990/11/16,111 STREET RD.,,THATCITY,CA,12345,,2018-05-08,7,EN,,Preview Facility,,,,M,,,," &
-                    "Morning,Noon,Evening,BedTime,," & Form1.Config_List.Text & "," & vbNewLine
+                    "Morning,Noon,Evening,BedTime,," & Form1.Config_List.Text.Replace(",", "&comma") & "," & vbNewLine
         ' Uses the same medication set as the POS preview.
         Profile_Data += "T PROFILE" & vbNewLine
         Profile_Data += "M,MINOCYCLINE 100MG,CAP,WHITE/GREEN CAP,14,Take 1 capsule by mouth twice a day. ,DR. ALDEN,1.5;0;0;1.0,00115701813,0,1,Global,,,,,,,,,,,,,,28,,,,,,,,,,," & vbNewLine

@@ -16,7 +16,7 @@ Partial Module Main_Module
 
         ' The patient line ends with the configuration currently selected in Config_List, so the
         ' preview renders with the settings being edited.
-        str += "FID_12345,BLOW,JOE,,1990/11/16,111 STREET RD.,,THATCITY,CA,12345,,2018-05-08,7,EN,,Preview Facility,,,,M,,,,Morning,Noon,Evening,BedTime,," + Form1.Config_List.Text + "," + vbCrLf
+        str += "FID_12345,BLOW,JOE,,1990/11/16,111 STREET RD.,,THATCITY,CA,12345,,2018-05-08,7,EN,,Preview Facility,,,,M,,,,Morning,Noon,Evening,BedTime,," + Form1.Config_List.Text.Replace(",", "&comma") + "," + vbCrLf
         str += "T RXLIST" + vbCrLf
         ' The dose column holds four semicolon-separated quantities, in the order of the Morning,
         ' Noon, Evening and BedTime labels on the patient line. For example, "2.0;2.0;2.0;4.0"
@@ -63,7 +63,7 @@ Partial Module Main_Module
 
         Dim str As String = "P" + vbCrLf
 
-        str += "FID_12345,BLOW,JOE,,1990/11/16,111 STREET RD.,,THATCITY,CA,12345,,2018-05-08,7,EN,,Preview Facility,,,,M,,,,Morning,Noon,Evening,BedTime,," + Form1.Config_List.Text + "," + vbCrLf
+        str += "FID_12345,BLOW,JOE,,1990/11/16,111 STREET RD.,,THATCITY,CA,12345,,2018-05-08,7,EN,,Preview Facility,,,,M,,,,Morning,Noon,Evening,BedTime,," + Form1.Config_List.Text.Replace(",", "&comma") + "," + vbCrLf
         str += "T SHEET" + vbCrLf
 
         str += "M,TYLENOL W/CODEINE TABS NO 3MG,TAB,RED&comma ROUND,28,Take as Needed,,PRN1,551541908,0,1,,,214798237-2,2012/04,,,,,,,,,,,28,,,,,,Morning,Noon,Evening,Bedtime,Acetaminophen & Codeine,"
