@@ -243,33 +243,40 @@ Public Class Backup_Setup
             Dim ID As Integer
             ' Each instance gets its own delete and insert transactions. An instance whose
             ' connection fails is passed over.
-            For Port_Inc = 0 To Instance_Ports.Count - 1
-                If Me.Common.OpenConnection_Port(SC_SQL.Conn, Me.Common.Config_DataBase, Instance_Ports(Port_Inc).Port) Then
-                    SC_SQL.Trx = SC_SQL.Conn.BeginTransaction
-                    SC_SQL.Cmd.Transaction = SC_SQL.Trx
-                    For Cmd_Inc = 0 To Config_Deletes.Count - 1
-                        SC_SQL.Cmd.CommandText = Config_Deletes(Cmd_Inc)
-                        SC_SQL.Cmd.ExecuteNonQuery()
-                    Next
-                    SC_SQL.Trx.Commit()
-                    SC_SQL.Trx = SC_SQL.Conn.BeginTransaction
-                    SC_SQL.Cmd.Transaction = SC_SQL.Trx
-                    For Cmd_Inc = 0 To Config_Inserts.Count - 1
-                        SC_SQL.Cmd.CommandText = Config_Inserts(Cmd_Inc)
-                        Try
+            Dim Saved As Boolean = False
+            Try
+                For Port_Inc = 0 To Instance_Ports.Count - 1
+                    If Me.Common.OpenConnection_Port(SC_SQL.Conn, Me.Common.Config_DataBase, Instance_Ports(Port_Inc).Port) Then
+                        SC_SQL.Trx = SC_SQL.Conn.BeginTransaction
+                        SC_SQL.Cmd.Transaction = SC_SQL.Trx
+                        For Cmd_Inc = 0 To Config_Deletes.Count - 1
+                            SC_SQL.Cmd.CommandText = Config_Deletes(Cmd_Inc)
                             SC_SQL.Cmd.ExecuteNonQuery()
-                        Catch ex As Exception
-                            MsgBox("Error Saving Config : " & ex.Message & SC_SQL.Cmd.CommandText, MsgBoxStyle.OkOnly, "")
-                        End Try
-                    Next
-                    SC_SQL.Trx.Commit()
-                    SC_SQL.Conn.Close()
+                        Next
+                        SC_SQL.Trx.Commit()
+                        SC_SQL.Trx = SC_SQL.Conn.BeginTransaction
+                        SC_SQL.Cmd.Transaction = SC_SQL.Trx
+                        For Cmd_Inc = 0 To Config_Inserts.Count - 1
+                            SC_SQL.Cmd.CommandText = Config_Inserts(Cmd_Inc)
+                            Try
+                                SC_SQL.Cmd.ExecuteNonQuery()
+                            Catch ex As Exception
+                                MsgBox("Error Saving Config : " & ex.Message & SC_SQL.Cmd.CommandText, MsgBoxStyle.OkOnly, "")
+                            End Try
+                        Next
+                        SC_SQL.Trx.Commit()
+                        SC_SQL.Conn.Close()
+                        Saved = True
+                    End If
+                Next
+                ' A single log entry is written for all instances together, once one of them saved.
+                If Saved Then
+                    ID = Common.Insert_Config_Log("BACKUPS", Logon_User_ID, -1)
+                    Common.Insert_Config_Log_Details(ID, Backup_Change_List, -1)
                 End If
-            Next
-            ' A single log entry is written for all instances together.
-            ID = Common.Insert_Config_Log("BACKUPS", Logon_User_ID, -1)
-            Common.Insert_Config_Log_Details(ID, Backup_Change_List, -1)
-            SC_SQL.Dispose()
+            Finally
+                SC_SQL.Dispose()
+            End Try
 
         End If
 
