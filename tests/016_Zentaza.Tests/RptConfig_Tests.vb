@@ -23,6 +23,15 @@ Public Class RptConfig_Tests
         Assert.Equal(Wanted, Form1.MAR_Patient_Photo.Checked.ToString)
     End Sub
 
+    ' Jobs 1 and 4: the MOR non-blister group title is saved from its own field.
+    <Fact>
+    Public Sub MOR_Group_Title_Is_Saved()
+        TestData.Start()
+        Form1.MOR_NB_Group_Title.Text = "Loose meds"
+        Form1.Save_Btn.PerformClick()
+        Assert.Equal({"MOR NB TITLE|Loose meds|0"}, Reporting("MOR NB TITLE"))
+    End Sub
+
     ' Job 5: Cancel with a pending change asks; No leaves REPORTING as it was and closes.
     <Fact>
     Public Sub Cancel_Answered_No_Leaves_Reporting_Unchanged()
