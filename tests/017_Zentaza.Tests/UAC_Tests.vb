@@ -130,6 +130,22 @@ Public Class UAC_Tests
         Assert.Equal(1L, Query("ZENTAZAARCH", "SELECT COUNT(*) FROM HISTORY WHERE CALL_TSTMP < '" & Format(Now.AddDays(-30), "yyyy-MM-dd") & "'"))
     End Sub
 
+    ' The ticked patient is reset, not the row selected afterwards.
+    <Fact>
+    Public Sub Birth_Date_Reset_Follows_The_Ticks()
+        Srv.New_DataDir("ZENTAZASA")
+        Query("ZENTAZASA", "INSERT INTO PATIENT (IDNO, FIRSTNAME, LASTNAME, BIRTHDATE) VALUES (7, 'JOHN', 'DOE', '1950-01-01')")
+        Query("ZENTAZASA", "INSERT INTO PATIENT (IDNO, FIRSTNAME, LASTNAME, BIRTHDATE) VALUES (8, 'JANE', 'ROE', '1950-01-01')")
+        Dim F As New Reset_BirthDate
+        F.Show()
+        Dim Row = Function(Id As String) F.DataGridView2.Rows.Cast(Of DataGridViewRow).First(Function(R) R.Cells(1).Value.ToString = Id)
+        Row("7").Cells(0).Value = 1
+        Row("8").Selected = True
+        F.OK_Button.PerformClick()
+        Assert.Equal("1900-01-01", Query("ZENTAZASA", "SELECT BIRTHDATE FROM PATIENT WHERE IDNO = 7"))
+        Assert.Equal("1950-01-01", Query("ZENTAZASA", "SELECT BIRTHDATE FROM PATIENT WHERE IDNO = 8"))
+    End Sub
+
     <Fact>
     Public Sub Birth_Dates_Of_1950_Are_Reset()
         Srv.New_DataDir("ZENTAZASA")
