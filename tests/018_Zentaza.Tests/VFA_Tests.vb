@@ -24,6 +24,20 @@ Public Class VFA_Tests
         Assert.Contains(TestData.Dialogs, Function(D) D.Contains("Packs Marked Complete"))
     End Sub
 
+    ' Job 4: a weekly schedule whose start (Dec 20) falls after this print (Dec 10, 7 days) is still read,
+    ' so picking the med shows its NDC and directions.
+    <Fact>
+    Public Sub Schedule_Starting_After_The_Print_Is_Read()
+        Dim F = TestData.Start_With_Pack()
+        Test_DB.Exec(Main_Module.Common.History_DataBase, "UPDATE HIST_MEDS SET INTAKE_CODE = '1SPC07261220;0;0;0'")
+        F.DGV_Patient.ClearSelection()
+        F.DGV_Patient.Rows(0).Selected = True
+        Assert.True(TestData.Wait_For(Function() F.DGV_Med.RowCount = 1))
+        F.DGV_Med.Rows(0).Selected = True
+        Application.DoEvents()
+        Assert.Contains("NDC: " & TestData.NDC, F.Result.Text)
+    End Sub
+
     ' Job 3: with the NDC check on, a bottle of another NDC is refused and the right one lets the
     ' med be filled (row packed).
     <Fact>
@@ -124,6 +138,21 @@ Public Class VFA_Tests
         RemoveHandler D.VisibleChanged, Look
         Assert.Equal("ASPIRIN|('M1')", Found)
         Assert.Equal({"ASPIRIN"}, Shown)
+    End Sub
+
+    ' Job 9: a final pack photo searched by drug name is listed with its pack GUID, the key the viewer takes.
+    <Fact>
+    Public Sub Pack_Photo_Is_Found_By_Drug_Name()
+        TestData.Start_With_Pack()
+        Test_DB.Exec(Main_Module.Common.History_DataBase, "INSERT INTO HIST_PTL_PHOTO (CALL_TSTAMP, PACK_GUID, PACK_ID, MED_GUID, BOARD_SEQ, PHOTO1) VALUES ('" & TestData.Tstmp & "', 'P1', '4521', '', 99, 'X')")
+        Dim S = Zentaza.My.MyProject.Forms.Photo_Search
+        S.Show()
+        S.ComboBox1.SelectedIndex = 1
+        S.Drug_Name.Text = "ASPIRIN"
+        S.Search_Btn.PerformClick()
+        Dim Found = S.DGV_Patient.Rows.Cast(Of DataGridViewRow).Select(Function(R) CStr(R.Cells("PACK_GUID").Value)).ToList
+        S.Close()
+        Assert.Equal({"P1"}, Found)
     End Sub
 
     ' Job 8, config wait and auto log-off: the start loads the configuration behind Config_Wait (shown,
