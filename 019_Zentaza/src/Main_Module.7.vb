@@ -203,20 +203,17 @@ Partial Module Main_Module
             Dim Transaction_Success As Boolean = True
             If Common.OpenConnection2(SQL1.Conn, Common.Local_Config_DataBase, True, True) Then
                 SQL1.Trx = SQL1.Conn.BeginTransaction
-                ' The delete is committed in its own transaction. If it fails, nothing is inserted
+                ' The delete and the inserts share one transaction. If one fails, nothing is written
                 ' and the stored values stay as they were.
                 SQL1.Cmd.CommandText = "DELETE FROM LCL_CONFIG WHERE ITEM IN ('YUY_SORT', 'YUY_SORT_ORDER')"
                 Try
                     SQL1.Cmd.ExecuteNonQuery()
-                    SQL1.Trx.Commit()
                 Catch ex As Exception
                     SQL1.Trx.Rollback()
                     Transaction_Success = False
                 End Try
 
                 If Transaction_Success Then
-                    SQL1.Trx = SQL1.Conn.BeginTransaction
-
                     Try
                         SQL1.Cmd.CommandText = "INSERT INTO LCL_CONFIG  (ITEM, VALUECHAR, VALUEINT, KEEP)  VALUES ('YUY_SORT',@VALUECHAR,0,'Y')"
                         SQL1.Cmd.Parameters.Clear()
@@ -228,8 +225,9 @@ Partial Module Main_Module
                         SQL1.Cmd.ExecuteNonQuery()
                     Catch ex As Exception
                         MsgBox("Error Saving Sort Values")
+                        SQL1.Trx.Rollback() : Transaction_Success = False
                     End Try
-                    SQL1.Trx.Commit()
+                    If Transaction_Success Then SQL1.Trx.Commit()
                 End If
                 SQL1.Conn.Close()
             End If
