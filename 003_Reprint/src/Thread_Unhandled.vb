@@ -192,7 +192,7 @@ Public Class Thread_Unhandled : Implements System.IDisposable
 		' Each field has "##" changed to "~~", so no field can carry "##" into the message. The
 		' fields are joined with "|", and "| |" leaves a blank field between the print caller and
 		' the inner error.
-		Xmit_Stats.Parameters &= Sender.Replace("##", "~~") & "|" & Msg.Replace("##", "~~") & "|" & Print_Caller.Replace("##", "~~") & "| |" & InnerError.Replace("##", "~~") & "|" & TargetSite.Replace("##", "~~") & "|" & Stack.Replace("##", "~~") & "|" & Format(Now, "yyyy-MM-dd HH:mm:ss")
+		Xmit_Stats.Parameters &= Sender.Replace("##", "~~") & "|" & Msg.Replace("##", "~~") & "|" & Print_Caller.Replace("##", "~~") & "| |" & InnerError.Replace("##", "~~") & "|" & TargetSite.Replace("##", "~~") & "|" & If(Stack, "").Replace("##", "~~") & "|" & Format(Now, "yyyy-MM-dd HH:mm:ss")
 
 		Try
 			' The web path is used only when the method starts with "W" or is blank, none of "1",

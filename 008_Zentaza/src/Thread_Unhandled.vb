@@ -196,7 +196,7 @@ Public Class Thread_Unhandled
 
         ' "##" becomes "~~" in every field. InnerException is not sent, and a single space holds
         ' its place.
-        Xmit_Stats.Parameters &= Sender.Replace("##", "~~") & "|" & Msg.Replace("##", "~~") & "|" & Print_Caller.Replace("##", "~~") & "| |" & Final_String.Replace("##", "~~") & "|" & TargetSite.Replace("##", "~~") & "|" & Stack.Replace("##", "~~") & "|" & Format(Now, "yyyy-MM-dd HH:mm:ss")
+        Xmit_Stats.Parameters &= Sender.Replace("##", "~~") & "|" & Msg.Replace("##", "~~") & "|" & Print_Caller.Replace("##", "~~") & "| |" & Final_String.Replace("##", "~~") & "|" & TargetSite.Replace("##", "~~") & "|" & If(Stack, "").Replace("##", "~~") & "|" & Format(Now, "yyyy-MM-dd HH:mm:ss")
 
         Try
             ' The web path needs method "W" or a blank method, none of "1", "2" or "P" disabled,
