@@ -188,9 +188,9 @@ Public Class Backup_Setup
                 Next
                 SQL_Zero.Trx.Commit()
                 SQL_Zero.Conn.Close()
+                Dim Log_ID As Integer = Common.Insert_Config_Log("BACKUPS", Logon_User_ID, -1)
+                Common.Insert_Config_Log_Details(Log_ID, Backup_Change_List, -1)
             End If
-            Dim Log_ID As Integer = Common.Insert_Config_Log("BACKUPS", Logon_User_ID, -1)
-            Common.Insert_Config_Log_Details(Log_ID, Backup_Change_List, -1)
             SQL_Zero.Dispose()
         End If
     End Sub
@@ -345,6 +345,7 @@ Public Class Backup_Setup
                 Cmd_List.Add(SQL1 & "BACKUP CORPORATE','" & Backup_Corpo.ToString + "',0,'N')")
             End If
             Dim SQL_Zero As New SQL_Cls.SQL_Connectors(1)
+            Dim Saved As Boolean = False
             ' The same delete and inserts go to every instance in turn. An instance whose
             ' connection does not open is skipped without a message.
             For Instance As Integer = 0 To Instance_Ports.Count - 1
@@ -372,11 +373,14 @@ Public Class Backup_Setup
                     Next
                     SQL_Zero.Trx.Commit()
                     SQL_Zero.Conn.Close()
+                    Saved = True
                 End If
             Next
-            ' One log entry is written for the whole save, not one per instance.
-            Dim Log_ID As Integer = Common.Insert_Config_Log("BACKUPS", Logon_User_ID, -1)
-            Common.Insert_Config_Log_Details(Log_ID, Backup_Change_List, -1)
+            ' One log entry is written for the whole save, not one per instance, once an instance saved.
+            If Saved Then
+                Dim Log_ID As Integer = Common.Insert_Config_Log("BACKUPS", Logon_User_ID, -1)
+                Common.Insert_Config_Log_Details(Log_ID, Backup_Change_List, -1)
+            End If
             SQL_Zero.Dispose()
         End If
     End Sub
@@ -390,6 +394,7 @@ Public Class Backup_Setup
         RemoveHandler Backup_Frequency.SelectedIndexChanged, AddressOf Backup_Frequency_SelectedIndexChanged
         RemoveHandler Backup_Folder.TextChanged, AddressOf Backup_Data_Changed
         RemoveHandler Backup_Check.CheckedChanged, AddressOf Backup_Data_Changed
+        RemoveHandler No_Backup.CheckedChanged, AddressOf Backup_Data_Changed
         Me.Close()
     End Sub
 
@@ -443,6 +448,7 @@ Public Class Backup_Setup
     Private Sub Backup_Setup_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         Me.Icon = Common.Get_App_Icon(False)
         Instance_Ports.Clear()
+        Backup_Change_List.Clear()
         Instance_Ports.AddRange(Common.Find_All_MySQL_Instances)
         ' Instance_Ports(0) requires Find_All_MySQL_Instances to return at least one instance.
         Common.Exec_Load_Common_Config(Config, Instance_Ports(0).Port)
