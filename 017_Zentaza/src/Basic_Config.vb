@@ -87,9 +87,8 @@ Public Class Basic_Config
         ' stays enabled only when every check passes.
         Button1.Enabled = True
         Try
-            ' The \b boundaries let the address match anywhere inside the text. The final part
-            ' needs 2 to 10 letters.
-            If System.Text.RegularExpressions.Regex.IsMatch(Dflt_Ph_Email.Text, "\b[A-Za-z0-9._%+-]+@[A-Za-z0-9.-]+\.[A-Za-z]{2,10}\b") = False Then
+            ' The whole trimmed text must be one address. The final part needs 2 to 10 letters.
+            If System.Text.RegularExpressions.Regex.IsMatch(Dflt_Ph_Email.Text.Trim, "\A[A-Za-z0-9._%+-]+@[A-Za-z0-9.-]+\.[A-Za-z]{2,10}\z") = False Then
                 Dflt_Ph_Email.BackColor = Color.Coral
                 Button1.Enabled = False
             Else

@@ -170,7 +170,7 @@ Public Class Form1
             Config.Common.Pharm_Info.Item(0).Pharm_Zip.Trim.Length = 0 Or
             Config.Common.Pharm_Info.Item(0).Pharm_NPI.Trim.Length < 10 Or
             Not Valid_Pharmacist(Config.Common.Pharm_Info.Item(0).Pharmacist) Or
-            Not System.Text.RegularExpressions.Regex.IsMatch(Config.Common.Pharm_Info.Item(0).Pharm_eMail, "\b[A-Za-z0-9._%+-]+@[A-Za-z0-9.-]+\.[A-Za-z]{2,10}\b") Or
+            Not System.Text.RegularExpressions.Regex.IsMatch(Config.Common.Pharm_Info.Item(0).Pharm_eMail.Trim, "\A[A-Za-z0-9._%+-]+@[A-Za-z0-9.-]+\.[A-Za-z]{2,10}\z") Or
             Config.Common.Pharm_Info.Item(0).Pharm_Phone.Trim.Length < 10 Then
             Basic_Config.ShowDialog()
         End If
