@@ -147,6 +147,21 @@ Public Class MedInfo_Tests
         Assert.Equal("LOT42", TestData.Form.Drug_Batch.Text)
         Assert.Equal("12/31/2027", TestData.Form.Drug_Expiry.Text)
     End Sub
+    ' A bottle expiry with day 00 (the month's last day) and a year past 2029 keeps its date.
+    <Fact>
+    Public Sub Bottle_Scan_Reads_A_Day_00_Expiry()
+        TestData.Start()
+        TestData.Add_NDC("12345678901", "ASPIRIN", "81 MG WHITE ROUND")
+        TestData.Form.NDC_Code.Text = "12345678901"
+        TestData.Form.Lookup_NDC.PerformClick()
+        Using Scan = TestData.On_Form(Of QR_Scan)(Sub(Dlg)
+                                                     Dlg.Pill_Bottle.Text = "0100312345678906" & "17310500" & "10LOT42"
+                                                     Dlg.OK_Button.PerformClick()
+                                                 End Sub)
+            TestData.Form.Button_scan.PerformClick()
+        End Using
+        Assert.Equal("05/31/2031", TestData.Form.Drug_Expiry.Text)
+    End Sub
     ' Job 9: a pill photo is sent to the Zentaza web service as a PILL_PHOTO task carrying the NDC
     ' and the picture's hex text.
     <Fact>
