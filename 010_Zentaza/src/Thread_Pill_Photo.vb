@@ -19,7 +19,7 @@ Public Class Thread_Pill_Photo
 
         Log_Events.Clear()
         ' This sets Store_No to 0. If no store matches Active_Store, the first store's name and
-        ' phone are sent. If several match, the last one wins.
+        ' phone are sent. If several match, the last one wins. With no store, none are sent.
         Store_No = Nothing
         For x As Integer = 0 To Config.Common.Pharm_Info.Count - 1
             If Config.Common.Pharm_Info(x).Pharm_No = Config.Common.Active_Store Then Store_No = x
@@ -27,8 +27,10 @@ Public Class Thread_Pill_Photo
 
         Xmit_Stats.Task = "PILL_PHOTO"
         Xmit_Stats.Parameters = NDC_NO & "|" & Med_String
-        Xmit_Stats.Pharm_Name = Config.Common.Pharm_Info(Store_No).Pharm_Name
-        Xmit_Stats.Pharm_Phone = Config.Common.Pharm_Info(Store_No).Pharm_Phone
+        If Config.Common.Pharm_Info.Count > 0 Then
+            Xmit_Stats.Pharm_Name = Config.Common.Pharm_Info(Store_No).Pharm_Name
+            Xmit_Stats.Pharm_Phone = Config.Common.Pharm_Info(Store_No).Pharm_Phone
+        End If
         Xmit_Stats.Version = My.Application.Info.Version.ToString
         ' VB's And does not short-circuit, so every condition is evaluated. Comm_Method,
         ' Comm_Method_Disabled and Zentaza_Service_URL must not be Nothing.
