@@ -117,7 +117,7 @@ Public Class Med_Selection
         Next
         ' Append is False, so each OK replaces the previous request file.
         Wr = New StreamWriter(Path, False)
-        Wr.Write(Reprint_Module.Cmn_Nonsql.AES_Encrypt(Med_Line.TrimEnd(vbCrLf)))
+        Wr.Write(Reprint_Module.Cmn_Nonsql.AES_Encrypt(Med_Line.TrimEnd(vbCrLf.ToCharArray())))
         Wr.Close()
         Wr.Dispose()
 

@@ -487,7 +487,7 @@ Module Reprint_Module
             For I = 0 To NPrnStruc.Count - 1 'Now Output all our New Labels
                 OutLine &= NPrnStruc(I) & vbNewLine
             Next
-            PrtStream.Write(Cmn_Nonsql.AES_Encrypt(OutLine.TrimEnd(vbNewLine)))
+            PrtStream.Write(Cmn_Nonsql.AES_Encrypt(OutLine.TrimEnd(vbNewLine.ToCharArray())))
             PrtStream.Close()
             PrtStream.Dispose()
             NPrnStruc.Clear()
@@ -764,7 +764,7 @@ Module Reprint_Module
         '-------- Now we Save the File
         '
         Dim PrtStream As New StreamWriter(SQL_Cls.DataDir & Non_SQL.DispReprint, False)
-        PrtStream.Write(Cmn_Nonsql.AES_Encrypt(rawdata.TrimEnd(vbNewLine)))
+        PrtStream.Write(Cmn_Nonsql.AES_Encrypt(rawdata.TrimEnd(vbNewLine.ToCharArray())))
         PrtStream.Close()
         PrtStream.Dispose()
 
@@ -1246,7 +1246,7 @@ Module Reprint_Module
         '
         OutFile = SQL_Cls.DataDir & Non_SQL.DispOrig
         Dim PrtStream As New StreamWriter(OutFile)
-        PrtStream.Write(Cmn_Nonsql.AES_Encrypt(TstampStruc.TrimEnd(vbNewLine)))
+        PrtStream.Write(Cmn_Nonsql.AES_Encrypt(TstampStruc.TrimEnd(vbNewLine.ToCharArray())))
         PrtStream.Close()
         PrtStream.Dispose()
 
@@ -1472,7 +1472,7 @@ Module Reprint_Module
         PrtStream.Close()
         PrtStream.Dispose()
         PrtStream = New StreamWriter(OutFile, True)
-        PrtStream.Write(Cmn_Nonsql.AES_Encrypt(DatLine.TrimEnd(vbNewLine)))
+        PrtStream.Write(Cmn_Nonsql.AES_Encrypt(DatLine.TrimEnd(vbNewLine.ToCharArray())))
         PrtStream.Close()
         PrtStream.Dispose()
     End Sub

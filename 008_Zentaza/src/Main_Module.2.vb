@@ -439,7 +439,7 @@ Partial Module Main_Module
         ' StreamWriter replaces any existing CFGPREVIEW.TXT. The content is AES-encrypted first,
         ' so the file is not plain text.
         Dim objWriter As New System.IO.StreamWriter(SQL_Cls.DataDir & Non_SQL.CfgPreview)
-        objWriter.Write(Cmn_NonSQL.AES_Encrypt(LayoutString.TrimEnd(vbCrLf)))
+        objWriter.Write(Cmn_NonSQL.AES_Encrypt(LayoutString.TrimEnd(vbCrLf.ToCharArray())))
         objWriter.Close()
         objWriter.Dispose()
 
@@ -456,7 +456,7 @@ Partial Module Main_Module
         ' The colour is written as "&comma" because a literal comma would split the field.
         LayoutString &= "M2359802398,TYLENOL W/CODEINE TABS NO 3MG,TAB,RED&comma ROUND,28,Take As Needed,,PRN1,551541908,0,1,,,214798237-2,2012/04,,,,,,,,,,,28,,,,,,Morning,Noon,Evening,Bedtime,Acetaminophen & Codeine," & vbCrLf
         Dim objWriter As New System.IO.StreamWriter(SQL_Cls.DataDir & Non_SQL.CfgPreview)
-        objWriter.Write(Cmn_NonSQL.AES_Encrypt(LayoutString.TrimEnd(vbCrLf)))
+        objWriter.Write(Cmn_NonSQL.AES_Encrypt(LayoutString.TrimEnd(vbCrLf.ToCharArray())))
 
         objWriter.Close()
         objWriter.Dispose()
