@@ -93,7 +93,7 @@ Public Class Replenish
 
             Batch.Text = Batch.Text.Substring(2, Batch.Text.Length - 2)
             ' Reads "17260531" as yyMM "2605", which is May 2026.
-            Expiry.Value = Date.ParseExact(M.Groups(Grp_SN).Value.Substring(2, 4), "yyMM", Nothing)
+            Expiry.Value = Date.ParseExact("20" & M.Groups(Grp_SN).Value.Substring(2, 4), "yyyyMM", Nothing)
             ' If this changes the text, Pill_Bottle_TextChanged parses the code again and
             ' overwrites the lot and expiry set here.
             Pill_Bottle.Text = M.Groups(0).Value
@@ -149,13 +149,15 @@ Public Class Replenish
             ' Drops the two characters of the "10" identifier: "100AB12" becomes "0AB12".
             Batch.Text = Batch.Text.Substring(2)
             Dim temp As String = M.Groups(Grp_SN).Value.TrimStart(CChar("1")).TrimStart(CChar("7"))
-            ' Six digits parse as yyMMdd and four as yyMM. Any other length or a parse failure,
-            ' such as a GS1 day of 00, leaves today's date.
+            ' Six digits parse as yyMMdd and four as yyMM, in the 2000s; a GS1 day of 00 is the last day
+            ' of the month. Any other length or a parse failure leaves today's date.
             Try
                 If temp.Length = 4 Then
-                    Expiry.Value = Date.ParseExact(temp, "yyMM", Nothing)
+                    Expiry.Value = Date.ParseExact("20" & temp, "yyyyMM", Nothing)
+                ElseIf temp.Length = 6 AndAlso temp.EndsWith("00") Then
+                    Expiry.Value = Date.ParseExact("20" & temp.Substring(0, 4), "yyyyMM", Nothing).AddMonths(1).AddDays(-1)
                 ElseIf temp.Length = 6 Then
-                    Expiry.Value = Date.ParseExact(temp, "yyMMdd", Nothing)
+                    Expiry.Value = Date.ParseExact("20" & temp, "yyyyMMdd", Nothing)
                 Else
                     Expiry.Value = Today()
                 End If
