@@ -285,7 +285,7 @@ Partial Module Main_Module
 
         ' The whole text, with all its line breaks, is encrypted as one string and written as a
         ' single value.
-        S.Write(Cmn_NonSQL.AES_Encrypt(MAR_Data.TrimEnd(Chr(13))))
+        S.Write(Cmn_NonSQL.AES_Encrypt(MAR_Data.TrimEnd(vbCrLf.ToCharArray())))
         S.Close()
         S.Dispose()
 
@@ -310,7 +310,7 @@ Partial Module Main_Module
 
         Dim S As New IO.StreamWriter(SQL_Cls.DataDir & Non_SQL.CfgPreview)
 
-        S.Write(Cmn_NonSQL.AES_Encrypt(QOH_Data.TrimEnd(Chr(13))))
+        S.Write(Cmn_NonSQL.AES_Encrypt(QOH_Data.TrimEnd(vbCrLf.ToCharArray())))
 
         S.Close()
         S.Dispose()
@@ -335,7 +335,7 @@ Partial Module Main_Module
 
         Dim S As New IO.StreamWriter(SQL_Cls.DataDir & Non_SQL.CfgPreview)
 
-        S.Write(Cmn_NonSQL.AES_Encrypt(MOR_Data.TrimEnd(Chr(13))))
+        S.Write(Cmn_NonSQL.AES_Encrypt(MOR_Data.TrimEnd(vbCrLf.ToCharArray())))
 
         S.Close()
         S.Dispose()
@@ -361,7 +361,7 @@ Partial Module Main_Module
 
         Dim S As New IO.StreamWriter(SQL_Cls.DataDir & Non_SQL.CfgPreview)
 
-        S.Write(Cmn_NonSQL.AES_Encrypt(POS_Data.TrimEnd(Chr(13))))
+        S.Write(Cmn_NonSQL.AES_Encrypt(POS_Data.TrimEnd(vbCrLf.ToCharArray())))
 
         S.Close()
         S.Dispose()
@@ -385,7 +385,7 @@ Partial Module Main_Module
 
         Dim S As New IO.StreamWriter(SQL_Cls.DataDir & Non_SQL.CfgPreview)
 
-        S.Write(Cmn_NonSQL.AES_Encrypt(POC_Data.TrimEnd(Chr(13))))
+        S.Write(Cmn_NonSQL.AES_Encrypt(POC_Data.TrimEnd(vbCrLf.ToCharArray())))
 
         S.Close()
         S.Dispose()
@@ -410,7 +410,7 @@ Partial Module Main_Module
 
         Dim S As New IO.StreamWriter(SQL_Cls.DataDir & Non_SQL.CfgPreview)
 
-        S.Write(Cmn_NonSQL.AES_Encrypt(Profile_Data.TrimEnd(Chr(13))))
+        S.Write(Cmn_NonSQL.AES_Encrypt(Profile_Data.TrimEnd(vbCrLf.ToCharArray())))
 
         S.Close()
         S.Dispose()
