@@ -44,6 +44,9 @@ Partial Public Class SecurityCenter
                                 .Cmd.ExecuteNonQuery()
                             Catch ex As Exception
                                 MsgBox("Database Error : " & ex.Message)
+                                .Conn.Close()
+                                .Dispose()
+                                Exit Sub
                             End Try
                             .Conn.Close()
                         End If
@@ -95,6 +98,9 @@ Partial Public Class SecurityCenter
                         .Conn.Close()
                     Catch ex As Exception
                         MsgBox("Database Error : " & ex.Message)
+                        .Conn.Close()
+                        .Dispose()
+                        Exit Sub
                     End Try
                 End If
                 .Dispose()
@@ -380,7 +386,7 @@ Partial Public Class SecurityCenter
         Read_All_Security_Items()
         Load_RoleTab_component("")
         Load_UserRoleTab_component()
-        Role_LB.SelectedIndex = 0
+        If Role_LB.Items.Count > 0 Then Role_LB.SelectedIndex = 0
 
         PP.Log_Security_Event(PP.Log_Delete_Role, ADMIN_USER, "SECURITY CONSOLE", role.Role_Name)
 

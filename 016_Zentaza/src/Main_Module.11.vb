@@ -16,7 +16,7 @@ Partial Module Main_Module
 
         ' The patient line ends with the configuration currently selected in Config_List, so the
         ' preview renders with the settings being edited.
-        str += "FID_12345,BLOW,JOE,,1990/11/16,111 STREET RD.,,THATCITY,CA,12345,,2018-05-08,7,EN,,Preview Facility,,,,M,,,,Morning,Noon,Evening,BedTime,," + Form1.Config_List.Text + "," + vbCrLf
+        str += "FID_12345,BLOW,JOE,,1990/11/16,111 STREET RD.,,THATCITY,CA,12345,,2018-05-08,7,EN,,Preview Facility,,,,M,,,,Morning,Noon,Evening,BedTime,," + Form1.Config_List.Text.Replace(",", "&comma") + "," + vbCrLf
         str += "T RXLIST" + vbCrLf
         ' The dose column holds four semicolon-separated quantities, in the order of the Morning,
         ' Noon, Evening and BedTime labels on the patient line. For example, "2.0;2.0;2.0;4.0"
@@ -49,7 +49,7 @@ Partial Module Main_Module
         ' Every preview writes to the same file and overwrites it, so only the last sample clicked
         ' is kept. The text is encrypted before it is written.
         sw3 = New StreamWriter(SQL_Cls.DataDir + Non_SQL.CfgPreview)
-        sw3.Write(Cmn_NonSQL.AES_Encrypt(str.TrimEnd(vbCrLf)))
+        sw3.Write(Cmn_NonSQL.AES_Encrypt(str.TrimEnd(vbCrLf.ToCharArray())))
         sw3.Close()
         sw3.Dispose()
 
@@ -63,7 +63,7 @@ Partial Module Main_Module
 
         Dim str As String = "P" + vbCrLf
 
-        str += "FID_12345,BLOW,JOE,,1990/11/16,111 STREET RD.,,THATCITY,CA,12345,,2018-05-08,7,EN,,Preview Facility,,,,M,,,,Morning,Noon,Evening,BedTime,," + Form1.Config_List.Text + "," + vbCrLf
+        str += "FID_12345,BLOW,JOE,,1990/11/16,111 STREET RD.,,THATCITY,CA,12345,,2018-05-08,7,EN,,Preview Facility,,,,M,,,,Morning,Noon,Evening,BedTime,," + Form1.Config_List.Text.Replace(",", "&comma") + "," + vbCrLf
         str += "T SHEET" + vbCrLf
 
         str += "M,TYLENOL W/CODEINE TABS NO 3MG,TAB,RED&comma ROUND,28,Take as Needed,,PRN1,551541908,0,1,,,214798237-2,2012/04,,,,,,,,,,,28,,,,,,Morning,Noon,Evening,Bedtime,Acetaminophen & Codeine,"
@@ -72,7 +72,7 @@ Partial Module Main_Module
         Dim sw3 As StreamWriter
 
         sw3 = New StreamWriter(SQL_Cls.DataDir + Non_SQL.CfgPreview)
-        sw3.Write(Cmn_NonSQL.AES_Encrypt(str.TrimEnd(vbCrLf)))
+        sw3.Write(Cmn_NonSQL.AES_Encrypt(str.TrimEnd(vbCrLf.ToCharArray())))
         sw3.Close()
         sw3.Dispose()
 
@@ -108,7 +108,7 @@ Partial Module Main_Module
         Dim sw3 As StreamWriter
 
         sw3 = New StreamWriter(SQL_Cls.DataDir + Non_SQL.CfgPreview)
-        sw3.Write(Cmn_NonSQL.AES_Encrypt(str.TrimEnd(vbCrLf)))
+        sw3.Write(Cmn_NonSQL.AES_Encrypt(str.TrimEnd(vbCrLf.ToCharArray())))
         sw3.Close()
         sw3.Dispose()
     End Sub
@@ -241,6 +241,7 @@ Partial Module Main_Module
             g.DrawString(strTitle, sender.Font, br, r, sf)
         End If
         br.Dispose()
+        sf.Dispose()
 
     End Sub
 
@@ -261,7 +262,7 @@ Partial Module Main_Module
     ''' matching grid is restyled.
     ''' </summary>
     Public Function Return_Font(in_Font As String) As String
-        Dim ret As String = ""
+        Dim ret As String = in_Font
 
         Form1.FontDialog1.AllowVerticalFonts = False
         Form1.FontDialog1.FontMustExist = True
