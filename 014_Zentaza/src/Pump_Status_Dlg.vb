@@ -11,21 +11,12 @@ Public Class Pump_Status_Dlg
                 Form1.PTL_Pump.Write_Byte_to_Device(2, 1, False)
                 Ret = ""
 
-                ' A failed read leaves Ret empty, so the device is still closed below and nothing
-                ' is parsed.
+                ' A failed read shows the placeholders and leaves Ret empty, so the device is still
+                ' closed below and nothing is parsed.
                 Try
                     Ret = Form1.PTL_Pump.Read_Device
                 Catch ex As Exception
-                    Ret = ""
-                    Pump_On_Off.Text = "--"
-                    Pressure_Txt.Text = "--"
-                    Maintenance_Text.Text = "N/A"
-                    Sleep_Mode.Text = "N/A"
-                    Sleep_Mode.ForeColor = Color.Black
-                    OverHeat_Image.Visible = False
-                    OverHeat_Temp_Lbl.Visible = False
-                    Temperature_Lbl.Visible = True
-                    Temperature_Lbl.Text = "-- °F"
+                    Show_No_Reading()
                 End Try
                 Form1.PTL_Pump.Close_Device()
                 If Ret.Trim().Length > 0 Then
@@ -91,17 +82,21 @@ Public Class Pump_Status_Dlg
                 Common.DoEvents()
             Else
                 ' Initialization failed, so placeholders replace the last readings.
-                Pump_On_Off.Text = "--"
-                Pressure_Txt.Text = "--"
-                Maintenance_Text.Text = "N/A"
-                Sleep_Mode.Text = "N/A"
-                Sleep_Mode.ForeColor = Color.Black
-                OverHeat_Image.Visible = False
-                OverHeat_Temp_Lbl.Visible = False
-                Temperature_Lbl.Visible = True
-                Temperature_Lbl.Text = "-- °F"
+                Show_No_Reading()
             End If
         End If
+    End Sub
+
+    Private Sub Show_No_Reading()
+        Pump_On_Off.Text = "--"
+        Pressure_Txt.Text = "--"
+        Maintenance_Text.Text = "N/A"
+        Sleep_Mode.Text = "N/A"
+        Sleep_Mode.ForeColor = Color.Black
+        OverHeat_Image.Visible = False
+        OverHeat_Temp_Lbl.Visible = False
+        Temperature_Lbl.Visible = True
+        Temperature_Lbl.Text = "-- °F"
     End Sub
 
     Private Sub OK_Button_Click(ByVal sender As Object, ByVal e As EventArgs) Handles OK_Button.Click
