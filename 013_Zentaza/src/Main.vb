@@ -103,47 +103,21 @@ Public Class Main
                             cn.Trx = cn.Conn.BeginTransaction
                             cn.Cmd.Transaction = cn.Trx
                             ' IDNO is forced through CInt so only a whole number goes into the SQL
-                            ' text.
-                            cn.Cmd.CommandText = " DELETE FROM PATIENT WHERE IDNO = " & CInt(DataGridView2.SelectedRows(J).Cells("IDNO").Value).ToString
+                            ' text. A failed delete rolls back this patient's transaction and the loop
+                            ' goes on to the next patient.
                             Try
+                                cn.Cmd.CommandText = " DELETE FROM PATIENT WHERE IDNO = " & CInt(DataGridView2.SelectedRows(J).Cells("IDNO").Value).ToString
                                 cn.Cmd.ExecuteNonQuery()
-                            Catch ex As Exception
-                                cn.Trx.Rollback()
-                                MsgBox("Delete failed for patient IDNO " & DataGridView2.SelectedRows(J).Cells("IDNO").Value.ToString)
-                                Continue For
-                            End Try
-
-                            cn.Cmd.CommandText = " DELETE FROM PATIENT_EXTRA WHERE IDNO = " & CInt(DataGridView2.SelectedRows(J).Cells("IDNO").Value).ToString
-                            Try
+                                cn.Cmd.CommandText = " DELETE FROM PATIENT_EXTRA WHERE IDNO = " & CInt(DataGridView2.SelectedRows(J).Cells("IDNO").Value).ToString
                                 cn.Cmd.ExecuteNonQuery()
-                            Catch ex As Exception
-                                cn.Trx.Rollback()
-                                MsgBox("Delete failed for patient IDNO " & DataGridView2.SelectedRows(J).Cells("IDNO").Value.ToString)
-                                Continue For
-                            End Try
-
-                            cn.Cmd.CommandText = " DELETE FROM MED_GROUPING WHERE IDNO = " & CInt(DataGridView2.SelectedRows(J).Cells("IDNO").Value).ToString
-                            Try
+                                cn.Cmd.CommandText = " DELETE FROM MED_GROUPING WHERE IDNO = " & CInt(DataGridView2.SelectedRows(J).Cells("IDNO").Value).ToString
                                 cn.Cmd.ExecuteNonQuery()
-                            Catch ex As Exception
-                                cn.Trx.Rollback()
-                                MsgBox("Delete failed for patient IDNO " & DataGridView2.SelectedRows(J).Cells("IDNO").Value.ToString)
-                                Continue For
-                            End Try
-
-                            cn.Cmd.CommandText = " DELETE FROM PATIENT_PHOTOS WHERE IDNO = " & CInt(DataGridView2.SelectedRows(J).Cells("IDNO").Value).ToString
-                            Try
+                                cn.Cmd.CommandText = " DELETE FROM PATIENT_PHOTOS WHERE IDNO = " & CInt(DataGridView2.SelectedRows(J).Cells("IDNO").Value).ToString
                                 cn.Cmd.ExecuteNonQuery()
-                            Catch ex As Exception
-                                cn.Trx.Rollback()
-                                MsgBox("Delete failed for patient IDNO " & DataGridView2.SelectedRows(J).Cells("IDNO").Value.ToString)
-                                Continue For
-                            End Try
-                            'Always Delete all patient's meds
-                            Common.Read_Current_Meds(DataGridView2.SelectedRows(J).Cells("IDNO").Value, Old_Meds_Info)
+                                'Always Delete all patient's meds
+                                Common.Read_Current_Meds(DataGridView2.SelectedRows(J).Cells("IDNO").Value, Old_Meds_Info)
 
-                            cn.Cmd.CommandText = " DELETE FROM MEDS WHERE IDNO = " & CInt(DataGridView2.SelectedRows(J).Cells("IDNO").Value).ToString
-                            Try
+                                cn.Cmd.CommandText = " DELETE FROM MEDS WHERE IDNO = " & CInt(DataGridView2.SelectedRows(J).Cells("IDNO").Value).ToString
                                 cn.Cmd.ExecuteNonQuery()
                                 cn.Trx.Commit()
                             Catch ex As Exception
