@@ -43,12 +43,18 @@ Public Class More_Tests
     Private Shared Sub Pick_File(ByVal Dlg As FileDialog, ByVal File_Name As String)
         Dim Box = CType(GetType(FileDialog).GetField("fileNameComboBox", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Dlg), ComboBox)
         Dim Btn = CType(GetType(FileDialog).GetField("openSaveButton", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Dlg), Button)
+        ' The answer is given again at each tick until the dialog has closed: a click that comes while Mono is
+        ' still laying the dialog out can be lost, and the modal dialog would then wait for ever.
         Dim T As New Timer With {.Interval = 100}
+        Dim Answered As Boolean = False
         AddHandler T.Tick, Sub()
-                               If Btn.FindForm Is Nothing OrElse Not Btn.FindForm.Visible Then Exit Sub
-                               T.Stop()
+                               If Btn.FindForm Is Nothing OrElse Not Btn.FindForm.Visible Then
+                                   If Answered Then T.Stop()
+                                   Exit Sub
+                               End If
                                Box.Text = File_Name
                                Btn.PerformClick()
+                               Answered = True
                            End Sub
         T.Start()
     End Sub
