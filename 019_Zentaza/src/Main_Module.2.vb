@@ -133,9 +133,6 @@ Partial Module Main_Module
                                     ' A date that fails to parse ends the whole code with False.
                                     D = Cmn_NonSQL.Return_Date(Days(i).Substring(Pos + 5, 6), #12/31/2099#)
                                     n = CInt((D - start_print_Date).TotalDays)
-                                    If n > NbDays Then
-                                        Intake_Result = Intake_Result.Substring(0, (Intake_Result.Length) - 1) & "0"
-                                    End If
                                 Catch ex As Exception
                                     Partial_Month_Mode = True
                                     GoTo Exit_Pos
@@ -143,7 +140,7 @@ Partial Module Main_Module
 
                                 Odd_Even = True
                                 For j = 0 To Max_Days
-                                    Pill_Days(i, j) = 0
+                                    If k = 0 Then Pill_Days(i, j) = 0
                                     ' Columns before the first dose date stay 0.
                                     If start_print_Date.AddDays(j).Date >= D.Date Then
                                         ' Days are counted from the first dose date, so only every
@@ -164,10 +161,11 @@ Partial Module Main_Module
                                 Next
                             End If
 
-                            ' The row must be final before Date_Ok reads it. Date_Ok then decides
-                            ' whether this slot shows its quantity or "0" in Intake_Result.
+                            ' The row must be final before Date_Ok reads it. Date_Ok and the first
+                            ' dose date then decide whether this slot shows its quantity or "0" in
+                            ' Intake_Result.
                             Remove_Invalid_Dates(RX_HoldUntilDate, Rx_StartDate, Rx_End_Date, start_print_Date, NbDays, i)
-                            If Date_Ok(NbDays, i) = False Then Intake_Result = Intake_Result & "0" Else Intake_Result = Intake_Result & Qty
+                            If Date_Ok(NbDays, i) = False OrElse (CSng(Qty) > 0 AndAlso n > NbDays) Then Intake_Result = Intake_Result & "0" Else Intake_Result = Intake_Result & Qty
                         ElseIf Days(i).IndexOf("ODDS") > 0 Then
                             Pos = Days(i).IndexOf("ODDS")
                             Dim temp_s As String = Days(i).Substring(0, Pos)
@@ -181,7 +179,7 @@ Partial Module Main_Module
                                 SignatureLines.Add(Wording_Intake_Time(i) & "Odd Days - Qty = " & temp_s.ToString)
                             End If
                             For j = 0 To Max_Days
-                                Pill_Days(i, j) = 0
+                                If k = 0 Then Pill_Days(i, j) = 0
                                 ' This uses the calendar day of the month, not the offset from the
                                 ' start. So the 31st and the 1st are both odd and give doses on
                                 ' two days in a row.
@@ -203,7 +201,7 @@ Partial Module Main_Module
                             End If
 
                             For j = 0 To Max_Days
-                                Pill_Days(i, j) = 0
+                                If k = 0 Then Pill_Days(i, j) = 0
                                 If (start_print_Date.AddDays(j).Day Mod 2) = 0 Then
                                     Pill_Days(i, j) = CSng(temp_s)
                                 End If
@@ -225,7 +223,7 @@ Partial Module Main_Module
                                     GoTo Exit_Pos
                                 End If
                                 For j = 0 To Max_Days
-                                    Pill_Days(i, j) = 0
+                                    If k = 0 Then Pill_Days(i, j) = 0
                                     ' The day number is read from just after "MTH(" up to "DY".
                                     ' Example: "1MTH(15DY)" gives Pos = 1 and Substring(5, 2) =
                                     ' "15". A day that a month lacks, such as 31, gives no dose in
@@ -329,7 +327,7 @@ Partial Module Main_Module
                                 y = 0
 
                                 For j = 0 To Max_Days
-                                    Pill_Days(i, j) = 0
+                                    If k = 0 Then Pill_Days(i, j) = 0
                                     If start_print_Date.AddDays(j).DayOfWeek = x Then
                                         ' (Day + 6) \ 7 is the week of the month: days 1-7 give 1,
                                         ' 8-14 give 2, 29-31 give 5. A "fifth" weekday is
@@ -342,7 +340,7 @@ Partial Module Main_Module
                                 Next
                             End If
 
-                            If CSng(temp_s) > 0 Then
+                            If CSng(temp_s) > 0 AndAlso Days(i).IndexOf("DY") <= 0 Then
                                 If Form1.Pack_Set_CB.Text.Contains("Split") Then
                                     Dim Fract_Set() As String = Split(Form1.Pack_Set_CB.Text, "-")
                                     SignatureLines.Add(Str & " - " & Fract_Set(0))
@@ -359,7 +357,7 @@ Partial Module Main_Module
                             ' Everything after "^" is a ":"-separated list of day numbers.
                             Dim D_date() As String = Split(Days(i).Substring(Pos + 1, Len(Days(i)) - Pos - 1), ":")
                             For j = 0 To Max_Days
-                                Pill_Days(i, j) = 0
+                                If k = 0 Then Pill_Days(i, j) = 0
                             Next
                             Try
                                 For x = 0 To Math.Min(D_date.Length - 1, Max_Days)
@@ -392,15 +390,15 @@ Partial Module Main_Module
                             Dim D_date() As String = Split(Days(i).Substring(Days(i).IndexOf("~") + 1, Days(i).Length - Days(i).IndexOf("~") - 1), ":")
                             Dim temp_s As String = Days(i).Substring(0, Days(i).IndexOf("~"))
                             For j = 0 To Max_Days
-                                Pill_Days(i, j) = 0
+                                If k = 0 Then Pill_Days(i, j) = 0
                             Next
                             Dim Temp_String As String = ""
                             For x = 0 To D_date.Length - 1
                                 Try
                                     If Cmn_NonSQL.Return_Date(D_date(x), #12/31/2099#) >= start_print_Date Then
                                         Pos = DateDiff(DateInterval.Day, start_print_Date, Cmn_NonSQL.Return_Date(D_date(x), #12/31/2099#))
-                                        Temp_String = Temp_String & Format(Cmn_NonSQL.Return_Date(D_date(x), #12/31/2099#), "MMM dd") & ","
                                         Pill_Days(i, Pos) = CSng(temp_s)
+                                        Temp_String = Temp_String & Format(Cmn_NonSQL.Return_Date(D_date(x), #12/31/2099#), "MMM dd") & ","
                                     End If
 
                                 Catch ex As Exception
@@ -469,17 +467,19 @@ Partial Module Main_Module
                                 Pos = Days(i).IndexOf("(")
                                 Pos_Fin = Days(i).IndexOf(")")
                             Loop
-                            If Form1.Pack_Set_CB.Text.Contains("Split") Then
-                                Dim Fract_Set() As String = Split(Form1.Pack_Set_CB.Text, "-")
-                                SignatureLines.Add(Str & " - " & Fract_Set(0))
-                            Else
-                                SignatureLines.Add(Str.Trim.TrimEnd(","c))
+                            If CSng(temp_s) > 0 Then
+                                If Form1.Pack_Set_CB.Text.Contains("Split") Then
+                                    Dim Fract_Set() As String = Split(Form1.Pack_Set_CB.Text, "-")
+                                    SignatureLines.Add(Str & " - " & Fract_Set(0))
+                                Else
+                                    SignatureLines.Add(Str.Trim.TrimEnd(","c))
+                                End If
                             End If
                             For j = 0 To Max_Days
                                 ' Every column takes the dose of its weekday, so a weekday not
                                 ' listed gets 0.
                                 x = start_print_Date.AddDays(j).DayOfWeek
-                                Pill_Days(i, j) = Single_Dose_Per_Intake(x)
+                                If k = 0 OrElse Single_Dose_Per_Intake(x) <> 0 Then Pill_Days(i, j) = Single_Dose_Per_Intake(x)
                             Next
                             Remove_Invalid_Dates(RX_HoldUntilDate, Rx_StartDate, Rx_End_Date, start_print_Date, NbDays, i)
                             If Date_Ok(NbDays, i) = False Then Intake_Result = Intake_Result & "0" Else Intake_Result = Intake_Result & temp_s.ToString
@@ -550,7 +550,7 @@ Exit_Pos:
             Next
         Next
         If Form1.DGV_Med.SelectedRows.Count > 0 Then
-            Dim Cell_Str As String = Form1.DGV_Med.SelectedRows(0).Cells(2).Value.ToString
+            Dim Cell_Str As String = If(Form1.DGV_Med.SelectedRows(0).Cells(2).Value Is Nothing, Nothing, Form1.DGV_Med.SelectedRows(0).Cells(2).Value.ToString)
             If Cell_Str Is Nothing Then
                 Form1.DGV_Med.SelectedRows(0).Cells(2).Value = Sum.ToString
             ElseIf Cell_Str = "-1" Then
