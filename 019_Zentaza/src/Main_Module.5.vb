@@ -266,7 +266,9 @@ Partial Module Main_Module
 
                     Array.Clear(Case_Split, 0, Case_Split.Length)
 
-                    VFA_Page.Blisters.Add(Blister_Info)
+                    If Not Blister_Found Then
+                        VFA_Page.Blisters.Add(Blister_Info)
+                    End If
 
                 Next
 
@@ -450,7 +452,9 @@ Partial Module Main_Module
 
             Connectors.Rdr.Close()
 
-            VFA_DATA.Add(VFA_Page)
+            If VFA_Page.Blisters IsNot Nothing Then
+                VFA_DATA.Add(VFA_Page)
+            End If
 
             Connectors.Conn.Close()
 
@@ -460,8 +464,8 @@ Partial Module Main_Module
         Dim Total_Qty As Single
 
         ' This is the same total pass as in Read_VFAData_Detail. Here VFA_DATA holds only the one
-        ' page built above.
-        For x = 0 To VFA_DATA.Item(0).Blisters.Count - 1
+        ' page built above, or no page when no row was read.
+        For x = 0 To If(VFA_DATA.Count > 0, VFA_DATA.Item(0).Blisters.Count, 0) - 1
 
             Total_Qty = 0
 
