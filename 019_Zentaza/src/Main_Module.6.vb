@@ -98,6 +98,7 @@ Partial Module Main_Module
         Dim Count_Nb_Cells As Integer
         Dim Count_Print_Detail As Integer
 
+        Try
         ' If the history database cannot be opened, both fields keep their previous text.
         If Common.OpenConnection2(SQL_Con.Conn, Common.History_DataBase, True, True) Then
             SQL_Con.Cmd.Parameters.Clear()
@@ -150,7 +151,9 @@ Partial Module Main_Module
             End If
             SQL_Con.Conn.Close()
         End If
-        SQL_Con.Dispose()
+        Finally
+            SQL_Con.Dispose()
+        End Try
 
     End Sub
 
@@ -167,10 +170,10 @@ Partial Module Main_Module
         ' same index is reselected afterwards, so it points to the same patient only if the
         ' reloaded list keeps its order.
         If ChangeList.Any(Function(xx) xx.Component = "Y") And My.Application.Info.Version.Major >= 10 Then
-            Dim SelectedRow As Integer = Form1.DGV_Patient.SelectedRows(0).Index
+            Dim SelectedRow As Integer = If(Form1.DGV_Patient.SelectedRows.Count > 0, Form1.DGV_Patient.SelectedRows(0).Index, -1)
             Last_Tstamp_Config_Read = Now
             Refresh_Click(Form1, Nothing)
-            Form1.DGV_Patient.Rows(SelectedRow).Selected = True
+            If SelectedRow >= 0 Then Form1.DGV_Patient.Rows(SelectedRow).Selected = True
         End If
 
         ' Block the tabs and the patient grid while loading so no second selection starts
