@@ -277,7 +277,11 @@ Partial Module Main_Module
                 MyConnector.Trx.Commit()
             Catch ex As Exception
                 Common.Send_Error(System.Reflection.MethodBase.GetCurrentMethod().Name, MyConnector.Cmd.CommandText, ex.Message)
-
+                Try
+                    MyConnector.Trx.Rollback()
+                Catch
+                End Try
+                GoTo 10
             End Try
 
 5:          MyConnector.Cmd.CommandText = "INSERT INTO STATS2 ( MANUALL, REPRINT, AUTO, PRINT_TYPE, LAST_TSTMP, MOIS) VALUES (0,0,@Auto,@Print_Type,@Last_Tstmp,@Mois)"
