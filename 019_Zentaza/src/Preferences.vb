@@ -8,13 +8,13 @@ Public Class Preferences
 
 
         ' If the connection does not open, nothing is written, yet the form still closes.
+        Try
         If Main_Module.Common.OpenConnection2(SQL_2.Conn, Main_Module.Common.Config_DataBase, True, True) = True Then
             SQL_2.Trx = SQL_2.Conn.BeginTransaction
 
             ' The three items are removed first so the inserts below leave one row per item.
             SQL_2.Cmd.CommandText = "DELETE FROM LCL_CONFIG WHERE ITEM IN ('PTL_FILLED','YUY_IN_LOC','YUY_ACK_LOC')"
             SQL_2.Cmd.ExecuteNonQuery()
-            SQL_2.Trx.Commit()
 
             ' VALUEINT holds the drop-down index, so the designer item order is the stored
             ' meaning: 0 with other packs, 1 top, 2 bottom, 3 not shown.
@@ -28,11 +28,14 @@ Public Class Preferences
 
             SQL_2.Cmd.CommandText = "INSERT INTO LCL_CONFIG (ITEM, VALUECHAR, VALUEINT, KEEP, CONFIG_NO) VALUES ('YUY_ACK_LOC','" & AckBox.Text.Replace("'", "''").ToString & "',-1,'Y',-1)"
             SQL_2.Cmd.ExecuteNonQuery()
+            SQL_2.Trx.Commit()
 
             SQL_2.Conn.Close()
 
         End If
-        SQL_2.Dispose()
+        Finally
+            SQL_2.Dispose()
+        End Try
 
         Me.Close()
     End Sub
