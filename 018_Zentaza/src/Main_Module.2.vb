@@ -87,9 +87,9 @@ Partial Module Main_Module
 
                     Dim f2() As String = Split(f(j), "##")
 
-                    ' Each sub-cell is written back into f(j) and parsed on its own. The pattern
-                    ' branches zero row j before filling it, so a later sub-cell replaces the grid
-                    ' of an earlier one, while each still adds its own SIG line and s1 entry.
+                    ' Each sub-cell is written back into f(j) and parsed on its own. Only the
+                    ' first sub-cell zeroes row j, so a later sub-cell keeps the grid of an earlier
+                    ' one, and each adds its own SIG line and s1 entry.
                     For a = 0 To f2.Length - 1
                         f(j) = f2(a)
 
@@ -163,7 +163,7 @@ Partial Module Main_Module
                                 Dim AddDate_Idx As Boolean = True
 
                                 For k = 0 To Max_Days
-                                    Pill_Days(j, k) = 0
+                                    If a = 0 Then Pill_Days(j, k) = 0
                                     If start_print_Date.AddDays(k).Date >= SpecDate_String.Date Then       'Starting past the start of Package ??
                                         ' The phase is anchored on the start date, not the print
                                         ' start. With P_Day_Nbr = -2 and x = 3, columns 1, 4, 7
@@ -207,7 +207,7 @@ Partial Module Main_Module
                                 SIG.Add(Wording_Intake_Time(j) & "Odd Days - Qty = " & s2.ToString)
                             End If
                             For k = 0 To Max_Days
-                                Pill_Days(j, k) = 0
+                                If a = 0 Then Pill_Days(j, k) = 0
                                 ' Parity is by day of month, not by distance from the start, so
                                 ' the 31st and the following 1st both get doses.
                                 If start_print_Date.AddDays(k).Day Mod 2 = 1 Then Pill_Days(j, k) = s2
@@ -232,7 +232,7 @@ Partial Module Main_Module
                                 SIG.Add(Wording_Intake_Time(j) & "Even Days - Qty = " & s2)
                             End If
                             For k = 0 To Max_Days
-                                Pill_Days(j, k) = 0
+                                If a = 0 Then Pill_Days(j, k) = 0
                                 ' Same rule for even days: Feb 28 and Mar 2 get doses, with Mar 1
                                 ' skipped between them.
                                 If start_print_Date.AddDays(k).Day Mod 2 = 0 Then Pill_Days(j, k) = s2
@@ -268,7 +268,7 @@ Partial Module Main_Module
                                 End If
 
                                 For k = 0 To Max_Days
-                                    Pill_Days(j, k) = 0
+                                    If a = 0 Then Pill_Days(j, k) = 0
                                     ' Takes the text between "MTH(" and "DY", so "15" in the
                                     ' example. Days 29-31 match only in months that have them.
                                     If start_print_Date.AddDays(k).Day = CInt(f(j).Substring(P_Day_Nbr + 4, Intake - P_Day_Nbr - 4)) Then
@@ -359,7 +359,7 @@ Partial Module Main_Module
 
                                 QTY_Offset = 0
                                 For k = 0 To Max_Days
-                                    Pill_Days(j, k) = 0
+                                    If a = 0 Then Pill_Days(j, k) = 0
                                     If start_print_Date.AddDays(k).DayOfWeek = Day Then
 
                                         ' Week-of-month ordinal from the day number: 1-7 gives 1,
@@ -405,7 +405,7 @@ Partial Module Main_Module
                             f1 = Split(f(j).Substring(Intake + 1, Strings.Len(f(j)) - Intake - 1), ":")
 
                             For k = 0 To Max_Days
-                                Pill_Days(j, k) = 0
+                                If a = 0 Then Pill_Days(j, k) = 0
                             Next
 
                             ' At most Max_Days + 1 entries are read; later ones are ignored.
@@ -448,7 +448,7 @@ Partial Module Main_Module
                             Dim f4() As String = Split(f(j).Substring(f(j).IndexOf("~") + 1, f(j).Length - f(j).IndexOf("~") - 1), ":")
                             s2 = f(j).Substring(0, f(j).IndexOf("~"))
                             For k = 0 To Max_Days
-                                Pill_Days(j, k) = 0
+                                If a = 0 Then Pill_Days(j, k) = 0
                             Next
                             Dim AllDays1 As String = ""
                             For k = 0 To f4.Length - 1
@@ -575,10 +575,10 @@ Partial Module Main_Module
                             End If
                             End If
                             For k = 0 To Max_Days
-                                ' Every column is rewritten from the weekday table, whatever row j
-                                ' held before.
+                                ' The first sub-cell rewrites every column from the weekday table;
+                                ' a later one writes only the weekdays it doses.
                                 P_Day_Nbr = start_print_Date.AddDays(k).DayOfWeek
-                                Pill_Days(j, k) = intake_Qty(P_Day_Nbr)
+                                If a = 0 OrElse intake_Qty(P_Day_Nbr) <> 0 Then Pill_Days(j, k) = intake_Qty(P_Day_Nbr)
                             Next
 
                             'Remove the pills that are not on the current print
