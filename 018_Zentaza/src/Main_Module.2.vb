@@ -457,11 +457,11 @@ Partial Module Main_Module
                                     ' reach the grid or the wording.
                                     If Cmn_NonSQL.Return_Date(f4(k), New Date(2099, 12, 31)) >= start_print_Date Then
                                         P_Day_Nbr = DateAndTime.DateDiff(DateInterval.Day, start_print_Date, Cmn_NonSQL.Return_Date(f4(k), New Date(2099, 12, 31)))
-                                        ' The date is listed before the grid write, so a date past
-                                        ' the last column still appears in the wording. Its index
-                                        ' throws, and the empty Catch just skips the grid entry.
-                                        AllDays1 = AllDays1 & Format(Cmn_NonSQL.Return_Date(f4(k), New Date(2099, 12, 31)), "MMM dd") & ","
+                                        ' The date is listed after the grid write, so a date past
+                                        ' the last column throws first, and the empty Catch skips
+                                        ' it in both the grid and the wording.
                                         Pill_Days(j, P_Day_Nbr) = s2
+                                        AllDays1 = AllDays1 & Format(Cmn_NonSQL.Return_Date(f4(k), New Date(2099, 12, 31)), "MMM dd") & ","
                                     End If
                                 Catch ex As Exception
                                 End Try
