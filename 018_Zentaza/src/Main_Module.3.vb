@@ -184,9 +184,9 @@ Partial Module Main_Module
             Next
         Next
         If Form1.DGV_Med.SelectedRows.Count > 0 Then
-            ' The cell value must not be Nothing, or ToString throws. In VB an empty string
-            ' compares equal to Nothing, so a blank cell also gets the total.
-            Select Case Form1.DGV_Med.SelectedRows(0).Cells(2).Value.ToString
+            ' A cell with no value gives Nothing here. In VB an empty string compares equal to
+            ' Nothing, so a blank cell also gets the total.
+            Select Case Form1.DGV_Med.SelectedRows(0).Cells(2).Value?.ToString
                 Case Is = Nothing
                     Form1.DGV_Med.SelectedRows(0).Cells(2).Value = Tot_Qty.ToString
                 Case "-1"
