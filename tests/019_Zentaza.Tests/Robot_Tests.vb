@@ -78,6 +78,19 @@ Public Class Robot_Tests
         Assert.False(File.Exists(Ack_File))
     End Sub
 
+    ' Picking the med shows its NDC and directions, also for an interval schedule whose start
+    ' (Dec 20) falls after this print (Dec 10, 7 days).
+    <Fact>
+    Public Sub Schedule_Starting_After_The_Print_Is_Read()
+        Dim F = Start()
+        Exec(Main_Module.Common.History_DataBase, "UPDATE HIST_MEDS SET INTAKE_CODE = '1SPC07261220;0;0;0'")
+        F.DGV_Patient.Rows(0).Selected = True
+        Application.DoEvents()
+        F.DGV_Med.Rows(0).Selected = True
+        Application.DoEvents()
+        Assert.Contains("NDC: 12345678901", F.Result.Text)
+    End Sub
+
     ' Job 5: the status log button of the selected pack opens View_Logs, listing that pack's
     ' YUY_LOG rows (here the robot's acknowledgement).
     <Fact>
