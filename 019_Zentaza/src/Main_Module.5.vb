@@ -293,9 +293,9 @@ Partial Module Main_Module
         Dim Blister_Info_Tmp = New VFA_Blister_Struc
         Dim Total_Qty As Single
 
-        ' Totals are computed for the first page only, and VFA_DATA must hold at least one page
-        ' here. Example: medications with 0.5 and 1 give Tot_Qty 1.5.
-        For x = 0 To VFA_DATA.Item(0).Blisters.Count - 1
+        ' Totals are computed for the first page only; with no page (no row read), there is
+        ' nothing to total. Example: medications with 0.5 and 1 give Tot_Qty 1.5.
+        For x = 0 To If(VFA_DATA.Count > 0, VFA_DATA.Item(0).Blisters.Count, 0) - 1
 
             Total_Qty = 0
 
