@@ -10,9 +10,10 @@ Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
     Public Sub Produce_RobotFile(ByVal Pack_GUID As String, ByVal Message_Me As Boolean)
-        ' Loads VFA_DATA for this pack. Every later read uses only VFA_DATA(0), so the load must
-        ' put the pack at index 0.
+        ' Loads VFA_DATA for this pack. Every later read uses only VFA_DATA(0); a pack with no
+        ' blister rows loads no page, and no file is produced.
         Read_Full_Pack_VFA(Pack_GUID)
+        If VFA_DATA.Count = 0 Then Exit Sub
 
         ' A patient row must be selected. SelectedRows(0) throws when none is selected.
         Dim yy As F_Line_Struc = Common.Read_F_Line(DGV_Patient.SelectedRows(0).Cells("F_LINE_Val").Value.ToString, False, 30)
