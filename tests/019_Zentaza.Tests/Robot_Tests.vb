@@ -91,6 +91,18 @@ Public Class Robot_Tests
         Assert.Contains("NDC: 12345678901", F.Result.Text)
     End Sub
 
+    ' Job 1: a pack whose page has no blister row is not sent: no script, the pack stays unsent.
+    <Fact>
+    Public Sub Pack_Without_Blisters_Is_Not_Sent()
+        Dim F = Start()
+        Exec(Main_Module.Common.History_DataBase, "DELETE FROM VFA_BLISTER")
+        F.DGV_Patient.Rows(0).Selected = True
+        Application.DoEvents()
+        F.Pack_filled.PerformClick()
+        Assert.Empty(Directory.GetFiles(Drop, "Zentaza_*.txt"))
+        Assert.Equal("N", Test_DB.Query(Main_Module.Common.History_DataBase, "SELECT FILLED FROM VFA_PAGES WHERE PACK_GUID = 'P1'").Single)
+    End Sub
+
     ' Job 5: the status log button of the selected pack opens View_Logs, listing that pack's
     ' YUY_LOG rows (here the robot's acknowledgement).
     <Fact>
