@@ -11,6 +11,7 @@ Partial Module Main_Module
         Dim Row_Color As Color
 
         With New Common.SQL_Cls.SQL_Connectors(1)
+            Try
 
             If Common.OpenConnection2(.Conn, Common.History_DataBase, True, True) Then
 
@@ -96,7 +97,9 @@ Partial Module Main_Module
                 .Conn.Close()
 
             End If
-            .Dispose()
+            Finally
+                .Dispose()
+            End Try
 
         End With
 
@@ -236,6 +239,7 @@ Partial Module Main_Module
 
         With New Common.SQL_Cls.SQL_Connectors(1)
             Guids = New List(Of String)
+            Try
 
             ' Imported is not reset between passes. A pass that repaired exactly one line reads
             ' the file again, so the grid is rebuilt from the rewritten hist_filedata.
@@ -372,7 +376,9 @@ Partial Module Main_Module
                 Form1.Pack_filled.Visible = True
             End If
 
-            .Dispose()
+            Finally
+                .Dispose()
+            End Try
             FileData.Clear()
 
             Form1.DGV_Med.ClearSelection()
@@ -395,6 +401,7 @@ Partial Module Main_Module
             Form1.DGV_Med.ClearSelection()
             Form1.DGV_Med.CurrentCell = Nothing
 
+            Try
             If Common.OpenConnection2(.Conn, Common.History_DataBase, True, True) Then
                 .Cmd.CommandText = " SELECT DISTINCT MED_GUID FROM VFA_BLISTER T1, VFA_PAGES T2"
                 .Cmd.CommandText &= " WHERE T1.pack_guid = T2.pack_guid "
@@ -461,11 +468,12 @@ Partial Module Main_Module
                     Form1.Pack_filled.Visible = True
                 End If
 
-                .Dispose()
-
                 Form1.DGV_Med.ClearSelection()
                 Trigger_MedChange = True
             End If
+            Finally
+                .Dispose()
+            End Try
 
             Return Read_File_From_Disk
         End With
@@ -478,7 +486,7 @@ Partial Module Main_Module
             Dim Matching_Guids As New List(Of String)
             Dim Imported_Rows As Integer = 0
 
-
+            Try
             If Common.OpenConnection2(.Conn, Common.History_DataBase, True, True) Then
 
                 .Cmd.CommandText = " select DRUG_NAME, RX_NO, NDC_NO, MED_GUID from vfa_pages t1, vfa_blister t2, hist_meds t3 where fileno = @FileNo"
@@ -516,7 +524,9 @@ Partial Module Main_Module
                 .Conn.Close()
 
             End If
-            .Dispose()
+            Finally
+                .Dispose()
+            End Try
 
             Return Imported_Rows > 0
 
@@ -532,6 +542,7 @@ Partial Module Main_Module
         Dim Result As String = ""
 
         With New Common.SQL_Cls.SQL_Connectors(1)
+            Try
             If Common.OpenConnection2(.Conn, Common.History_DataBase, True, True) Then
                 ' LIKE takes the first soft-file line at this timestamp that contains the GUID.
                 ' Any % or _ inside the GUID acts as a wildcard.
@@ -562,7 +573,9 @@ Partial Module Main_Module
 
                 .Conn.Close()
             End If
-            .Dispose()
+            Finally
+                .Dispose()
+            End Try
 
         End With
 
