@@ -10,6 +10,7 @@ Partial Module Main_Module
     Public Sub Read_SoftFile_Detail(ByVal Tstamp As String)
 
         Dim Connectors = New Common.SQL_Cls.SQL_Connectors(1)
+        Try
         If Common.OpenConnection2(Connectors.Conn, Common.History_DataBase, True, True) Then
             Connectors.Cmd.CommandText = "SELECT NB_CELLS, PRINT_DETAIL FROM HIST_SOFTFILE_DETAIL WHERE CALL_TSTAMP = @Tstamp"
             Connectors.Cmd.Parameters.AddWithValue("@Tstamp", Tstamp)
@@ -25,7 +26,9 @@ Partial Module Main_Module
             Connectors.Conn.Close()
         End If
 
-        Connectors.Dispose()
+        Finally
+            Connectors.Dispose()
+        End Try
 
     End Sub
 
@@ -41,6 +44,7 @@ Partial Module Main_Module
             Cells_Per_Days = 32
         End If
 
+        Try
         If Common.OpenConnection2(Connectors.Conn, Common.History_DataBase, True, True) Then
             Connectors.Cmd.CommandText = "SELECT COALESCE(SUM(PRN_NB_CELLS),0) FROM HIST_DETAIL WHERE CALL_TSTMP = @Tstamp"
             ' Both sides are trimmed and upper-cased, so matching ignores case and surrounding
@@ -55,7 +59,9 @@ Partial Module Main_Module
             Connectors.Conn.Close()
         End If
 
-        Connectors.Dispose()
+        Finally
+            Connectors.Dispose()
+        End Try
 
         Return Cells_Per_Days
 
@@ -77,6 +83,7 @@ Partial Module Main_Module
         Pack_Set_Guids.Clear()
         Pack_Set_IDs.Clear()
 
+        Try
         If Common.OpenConnection2(Connectors.Conn, Common.History_DataBase, True, True) Then
 
             Connectors.Cmd.CommandText = " SELECT PACK_GUID, PACK_INFO, PACK_ID, FILLED"
@@ -138,7 +145,9 @@ Partial Module Main_Module
 
         End If
 
-        Connectors.Dispose()
+        Finally
+            Connectors.Dispose()
+        End Try
 
     End Sub
 
@@ -157,6 +166,7 @@ Partial Module Main_Module
 
         Dim Data_Split(), Dates_Split(), HOA_Split(), Intake_Split(), Case_Split() As String
 
+        Try
         If Common.OpenConnection2(Connectors.Conn, Common.History_DataBase, True, True) Then
 
             Connectors.Cmd.CommandText = " Select DATA, PAGENO, PACK_DATES, TP_COLORS, MOT_TIME,"
@@ -310,7 +320,9 @@ Partial Module Main_Module
 
         Next
 
-        Connectors.Dispose()
+        Finally
+            Connectors.Dispose()
+        End Try
 
     End Sub
 
@@ -332,6 +344,7 @@ Partial Module Main_Module
         VFA_Page.Pageno = 0
         VFA_Page.Tot_Columns = 1
 
+        Try
         If Common.OpenConnection2(Connectors.Conn, Common.History_DataBase, True, True) Then
 
             Connectors.Cmd.CommandText = " SELECT DATA, PAGENO, PACK_DATES, TP_COLORS, MOT_TIME,"
@@ -480,7 +493,9 @@ Partial Module Main_Module
 
         Next
 
-        Connectors.Dispose()
+        Finally
+            Connectors.Dispose()
+        End Try
 
     End Sub
 
@@ -493,6 +508,7 @@ Partial Module Main_Module
         Dim Connectors = New Common.SQL_Cls.SQL_Connectors(1)
         Dim Result As Integer
 
+        Try
         If Common.OpenConnection2(Connectors.Conn, Common.History_DataBase, True, True) Then
 
             Connectors.Cmd.CommandText = " Select COUNT(*) FROM HIST_SOFTFILE_DETAIL T0 , history t3"
@@ -563,7 +579,9 @@ Partial Module Main_Module
 
         End If
 
-        Connectors.Dispose()
+        Finally
+            Connectors.Dispose()
+        End Try
 
     End Sub
 
