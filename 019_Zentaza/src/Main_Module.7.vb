@@ -39,6 +39,7 @@ Partial Module Main_Module
         Dim SQL1 As SQL_Cls.SQL_Connectors
         SQL1 = New SQL_Cls.SQL_Connectors(1)
 
+        Try
         If Common.OpenConnection2(SQL1.Conn, Common.History_DataBase, True, True) Then
             SQL1.Cmd.CommandText = " SELECT COUNT(DISTINCT MOT_TIME)"
             SQL1.Cmd.CommandText &= " FROM VFA_PAGES T1, HISTORY T2, VFA_BLISTER T3 "
@@ -61,7 +62,9 @@ Partial Module Main_Module
             Main_Module.Universal_MOT_Times_Cnt = CInt(SQL1.Cmd.ExecuteScalar)
             SQL1.Conn.Close()
         End If
-        SQL1.Dispose()
+        Finally
+            SQL1.Dispose()
+        End Try
 
     End Sub
 
