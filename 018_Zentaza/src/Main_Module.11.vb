@@ -64,6 +64,7 @@ Partial Module Main_Module
         Dim NbCellDiff As Integer
         Dim PrintDetailDiff As Integer
         Dim FileNo As Long
+        Try
         If Common.OpenConnection2(MyVars.Conn, Common.History_DataBase, True, True) Then
             MyVars.Cmd.CommandText = "SELECT COUNT( DISTINCT NB_CELLS),COUNT(DISTINCT PRINT_DETAIL) FROM HIST_SOFTFILE_DETAIL T1, HISTORY T2 "
             MyVars.Cmd.CommandText += " WHERE T1.CALL_TSTAMP = T2.CALL_TSTMP"
@@ -108,7 +109,9 @@ Partial Module Main_Module
             End If
             MyVars.Conn.Close()
         End If
-        MyVars.Dispose()
+        Finally
+            MyVars.Dispose()
+        End Try
     End Sub
 
     Private Sub Hist_Patient_Selection_Changed(sender As Object, e As EventArgs)
