@@ -103,6 +103,26 @@ Public Class Robot_Tests
         Assert.Equal("N", Test_DB.Query(Main_Module.Common.History_DataBase, "SELECT FILLED FROM VFA_PAGES WHERE PACK_GUID = 'P1'").Single)
     End Sub
 
+    Declare Function readlink Lib "libc" (Link As String, Buf As Byte(), Size As Integer) As Integer
+
+    ' The file handles this process holds on the history database (/proc/self/fd).
+    Shared Function Open_On_History() As Integer
+        Dim Buf(4095) As Byte
+        Return Directory.GetFiles("/proc/self/fd").Select(Function(Fd) Text.Encoding.UTF8.GetString(Buf, 0, Math.Max(0, readlink(Fd, Buf, Buf.Length)))).
+            Count(Function(Target) Target.EndsWith(Main_Module.Common.History_DataBase & ".DB3"))
+    End Function
+
+    ' Job 1 on a history of another schema (no HIST_SOFTFILE_DETAIL): the print-detail read fails
+    ' and leaves no handle on the history database open.
+    <Fact>
+    Public Sub Failed_Print_Detail_Read_Closes_The_History()
+        Start()
+        Exec(Main_Module.Common.History_DataBase, "DROP TABLE HIST_SOFTFILE_DETAIL")
+        Dim Before = Open_On_History()
+        Assert.ThrowsAny(Of Exception)(Sub() Main_Module.Read_V6_Printout_Detail("1", "STD", "SMITH, JOHN", "1950-02-02"))
+        Assert.Equal(Before, Open_On_History())
+    End Sub
+
     ' Job 5: the status log button of the selected pack opens View_Logs, listing that pack's
     ' YUY_LOG rows (here the robot's acknowledgement).
     <Fact>
