@@ -264,8 +264,8 @@ Partial Module Main_Module
             MyConnector.Rdr.Close()
             ' Qt is added to the stored AUTO count. MANUALL and REPRINT are rewritten as 0.
             nbTimes += Qt
-            ' The old row is deleted in its own committed transaction, and the insert below runs
-            ' after that commit.
+            ' The old row is deleted and the new one inserted in one transaction. If either fails,
+            ' the stored row stays as it was.
             MyConnector.Trx = MyConnector.Conn.BeginTransaction
             MyConnector.Cmd.Transaction = MyConnector.Trx
             MyConnector.Cmd.CommandText = "DELETE FROM STATS2 WHERE PRINT_TYPE = @Print_Type AND MOIS = @Mois"
@@ -274,7 +274,6 @@ Partial Module Main_Module
             MyConnector.Cmd.Parameters.AddWithValue("@Mois", Now.Year.ToString & ":" & Now.Month.ToString("00"))
             Try
                 MyConnector.Cmd.ExecuteNonQuery()
-                MyConnector.Trx.Commit()
             Catch ex As Exception
                 Common.Send_Error(System.Reflection.MethodBase.GetCurrentMethod().Name, MyConnector.Cmd.CommandText, ex.Message)
                 Try
@@ -294,6 +293,7 @@ Partial Module Main_Module
             MyConnector.Cmd.Parameters.AddWithValue("@Mois", Now.Year.ToString & ":" & Now.Month.ToString("00"))
             Try
                 MyConnector.Cmd.ExecuteNonQuery()
+                MyConnector.Trx.Commit()
             Catch ex As Exception
                 Common.Send_Error(System.Reflection.MethodBase.GetCurrentMethod().Name, MyConnector.Cmd.CommandText, ex.Message)
 
