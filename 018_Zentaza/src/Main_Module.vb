@@ -275,6 +275,11 @@ Partial Module Main_Module
                 Sql_Conn.Trx.Commit()
             Catch ex As Exception
                 Common.Send_Error(System.Reflection.MethodBase.GetCurrentMethod.Name, Sql_Conn.Cmd.CommandText, ex.Message)
+                Try
+                    Sql_Conn.Trx.Rollback()
+                Catch
+                End Try
+                GoTo A_Gerer
             End Try
 
             Sql_Conn.Cmd.CommandText = "INSERT INTO STATS2 ( MANUALL, REPRINT, AUTO, PRINT_TYPE, LAST_TSTMP, MOIS) VALUES (0,0,@AUTO,@TYPE,@TSTMP,@MOIS)"
