@@ -272,7 +272,6 @@ Partial Module Main_Module
             Sql_Conn.Cmd.Parameters.AddWithValue("@MOIS", Now.Year.ToString & ":" & Now.Month.ToString("00"))
             Try
                 Sql_Conn.Cmd.ExecuteNonQuery()
-                Sql_Conn.Trx.Commit()
             Catch ex As Exception
                 Common.Send_Error(System.Reflection.MethodBase.GetCurrentMethod.Name, Sql_Conn.Cmd.CommandText, ex.Message)
                 Try
@@ -291,6 +290,7 @@ Partial Module Main_Module
 
             Try
                 Sql_Conn.Cmd.ExecuteNonQuery()
+                Sql_Conn.Trx.Commit()
             Catch ex As Exception
                 Common.Send_Error(System.Reflection.MethodBase.GetCurrentMethod.Name, Sql_Conn.Cmd.CommandText, ex.Message)
             End Try
