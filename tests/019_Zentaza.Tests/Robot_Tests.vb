@@ -123,6 +123,19 @@ Public Class Robot_Tests
         Assert.Equal(Before, Open_On_History())
     End Sub
 
+    ' The session's robot count goes to this month's STATS2 row (one row a month): a delete that
+    ' fails with its transaction rolled back adds no second row, an insert that fails keeps the row.
+    <Fact>
+    Public Sub Failed_Stats_Update_Keeps_One_Month_Row()
+        Start()
+        Main_Module.Update_Stats(2)
+        Exec(Main_Module.Common.Stats_DataBase, "CREATE TRIGGER FAIL BEFORE DELETE ON STATS2 BEGIN SELECT RAISE(ROLLBACK, 'disk I/O error'); END")
+        Main_Module.Update_Stats(3)
+        Exec(Main_Module.Common.Stats_DataBase, "DROP TRIGGER FAIL; CREATE TRIGGER FAIL BEFORE INSERT ON STATS2 BEGIN SELECT RAISE(ABORT, 'disk I/O error'); END")
+        Main_Module.Update_Stats(4)
+        Assert.Equal({"2"}, Test_DB.Query(Main_Module.Common.Stats_DataBase, "SELECT AUTO FROM STATS2"))
+    End Sub
+
     ' Job 5: the status log button of the selected pack opens View_Logs, listing that pack's
     ' YUY_LOG rows (here the robot's acknowledgement).
     <Fact>
@@ -226,5 +239,18 @@ Public Class Robot_Tests
         Assert.Equal(Ack, Cfg.Yuy_In_Loc)
         Assert.Equal(Drop, Cfg.Yuy_Ack_Loc)
         Assert.Equal(3, Cfg.PTL_Filled)
+    End Sub
+
+    ' A save whose last insert fails (here a constraint) keeps the stored folders.
+    <Fact>
+    Public Sub Failed_Preferences_Save_Keeps_The_Folders()
+        Start()
+        Exec(Main_Module.Common.Config_DataBase, "CREATE TRIGGER FAIL BEFORE INSERT ON LCL_CONFIG WHEN NEW.ITEM = 'YUY_ACK_LOC' BEGIN SELECT RAISE(ABORT, 'constraint failed'); END")
+        Dim P = Zentaza.My.MyProject.Forms.Preferences
+        P.Show()
+        P.LocationBox.Text = Ack
+        Assert.ThrowsAny(Of Exception)(Sub() P.Save_Config())
+        P.Close()
+        Assert.Equal({Drop, Ack}, Test_DB.Query(Main_Module.Common.Config_DataBase, "SELECT VALUECHAR FROM LCL_CONFIG WHERE ITEM IN ('YUY_IN_LOC', 'YUY_ACK_LOC') ORDER BY ITEM DESC"))
     End Sub
 End Class
