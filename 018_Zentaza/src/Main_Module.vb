@@ -272,9 +272,13 @@ Partial Module Main_Module
             Sql_Conn.Cmd.Parameters.AddWithValue("@MOIS", Now.Year.ToString & ":" & Now.Month.ToString("00"))
             Try
                 Sql_Conn.Cmd.ExecuteNonQuery()
-                Sql_Conn.Trx.Commit()
             Catch ex As Exception
                 Common.Send_Error(System.Reflection.MethodBase.GetCurrentMethod.Name, Sql_Conn.Cmd.CommandText, ex.Message)
+                Try
+                    Sql_Conn.Trx.Rollback()
+                Catch
+                End Try
+                GoTo A_Gerer
             End Try
 
             Sql_Conn.Cmd.CommandText = "INSERT INTO STATS2 ( MANUALL, REPRINT, AUTO, PRINT_TYPE, LAST_TSTMP, MOIS) VALUES (0,0,@AUTO,@TYPE,@TSTMP,@MOIS)"
@@ -286,6 +290,7 @@ Partial Module Main_Module
 
             Try
                 Sql_Conn.Cmd.ExecuteNonQuery()
+                Sql_Conn.Trx.Commit()
             Catch ex As Exception
                 Common.Send_Error(System.Reflection.MethodBase.GetCurrentMethod.Name, Sql_Conn.Cmd.CommandText, ex.Message)
             End Try

@@ -10,6 +10,7 @@ Partial Module Main_Module
     Public Sub Read_SoftFile_Detail(ByVal Tstamp As String)
 
         Dim Connectors = New Common.SQL_Cls.SQL_Connectors(1)
+        Try
         If Common.OpenConnection2(Connectors.Conn, Common.History_DataBase, True, True) Then
             Connectors.Cmd.CommandText = "SELECT NB_CELLS, PRINT_DETAIL FROM HIST_SOFTFILE_DETAIL WHERE CALL_TSTAMP = @Tstamp"
             Connectors.Cmd.Parameters.AddWithValue("@Tstamp", Tstamp)
@@ -25,7 +26,9 @@ Partial Module Main_Module
             Connectors.Conn.Close()
         End If
 
-        Connectors.Dispose()
+        Finally
+            Connectors.Dispose()
+        End Try
 
     End Sub
 
@@ -41,6 +44,7 @@ Partial Module Main_Module
             Cells_Per_Days = 32
         End If
 
+        Try
         If Common.OpenConnection2(Connectors.Conn, Common.History_DataBase, True, True) Then
             Connectors.Cmd.CommandText = "SELECT COALESCE(SUM(PRN_NB_CELLS),0) FROM HIST_DETAIL WHERE CALL_TSTMP = @Tstamp"
             ' Both sides are trimmed and upper-cased, so matching ignores case and surrounding
@@ -55,7 +59,9 @@ Partial Module Main_Module
             Connectors.Conn.Close()
         End If
 
-        Connectors.Dispose()
+        Finally
+            Connectors.Dispose()
+        End Try
 
         Return Cells_Per_Days
 
@@ -77,6 +83,7 @@ Partial Module Main_Module
         Pack_Set_Guids.Clear()
         Pack_Set_IDs.Clear()
 
+        Try
         If Common.OpenConnection2(Connectors.Conn, Common.History_DataBase, True, True) Then
 
             Connectors.Cmd.CommandText = " SELECT PACK_GUID, PACK_INFO, PACK_ID, FILLED"
@@ -138,7 +145,9 @@ Partial Module Main_Module
 
         End If
 
-        Connectors.Dispose()
+        Finally
+            Connectors.Dispose()
+        End Try
 
     End Sub
 
@@ -157,6 +166,7 @@ Partial Module Main_Module
 
         Dim Data_Split(), Dates_Split(), HOA_Split(), Intake_Split(), Case_Split() As String
 
+        Try
         If Common.OpenConnection2(Connectors.Conn, Common.History_DataBase, True, True) Then
 
             Connectors.Cmd.CommandText = " Select DATA, PAGENO, PACK_DATES, TP_COLORS, MOT_TIME,"
@@ -266,7 +276,9 @@ Partial Module Main_Module
 
                     Array.Clear(Case_Split, 0, Case_Split.Length)
 
-                    VFA_Page.Blisters.Add(Blister_Info)
+                    If Not Blister_Found Then
+                        VFA_Page.Blisters.Add(Blister_Info)
+                    End If
 
                 Next
 
@@ -291,9 +303,9 @@ Partial Module Main_Module
         Dim Blister_Info_Tmp = New VFA_Blister_Struc
         Dim Total_Qty As Single
 
-        ' Totals are computed for the first page only, and VFA_DATA must hold at least one page
-        ' here. Example: medications with 0.5 and 1 give Tot_Qty 1.5.
-        For x = 0 To VFA_DATA.Item(0).Blisters.Count - 1
+        ' Totals are computed for the first page only; with no page (no row read), there is
+        ' nothing to total. Example: medications with 0.5 and 1 give Tot_Qty 1.5.
+        For x = 0 To If(VFA_DATA.Count > 0, VFA_DATA.Item(0).Blisters.Count, 0) - 1
 
             Total_Qty = 0
 
@@ -308,7 +320,9 @@ Partial Module Main_Module
 
         Next
 
-        Connectors.Dispose()
+        Finally
+            Connectors.Dispose()
+        End Try
 
     End Sub
 
@@ -330,6 +344,7 @@ Partial Module Main_Module
         VFA_Page.Pageno = 0
         VFA_Page.Tot_Columns = 1
 
+        Try
         If Common.OpenConnection2(Connectors.Conn, Common.History_DataBase, True, True) Then
 
             Connectors.Cmd.CommandText = " SELECT DATA, PAGENO, PACK_DATES, TP_COLORS, MOT_TIME,"
@@ -450,7 +465,9 @@ Partial Module Main_Module
 
             Connectors.Rdr.Close()
 
-            VFA_DATA.Add(VFA_Page)
+            If VFA_Page.Blisters IsNot Nothing Then
+                VFA_DATA.Add(VFA_Page)
+            End If
 
             Connectors.Conn.Close()
 
@@ -460,8 +477,8 @@ Partial Module Main_Module
         Dim Total_Qty As Single
 
         ' This is the same total pass as in Read_VFAData_Detail. Here VFA_DATA holds only the one
-        ' page built above.
-        For x = 0 To VFA_DATA.Item(0).Blisters.Count - 1
+        ' page built above, or no page when no row was read.
+        For x = 0 To If(VFA_DATA.Count > 0, VFA_DATA.Item(0).Blisters.Count, 0) - 1
 
             Total_Qty = 0
 
@@ -476,7 +493,9 @@ Partial Module Main_Module
 
         Next
 
-        Connectors.Dispose()
+        Finally
+            Connectors.Dispose()
+        End Try
 
     End Sub
 
@@ -489,6 +508,7 @@ Partial Module Main_Module
         Dim Connectors = New Common.SQL_Cls.SQL_Connectors(1)
         Dim Result As Integer
 
+        Try
         If Common.OpenConnection2(Connectors.Conn, Common.History_DataBase, True, True) Then
 
             Connectors.Cmd.CommandText = " Select COUNT(*) FROM HIST_SOFTFILE_DETAIL T0 , history t3"
@@ -559,7 +579,9 @@ Partial Module Main_Module
 
         End If
 
-        Connectors.Dispose()
+        Finally
+            Connectors.Dispose()
+        End Try
 
     End Sub
 

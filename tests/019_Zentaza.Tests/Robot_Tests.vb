@@ -78,6 +78,64 @@ Public Class Robot_Tests
         Assert.False(File.Exists(Ack_File))
     End Sub
 
+    ' Picking the med shows its NDC and directions, also for an interval schedule whose start
+    ' (Dec 20) falls after this print (Dec 10, 7 days).
+    <Fact>
+    Public Sub Schedule_Starting_After_The_Print_Is_Read()
+        Dim F = Start()
+        Exec(Main_Module.Common.History_DataBase, "UPDATE HIST_MEDS SET INTAKE_CODE = '1SPC07261220;0;0;0'")
+        F.DGV_Patient.Rows(0).Selected = True
+        Application.DoEvents()
+        F.DGV_Med.Rows(0).Selected = True
+        Application.DoEvents()
+        Assert.Contains("NDC: 12345678901", F.Result.Text)
+    End Sub
+
+    ' Job 1: a pack whose page has no blister row is not sent: no script, the pack stays unsent.
+    <Fact>
+    Public Sub Pack_Without_Blisters_Is_Not_Sent()
+        Dim F = Start()
+        Exec(Main_Module.Common.History_DataBase, "DELETE FROM VFA_BLISTER")
+        F.DGV_Patient.Rows(0).Selected = True
+        Application.DoEvents()
+        F.Pack_filled.PerformClick()
+        Assert.Empty(Directory.GetFiles(Drop, "Zentaza_*.txt"))
+        Assert.Equal("N", Test_DB.Query(Main_Module.Common.History_DataBase, "SELECT FILLED FROM VFA_PAGES WHERE PACK_GUID = 'P1'").Single)
+    End Sub
+
+    Declare Function readlink Lib "libc" (Link As String, Buf As Byte(), Size As Integer) As Integer
+
+    ' The file handles this process holds on the history database (/proc/self/fd).
+    Shared Function Open_On_History() As Integer
+        Dim Buf(4095) As Byte
+        Return Directory.GetFiles("/proc/self/fd").Select(Function(Fd) Text.Encoding.UTF8.GetString(Buf, 0, Math.Max(0, readlink(Fd, Buf, Buf.Length)))).
+            Count(Function(Target) Target.EndsWith(Main_Module.Common.History_DataBase & ".DB3"))
+    End Function
+
+    ' Job 1 on a history of another schema (no HIST_SOFTFILE_DETAIL): the print-detail read fails
+    ' and leaves no handle on the history database open.
+    <Fact>
+    Public Sub Failed_Print_Detail_Read_Closes_The_History()
+        Start()
+        Exec(Main_Module.Common.History_DataBase, "DROP TABLE HIST_SOFTFILE_DETAIL")
+        Dim Before = Open_On_History()
+        Assert.ThrowsAny(Of Exception)(Sub() Main_Module.Read_V6_Printout_Detail("1", "STD", "SMITH, JOHN", "1950-02-02"))
+        Assert.Equal(Before, Open_On_History())
+    End Sub
+
+    ' The session's robot count goes to this month's STATS2 row (one row a month): a delete that
+    ' fails with its transaction rolled back adds no second row, an insert that fails keeps the row.
+    <Fact>
+    Public Sub Failed_Stats_Update_Keeps_One_Month_Row()
+        Start()
+        Main_Module.Update_Stats(2)
+        Exec(Main_Module.Common.Stats_DataBase, "CREATE TRIGGER FAIL BEFORE DELETE ON STATS2 BEGIN SELECT RAISE(ROLLBACK, 'disk I/O error'); END")
+        Main_Module.Update_Stats(3)
+        Exec(Main_Module.Common.Stats_DataBase, "DROP TRIGGER FAIL; CREATE TRIGGER FAIL BEFORE INSERT ON STATS2 BEGIN SELECT RAISE(ABORT, 'disk I/O error'); END")
+        Main_Module.Update_Stats(4)
+        Assert.Equal({"2"}, Test_DB.Query(Main_Module.Common.Stats_DataBase, "SELECT AUTO FROM STATS2"))
+    End Sub
+
     ' Job 5: the status log button of the selected pack opens View_Logs, listing that pack's
     ' YUY_LOG rows (here the robot's acknowledgement).
     <Fact>
@@ -181,5 +239,18 @@ Public Class Robot_Tests
         Assert.Equal(Ack, Cfg.Yuy_In_Loc)
         Assert.Equal(Drop, Cfg.Yuy_Ack_Loc)
         Assert.Equal(3, Cfg.PTL_Filled)
+    End Sub
+
+    ' A save whose last insert fails (here a constraint) keeps the stored folders.
+    <Fact>
+    Public Sub Failed_Preferences_Save_Keeps_The_Folders()
+        Start()
+        Exec(Main_Module.Common.Config_DataBase, "CREATE TRIGGER FAIL BEFORE INSERT ON LCL_CONFIG WHEN NEW.ITEM = 'YUY_ACK_LOC' BEGIN SELECT RAISE(ABORT, 'constraint failed'); END")
+        Dim P = Zentaza.My.MyProject.Forms.Preferences
+        P.Show()
+        P.LocationBox.Text = Ack
+        Assert.ThrowsAny(Of Exception)(Sub() P.Save_Config())
+        P.Close()
+        Assert.Equal({Drop, Ack}, Test_DB.Query(Main_Module.Common.Config_DataBase, "SELECT VALUECHAR FROM LCL_CONFIG WHERE ITEM IN ('YUY_IN_LOC', 'YUY_ACK_LOC') ORDER BY ITEM DESC"))
     End Sub
 End Class
