@@ -527,8 +527,6 @@ Repeat_Family_Search:
 
             Sc.Conn.Close()
             Catch
-                If Sc.Rdr IsNot Nothing AndAlso Not Sc.Rdr.IsClosed Then Sc.Rdr.Close()
-                Sc.Conn.Close()
                 Sc.Dispose()
                 Throw
             End Try

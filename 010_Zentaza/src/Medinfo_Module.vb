@@ -72,7 +72,6 @@ Module Medinfo_Module
       Try
       If Common.OpenConnection2(Conn1.Conn, Common.Drug_DataBase, True, True) Then
 
-         Try
          NDC_Rec = Common.Read_NDC(MedInfo.NDC_Code.Text)
          If NDC_Rec.Valid_Search Then
             Conn1.Cmd.CommandText = "UPDATE NDC SET "
@@ -91,9 +90,7 @@ Module Medinfo_Module
             Conn1.Cmd.Parameters.AddWithValue("@NDC_PREFIX", MedInfo.NDC_Code.Text.Substring(0, 9) & "%")
             Conn1.Cmd.ExecuteNonQuery()
          End If
-         Finally
          Conn1.Conn.Close()
-         End Try
       End If
       Finally
       Conn1.Dispose()

@@ -96,7 +96,6 @@ Module RxNav_Module
             Try
                 SQL.Cmd.ExecuteNonQuery()
             Catch
-                SQL.Conn.Close()
                 SQL.Dispose()
                 Throw
             End Try

@@ -384,17 +384,14 @@ Partial Module Patient_Info_Module
         Get_Button_Info = ""
         Try
             If Common.OpenConnection2(MyConnectors.Conn, Common.Manual_Interface_DataBase, True, True) Then
-                Try
-                    ' IDNO is an Integer, so the concatenated text can only contain digits and a sign.
-                    MyConnectors.Cmd.CommandText = " SELECT COUNT(*) FROM MED_GROUPING WHERE IDNO = " & IDNO.ToString
-                    If CInt(MyConnectors.Cmd.ExecuteScalar) > 0 Then Get_Button_Info = Get_Button_Info & "G"
-                    MyConnectors.Cmd.CommandText = " SELECT IFNULL(LENGTH(DAYCARE), 0) FROM PATIENT WHERE IDNO = " & IDNO.ToString
-                    If CInt(MyConnectors.Cmd.ExecuteScalar) > 0 Then Get_Button_Info = Get_Button_Info & "D"
-                    MyConnectors.Cmd.CommandText = " SELECT COUNT(*) FROM PATIENT_EXTRA WHERE IDNO = " & IDNO.ToString
-                    If CInt(MyConnectors.Cmd.ExecuteScalar) > 0 Then Get_Button_Info = Get_Button_Info & "E"
-                Finally
-                    MyConnectors.Conn.Close()
-                End Try
+                ' IDNO is an Integer, so the concatenated text can only contain digits and a sign.
+                MyConnectors.Cmd.CommandText = " SELECT COUNT(*) FROM MED_GROUPING WHERE IDNO = " & IDNO.ToString
+                If CInt(MyConnectors.Cmd.ExecuteScalar) > 0 Then Get_Button_Info = Get_Button_Info & "G"
+                MyConnectors.Cmd.CommandText = " SELECT IFNULL(LENGTH(DAYCARE), 0) FROM PATIENT WHERE IDNO = " & IDNO.ToString
+                If CInt(MyConnectors.Cmd.ExecuteScalar) > 0 Then Get_Button_Info = Get_Button_Info & "D"
+                MyConnectors.Cmd.CommandText = " SELECT COUNT(*) FROM PATIENT_EXTRA WHERE IDNO = " & IDNO.ToString
+                If CInt(MyConnectors.Cmd.ExecuteScalar) > 0 Then Get_Button_Info = Get_Button_Info & "E"
+                MyConnectors.Conn.Close()
             End If
         Finally
             ' Dispose runs whether or not the connection opened.

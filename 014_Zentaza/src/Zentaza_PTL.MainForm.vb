@@ -579,9 +579,9 @@ Partial Public Class Form1
 
         ' If the config database cannot be opened, both lists stay empty after the Clear calls
         ' above.
+        Try
         If Common.OpenConnection2(cSQLConnector.Conn, Common.Config_DataBase, True, True) Then
 
-            Try
             cSQLConnector.Cmd.CommandText = "SELECT VALUECHAR, VALUEINT FROM LCL_CONFIG WHERE ITEM = 'PTL_RACK_NDC'"
             cSQLConnector.Rdr = cSQLConnector.Cmd.ExecuteReader()
             While cSQLConnector.Rdr.Read() = True
@@ -657,12 +657,10 @@ Partial Public Class Form1
             cSQLConnector.Rdr.Close()
 
             cSQLConnector.Conn.Close()
-            Finally
-                If cSQLConnector.Rdr IsNot Nothing AndAlso Not cSQLConnector.Rdr.IsClosed Then cSQLConnector.Rdr.Close()
-                cSQLConnector.Conn.Close()
-            End Try
         End If
-        cSQLConnector.Dispose()
+        Finally
+            cSQLConnector.Dispose()
+        End Try
     End Sub
 
     Private Sub Port_Timer_Tick(sender As Object, e As EventArgs) Handles Port_Timer.Tick

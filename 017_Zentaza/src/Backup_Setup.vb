@@ -133,7 +133,6 @@ Public Class Backup_Setup
                     Common.Insert_Config_Log_Details(ID, Backup_Change_List, -1)
                 End If
             Finally
-                If SC_SQL.Conn IsNot Nothing Then SC_SQL.Conn.Close()
                 SC_SQL.Dispose()
             End Try
 

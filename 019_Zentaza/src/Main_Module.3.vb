@@ -445,12 +445,11 @@ Partial Module Main_Module
             ' Files without exactly three fields are neither applied nor deleted, so
             ' ReProcess_Acknowledgements meets them again.
             If Not FileConts Is Nothing AndAlso FileConts.Length = 3 Then
-                Dim Zentaza_Conn As SQL_Cls.SQL_Connectors = Nothing
+                Dim Zentaza_Conn As New SQL_Cls.SQL_Connectors(1)
                 Try
 
 
                     Dim Updated_Rows As Integer = 0
-                    Zentaza_Conn = New SQL_Cls.SQL_Connectors(1)
                     FileConts(2) = FileConts(2).Replace(vbLf, "")
                     Dim STATE As String = ""
                     ' Only LF is removed before matching. An unknown code logs an empty state but
@@ -489,9 +488,7 @@ Partial Module Main_Module
                     Common.Insert_Talvoria_Log(pUserProfile.Logon_User_Id, Pack_ID, FileConts(1), "Error Updating Status")
 
                 Finally
-                    If Zentaza_Conn IsNot Nothing Then
-                        Zentaza_Conn.Dispose()
-                    End If
+                    Zentaza_Conn.Dispose()
                 End Try
 
                 ' The file is deleted whether or not the update succeeded. If deletion fails, the
