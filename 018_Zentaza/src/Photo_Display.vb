@@ -147,8 +147,6 @@ Public Class Photo_Display
             SQL_Con.Conn.Close()
         End If
         Finally
-            If SQL_Con.Rdr IsNot Nothing AndAlso Not SQL_Con.Rdr.IsClosed Then SQL_Con.Rdr.Close()
-            SQL_Con.Conn.Close()
             SQL_Con.Dispose()
         End Try
         If Photo_No > 0 Then
@@ -165,27 +163,9 @@ Public Class Photo_Display
         End If
         Me.Focus()
     End Sub
+    ' The same decoding as Show_Photo.UnZip (4-byte length, then the gzip data).
     Public Shared Function UnZip(compressedText As String) As String
-        Try
-            Dim gZipBuffer() As Byte = Convert.FromBase64String(compressedText)
-            Using memoryStream As New MemoryStream()
-                Dim dataLength As Integer = BitConverter.ToInt32(gZipBuffer, 0)
-                memoryStream.Write(gZipBuffer, 4, gZipBuffer.Length - 4)
-                Dim buffer(dataLength - 1) As Byte
-                memoryStream.Position = 0
-                Using gZipStream As New GZipStream(memoryStream, CompressionMode.Decompress)
-                    Dim Total_Read As Integer = 0
-                    Dim Bytes_Read As Integer = 1
-                    While Total_Read < buffer.Length AndAlso Bytes_Read > 0
-                        Bytes_Read = gZipStream.Read(buffer, Total_Read, buffer.Length - Total_Read)
-                        Total_Read += Bytes_Read
-                    End While
-                End Using
-                Return Encoding.Unicode.GetString(buffer, 0, buffer.Length)
-            End Using
-        Catch ex As Exception
-            Return compressedText
-        End Try
+        Return Show_Photo.UnZip(compressedText)
     End Function
 
     Private Sub Take_Photo_Dialog_Load(sender As Object, e As EventArgs) Handles MyBase.Load
