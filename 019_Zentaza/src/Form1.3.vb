@@ -266,8 +266,6 @@ Partial Public Class Form1
             For i As Integer = 0 To Printable_Lines.Count - 1
                 If Printable_Lines(i).Trim.Length > 0 Then sw.WriteLine(Printable_Lines(i).ToString)
             Next
-            sw.Close()
-            sw.Dispose()
             End Using
 
             ' The pack is marked as sent only after the robot file is closed.
@@ -279,8 +277,6 @@ Partial Public Class Form1
                     For i As Integer = 0 To Printable_Lines.Count - 1
                         If Printable_Lines(i).Trim.Length > 0 Then sw_Temp.WriteLine(Printable_Lines(i).ToString)
                     Next
-                    sw_Temp.Close()
-                    sw_Temp.Dispose()
                     End Using
                 Catch ex As Exception
 
