@@ -2,13 +2,6 @@ Imports System.Data.SQLite
 Imports Common.SQL_Cls
 Partial Module DrugInfo_Module
 
-    Private Function Lookup_Item_Text(Value As Object) As String
-        If IsDBNull(Value) Then
-            Return ""
-        End If
-        Return CStr(Value)
-    End Function
-
     Private Sub Lookup_NDC_Click(sender As Object, e As EventArgs)
         Dim MED_CNT As Integer = 0
 
@@ -64,26 +57,26 @@ Partial Module DrugInfo_Module
                 Do While NDC_Conn.Rdr.Read
                     ' Combo text is NDC-name-description. The typed NDC is matched against the
                     ' start of this text below.
-                    DrugInfo.Med_Combo.Items.Add(Lookup_Item_Text(NDC_Conn.Rdr.Item(2)) & "-" & Lookup_Item_Text(NDC_Conn.Rdr.Item(0)) & "-" & Lookup_Item_Text(NDC_Conn.Rdr.Item(1)))
-                    DrugInfo_Module.Rx_Name.Add(Lookup_Item_Text(NDC_Conn.Rdr.Item(0)))
+                    DrugInfo.Med_Combo.Items.Add(NDC_Conn.Rdr.Item(2).ToString & "-" & NDC_Conn.Rdr.Item(0).ToString & "-" & NDC_Conn.Rdr.Item(1).ToString)
+                    DrugInfo_Module.Rx_Name.Add(NDC_Conn.Rdr.Item(0).ToString)
                     ' An empty description falls back to the drug name, so Rx_Description always
                     ' has an entry for the row.
-                    If Lookup_Item_Text(NDC_Conn.Rdr.Item(1)).Length > 0 Then
-                        DrugInfo_Module.Rx_Description.Add(Lookup_Item_Text(NDC_Conn.Rdr.Item(1)))
+                    If NDC_Conn.Rdr.Item(1).ToString.Length > 0 Then
+                        DrugInfo_Module.Rx_Description.Add(NDC_Conn.Rdr.Item(1).ToString)
                     Else
-                        DrugInfo_Module.Rx_Description.Add(Lookup_Item_Text(NDC_Conn.Rdr.Item(0)))
+                        DrugInfo_Module.Rx_Description.Add(NDC_Conn.Rdr.Item(0).ToString)
                     End If
-                    DrugInfo_Module.Rx_NDC.Add(Lookup_Item_Text(NDC_Conn.Rdr.Item(2)))
-                    DrugInfo_Module.Rx_Form.Add(Lookup_Item_Text(NDC_Conn.Rdr.Item(3)))
-                    DrugInfo_Module.RxBatch.Add(Lookup_Item_Text(NDC_Conn.Rdr.Item(4)))
-                    DrugInfo_Module.RxExpiry.Add(Lookup_Item_Text(NDC_Conn.Rdr.Item(5)))
-                    DrugInfo_Module.Rx_Side_Effects.Add(Lookup_Item_Text(NDC_Conn.Rdr.Item(6)))
-                    DrugInfo_Module.Rx_Mfg.Add(Lookup_Item_Text(NDC_Conn.Rdr.Item(7)))
-                    DrugInfo_Module.RX_Brand.Add(Lookup_Item_Text(NDC_Conn.Rdr.Item(8)))
-                    DrugInfo_Module.RxGeneric.Add(Lookup_Item_Text(NDC_Conn.Rdr.Item(9)))
-                    DrugInfo_Module.Rx_Spc_Process.Add(Lookup_Item_Text(NDC_Conn.Rdr.Item(10)))
-                    DrugInfo_Module.RX_Imprint.Add(Lookup_Item_Text(NDC_Conn.Rdr.Item(11)))
-                    DrugInfo_Module.RX_Caution.Add(Lookup_Item_Text(NDC_Conn.Rdr.Item(12)))
+                    DrugInfo_Module.Rx_NDC.Add(NDC_Conn.Rdr.Item(2).ToString)
+                    DrugInfo_Module.Rx_Form.Add(NDC_Conn.Rdr.Item(3).ToString)
+                    DrugInfo_Module.RxBatch.Add(NDC_Conn.Rdr.Item(4).ToString)
+                    DrugInfo_Module.RxExpiry.Add(NDC_Conn.Rdr.Item(5).ToString)
+                    DrugInfo_Module.Rx_Side_Effects.Add(NDC_Conn.Rdr.Item(6).ToString)
+                    DrugInfo_Module.Rx_Mfg.Add(NDC_Conn.Rdr.Item(7).ToString)
+                    DrugInfo_Module.RX_Brand.Add(NDC_Conn.Rdr.Item(8).ToString)
+                    DrugInfo_Module.RxGeneric.Add(NDC_Conn.Rdr.Item(9).ToString)
+                    DrugInfo_Module.Rx_Spc_Process.Add(NDC_Conn.Rdr.Item(10).ToString)
+                    DrugInfo_Module.RX_Imprint.Add(NDC_Conn.Rdr.Item(11).ToString)
+                    DrugInfo_Module.RX_Caution.Add(NDC_Conn.Rdr.Item(12).ToString)
 
                     MED_CNT += 1
                     DrugInfo.Choose_Button.Enabled = Can_Edit
@@ -155,26 +148,26 @@ Partial Module DrugInfo_Module
                 Do While Name_Conn.Rdr.Read
                     ' Trimming applies to the combo text only. The lists keep the values as
                     ' stored.
-                    DrugInfo.Med_Combo.Items.Add(Lookup_Item_Text(Name_Conn.Rdr.Item(1)).Trim & "-" & Lookup_Item_Text(Name_Conn.Rdr.Item(0)).Trim & "-" & Lookup_Item_Text(Name_Conn.Rdr.Item(2)).Trim)
-                    DrugInfo_Module.Rx_NDC.Add(Lookup_Item_Text(Name_Conn.Rdr.Item(1)))
-                    Rx_Form.Add(Lookup_Item_Text(Name_Conn.Rdr.Item(3)))
-                    RxBatch.Add(Lookup_Item_Text(Name_Conn.Rdr.Item(4)))
-                    RxExpiry.Add(Lookup_Item_Text(Name_Conn.Rdr.Item(5)))
-                    Rx_Side_Effects.Add(Lookup_Item_Text(Name_Conn.Rdr.Item(6)))
-                    Rx_Mfg.Add(Lookup_Item_Text(Name_Conn.Rdr.Item(7)))
-                    RX_Brand.Add(Lookup_Item_Text(Name_Conn.Rdr.Item(8)))
-                    RxGeneric.Add(Lookup_Item_Text(Name_Conn.Rdr.Item(9)))
-                    Rx_Spc_Process.Add(Lookup_Item_Text(Name_Conn.Rdr.Item(10)))
-                    RX_Imprint.Add(Lookup_Item_Text(Name_Conn.Rdr.Item(11)))
-                    RX_Caution.Add(Lookup_Item_Text(Name_Conn.Rdr.Item(12)))
+                    DrugInfo.Med_Combo.Items.Add(Name_Conn.Rdr.Item(1).ToString.Trim & "-" & Name_Conn.Rdr.Item(0).ToString.Trim & "-" & Name_Conn.Rdr.Item(2).ToString.Trim)
+                    DrugInfo_Module.Rx_NDC.Add(Name_Conn.Rdr.Item(1).ToString)
+                    Rx_Form.Add(Name_Conn.Rdr.Item(3).ToString)
+                    RxBatch.Add(Name_Conn.Rdr.Item(4).ToString)
+                    RxExpiry.Add(Name_Conn.Rdr.Item(5).ToString)
+                    Rx_Side_Effects.Add(Name_Conn.Rdr.Item(6).ToString)
+                    Rx_Mfg.Add(Name_Conn.Rdr.Item(7).ToString)
+                    RX_Brand.Add(Name_Conn.Rdr.Item(8).ToString)
+                    RxGeneric.Add(Name_Conn.Rdr.Item(9).ToString)
+                    Rx_Spc_Process.Add(Name_Conn.Rdr.Item(10).ToString)
+                    RX_Imprint.Add(Name_Conn.Rdr.Item(11).ToString)
+                    RX_Caution.Add(Name_Conn.Rdr.Item(12).ToString)
                     ' If adding the name or description throws, reading stops with the rows
                     ' gathered so far.
                     Try
-                        DrugInfo_Module.Rx_Name.Add(Lookup_Item_Text(Name_Conn.Rdr.Item(0)))
-                        If Lookup_Item_Text(Name_Conn.Rdr.Item(2)).Trim.Length = 0 Then
-                            DrugInfo_Module.Rx_Description.Add(Lookup_Item_Text(Name_Conn.Rdr.Item(0)))
+                        DrugInfo_Module.Rx_Name.Add(Name_Conn.Rdr.Item(0).ToString)
+                        If Name_Conn.Rdr.Item(2).ToString.Trim.Length = 0 Then
+                            DrugInfo_Module.Rx_Description.Add(Name_Conn.Rdr.Item(0).ToString)
                         Else
-                            DrugInfo_Module.Rx_Description.Add(Lookup_Item_Text(Name_Conn.Rdr.Item(2)))
+                            DrugInfo_Module.Rx_Description.Add(Name_Conn.Rdr.Item(2).ToString)
                         End If
                     Catch ex As Exception
                         MsgBox("Too Many Matches found.  List limited to 1000", vbExclamation, "Limit Reached")
