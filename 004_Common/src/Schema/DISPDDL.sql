@@ -1,5 +1,5 @@
--- DISPDDL: the table definitions the code creates every database from (SQL_Cls.35-37:
--- Validate_SQlite_Database, Create_SQLite_Table, ...). The build turns this text into
+-- DISPDDL: the table definitions the code creates every database from (SQL_Cls in
+-- SQL_Cls.SQLite_Schema.vb: Validate_SQlite_Database, Create_SQLite_Table, ...). The build turns this text into
 -- DISPDDL.DB3 with sqlite3 (Schema.targets). DDL_DEF rows: COL_WIDTH 0 gives a bare type with an
 -- unquoted COL_DEFAULT; any other width gives TYPE ( width ) with a quoted default. KEY 'PRI'
 -- columns form the primary key. MASTER_DRUG (downloaded by 011) is a data file: its table is defined
@@ -703,7 +703,8 @@ INSERT INTO D VALUES
 ('MASTER_DRUG','BRAND','ID','INTEGER',0,'0','PRI'),
 ('MASTER_DRUG','BRAND','BRAND_NAME','VARCHAR',100,'','');
 
--- The archive holds the same history tables (SQL_Cls.7 moves rows there, SQL_Cls.5 cleans it).
+-- The archive holds the same history tables (SQL_Cls.Move_History_To_Archive.vb moves rows
+-- there, SQL_Cls.Backup_And_Archive_Cleanup.vb cleans it).
 INSERT INTO D SELECT 'ZENTAZAARCH', TB_NAME, COL_NAME, COL_TYPE, COL_WIDTH, COL_DEFAULT, KEY FROM D
  WHERE DB_NAME = 'ZENTAZAHIST' AND TB_NAME IN ('HISTORY','HIST_DETAIL','HIST_FILEDATA','HIST_FILEDATA_ROOT','HIST_MEDS',
  'HIST_PRINTOUT','HIST_PTL_PHOTO','HIST_SERIAL','HIST_SOFTFILE','HIST_SOFTFILE_DETAIL','VFA_PAGES','VFA_BLISTER',
