@@ -416,7 +416,7 @@ Partial Public Class Non_SQL
         MedLine.RX_Prescriber = M_Line.PRESCRIBER
         MedLine.RX_Intake_Code = M_Line.INTAKE_Code
         MedLine.Rx_NDCNo = M_Line.NDC
-        MedLine.Refills = CStr(M_Line.REFILLS.ToString)
+        MedLine.Refills = M_Line.REFILLS.ToString
         MedLine.Copies = 1
         MedLine.Drug_Mfg = M_Line.MANUFACTURER
         MedLine.Brand_Name = M_Line.BRAND_NAME
@@ -433,7 +433,7 @@ Partial Public Class Non_SQL
         MedLine.Rx_EndDate = M_Line.END_DATE
         MedLine.Profile_Only = M_Line.PROFILE_ONLY
         MedLine.Treatment = M_Line.Treatment
-        MedLine.MI_MEDNO = CStr(M_Line.Med_No.ToString)
+        MedLine.MI_MEDNO = M_Line.Med_No.ToString
         MedLine.AM_HOA = ""
         MedLine.PM_HOA = ""
         MedLine.SP_HOA = ""

@@ -111,7 +111,7 @@ Partial Public Class SQL_Cls
                 Conn.SetPassword("")
                 Result = OpenConnection_Local_UnEncrypted(Conn, DB)
             Catch ex As SQLiteException
-                If ex.ErrorCode = 26 Then
+                If ex.ErrorCode = Not_A_Database Then
                     Try
                         If Conn.State = ConnectionState.Open Then
                             Conn.Close()

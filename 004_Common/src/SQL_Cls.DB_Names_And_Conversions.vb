@@ -157,8 +157,7 @@ bypass:
 			' Empty or blank hex writes no file and reports failure.
 			If SS_Type.Trim.Length > 0 Then
 				Try
-					Dim Patient_Ss As Byte() = Cmn_NonSQL.hexToByteArray(SS_Type)
-					File.WriteAllBytes(SpreadSheetPath, Patient_Ss)
+					File.WriteAllBytes(SpreadSheetPath, Cmn_NonSQL.hexToByteArray(SS_Type))
 				Catch ex As Exception
 					Open_SpreadSheet = False
 				End Try
@@ -178,23 +177,23 @@ bypass:
 		MySQL_Auth.Password = "YOUR_DB_PASSWORD"
 		MySQL_Auth.User = "Zentaza"
 
-		Dim Basic_Portal As String = Cmn_NonSQL.GetVirtualWorkstationId()
+		Dim Workstation_Id As String = Cmn_NonSQL.GetVirtualWorkstationId()
 
 		' Each workstation gets its own file names, so with an id of "3" this becomes
 		' "\DISPMANUAL3.TXT".
-		Non_SQL.DispManual = "\DISPMANUAL" & Basic_Portal & ".TXT"
-		Non_SQL.CfgPreview = "\CFGPREVIEW" & Basic_Portal & ".TXT"
-		Non_SQL.DispMVR = "\ZENTAZA_MVR" & Basic_Portal & ".TXT"
-		Non_SQL.DispMDC = "\ZENTAZA_MDC" & Basic_Portal & ".TXT"
-		Non_SQL.DispReprint = "\DSPREPRINT" & Basic_Portal & ".TXT"
-		Non_SQL.DispOrig = "\DSPORIG" & Basic_Portal & ".TXT"
-		Non_SQL.DispCalendar = "\DSPCALENDAR" & Basic_Portal & ".TXT"
-		Non_SQL.Preview_On = "\PREVIEW_ON" & Basic_Portal & ".TXT"
-		Non_SQL.Hdr2ndFile = "\HDR2FILE" & Basic_Portal & ".TXT"
-		Non_SQL.Disp_SNList = "\DISP_SNLIST" & Basic_Portal & ".TXT"
+		Non_SQL.DispManual = "\DISPMANUAL" & Workstation_Id & ".TXT"
+		Non_SQL.CfgPreview = "\CFGPREVIEW" & Workstation_Id & ".TXT"
+		Non_SQL.DispMVR = "\ZENTAZA_MVR" & Workstation_Id & ".TXT"
+		Non_SQL.DispMDC = "\ZENTAZA_MDC" & Workstation_Id & ".TXT"
+		Non_SQL.DispReprint = "\DSPREPRINT" & Workstation_Id & ".TXT"
+		Non_SQL.DispOrig = "\DSPORIG" & Workstation_Id & ".TXT"
+		Non_SQL.DispCalendar = "\DSPCALENDAR" & Workstation_Id & ".TXT"
+		Non_SQL.Preview_On = "\PREVIEW_ON" & Workstation_Id & ".TXT"
+		Non_SQL.Hdr2ndFile = "\HDR2FILE" & Workstation_Id & ".TXT"
+		Non_SQL.Disp_SNList = "\DISP_SNLIST" & Workstation_Id & ".TXT"
 
-		Non_SQL.Interface_Converted_File = "\PMS_Converted" & Basic_Portal & ".dat"								'Different user name for each printing station
-		Non_SQL.Zentaza_Std_File = "\Basic" & Basic_Portal & ".dat"								'Different user name for each printing station
+		Non_SQL.Interface_Converted_File = "\PMS_Converted" & Workstation_Id & ".dat"								'Different user name for each printing station
+		Non_SQL.Zentaza_Std_File = "\Basic" & Workstation_Id & ".dat"								'Different user name for each printing station
 
 		' Major version 10 and above switches to MySQL and loads its credentials. Lower versions
 		' keep the SQLite default.

@@ -178,7 +178,7 @@ Partial Public Class SQL_Cls
             Catch ex As System.Data.SQLite.SQLiteException
                 ' Return the error number of the exception so alert can take place on
                 ' main Verify_Patient screen
-                If ex.ErrorCode = 26 Then
+                If ex.ErrorCode = Not_A_Database Then
                     Try
                         SQL.Conn.Close()
                         SQL.Conn.SetPassword("")

@@ -196,7 +196,7 @@ XIT:
         ' compared as yyyy-MM-dd text, so only the calendar day matters.
         If Format(Cmn_NonSQL.Return_Date(PatientInfo.BIRTHDATE, #12/31/2099#), "yyyy-MM-dd") <> Format(Cmn_NonSQL.Return_Date(Old_Patient_Info.BIRTHDATE, #12/31/2099#), "yyyy-MM-dd") Then
             StrSql &= "BIRTHDATE = @BIRTHDATE,"
-            Params.Add(New SQLiteParameter("@BIRTHDATE", Format(PatientInfo.BIRTHDATE, "yyyy-MM-dd").ToString))
+            Params.Add(New SQLiteParameter("@BIRTHDATE", Format(PatientInfo.BIRTHDATE, "yyyy-MM-dd")))
             Num_Fields += 1
         End If
         If PatientInfo.ADRESS1.Trim <> Old_Patient_Info.ADRESS1 Then

@@ -175,9 +175,9 @@ Partial Public Class SQL_Cls
                                 ' for most columns and 2013-01-02 for START columns. A parsed
                                 ' result equal to it can then be recognised below as a failed
                                 ' conversion.
-                                Dim Not_Set_Dt As Date = CDate(#12/31/2099#).AddDays(-1)
+                                Dim Not_Set_Dt As Date = Not_Set_End_Date.AddDays(-1)
                                 If DDL_List(ln).Col_Name.Contains("START") Then
-                                    Not_Set_Dt = CDate(#1/1/2013#).AddDays(1)
+                                    Not_Set_Dt = Not_Set_Start_Date.AddDays(1)
                                 End If
                                 If Rdr.Item(tmpint).ToString.Length = 0 Then
                                     If IsDate(DDL_List(ln).Col_Default) Then
@@ -197,7 +197,7 @@ Partial Public Class SQL_Cls
 
                                 ' A literal "NOT SET" is expected to produce the fallback date, so
                                 ' it is not logged as an error.
-                                If Cmn_NonSQL.Return_Date(tmpstr3, CDate(#12/31/2099#)) = Not_Set_Dt And Not Rdr.Item(tmpint).ToString.ToUpper = "NOT SET" Then
+                                If Cmn_NonSQL.Return_Date(tmpstr3, #12/31/2099#) = Not_Set_Dt And Not Rdr.Item(tmpint).ToString.ToUpper = "NOT SET" Then
                                     ErrLst.Add("Value cannot be converted to DATETIME for " & Tb_Name & "." & DDL_List(ln).Col_Name & ", Value = " & Rdr.Item(tmpint).ToString)
                                 End If
                             Catch ex As Exception
@@ -303,9 +303,9 @@ Partial Public Class SQL_Cls
                             End If
                         Else
                             Try
-                                Dim Not_Set_Dt As Date = CDate(#12/31/2099#).AddDays(-1)
+                                Dim Not_Set_Dt As Date = Not_Set_End_Date.AddDays(-1)
                                 If DDL_List(ln).Col_Name.Contains("START") Then
-                                    Not_Set_Dt = CDate(#1/1/2013#).AddDays(1)
+                                    Not_Set_Dt = Not_Set_Start_Date.AddDays(1)
                                 End If
 
                                 If Rdr.Item(tmpint).ToString.Length = 0 Then
@@ -316,7 +316,7 @@ Partial Public Class SQL_Cls
                                     Else
                                         ' Unlike Build_Insert_Stmt, a blank value whose default is
                                         ' neither a date nor CURRENT falls back to 2013-01-01.
-                                        tmpstr3 = Format(Cmn_NonSQL.Return_Date(Rdr.Item(tmpint).ToString, CDate(#1/1/2013#)), "yyyy-MM-dd HH:mm:ss")
+                                        tmpstr3 = Format(Cmn_NonSQL.Return_Date(Rdr.Item(tmpint).ToString, #1/1/2013#), "yyyy-MM-dd HH:mm:ss")
                                     End If
 
 

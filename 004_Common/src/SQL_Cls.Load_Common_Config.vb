@@ -95,19 +95,19 @@ Partial Public Class SQL_Cls
                         Case "BACKUP PILL PHOTOS"
                             Config.Backup_Pill_Photos = CBool(ValueCharStr)
                         Case "BACKUP IN PROGRESS"
-                            Config.Backup_In_Progress = CStr(ValueCharStr)
+                            Config.Backup_In_Progress = ValueCharStr
                         Case "ICON AM"
-                            Config.Icon_AM = CStr(ValueCharStr)
+                            Config.Icon_AM = ValueCharStr
                         Case "ICON PM"
-                            Config.Icon_PM = CStr(ValueCharStr)
+                            Config.Icon_PM = ValueCharStr
                         Case "ICON SP"
-                            Config.Icon_SP = CStr(ValueCharStr)
+                            Config.Icon_SP = ValueCharStr
                         Case "ICON HS"
-                            Config.Icon_HS = CStr(ValueCharStr)
+                            Config.Icon_HS = ValueCharStr
                         Case "ICON PRN"
-                            Config.Icon_PRN = CStr(ValueCharStr)
+                            Config.Icon_PRN = ValueCharStr
                         Case "MAX VERSION"
-                            Config.MAX_Version = CStr(ValueCharStr)
+                            Config.MAX_Version = ValueCharStr
                         Case "MAN INT SYNCHRO"
                             Config.Man_Int_Main_Synchro = CBool(ValueCharStr)
                         Case "PHARMASERV DUPLICATES"
@@ -294,7 +294,7 @@ Partial Public Class SQL_Cls
                         Case "PILL_PHOTOS_WEBCAM"
                             Config.Photos_WebCam = CBool(ValueCharStr)
                         Case "MULTIUSER"
-                            Config.Multi_User = CStr(ValueCharStr)
+                            Config.Multi_User = ValueCharStr
                         Case "COLOR SET"
                             Dim Color_Set_Rec As Non_SQL.Color_Set_Struc
                             Dim ColorSet As String()
@@ -321,7 +321,7 @@ Partial Public Class SQL_Cls
                         Case "SERVER MEMORY"
                             Config.Server_Memory = ValueIntInt
                         Case "DB_INFO"
-                            Config.DB_Info = CStr(ValueCharStr)
+                            Config.DB_Info = ValueCharStr
                         Case "ALERT DRUG DB"
                             Config.Alert_Drug_DB = ValueIntInt
                         Case "ALERT PILL PHOTOS"
@@ -486,19 +486,19 @@ Partial Public Class SQL_Cls
                     Facility_Rec.Fac_No = ValueIntInt
                     Select Case ItemStr
                         Case "FAC ID"
-                            Facility_Rec.Facility_ID = CStr(ValueCharStr)
+                            Facility_Rec.Facility_ID = ValueCharStr
                         Case "FAC NAME"
-                            Facility_Rec.Facility_name = CStr(ValueCharStr)
+                            Facility_Rec.Facility_name = ValueCharStr
                         Case "FAC ADR1"
-                            Facility_Rec.Facility_Adr1 = CStr(ValueCharStr)
+                            Facility_Rec.Facility_Adr1 = ValueCharStr
                         Case "FAC ADR2"
-                            Facility_Rec.Facility_Adr2 = CStr(ValueCharStr)
+                            Facility_Rec.Facility_Adr2 = ValueCharStr
                         Case "FAC CITY"
-                            Facility_Rec.Facility_City = CStr(ValueCharStr)
+                            Facility_Rec.Facility_City = ValueCharStr
                         Case "FAC STATE"
-                            Facility_Rec.Facility_State = CStr(ValueCharStr)
+                            Facility_Rec.Facility_State = ValueCharStr
                         Case "FAC ZIP"
-                            Facility_Rec.Facility_Zip = CStr(ValueCharStr)
+                            Facility_Rec.Facility_Zip = ValueCharStr
                         Case "FAC PHONE"
                             Facility_Rec.Facility_Phone = Cmn_NonSQL.Format_Phone(ValueCharStr)
                         Case "FAC INTAKE"
@@ -566,43 +566,43 @@ Partial Public Class SQL_Cls
                     Intake_Times_Rec.Item_List.Add(ItemStr)
                     Select Case ItemStr
                         Case "AM SHORT"
-                            Intake_Times_Rec.AM_Short_Desc = CStr(ValueCharStr)
+                            Intake_Times_Rec.AM_Short_Desc = ValueCharStr
                         Case "INT COLOR SET"
-                            Intake_Times_Rec.Int_Color_Set = CStr(ValueCharStr)
+                            Intake_Times_Rec.Int_Color_Set = ValueCharStr
                         Case "INT DEFAULT"
                             Intake_Times_Rec.Defaut = (ValueCharStr.ToUpper = "TRUE")
                         Case "AM LONG"
-                            Intake_Times_Rec.AM_Long_Desc = CStr(ValueCharStr)
+                            Intake_Times_Rec.AM_Long_Desc = ValueCharStr
                         Case "AM CUSTOM"
-                            Intake_Times_Rec.AM_Custom_Desc = CStr(ValueCharStr)
+                            Intake_Times_Rec.AM_Custom_Desc = ValueCharStr
                         Case "AM CUSTOM SHORT"
-                            Intake_Times_Rec.AM_Custom_Shrt_Desc = CStr(ValueCharStr)
+                            Intake_Times_Rec.AM_Custom_Shrt_Desc = ValueCharStr
                         Case "PM SHORT"
-                            Intake_Times_Rec.PM_Short_Desc = CStr(ValueCharStr)
+                            Intake_Times_Rec.PM_Short_Desc = ValueCharStr
                         Case "PM LONG"
-                            Intake_Times_Rec.PM_Long_Desc = CStr(ValueCharStr)
+                            Intake_Times_Rec.PM_Long_Desc = ValueCharStr
                         Case "PM CUSTOM"
-                            Intake_Times_Rec.PM_Custom_Desc = CStr(ValueCharStr)
+                            Intake_Times_Rec.PM_Custom_Desc = ValueCharStr
                         Case "PM CUSTOM SHORT"
-                            Intake_Times_Rec.PM_Custom_Shrt_Desc = CStr(ValueCharStr)
+                            Intake_Times_Rec.PM_Custom_Shrt_Desc = ValueCharStr
                         Case "SP SHORT"
-                            Intake_Times_Rec.SP_Short_Desc = CStr(ValueCharStr)
+                            Intake_Times_Rec.SP_Short_Desc = ValueCharStr
                         Case "SP LONG"
-                            Intake_Times_Rec.SP_Long_Desc = CStr(ValueCharStr)
+                            Intake_Times_Rec.SP_Long_Desc = ValueCharStr
                         Case "SP CUSTOM"
-                            Intake_Times_Rec.SP_Custom_Desc = CStr(ValueCharStr)
+                            Intake_Times_Rec.SP_Custom_Desc = ValueCharStr
                         Case "SP CUSTOM SHORT"
-                            Intake_Times_Rec.SP_Custom_Shrt_Desc = CStr(ValueCharStr)
+                            Intake_Times_Rec.SP_Custom_Shrt_Desc = ValueCharStr
                         Case "HS SHORT"
-                            Intake_Times_Rec.HS_Short_Desc = CStr(ValueCharStr)
+                            Intake_Times_Rec.HS_Short_Desc = ValueCharStr
                         Case "HS LONG"
-                            Intake_Times_Rec.HS_Long_Desc = CStr(ValueCharStr)
+                            Intake_Times_Rec.HS_Long_Desc = ValueCharStr
                         Case "HS CUSTOM"
-                            Intake_Times_Rec.HS_Custom_Desc = CStr(ValueCharStr)
+                            Intake_Times_Rec.HS_Custom_Desc = ValueCharStr
                         Case "HS CUSTOM SHORT"
-                            Intake_Times_Rec.HS_Custom_Shrt_Desc = CStr(ValueCharStr)
+                            Intake_Times_Rec.HS_Custom_Shrt_Desc = ValueCharStr
                         Case "INTAKE NAME"
-                            Intake_Times_Rec.Int_Name = CStr(ValueCharStr)
+                            Intake_Times_Rec.Int_Name = ValueCharStr
                         Case "AM START"
                             Try
                                 If ValueCharStr.Contains("-") Then
@@ -714,7 +714,7 @@ Partial Public Class SQL_Cls
                     Prescriber_Rec.Item_List.Add(ItemStr)
                     Select Case ItemStr
                         Case "PRESC ID"
-                            Prescriber_Rec.Presc_ID = CInt(ValueIntInt)
+                            Prescriber_Rec.Presc_ID = ValueIntInt
                         Case "PRESC FIRSTNAME"
                             Prescriber_Rec.Prescriber_FirstName = ValueCharStr
                         Case "PRESC LASTNAME"
@@ -797,7 +797,7 @@ Skip_Sort:
                 While MySQL.Rdr.Read
                     SIGS_Count += 1
                     SIG_Rec.SIG = MySQL.Rdr.Item(0).ToString
-                    SIG_Rec.SIG_No = CInt(SIGS_Count)
+                    SIG_Rec.SIG_No = SIGS_Count
                     SIG_Rec.Texte = CStr(MySQL.Rdr.Item(1))
                     Config.SIGS.Add(SIG_Rec)
                 End While
@@ -844,7 +844,7 @@ Skip_Sort:
                     Config.Item_List.Add(ItemStr)
                     Select Case ItemStr
                         Case "INSTALL_INFO"
-                            Config.Installation_Info = CStr(ValueCharStr)
+                            Config.Installation_Info = ValueCharStr
                         Case "LOGOFILE"
                             ' The logo from the shared database takes priority. The local value is
                             ' used only when the shared one is blank.
@@ -852,17 +852,17 @@ Skip_Sort:
                                 Config.LogoFileName = ValueCharStr
                             End If
                         Case "PATCHES INFO"
-                            Config.Patches_Info = CStr(ValueCharStr)
+                            Config.Patches_Info = ValueCharStr
                         Case "LAST INSTALLATION INFO"
-                            Config.Last_Installation_Info = Cmn_NonSQL.Return_Date(CStr(ValueCharStr))
+                            Config.Last_Installation_Info = Cmn_NonSQL.Return_Date(ValueCharStr)
                         Case "MACHINE GUID"
-                            Config.Machine_GUID = CStr(ValueCharStr)
+                            Config.Machine_GUID = ValueCharStr
                         Case "DEBUG ACTIVE"
                             Config.Debug_Active = CBool(ValueCharStr)
                         Case "STATIC WS_ID"
-                            Config.Static_Machine_GUID = CStr(ValueCharStr)
+                            Config.Static_Machine_GUID = ValueCharStr
                         Case "PHOTO DIR"
-                            Config.Patient_Photo_Dir = CStr(ValueCharStr)
+                            Config.Patient_Photo_Dir = ValueCharStr
                         Case "EXTRACTFILE"
                             Config.ExtractFileName = ValueCharStr
                         Case "EXTRACT MANUAL PICK"
@@ -890,7 +890,7 @@ Skip_Sort:
                                 Config.Prt_Preview = ValueIntInt
                             End If
                         Case "COMM METHOD"
-                            Config.Comm_Method = CStr(ValueCharStr)
+                            Config.Comm_Method = ValueCharStr
                             ' Short or older codes are normalised: "W" and "WG" become "WG1", "WP"
                             ' becomes "WP1", "S" becomes "SOC", and any unknown code becomes "N"
                             ' with a blank URL. Set_Web_Server_URL runs after this mapping, so it
@@ -928,7 +928,7 @@ Skip_Sort:
                         Case "NO PING"
                             Config.No_Ping = CBool(ValueCharStr)
                         Case "COMM DISABLED"
-                            Config.Comm_Method_Disabled = CStr(ValueCharStr)
+                            Config.Comm_Method_Disabled = ValueCharStr
                             ' Rows are sorted by item within a CONFIG_NO, so "COMM DISABLED" is
                             ' read before "COMM METHOD" of the same CONFIG_NO. A method read there
                             ' replaces the "N" set here.
@@ -937,9 +937,9 @@ Skip_Sort:
                                 Config.Comm_Method = "N"
                             End If
                         Case "VERSION"
-                            Config.Version = CStr(ValueCharStr)
+                            Config.Version = ValueCharStr
                         Case "NEW_VERSION"
-                            Config.New_Version = CStr(ValueCharStr)
+                            Config.New_Version = ValueCharStr
                         Case "INSTALL UPDATE"
                             Config.Can_Install_Update = CBool(ValueCharStr)
                         Case "PTL_QTY_COLOR"
@@ -967,17 +967,16 @@ Skip_Sort:
                                 ' The value has the form "x|y|width|height", for example
                                 ' "10|20|640|480". Text that is not numeric throws and ends the
                                 ' local loop.
-                                Dim Rect As Rectangle = New Rectangle(CInt(LocInfo(0)), CInt(LocInfo(1)), CInt(LocInfo(2)), CInt(LocInfo(3)))
-                                Config.Camera_Calibration = Rect
+                                Config.Camera_Calibration = New Rectangle(CInt(LocInfo(0)), CInt(LocInfo(1)), CInt(LocInfo(2)), CInt(LocInfo(3)))
                             End If
                         Case "CAMERA_GUID"
-                            Config.Camera_GUID = CStr(ValueCharStr)
+                            Config.Camera_GUID = ValueCharStr
                         Case "CAMERA_RESOLUTION"
                             Config.Camera_Resolution = ValueIntInt
                         Case "YUY_SORT"
-                            Config.Yuy_Sort = CStr(ValueCharStr)
+                            Config.Yuy_Sort = ValueCharStr
                         Case "YUY_SORT_ORDER"
-                            Config.Yuy_Sort_Order = CStr(ValueCharStr)
+                            Config.Yuy_Sort_Order = ValueCharStr
                         Case "PTL_PHOTO"
                             Config.PTL_Photo = CByte(ValueIntInt)
                         Case "PTL_PHOTO_PACK"
@@ -985,13 +984,13 @@ Skip_Sort:
                         Case "PTL_NDC_LEVEL"
                             Config.PTL_NDC_Level = ValueIntInt '1 NDC; 2 NDC + SEQ; 3 NDC + SEQ + FILL#*
                         Case "PTL_COLOR_USE"
-                            Config.PTL_Color_Use = CStr(ValueCharStr)
+                            Config.PTL_Color_Use = ValueCharStr
                         Case "PTL_NDC_CHK"
                             Config.PTL_NDC_Chk = CBool(ValueCharStr)
                         Case "PTL_SORT"
-                            Config.PTL_Sort = CStr(ValueCharStr) '0 = SORTED; 1 = NOTHING FILLED FROM FRONT
+                            Config.PTL_Sort = ValueCharStr '0 = SORTED; 1 = NOTHING FILLED FROM FRONT
                         Case "PTL_SORT_ORDER"
-                            Config.PTL_Sort_Order = CStr(ValueCharStr) 'NDC (Top ot Bottom) SEQ (Right to Left)
+                            Config.PTL_Sort_Order = ValueCharStr 'NDC (Top ot Bottom) SEQ (Right to Left)
                         Case "PTL_FILLED"
                             Config.PTL_Filled = ValueIntInt
                         ' These obsolete items are accepted without effect, so they do not end up
@@ -1000,11 +999,11 @@ Skip_Sort:
                         Case "PTL_RACK_NDC" 'Remove as of Version 6.2 And Up
                         Case "PTL_PUMPSPEED_NDC" 'Remove as of Version 6.2 And Up
                         Case "YUY_IN_LOC"
-                            Config.Yuy_In_Loc = CStr(ValueCharStr)
+                            Config.Yuy_In_Loc = ValueCharStr
                         Case "YUY_ACK_LOC"
-                            Config.Yuy_Ack_Loc = CStr(ValueCharStr)
+                            Config.Yuy_Ack_Loc = ValueCharStr
                         Case "VFA_COLOR_USE"
-                            Config.Visual_Filler_Color_Use = CStr(ValueCharStr)
+                            Config.Visual_Filler_Color_Use = ValueCharStr
                         Case "VFA_NDC_CHK"
                             Config.Visual_Filler_NDC_Chk = CBool(ValueCharStr)
                         Case "VFA_QTY_COLOR"
@@ -1038,15 +1037,15 @@ Skip_Sort:
                             ' applied to Config.Printer_List.
                             Prt_Offsets = New Non_SQL.Printer_OffSets_Struc
                             Prt_Offsets = Reset_Printer_Offsets()
-                            Prt_Offsets.PrinterName = CStr(ValueCharStr)
-                            Prt_Offsets.Printer_No = CInt(ValueIntInt)
+                            Prt_Offsets.PrinterName = ValueCharStr
+                            Prt_Offsets.Printer_No = ValueIntInt
                             Config.Printer_List.Add(Prt_Offsets)
                         Case "OFFSETRIGHT", "OFFSETDOWN", "STARTPOS32", "OFFSETDOWN32", "OFFSETRIGHT32", "STARTPOS28", "MAR_OFFSET", "MAR OFFSET RIGHT", "COLORTRAY", "PRNTRAY", "PLAIN TRAY", "YELLOW BLUE TRAY", "8-DAY WHITE TRAY", "8-DAY YELLOW TRAY", "8-DAY ORANGE TRAY", "8-DAY BLUE TRAY", "8-DAY COLOR TRAY", "8-DAY YB TRAY", "ADD COLOR 28", "ADD COLOR 32", "ADD WHITE 28", "ADD WHITE 32", "ADD YB 28", "ADD YB 32", "ADD ORANGE 32", "ADD YELLOW 32", "ADD BLUE 32"
                             Assign_Value_to_Printer_Settings(Config.Printer_List, ItemStr, ValueIntInt, ValueCharStr)
                         Case "DATA REMINDER"
-                            Config.Data_Reminder = Cmn_NonSQL.Return_Date(CStr(ValueCharStr))
+                            Config.Data_Reminder = Cmn_NonSQL.Return_Date(ValueCharStr)
                         Case "LAST PRINTER USED"
-                            Config.Last_Printer_Used = CStr(ValueCharStr)
+                            Config.Last_Printer_Used = ValueCharStr
                         Case Else
                             Config.NotFound_LocalItem_List.Add(ItemStr)
                     End Select
@@ -1082,11 +1081,11 @@ Skip_Sort:
             Config.Interface_Network = True
         Else
             Try
-                Dim Dummy As String()
-                Dummy = Split(Config.ExtractFileName, ":")
-                If Dummy.Length > 1 Then
-                    If Dummy(0).Trim.Length = 1 Then
-                        Dim DrvInfo As New IO.DriveInfo(Dummy(0))
+                Dim Path_Parts As String()
+                Path_Parts = Split(Config.ExtractFileName, ":")
+                If Path_Parts.Length > 1 Then
+                    If Path_Parts(0).Trim.Length = 1 Then
+                        Dim DrvInfo As New IO.DriveInfo(Path_Parts(0))
                         If DrvInfo.DriveType = IO.DriveType.Network Then
                             Config.Interface_Network = True
                         End If

@@ -119,7 +119,6 @@ Partial Public Class SQL_Cls
                                 ' SQL2 runs its own command so medications can be read while
                                 ' SQL.Rdr is still positioned on the current pack row.
                                 SQL2.Rdr = SQL2.Cmd.ExecuteReader
-                                Dim s2 As String = SQL2.Cmd.CommandText
                                 Dim enr As String
                                 Do While SQL2.Rdr.Read
                                     enr = "DM|"
@@ -284,7 +283,6 @@ Partial Public Class SQL_Cls
                                 SQL2.Cmd.Parameters.Clear()
                                 SQL2.Cmd.Parameters.AddWithValue("@FileName", liste.Item(x).File)
                                 SQL2.Rdr = SQL2.Cmd.ExecuteReader
-                                Dim s2 As String = SQL2.Cmd.CommandText
                                 Dim enr As String
                                 Do While SQL2.Rdr.Read
                                     enr = "DM|"

@@ -251,13 +251,13 @@ Close_Table1:
             ' From application version 10, LOCKED joins the patient grid at position 0 unless a
             ' stored row already has it. The renumbering below then moves it to its index.
             If My.Application.Info.Version.Major >= 10 Then
-                Dim I1 As Boolean = False
+                Dim Locked_Found As Boolean = False
                 For Z = 0 To Load_Manual_Config.Man_Int_Main.Count - 1
                     If Load_Manual_Config.Man_Int_Main.Item(Z).Colname = "LOCKED" Then
-                        I1 = True
+                        Locked_Found = True
                     End If
                 Next
-                If I1 = False Then
+                If Locked_Found = False Then
                     Row1.Colname = "LOCKED"
                     Row1.Col_loc = 0
                     Refresh_Man_Config(Load_Manual_Config.Man_Int_Main, Row1)

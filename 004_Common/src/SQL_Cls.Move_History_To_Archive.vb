@@ -55,9 +55,9 @@ Partial Public Class SQL_Cls
 
         Dim i As Integer
 
-        Dim xxr As Non_SQL.Common_Config_Struc
+        Dim Common_Cfg As Non_SQL.Common_Config_Struc
 
-        Exec_Load_Common_Config(xxr, PortNo)
+        Exec_Load_Common_Config(Common_Cfg, PortNo)
         Convert_History_PRT_To_No(-1)
 
         RaiseEvent SplashBox_Progress(Start_PCT, "Calculating Nb Rows to Archive on Port " + PortNo.ToString)

@@ -106,7 +106,7 @@ Partial Public Class SQL_Cls
             Catch ex As SQLiteException
                 ' SQLite error 26 means the file is not a readable database. It is opened again
                 ' with the password and then decrypted, so later plain opens succeed.
-                If ex.ErrorCode = 26 Then
+                If ex.ErrorCode = Not_A_Database Then
                     Try
                         Cmd.Dispose()
                         Conn.Close()
