@@ -79,29 +79,29 @@ Partial Module Main_Module
             ' Every selected column must be non-NULL, because CStr and CInt throw on DBNull.
             SQL.Cmd.CommandText = "SELECT ITEM, VALUEINT, VALUECHAR, CONFIG_NO, KEEP FROM REPORTING WHERE ITEM LIKE '%AUTOMATIC%'"
             SQL.Rdr = SQL.Cmd.ExecuteReader
-            Dim Tmp As Orig_Preview_Values_Struc
+            Dim Orig_Value As Orig_Preview_Values_Struc
             While (SQL.Rdr.Read())
-                Tmp.Table = "REPORTING"
-                Tmp.Engine = "STD"
-                Tmp.ITEM = CStr(SQL.Rdr(0))
-                Tmp.ValueInt = CInt(SQL.Rdr(1))
-                Tmp.ValueChar = CStr(SQL.Rdr(2))
-                Tmp.Config_No = CInt(SQL.Rdr(3))
-                Tmp.KEEP = CStr(SQL.Rdr(4))
-                OutPut.Add(Tmp)
+                Orig_Value.Table = "REPORTING"
+                Orig_Value.Engine = "STD"
+                Orig_Value.ITEM = CStr(SQL.Rdr(0))
+                Orig_Value.ValueInt = CInt(SQL.Rdr(1))
+                Orig_Value.ValueChar = CStr(SQL.Rdr(2))
+                Orig_Value.Config_No = CInt(SQL.Rdr(3))
+                Orig_Value.KEEP = CStr(SQL.Rdr(4))
+                OutPut.Add(Orig_Value)
             End While
             SQL.Rdr.Close()
             SQL.Cmd.CommandText = "SELECT ITEM, VALUEINT, VALUECHAR, CONFIG_NO, KEEP FROM CONFIG WHERE ITEM = 'ERROR VIEW MODE'"
             SQL.Rdr = SQL.Cmd.ExecuteReader
             While (SQL.Rdr.Read())
-                Tmp.Table = "CONFIG"
-                Tmp.Engine = "STD"
-                Tmp.ITEM = CStr(SQL.Rdr(0))
-                Tmp.ValueInt = CInt(SQL.Rdr(1))
-                Tmp.ValueChar = CStr(SQL.Rdr(2))
-                Tmp.Config_No = CInt(SQL.Rdr(3))
-                Tmp.KEEP = CStr(SQL.Rdr(4))
-                OutPut.Add(Tmp)
+                Orig_Value.Table = "CONFIG"
+                Orig_Value.Engine = "STD"
+                Orig_Value.ITEM = CStr(SQL.Rdr(0))
+                Orig_Value.ValueInt = CInt(SQL.Rdr(1))
+                Orig_Value.ValueChar = CStr(SQL.Rdr(2))
+                Orig_Value.Config_No = CInt(SQL.Rdr(3))
+                Orig_Value.KEEP = CStr(SQL.Rdr(4))
+                OutPut.Add(Orig_Value)
             End While
             SQL.Rdr.Close()
             ' This UPDATE changes matching rows under every CONFIG_NO, and restore puts each one
@@ -117,31 +117,31 @@ Partial Module Main_Module
         If Common.OpenConnection2(Lite.Conn, Common.Config_DataBase, True, True) Then
             Lite.Cmd.CommandText = "SELECT ITEM, VALUEINT, VALUECHAR, KEEP FROM LCL_CONFIG WHERE ITEM = 'SHOWPRTSEL'"
             Lite.Rdr = Lite.Cmd.ExecuteReader
-            Dim Tmp As Orig_Preview_Values_Struc
+            Dim Orig_Value As Orig_Preview_Values_Struc
             While (Lite.Rdr.Read())
-                Tmp.Table = "LCL_CONFIG"
-                Tmp.Engine = "SQLITE"
-                Tmp.ITEM = CStr(Lite.Rdr(0))
-                Tmp.ValueInt = CInt(Lite.Rdr(1))
-                Tmp.ValueChar = CStr(Lite.Rdr(2))
+                Orig_Value.Table = "LCL_CONFIG"
+                Orig_Value.Engine = "SQLITE"
+                Orig_Value.ITEM = CStr(Lite.Rdr(0))
+                Orig_Value.ValueInt = CInt(Lite.Rdr(1))
+                Orig_Value.ValueChar = CStr(Lite.Rdr(2))
                 ' LCL_CONFIG has no CONFIG_NO column, so -1 tells Restore_Original_Config to leave
                 ' out that filter.
-                Tmp.Config_No = -1
-                Tmp.KEEP = CStr(Lite.Rdr(3))
-                OutPut.Add(Tmp)
+                Orig_Value.Config_No = -1
+                Orig_Value.KEEP = CStr(Lite.Rdr(3))
+                OutPut.Add(Orig_Value)
             End While
             Lite.Rdr.Close()
             Lite.Cmd.CommandText = "SELECT ITEM, VALUEINT, VALUECHAR, KEEP FROM LCL_CONFIG WHERE ITEM = 'PRT PREVIEW'"
             Lite.Rdr = Lite.Cmd.ExecuteReader
             While (Lite.Rdr.Read())
-                Tmp.Table = "LCL_CONFIG"
-                Tmp.Engine = "SQLITE"
-                Tmp.ITEM = CStr(Lite.Rdr(0))
-                Tmp.ValueInt = CInt(Lite.Rdr(1))
-                Tmp.ValueChar = CStr(Lite.Rdr(2))
-                Tmp.Config_No = -1
-                Tmp.KEEP = CStr(Lite.Rdr(3))
-                OutPut.Add(Tmp)
+                Orig_Value.Table = "LCL_CONFIG"
+                Orig_Value.Engine = "SQLITE"
+                Orig_Value.ITEM = CStr(Lite.Rdr(0))
+                Orig_Value.ValueInt = CInt(Lite.Rdr(1))
+                Orig_Value.ValueChar = CStr(Lite.Rdr(2))
+                Orig_Value.Config_No = -1
+                Orig_Value.KEEP = CStr(Lite.Rdr(3))
+                OutPut.Add(Orig_Value)
             End While
             Lite.Rdr.Close()
             Lite.Cmd.CommandText = "UPDATE LCL_CONFIG SET VALUECHAR = 'False' WHERE ITEM = 'SHOWPRTSEL'"
@@ -222,7 +222,7 @@ Partial Module Main_Module
     ''' </summary>
     Private Sub PRN_Med_Sheet_Cols_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs)
 
-        Dim Tmp As Integer = 0
+        Dim Total_Width As Integer = 0
         Not_Ok_Msg = ""
         ' The last grid row is left out of the total.
         For x = 0 To Form1.PRN_Med_Sheet_Cols.RowCount - 2
@@ -232,7 +232,7 @@ Partial Module Main_Module
                 Not_Ok_Msg = "All Width Fields must be Numeric Values"
             Else
                 ' CInt rounds half to even, so "12.5" adds 12.
-                Tmp = Tmp + CInt(Form1.PRN_Med_Sheet_Cols.Rows(x).Cells(1).Value)
+                Total_Width = Total_Width + CInt(Form1.PRN_Med_Sheet_Cols.Rows(x).Cells(1).Value)
             End If
         Next
 
@@ -243,7 +243,7 @@ Partial Module Main_Module
         End If
 
         Form1.Why_OK_Not_Enabled.Visible = False
-        Form1.PRN_Sheet_Wdth.Text = "Total Report Width : " & Tmp.ToString
+        Form1.PRN_Sheet_Wdth.Text = "Total Report Width : " & Total_Width.ToString
         PRN_Med_Sheet_Cols_Changed = True
 
     End Sub
@@ -291,17 +291,17 @@ Partial Module Main_Module
         End If
 
         'Calculate Report Width
-        Dim Tmp As Integer = 0
+        Dim Total_Width As Integer = 0
         ' Width cells that cannot convert are skipped rather than failing. Example: 100, empty and
         ' 50 give 150.
         For x = 0 To Form1.RxList_In_Fields.RowCount - 1
             Try
-                Tmp += CInt(Form1.RxList_In_Fields.Rows(x).Cells(2).Value)
+                Total_Width += CInt(Form1.RxList_In_Fields.Rows(x).Cells(2).Value)
             Catch ex As Exception
                 'Do Nothing
             End Try
         Next
-        Form1.RxList_Report_Width.Text = Tmp.ToString
+        Form1.RxList_Report_Width.Text = Total_Width.ToString
         Validate_Change_In_Config()
     End Sub
 
@@ -335,9 +335,9 @@ Partial Module Main_Module
     ''' </summary>
     Private Sub deselectBtn_Click(sender As Object, e As EventArgs)
 
-        Dim tmp1 As String = Form1.RxList_In_Fields.SelectedRows(0).Cells(1).Value
+        Dim Field_Name As String = Form1.RxList_In_Fields.SelectedRows(0).Cells(1).Value
         Dim x As Integer = Form1.RxList_In_Fields.SelectedRows(0).Index
-        Form1.RxList_Avail_Fields.Rows.Add(tmp1)
+        Form1.RxList_Avail_Fields.Rows.Add(Field_Name)
         Form1.RxList_In_Fields.Rows.RemoveAt(x)
         Form1.RxList_Avail_Fields.ClearSelection()
         Form1.RxList_In_Fields.ClearSelection()
@@ -352,11 +352,11 @@ Partial Module Main_Module
     ''' </summary>
     Private Sub upBtn_Click(sender As Object, e As EventArgs)
 
-        Dim tmp1, x As Integer
-        tmp1 = CInt(Form1.RxList_In_Fields.SelectedRows(0).Cells(0).Value)
+        Dim Curr_SortID, x As Integer
+        Curr_SortID = CInt(Form1.RxList_In_Fields.SelectedRows(0).Cells(0).Value)
         x = Form1.RxList_In_Fields.SelectedRows(0).Index
-        Form1.RxList_In_Fields.SelectedRows(0).Cells(0).Value = tmp1 - 1
-        Form1.RxList_In_Fields.Rows(x - 1).Cells(0).Value = tmp1
+        Form1.RxList_In_Fields.SelectedRows(0).Cells(0).Value = Curr_SortID - 1
+        Form1.RxList_In_Fields.Rows(x - 1).Cells(0).Value = Curr_SortID
         Form1.RxList_In_Fields.Sort(Form1.RxList_In_Fields.Columns(0), System.ComponentModel.ListSortDirection.Ascending)
         RxList_Fields_Changed = True
         Set_RxLIst_buttons()
@@ -369,11 +369,11 @@ Partial Module Main_Module
     ''' </summary>
     Private Sub downBtn_Click(sender As Object, e As EventArgs)
 
-        Dim tmp1, x As Integer
-        tmp1 = CInt(Form1.RxList_In_Fields.SelectedRows(0).Cells(0).Value)
+        Dim Curr_SortID, x As Integer
+        Curr_SortID = CInt(Form1.RxList_In_Fields.SelectedRows(0).Cells(0).Value)
         x = Form1.RxList_In_Fields.SelectedRows(0).Index
-        Form1.RxList_In_Fields.SelectedRows(0).Cells(0).Value = tmp1 + 1
-        Form1.RxList_In_Fields.Rows(x + 1).Cells(0).Value = tmp1
+        Form1.RxList_In_Fields.SelectedRows(0).Cells(0).Value = Curr_SortID + 1
+        Form1.RxList_In_Fields.Rows(x + 1).Cells(0).Value = Curr_SortID
         Form1.RxList_In_Fields.Sort(Form1.RxList_In_Fields.Columns(0), System.ComponentModel.ListSortDirection.Ascending)
         RxList_Fields_Changed = True
         Set_RxLIst_buttons()
@@ -461,15 +461,15 @@ Partial Module Main_Module
         End If
 
         'Calculate Report Width
-        Dim Tmp As Integer = 0
+        Dim Total_Width As Integer = 0
         For x = 0 To Form1.MDC_In_Fields.RowCount - 1
             Try
-                Tmp += CInt(Form1.MDC_In_Fields.Rows(x).Cells(2).Value)
+                Total_Width += CInt(Form1.MDC_In_Fields.Rows(x).Cells(2).Value)
             Catch ex As Exception
                 'Do Nothing
             End Try
         Next
-        Form1.MDC_Report_Width.Text = Tmp.ToString
+        Form1.MDC_Report_Width.Text = Total_Width.ToString
 
         Validate_Change_In_Config()
 
@@ -491,9 +491,9 @@ Partial Module Main_Module
     ''' The field name returns to the end of the available MDC list.
     ''' </summary>
     Private Sub MDC_Field_Remove_Click(sender As Object, e As EventArgs)
-        Dim tmp1 As String = Form1.MDC_In_Fields.SelectedRows(0).Cells(1).Value
+        Dim Field_Name As String = Form1.MDC_In_Fields.SelectedRows(0).Cells(1).Value
         Dim x As Integer = Form1.MDC_In_Fields.SelectedRows(0).Index
-        Form1.MDC_Avail_Fields.Rows.Add(tmp1)
+        Form1.MDC_Avail_Fields.Rows.Add(Field_Name)
         Form1.MDC_In_Fields.Rows.RemoveAt(x)
         Form1.MDC_Avail_Fields.ClearSelection()
         Form1.MDC_In_Fields.ClearSelection()
