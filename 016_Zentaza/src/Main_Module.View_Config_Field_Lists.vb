@@ -204,15 +204,11 @@ Partial Module Main_Module
     End Sub
 
     Private Sub QM_MAR_Facility_Click(sender As Object, e As EventArgs)
-        Dim tmp As String
-        tmp = "This option checked will Print the facility info on the Header of the Report"
-        MsgBox(tmp)
+        MsgBox("This option checked will Print the facility info on the Header of the Report")
     End Sub
 
     Private Sub QM_POS_Facility_Click(sender As Object, e As EventArgs)
-        Dim tmp As String
-        tmp = "This option checked will Print the facility info on the Header of the POS"
-        MsgBox(tmp)
+        MsgBox("This option checked will Print the facility info on the Header of the POS")
     End Sub
 
 
