@@ -55,14 +55,14 @@ Public Class Form1
         If Not Config.Common.Debug_Active Then
             '-->Check if another backup is running
             If Config.Common.Backup_In_Progress.Trim.Length > 0 Then
-                ' If the stored marker date lies in the future, X comes out negative and so also
+                ' If the stored marker date lies in the future, Minutes_Since_Run comes out negative and so also
                 ' counts as a recent run.
                 Dim LastRun As DateTime = Cmn_NonSQL.Return_Date(Config.Common.Backup_In_Progress, #12/31/2099#)
                 ' DateDiff counts minute boundaries crossed, not elapsed seconds, so 10:59:50 to
                 ' 11:00:10 gives 1.
-                Dim X As Long = DateDiff(DateInterval.Minute, LastRun, Now, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)
+                Dim Minutes_Since_Run As Long = DateDiff(DateInterval.Minute, LastRun, Now, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)
                 ' A marker 60 or more minutes old is ignored and overwritten, so the run proceeds.
-                If X < 60 Then
+                If Minutes_Since_Run < 60 Then
                     DoLog_Debug("Backup ran in last 60 minutes.  Ending Task")
                     End
                 End If
