@@ -46,8 +46,6 @@ Public Class Form1
 
     Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
-        Dim DT As Date = Now
-
         Me.Icon = Common.Get_App_Icon(False)
 
         Dim Config As Non_SQL.Full_Config_Struc
@@ -77,7 +75,7 @@ Public Class Form1
         Take_Backup(Config.Common.Backup_Folder)
 
         Dim Rev As String = FileVersionInfo.GetVersionInfo(Application.ExecutablePath).FileMajorPart
-        Me.Text = "Zentaza Backup  v" & My.Application.Info.Version.ToString & " Rev." & Rev.ToString & " ( " & Kicker & " )"
+        Me.Text = "Zentaza Backup  v" & My.Application.Info.Version.ToString & " Rev." & Rev & " ( " & Kicker & " )"
         OK_Button.Enabled = True
         ' A Task Scheduler run (argument T) ends by itself once the backup is done.
         If My.Application.CommandLineArgs.Contains("T") Then BeginInvoke(New MethodInvoker(AddressOf Close))
