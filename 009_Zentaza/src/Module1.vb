@@ -107,7 +107,6 @@ Module Module1
                 D = New System.ComponentModel.BackgroundWorker
             End If
             FI = My.Computer.FileSystem.GetFileInfo(BackupList(Idx))
-            Dim TmpStr As New List(Of String)
             If FI.Name.EndsWith("SQLITEBKP") Then
                 Dim Dash_Posn = FI.Name.IndexOf("-")
                 Dim Dot_Posn = FI.Name.IndexOf(".SQLITEBKP")
