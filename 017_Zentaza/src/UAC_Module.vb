@@ -177,7 +177,6 @@ Module UAC_Module
         Dim Role_3_Funcs() As String = {"LOGON", "REPRINTS", "MANUAL_INTERFACE", "MED_INFO", "CONFIGURATION", "REPORT SETTINGS"}
         Dim Role_3_Funcs_ID() As String = {1, 2, 3, 4, 5, 8}
 
-        Dim Error_List_Cnt_init As Integer = Error_List.Count
         Dim SQL As New SQL_Connectors(1)
         If Common.OpenConnection_Port(SQL.Conn, SQL_Cls.SECURITY_DB, PortNo) = True Then
             For ix As Integer = 0 To FUNCTIONS_ID.Count - 1
