@@ -189,7 +189,7 @@ Partial Module Main_Module
 
         ' Passed untrimmed, unlike the titles, so surrounding spaces are part of the compared
         ' value.
-        Compare_Config(Config.Rpt.MAR_Text_Unused, "MAR TEXT UNUSED", Form1.Text_MAR_Unused.Text.ToString, Dflt.MAR_Text_Unused, "MAR")
+        Compare_Config(Config.Rpt.MAR_Text_Unused, "MAR TEXT UNUSED", Form1.Text_MAR_Unused.Text, Dflt.MAR_Text_Unused, "MAR")
         Compare_Config(Config.Rpt.MAR_No_Used, "MAR NO USED", Form1.MAR_USed_No.SelectedIndex.ToString, Dflt.MAR_No_Used, "MAR")
         Compare_Config(Config.Rpt.MAR_Doctor, "MAR DOCTOR", (Form1.MAR_Doctor.Checked).ToString, Dflt.MAR_Doctor, "MAR")
         Manage_Text(Form1.MAR_Top_Text, Config.Rpt.MAR_Top, "MAR TOP1 1", "MAR")                                '50 4/4/25 changed the name to MARTOP1_1 like the top2 to resolve bug
@@ -246,14 +246,14 @@ Partial Module Main_Module
         Manage_Text(Form1.MVR_BOT_Text, Config.Rpt.MVR_BOT, "MVR BOT", "Verif Report")
         ' The MVR, MDC, Profile and Rx List image names are passed untrimmed, unlike the MAR, MOR,
         ' POS and POC ones.
-        Compare_Config(Config.Rpt.MVR_Top_Image, "MVR TOP IMAGE", Form1.MVR_Top_Image.Text.ToString, Dflt.MVR_Top_Image, "Verif Report")
-        Compare_Config(Config.Rpt.MVR_Bot_Image, "MVR BOT IMAGE", Form1.MVR_Bot_Image.Text.ToString, Dflt.MVR_Bot_Image, "Verif Report")
+        Compare_Config(Config.Rpt.MVR_Top_Image, "MVR TOP IMAGE", Form1.MVR_Top_Image.Text, Dflt.MVR_Top_Image, "Verif Report")
+        Compare_Config(Config.Rpt.MVR_Bot_Image, "MVR BOT IMAGE", Form1.MVR_Bot_Image.Text, Dflt.MVR_Bot_Image, "Verif Report")
         Compare_Config(Config.Rpt.MVR_Med_Sort, "MVR SORT SEQUENCE", Form1.MVR_Sort.SelectedIndex.ToString, Dflt.MVR_Med_Sort, "Verif Report")
         '************  D E L I V E R Y    C H E C K L I S T  ************************
         Manage_Text(Form1.MDC_Top_Text, Config.Rpt.MDC_TOP, "MDC TOP", "Delivery Checklist")
         Manage_Text(Form1.MDC_Bot_Text, Config.Rpt.MDC_BOT, "MDC BOT", "Delivery Checklist")
-        Compare_Config(Config.Rpt.MDC_Top_Image, "MDC TOP IMAGE", Form1.MDC_Top_Image.Text.ToString, Dflt.MDC_Top_Image, "Delivery Checklist")
-        Compare_Config(Config.Rpt.MDC_Bot_Image, "MDC BOT IMAGE", Form1.MDC_Bot_Image.Text.ToString, Dflt.MDC_Bot_Image, "Delivery Checklist")
+        Compare_Config(Config.Rpt.MDC_Top_Image, "MDC TOP IMAGE", Form1.MDC_Top_Image.Text, Dflt.MDC_Top_Image, "Delivery Checklist")
+        Compare_Config(Config.Rpt.MDC_Bot_Image, "MDC BOT IMAGE", Form1.MDC_Bot_Image.Text, Dflt.MDC_Bot_Image, "Delivery Checklist")
 
         Compare_Config(Config.Rpt.MFR_Sections, "MFR SECTIONS", Form1.MFR_Sections.SelectedIndex.ToString, Dflt.MFR_Sections, "Forecast Report")
         Compare_Config(Config.Rpt.MFR_All_Meds, "MFR ALL MEDS", (Form1.MFR_All_Meds.Checked).ToString, Dflt.MFR_All_Meds, "Forecast Report")
@@ -275,14 +275,14 @@ Partial Module Main_Module
         '************  P R O F I L E   R E P O R T  ************************
         Manage_Text(Form1.Profile_Top_Text, Config.Rpt.Profile_TOP, "PROFILE TOP", "Profile Rpt")
         Manage_Text(Form1.Profile_Bot_Text, Config.Rpt.Profile_BOT, "PROFILE BOT", "Profile Rpt")
-        Compare_Config(Config.Rpt.Profile_Top_Image, "PROFILE TOP IMAGE", Form1.Profile_Top_Image.Text.ToString, Dflt.Profile_Top_Image, "Profile Rpt")
-        Compare_Config(Config.Rpt.Profile_Bot_Image, "PROFILE BOT IMAGE", Form1.Profile_Bot_Image.Text.ToString, Dflt.Profile_Bot_Image, "Profile Rpt")
+        Compare_Config(Config.Rpt.Profile_Top_Image, "PROFILE TOP IMAGE", Form1.Profile_Top_Image.Text, Dflt.Profile_Top_Image, "Profile Rpt")
+        Compare_Config(Config.Rpt.Profile_Bot_Image, "PROFILE BOT IMAGE", Form1.Profile_Bot_Image.Text, Dflt.Profile_Bot_Image, "Profile Rpt")
 
         '************  R X   L I S T  ************************
         Manage_Text(Form1.RXList_Top_Text, Config.Rpt.Rxlist_TOP, "RXLIST TOP", "Rx List")
         Manage_Text(Form1.RxList_Bot_Text, Config.Rpt.Rxlist_BOT, "RXLIST BOT", "Rx List")
-        Compare_Config(Config.Rpt.Rxlist_Top_Image, "RXLIST TOP IMAGE", Form1.RXList_Top_Image.Text.ToString, Dflt.Rxlist_Top_Image, "Rx List")
-        Compare_Config(Config.Rpt.Rxlist_Bot_Image, "RXLIST BOT IMAGE", Form1.Rxlist_Bot_Image.Text.ToString, Dflt.Rxlist_Bot_Image, "Rx List")
+        Compare_Config(Config.Rpt.Rxlist_Top_Image, "RXLIST TOP IMAGE", Form1.RXList_Top_Image.Text, Dflt.Rxlist_Top_Image, "Rx List")
+        Compare_Config(Config.Rpt.Rxlist_Bot_Image, "RXLIST BOT IMAGE", Form1.Rxlist_Bot_Image.Text, Dflt.Rxlist_Bot_Image, "Rx List")
         Compare_Config(Config.Rpt.RXList_Pharm_Adr, "RXLIST PHARM ADR", (Form1.RXList_Pharm_Adr.Checked).ToString, Dflt.RXList_Pharm_Adr, "Rx List")
         Compare_Config(Config.Rpt.RXList_Patient_Adr, "RXLIST PATIENT ADR", (Form1.RXList_Patient_Adr.Checked).ToString, Dflt.RXList_Patient_Adr, "Rx List")
         Compare_Config(Config.Rpt.RXList_Patient_Photo, "RXLIST PATIENT PHOTO", (Form1.RxList_Patient_Photo.Checked).ToString, Dflt.RXList_Patient_Photo, "Rx List")
@@ -407,8 +407,8 @@ Partial Module Main_Module
                 End If
             Next B
         End If
-        Compare_Config(Config.Rpt.PRN_Med_Sheet_Top_Image, "PRN_MED_SHEET TOP IMAGE", Form1.PRN_Med_Sheet_Top_Image.Text.ToString, Dflt.PRN_Med_Sheet_Top_Image, "PRN Sheet")
-        Compare_Config(Config.Rpt.PRN_Med_Sheet_Bot_Image, "PRN_MED_SHEET BOT IMAGE", Form1.PRN_Med_Sheet_Bot_Image.Text.ToString, Dflt.PRN_Med_Sheet_Bot_Image, "PRN Sheet")
+        Compare_Config(Config.Rpt.PRN_Med_Sheet_Top_Image, "PRN_MED_SHEET TOP IMAGE", Form1.PRN_Med_Sheet_Top_Image.Text, Dflt.PRN_Med_Sheet_Top_Image, "PRN Sheet")
+        Compare_Config(Config.Rpt.PRN_Med_Sheet_Bot_Image, "PRN_MED_SHEET BOT IMAGE", Form1.PRN_Med_Sheet_Bot_Image.Text, Dflt.PRN_Med_Sheet_Bot_Image, "PRN Sheet")
 
         Compare_Config(Config.Rpt.PRN_Med_Sheet_ALL_Meds, "PRN_MED_SHEET ALL MEDS", (Form1.PRN_Sheet_All_Meds.Checked).ToString, Dflt.PRN_Med_Sheet_ALL_Meds, "PRN Sheet")  '37 9/27/24
         '*******************************************************************************************************************
@@ -596,7 +596,7 @@ Partial Module Main_Module
         Compare_Config(Config.Rpt.MOR_Sort_Seq, "MOR SORT SEQUENCE", Form1.MOR_Sort_Sequence.SelectedIndex.ToString, Dflt.MOR_Sort_Seq, "Observation Rcd")
         Compare_Config(Config.Rpt.MOR_Split_By_Time, "MOR SPLIT BY TIME", (Form1.MOR_Split_By_Time.Checked).ToString, Dflt.MOR_Split_By_Time, "Observation Rcd")
         Compare_Config(Config.Rpt.MOR_Start_End_Dates, "MOR START END DATES", (Form1.MOR_Start_End_Dates.Checked).ToString, Dflt.MOR_Start_End_Dates, "Observation Rcd")
-        Compare_Config(Config.Rpt.MOR_Text_Unused, "MOR TEXT UNUSED", Form1.MOR_Unused_Text.Text.ToString, Dflt.MOR_Text_Unused, "Observation Rcd")
+        Compare_Config(Config.Rpt.MOR_Text_Unused, "MOR TEXT UNUSED", Form1.MOR_Unused_Text.Text, Dflt.MOR_Text_Unused, "Observation Rcd")
         Compare_Config(Config.Rpt.MOR_Time_Format, "MOR TIME FORMAT", Form1.MOR_Time_Format.SelectedIndex.ToString, Dflt.MOR_Time_Format, "Observation Rcd")
         Compare_Config(Config.Rpt.MOR_Title, "MOR TITLE", Form1.MOR_Title.Text.Trim, Dflt.MOR_Title, "Observation Rcd")
         Compare_Config(Initial_Config.Rpt.MOR_Top2_Font, "MOR FONT TOP2", Config.Rpt.MOR_Top2_Font, Dflt.MOR_Top2_Font, "Observation Rcd")
@@ -661,7 +661,7 @@ Partial Module Main_Module
         Compare_Config(Config.Rpt.POS_Instr_ASIS, "POS INSTR ASIS", (Form1.POS_Instr_ASIS.Checked).ToString, Dflt.POS_Instr_ASIS, "Phys. Order Sheet")
         Compare_Config(Config.Rpt.POS_Split_By_PResc, "POS SPLIT BY PRESC", (Form1.POS_Split_By_Presc.Checked).ToString, Dflt.POS_Split_By_PResc, "Phys. Order Sheet")
         ' The POS and POC titles are passed untrimmed, unlike the MAR, MOR and QOH titles.
-        Compare_Config(Config.Rpt.POS_Title, "POS TITLE", Form1.POS_Title.Text.ToString, Dflt.POS_Title, "Phys. Order Sheet")
+        Compare_Config(Config.Rpt.POS_Title, "POS TITLE", Form1.POS_Title.Text, Dflt.POS_Title, "Phys. Order Sheet")
         Compare_Config(Config.Rpt.POS_Side_Effects, "POS SIDE EFFECTS", (Form1.POS_Side_Effects.Checked).ToString, Dflt.POS_Side_Effects, "Phys. Order Sheet")
         Compare_Config(Config.Rpt.POS_Allergies, "POS ALLERGIES", (Form1.POS_Allergies.Checked).ToString, Dflt.POS_Allergies, "Phys. Order Sheet")
         Compare_Config(Config.Rpt.POS_RxType, "POS RXTYPE", (Form1.POS_RxType.Checked).ToString, Dflt.POS_RxType, "Phys. Order Sheet")
@@ -696,7 +696,7 @@ Partial Module Main_Module
         Compare_Config(Config.Rpt.POC_Gender, "POC GENDER", (Form1.POC_Gender.Checked).ToString, Dflt.POC_Gender, "Order Checklist")
         Compare_Config(Config.Rpt.POC_Photo, "POC PHOTO", (Form1.POC_Photo.Checked).ToString, Dflt.POC_Photo, "Order Checklist")
         Compare_Config(Config.Rpt.POC_Split_By_PResc, "POC SPLIT BY PRESC", (Form1.POC_Split_by_Presc.Checked).ToString, Dflt.POC_Split_By_PResc, "Order Checklist")
-        Compare_Config(Config.Rpt.POC_Title, "POC TITLE", Form1.POC_Title.Text.ToString, Dflt.POC_Title, "Order Checklist")
+        Compare_Config(Config.Rpt.POC_Title, "POC TITLE", Form1.POC_Title.Text, Dflt.POC_Title, "Order Checklist")
         Compare_Config(Config.Rpt.POC_Sort, "POC SORT", Form1.POC_Sort.SelectedIndex.ToString, Dflt.POC_Sort, "Order Checklist")
 
         Compare_Config(Initial_Config.Rpt.POC_Bot_Font, "POC FONT BOT", Config.Rpt.POC_Bot_Font, Dflt.POC_Bot_Font, "Order Checklist")
