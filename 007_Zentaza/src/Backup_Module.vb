@@ -780,9 +780,9 @@ Module Backup_Module
                         ' With several instances the name carries the instance version and port,
                         ' so zips from different ports do not collide. The time uses dots because
                         ' ':' is not allowed in Windows file names.
-                        Backup_Main_File = "\BACKUP ZENTAZA " & Format(Now, "yyyy-MM-dd HH.mm.ss").ToString & "_" & SQL_Instances(Inst).Zentaza_Version & "_" & SQL_Instances(Inst).Port.ToString & "-" & Kicker & "-V4.zip"
+                        Backup_Main_File = "\BACKUP ZENTAZA " & Format(Now, "yyyy-MM-dd HH.mm.ss") & "_" & SQL_Instances(Inst).Zentaza_Version & "_" & SQL_Instances(Inst).Port.ToString & "-" & Kicker & "-V4.zip"
                     Else
-                        Backup_Main_File = "\BACKUP ZENTAZA " & Format(Now, "yyyy-MM-dd HH.mm.ss").ToString & "_" & My.Application.Info.Version.ToString & "-" & Kicker & "-V4.zip"
+                        Backup_Main_File = "\BACKUP ZENTAZA " & Format(Now, "yyyy-MM-dd HH.mm.ss") & "_" & My.Application.Info.Version.ToString & "-" & Kicker & "-V4.zip"
                     End If
 
                     backup_file = Temp_Backup_Folder & Backup_Main_File
@@ -864,9 +864,9 @@ Module Backup_Module
                     Empty_Folder(ToZip_Folder)
                     If Backup_Drug_DB Then
                         If My.Application.Info.Version.Major >= 10 And SQL_Instances.Count > 1 Then
-                            Backup_Drug_File = "\BACKUP ZENTAZA_DRUG " & Format(Now, "yyyy-MM-dd HH.mm.ss").ToString & "_" & SQL_Instances(Inst).Zentaza_Version & "_" & SQL_Instances(Inst).Port.ToString & "-" & Kicker & "-V4.zip"
+                            Backup_Drug_File = "\BACKUP ZENTAZA_DRUG " & Format(Now, "yyyy-MM-dd HH.mm.ss") & "_" & SQL_Instances(Inst).Zentaza_Version & "_" & SQL_Instances(Inst).Port.ToString & "-" & Kicker & "-V4.zip"
                         Else
-                            Backup_Drug_File = "\BACKUP ZENTAZA_DRUG " & Format(Now, "yyyy-MM-dd HH.mm.ss").ToString & "_" & My.Application.Info.Version.ToString & "-" & Kicker & "-V4.zip"
+                            Backup_Drug_File = "\BACKUP ZENTAZA_DRUG " & Format(Now, "yyyy-MM-dd HH.mm.ss") & "_" & My.Application.Info.Version.ToString & "-" & Kicker & "-V4.zip"
                         End If
 
                         drug_backup_file = Temp_Backup_Folder & Backup_Drug_File
@@ -911,9 +911,9 @@ Module Backup_Module
                     Empty_Folder(ToZip_Folder)
                     If Backup_Pill_Photos Then
                         If My.Application.Info.Version.Major >= 10 And SQL_Instances.Count > 1 Then
-                            Backup_Pill_Photo_File = "\BACKUP ZENTAZA_PHOTOS " & Format(Now, "yyyy-MM-dd HH.mm.ss").ToString & "_" & SQL_Instances(Inst).Zentaza_Version & "_" & SQL_Instances(Inst).Port.ToString & "-" & Kicker & "-V4.zip"
+                            Backup_Pill_Photo_File = "\BACKUP ZENTAZA_PHOTOS " & Format(Now, "yyyy-MM-dd HH.mm.ss") & "_" & SQL_Instances(Inst).Zentaza_Version & "_" & SQL_Instances(Inst).Port.ToString & "-" & Kicker & "-V4.zip"
                         Else
-                            Backup_Pill_Photo_File = "\BACKUP ZENTAZA_PHOTOS " & Format(Now, "yyyy-MM-dd HH.mm.ss").ToString & "_" & My.Application.Info.Version.ToString & "-" & Kicker & "-V4.zip"
+                            Backup_Pill_Photo_File = "\BACKUP ZENTAZA_PHOTOS " & Format(Now, "yyyy-MM-dd HH.mm.ss") & "_" & My.Application.Info.Version.ToString & "-" & Kicker & "-V4.zip"
                         End If
                         photo_backup_file = Temp_Backup_Folder & Backup_Pill_Photo_File
                         Form1.Backup_Dtl.Text = "File : " & Backup_Pill_Photo_File
@@ -959,9 +959,9 @@ Module Backup_Module
                     Empty_Folder(ToZip_Folder)
                     If Cmn_Config.Backup_Archive Then
                         If My.Application.Info.Version.Major >= 10 And SQL_Instances.Count > 1 Then
-                            Backup_Arch_File = "\BACKUP ZENTAZA_ARCHIVE " & Format(Now, "yyyy-MM-dd HH.mm.ss").ToString & "_" & SQL_Instances(Inst).Zentaza_Version & "_" & SQL_Instances(Inst).Port.ToString & "-" & Kicker & "-V4.zip"
+                            Backup_Arch_File = "\BACKUP ZENTAZA_ARCHIVE " & Format(Now, "yyyy-MM-dd HH.mm.ss") & "_" & SQL_Instances(Inst).Zentaza_Version & "_" & SQL_Instances(Inst).Port.ToString & "-" & Kicker & "-V4.zip"
                         Else
-                            Backup_Arch_File = "\BACKUP ZENTAZA_ARCHIVE " & Format(Now, "yyyy-MM-dd HH.mm.ss").ToString & "_" & My.Application.Info.Version.ToString & "-" & Kicker & "-V4.zip"
+                            Backup_Arch_File = "\BACKUP ZENTAZA_ARCHIVE " & Format(Now, "yyyy-MM-dd HH.mm.ss") & "_" & My.Application.Info.Version.ToString & "-" & Kicker & "-V4.zip"
                         End If
                         arch_backup_file = Temp_Backup_Folder & Backup_Arch_File
                         Form1.Backup_Dtl.Text = "File : " & Backup_Arch_File
