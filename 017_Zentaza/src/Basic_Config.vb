@@ -96,7 +96,7 @@ Public Class Basic_Config
             End If
             ' More than 3 trimmed characters are required. For example, "Elm" fails and "Main"
             ' passes.
-            If Dflt_ph_name.Text.ToString.Trim.Length <= 3 Then
+            If Dflt_ph_name.Text.Trim.Length <= 3 Then
                 Dflt_ph_name.BackColor = Color.Coral
                 Button1.Enabled = False
             Else

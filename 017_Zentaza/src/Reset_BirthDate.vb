@@ -76,7 +76,7 @@ Public Class Reset_BirthDate
                     BirthDate = Cmn_NonSQL.Return_Date(Conn.Rdr.Item(3), #1950-01-01#)
                     ' Reader item 2 (LASTNAME) goes before item 1 (FIRSTNAME) to fit the grid's
                     ' Last Name and First Name columns.
-                    DataGridView2.Rows.Add(False, Conn.Rdr.Item(0).ToString, Conn.Rdr.Item(2).ToString.Trim, Conn.Rdr.Item(1).ToString.Trim, Format(BirthDate, "MM/dd/yyyy").ToString, Conn.Rdr.Item(4).ToString)
+                    DataGridView2.Rows.Add(False, Conn.Rdr.Item(0).ToString, Conn.Rdr.Item(2).ToString.Trim, Conn.Rdr.Item(1).ToString.Trim, Format(BirthDate, "MM/dd/yyyy"), Conn.Rdr.Item(4).ToString)
 
                 Loop
                 Conn.Rdr.Close()
