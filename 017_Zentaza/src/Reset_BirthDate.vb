@@ -33,10 +33,10 @@ Public Class Reset_BirthDate
                     Conn.Cmd.Parameters.AddWithValue("@IDNO", DataGridView2.Rows(b).Cells(1).Value.ToString)
                     Conn.Cmd.ExecuteNonQuery()
                     Dim Name As String = DataGridView2.Rows(b).Cells(2).Value.ToString & ", " & DataGridView2.Rows(b).Cells(3).Value.ToString
-                    Dim VV As Integer = Common.Insert_Log(CInt(DataGridView2.Rows(b).Cells(1).Value.ToString), Name, "UAC", "UAC")
+                    Dim Change_ID As Integer = Common.Insert_Log(CInt(DataGridView2.Rows(b).Cells(1).Value.ToString), Name, "UAC", "UAC")
                     ' Details are written only when the log header returns an id other than -1.
-                    If VV <> -1 Then
-                        Common.Insert_Log_Details(VV, "BIRTHDATE", "1950-01-01", "1900-01-01", Name)
+                    If Change_ID <> -1 Then
+                        Common.Insert_Log_Details(Change_ID, "BIRTHDATE", "1950-01-01", "1900-01-01", Name)
                     End If
                 End If
 
