@@ -71,7 +71,7 @@ Module Backup_Module
     ''' Runs on the worker thread for the table at Tbl_No. Failed exports are added to
     ''' Backup_Details, which Take_Backup then treats as errors.
     ''' </summary>
-    Sub Doit() Handles D.DoWork
+    Sub Backup_Table() Handles D.DoWork
         Base_Total_Time = 0
 
         Try
@@ -100,7 +100,7 @@ Module Backup_Module
         End Try
 
         ' Assigning a new worker to a WithEvents field moves the Handles D.DoWork binding onto it,
-        ' so the next RunWorkerAsync still runs Doit. Clearing Args makes Show_Table_Progress
+        ' so the next RunWorkerAsync still runs Backup_Table. Clearing Args makes Show_Table_Progress
         ' return early until the next export reports progress.
         D.Dispose()
         D = New System.ComponentModel.BackgroundWorker
@@ -246,7 +246,7 @@ Module Backup_Module
             Backup_Current_Time -= DateDiff(DateInterval.Second, CurFile_Start, Now)
             If Backup_Current_Time < 0 Then Backup_Current_Time = 0
             ' The label only changes when the estimate drops, so the shown time never climbs back
-            ' up. Doit resets Base_Total_Time to 0 for each table.
+            ' up. Backup_Table resets Base_Total_Time to 0 for each table.
             If Backup_Current_Time < Base_Total_Time Then
                 Form1.Backup_Estimate_Lbl.Text = "Current Table Estimate Backup Time : " & Backup_Current_Time.ToString("0") & " seconds"
                 Base_Total_Time = CInt(Backup_Current_Time)
@@ -328,7 +328,7 @@ Module Backup_Module
                 Show_Table_Progress(Start_PCT, End_PCT)
             End While
 
-            ' Tbl_No and CurFile_Start must be set before RunWorkerAsync, since Doit and the time
+            ' Tbl_No and CurFile_Start must be set before RunWorkerAsync, since Backup_Table and the time
             ' estimate read them.
             Tbl_No = i
             Form1.DB_Backup_Lbl.Text = "Exporting : " & Tbl_List(i).DB_Name & ", Table : " & Tbl_List(i).Tb_Name
