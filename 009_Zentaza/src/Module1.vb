@@ -58,7 +58,7 @@ Module Module1
     Public Running_Apps As List(Of Running_Process_Struc) = New List(Of Running_Process_Struc)
     Public plist As System.Diagnostics.Process()
 
-    Public Sub Doit() Handles D.DoWork
+    Public Sub Restore_Table() Handles D.DoWork
         Base_Total_Time = 0
         Restore_Detail1.DB = DB
         Restore_Detail1.Engine = Engine

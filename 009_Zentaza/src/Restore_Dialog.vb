@@ -6,7 +6,7 @@ Public Class Restore_Dialog
     Public WithEvents mb As New SQLBackup.Main
     Public Debug_File As String = SQL_Cls.DataDir + "\RestoreErr.Txt"
 
-    Public Sub Test(Args1 As SQLBackup.ImportProgressArgs) Handles mb.ImportProgressChanged
+    Public Sub Import_Progress(Args1 As SQLBackup.ImportProgressArgs) Handles mb.ImportProgressChanged
         Args = Args1
     End Sub
 
