@@ -13,7 +13,7 @@ Public Class Patient_Tests
         Assert.Equal("Edit", Main_Form.EditButton.Text)
     End Sub
 
-    ' Job 1: the list shows every patient; active-only hides the suspended one; the filter keeps matches.
+    ' The list shows every patient; active-only hides the suspended one; the filter keeps matches.
     <Fact>
     Public Sub Patient_List_Filters_Suspended_And_Text()
         TestData.Start()
@@ -32,8 +32,8 @@ Public Class Patient_Tests
         Main_Form.Show_Active_Only.Checked = False
     End Sub
 
-    ' Job 2: a new patient with one new med is saved (PATIENT, MEDS) and logged (MANUAL_LOG).
-    ' Issue 42: Med No ticked first, the names typed after it still enable OK.
+    ' A new patient with one new med is saved (PATIENT, MEDS) and logged (MANUAL_LOG).
+    ' Med No ticked first, the names typed after it still enable OK.
     <Fact>
     Public Sub New_Patient_Is_Saved_With_Its_Med()
         TestData.Start()
@@ -64,7 +64,7 @@ Public Class Patient_Tests
         Assert.Contains("NEW PATIENT|Jones, Mary", Log)
     End Sub
 
-    ' Issue 48: an existing patient saved with a blank doctor ID and an edited med keeps the med.
+    ' An existing patient saved with a blank doctor ID and an edited med keeps the med.
     <Fact>
     Public Sub Blank_Doctor_Id_Save_Keeps_Edited_Med()
         TestData.Start()
@@ -78,7 +78,7 @@ Public Class Patient_Tests
         Assert.Equal({"0"}, Test_DB.Query(Main_Module.Common.Manual_Interface_DataBase, "SELECT PATIENT_DR_ID FROM PATIENT WHERE IDNO = 5"))
     End Sub
 
-    ' Issue 48: merging same-name patients keeps the copy of a med with the higher Rx number (10 over 9).
+    ' Merging same-name patients keeps the copy of a med with the higher Rx number (10 over 9).
     <Fact>
     Public Sub Merge_Keeps_Higher_Rx_Number()
         TestData.Start()
