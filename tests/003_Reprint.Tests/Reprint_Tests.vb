@@ -9,7 +9,7 @@ Public Class Reprint_Tests
         Environment.SetEnvironmentVariable("ZENTAZA_SERVER", "http://127.0.0.1:" & TestData.Server_Port.ToString)
     End Sub
 
-    ' Jobs 1 and 2: a printout in the history is listed, and reprinting it writes the per-workstation
+    ' A printout in the history is listed, and reprinting it writes the per-workstation
     ' original-print job file (DispOrig) with its timestamp, paper type, size, label type and config.
     <Fact>
     Public Sub History_Is_Listed_And_Reprint_Job_Is_Written()
@@ -30,7 +30,7 @@ Public Class Reprint_Tests
         Assert.True(File.Exists(Global.Common.SQL_Cls.DataDir & Global.Common.Non_SQL.DispOrig))
     End Sub
 
-    ' Job 2, chosen meds (a printout not fully printed only reprints by selection): nothing checked
+    ' Chosen meds (a printout not fully printed only reprints by selection): nothing checked
     ' leaves OK off; the checked meds go into the reprint job file (DispReprint) after the patient line.
     <Fact>
     Public Sub Med_Selection_Refuses_Empty_And_Writes_Checked_Meds()
@@ -57,7 +57,7 @@ Public Class Reprint_Tests
         Assert.DoesNotContain(Lines, Function(L) L.Contains("ASPIRIN"))
     End Sub
 
-    ' Job 2, chosen meds of two printouts: unchecking one patient leaves the other's meds to print.
+    ' Chosen meds of two printouts: unchecking one patient leaves the other's meds to print.
     <Fact>
     Public Sub Med_Selection_Keeps_OK_For_The_Patient_Still_Checked()
         TestData.Start()
@@ -93,7 +93,7 @@ Public Class Reprint_Tests
         Assert.DoesNotContain(Lines, Function(L) L.Contains("ASPIRIN"))
     End Sub
 
-    ' Job 2, serial number list: a printout whose pack pages carry serials (their FILENO is the
+    ' Serial number list: a printout whose pack pages carry serials (their FILENO is the
     ' printout's file name) gives the list job: marker, patient line, one header per serial, its meds.
     <Fact>
     Public Sub Serial_List_Is_Written_For_Serialized_Pages()
@@ -111,7 +111,7 @@ Public Class Reprint_Tests
         Assert.Contains("ASPIRIN", Lines(3))
     End Sub
 
-    ' Job 2, controlled drug report on a selection without a controlled med: the user is told and
+    ' Controlled drug report on a selection without a controlled med: the user is told and
     ' no job goes to the printing program.
     <Fact>
     Public Sub Controlled_Report_Without_Controlled_Meds_Says_So()
@@ -126,7 +126,7 @@ Public Class Reprint_Tests
         Assert.False(File.Exists(Global.Common.SQL_Cls.DataDir & Global.Common.Non_SQL.DispReprint))
     End Sub
 
-    ' Job 3: the summary activity report counts the prescriptions packed per patient in the period.
+    ' The summary activity report counts the prescriptions packed per patient in the period.
     <Fact>
     Public Sub Activity_Summary_Counts_Packed_Prescriptions()
         TestData.Start()
@@ -146,7 +146,7 @@ Public Class Reprint_Tests
         Rpt.Close()
     End Sub
 
-    ' Job 3: the detailed activity report covers the whole end day, up to midnight.
+    ' The detailed activity report covers the whole end day, up to midnight.
     <Fact>
     Public Sub Activity_Detail_Covers_The_Last_Hour_Of_The_End_Day()
         TestData.Start()
@@ -166,7 +166,7 @@ Public Class Reprint_Tests
         Rpt.Close()
     End Sub
 
-    ' Job 5: an unhandled error is sent to the Zentaza web service (here the stand-in server) as an
+    ' An unhandled error is sent to the Zentaza web service (here the stand-in server) as an
     ' UNHANDLED_6.0 task carrying the program, message, method and stack.
     <Fact>
     Public Sub Unhandled_Error_Is_Sent_To_The_Server()
@@ -190,7 +190,7 @@ Public Class Reprint_Tests
             Server.Kill()
         End Try
     End Sub
-    ' Job 5, a server that answers with an error: the failure is logged in DataDir\Unhandled.log.
+    ' A server that answers with an error: the failure is logged in DataDir\Unhandled.log.
     <Fact>
     Public Sub Unhandled_Error_Refused_By_The_Server_Is_Logged_In_DataDir()
         TestData.New_DataDir()
@@ -216,7 +216,7 @@ Public Class Reprint_Tests
             Server.Close()
         End Try
     End Sub
-    ' Job 1, QR search: a scanned 32-character pack code lists its pack (patient, pack id) for the
+    ' QR search: a scanned 32-character pack code lists its pack (patient, pack id) for the
     ' MDC/MVR reprint.
     <Fact>
     Public Sub Scanned_Pack_Is_Listed()
@@ -233,7 +233,7 @@ Public Class Reprint_Tests
         Assert.Equal("K0001", QR.DataGridView1.Rows(0).Cells(6).Value)
         QR.Close()
     End Sub
-    ' Job 1, archive: the search dialog's patient criterion is checked against the archive and the
+    ' Archive: the search dialog's patient criterion is checked against the archive and the
     ' list is then loaded from the archive.
     <Fact>
     Public Sub Archive_Search_Lists_Matching_Patients()
@@ -258,7 +258,7 @@ Public Class Reprint_Tests
         Assert.Equal(1, Grid.Rows.Count)
         Assert.Equal("SMITH, JOHN", Grid.Rows(0).Cells(0).Value)
     End Sub
-    ' Job 4: after the idle time the log-off warning opens; keeping on working restarts the count.
+    ' After the idle time the log-off warning opens; keeping on working restarts the count.
     <Fact>
     Public Sub Idle_Time_Opens_The_Logoff_Warning()
         TestData.Start()
@@ -279,7 +279,7 @@ Public Class Reprint_Tests
         Assert.True(Global.Reprint.My.MyProject.Forms.Reprint.Auto_Logoff_Timer.Enabled)
         Reprint_Module.Config.Common.Security_Auto_Logoff = 0
     End Sub
-    ' Job 4, security gate: with security on and no Zentaza user logged on here, the program
+    ' Security gate: with security on and no Zentaza user logged on here, the program
     ' refuses to open.
     <Fact>
     Public Sub Security_On_Without_Logged_On_User_Refuses()
