@@ -12,7 +12,7 @@ Public Class MedInfo_Tests
     ' RxNav's product line for one 11-digit NDC (tablet, schedule II, round white "LILLY").
     Private Const RxNav_Drug As String = "00002014101" & vbTab & "1049621" & vbTab & "Oxycodone 5 MG Oral Tablet" & vbTab & "SCD" & vbTab & "CII" & vbTab & "Oral Tablet" & vbTab & "C48325" & vbTab & "C48348" & vbTab & "LILLY" & vbTab & "Eli Lilly"
 
-    ' Job 1: an NDC typed and looked up shows its fields, custom fields, manual changes and active state.
+    ' An NDC typed and looked up shows its fields, custom fields, manual changes and active state.
     <Fact>
     Public Sub Lookup_Of_An_NDC_Fills_The_Form()
         TestData.Start()
@@ -29,7 +29,7 @@ Public Class MedInfo_Tests
         Assert.Equal("Active", TestData.Form.Active_Text.Text)
     End Sub
 
-    ' Job 2: a new drug is saved as a manual entry, stamps the drug configuration change, and a
+    ' A new drug is saved as a manual entry, stamps the drug configuration change, and a
     ' lookup finds it again.
     <Fact>
     Public Sub New_Drug_Is_Saved_And_Found_Again()
@@ -51,7 +51,7 @@ Public Class MedInfo_Tests
         Assert.Equal("NEWDRUG", TestData.Form.Drug_Name.Text)
     End Sub
 
-    ' Job 3: setting an NDC inactive stores it and locks its fields.
+    ' Setting an NDC inactive stores it and locks its fields.
     <Fact>
     Public Sub Inactive_NDC_Is_Stored_And_Locked()
         TestData.Start()
@@ -65,7 +65,7 @@ Public Class MedInfo_Tests
         Assert.Equal({"F"}, Test_DB.Query(Medinfo_Module.Common.Drug_DataBase, "SELECT ACTIVE FROM NDC WHERE NDC_NO = '12345678901'"))
     End Sub
 
-    ' Job 5: an NDC found nowhere locally is fetched from RxNav (name, form, schedule, description
+    ' An NDC found nowhere locally is fetched from RxNav (name, form, schedule, description
     ' from shape, colour and imprint, labeler), stored with its 9-digit family copy and shown.
     <Fact>
     Public Sub Unknown_NDC_Is_Fetched_From_RxNav()
@@ -94,7 +94,7 @@ Public Class MedInfo_Tests
         Assert.Equal("", TestData.Form.Drug_Name.Text)
         Assert.Empty(Test_DB.Query(Medinfo_Module.Common.Drug_DataBase, "SELECT NDC_NO FROM NDC"))
     End Sub
-    ' Job 4: a webcam picture (the stand-in camera's frame) becomes the NDC's pill photo, stored in
+    ' A webcam picture (the stand-in camera's frame) becomes the NDC's pill photo, stored in
     ' PILL_PHOTOS and flagged "P" in the NDC's manual status.
     <Fact>
     Public Sub Webcam_Picture_Is_Stored_As_Pill_Photo()
@@ -112,7 +112,7 @@ Public Class MedInfo_Tests
         Assert.Contains("P", Test_DB.Query(Medinfo_Module.Common.Drug_DataBase, "SELECT MANUAL_STATUS FROM NDC WHERE NDC_NO = '12345678901'")(0))
     End Sub
 
-    ' Job 7: the batch/expiry report of the chosen patients is written as the DISPMANUAL job file.
+    ' The batch/expiry report of the chosen patients is written as the DISPMANUAL job file.
     <Fact>
     Public Sub Batch_Expiry_Report_Writes_The_Manual_Job_File()
         TestData.Start()
@@ -129,7 +129,7 @@ Public Class MedInfo_Tests
         Assert.Equal("D|RX1|B123|12/2027|MFG|STD|D1|ASPIRIN|12345678901|WHITE", Lines(2))
     End Sub
 
-    ' Job 8: a scanned GS1 bottle code (GTIN, batch, expiry, serial) fills batch and expiry.
+    ' A scanned GS1 bottle code (GTIN, batch, expiry, serial) fills batch and expiry.
     <Fact>
     Public Sub Bottle_Scan_Fills_Batch_And_Expiry()
         TestData.Start()
@@ -162,7 +162,7 @@ Public Class MedInfo_Tests
         End Using
         Assert.Equal("05/31/2031", TestData.Form.Drug_Expiry.Text)
     End Sub
-    ' Job 9: a pill photo is sent to the Zentaza web service as a PILL_PHOTO task carrying the NDC
+    ' A pill photo is sent to the Zentaza web service as a PILL_PHOTO task carrying the NDC
     ' and the picture's hex text.
     <Fact>
     Public Sub Pill_Photo_Is_Sent_To_The_Web_Service()
@@ -178,7 +178,7 @@ Public Class MedInfo_Tests
         Next
         Assert.StartsWith("PILL_PHOTO##12345678901|FFD8FFE0##", TestData.Posted.Single)
     End Sub
-    ' Job 10: the unhandled-error window writes UNHANDLED.TXT and reports the error to the web
+    ' The unhandled-error window writes UNHANDLED.TXT and reports the error to the web
     ' service as an UNHANDLED_6.0 task.
     <Fact>
     Public Sub Unhandled_Error_Is_Filed_And_Sent()
@@ -200,7 +200,7 @@ Public Class MedInfo_Tests
         Assert.StartsWith("UNHANDLED_6.0##", Text)
         Assert.Contains("Test failure", Text)
     End Sub
-    ' Job 5, changes: RxNav's values for a loaded NDC are shown beside the stored ones, and only
+    ' RxNav changes: RxNav's values for a loaded NDC are shown beside the stored ones, and only
     ' the ones applied (here the name) are copied into the fields.
     <Fact>
     Public Sub RxNav_Changes_Apply_Chosen_Values()
@@ -222,7 +222,7 @@ Public Class MedInfo_Tests
         Assert.Equal("OLD DESC", TestData.Form.Drug_Desc.Text)
         Assert.Equal(ToolStripItemPlacement.Main, TestData.Form.RxNavChangesToolStripMenuItem.Placement)   ' inside the window
     End Sub
-    ' Job 6: the search dialog's name and schedule criteria list the matching NDCs to choose from.
+    ' The search dialog's name and schedule criteria list the matching NDCs to choose from.
     <Fact>
     Public Sub Search_Dialog_Lists_Matching_NDCs()
         TestData.Start()
