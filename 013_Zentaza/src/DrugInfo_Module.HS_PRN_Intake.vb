@@ -28,50 +28,50 @@ Partial Module DrugInfo_Module
                 End If
 
             ElseIf Int_Time.IndexOf("SPC") > 0 Then
-                Dim Di As Integer = Int_Time.IndexOf("SPC")
+                Dim SPC_Pos As Integer = Int_Time.IndexOf("SPC")
                 ' The two digits after "SPC" are read as code "02" for the start-date option. Any
                 ' other value is taken as the N in every-N-days. Six yyMMdd digits follow.
-                If Int_Time.Substring(Di + 3, 2) = "02" Then
+                If Int_Time.Substring(SPC_Pos + 3, 2) = "02" Then
                     DrugInfo.Bed_ListBox.SetItemChecked(1, True)
                     DrugInfo.DT_Bed.Visible = True
-                    DrugInfo.DT_Bed.Value = Cmn_NonSQL.Return_Date(Int_Time.Substring(Di + 5, 6), #12/31/2099#)
+                    DrugInfo.DT_Bed.Value = Cmn_NonSQL.Return_Date(Int_Time.Substring(SPC_Pos + 5, 6), #12/31/2099#)
                     ' Cutting the string back to its quantity prefix lets the check at the end
                     ' load Bed_Qty from it.
-                    Int_Time = Int_Time.Substring(0, Di)
+                    Int_Time = Int_Time.Substring(0, SPC_Pos)
 
 
                 Else
-                    DrugInfo.HS_xxdays.Value = CType(Int_Time.Substring(Di + 3, 2), Decimal)
+                    DrugInfo.HS_xxdays.Value = CType(Int_Time.Substring(SPC_Pos + 3, 2), Decimal)
                     DrugInfo.HS_xxdays.Visible = True
                     DrugInfo.Bed_ListBox.SetItemChecked(2, True)
                     DrugInfo.DT_Bed.Visible = True
-                    DrugInfo.DT_Bed.Value = Cmn_NonSQL.Return_Date(Int_Time.Substring(Di + 5, 6), #12/31/2099#)
-                    Int_Time = Int_Time.Substring(0, Di)
+                    DrugInfo.DT_Bed.Value = Cmn_NonSQL.Return_Date(Int_Time.Substring(SPC_Pos + 5, 6), #12/31/2099#)
+                    Int_Time = Int_Time.Substring(0, SPC_Pos)
                 End If
 
             ElseIf Int_Time.IndexOf("ODDS") > 0 Then
-                Dim Mdi As Integer = Int_Time.IndexOf("ODDS")
+                Dim ODDS_Pos As Integer = Int_Time.IndexOf("ODDS")
                 DrugInfo.Bed_ListBox.SetItemChecked(5, True)
-                Int_Time = Int_Time.Substring(0, Mdi)
+                Int_Time = Int_Time.Substring(0, ODDS_Pos)
 
             ElseIf Int_Time.IndexOf("EVEN") > 0 Then
-                Dim Mdi As Integer = Int_Time.IndexOf("EVEN")
+                Dim EVEN_Pos As Integer = Int_Time.IndexOf("EVEN")
                 DrugInfo.Bed_ListBox.SetItemChecked(6, True)
-                Int_Time = Int_Time.Substring(0, Mdi)
+                Int_Time = Int_Time.Substring(0, EVEN_Pos)
 
 
             ElseIf Int_Time.IndexOf("MTH") > 0 Then
 
                 If Int_Time.IndexOf("DY") > 0 Then
                     DrugInfo.Bed_ListBox.SetItemChecked(3, True)
-                    Dim Mdi As Integer = Int_Time.IndexOf("MTH")
-                    Dim Debi As Integer = Int_Time.IndexOf("DY")
+                    Dim MTH_Pos As Integer = Int_Time.IndexOf("MTH")
+                    Dim DY_Pos As Integer = Int_Time.IndexOf("DY")
                     ' The text between "MTH(" and "DY" is the day of the month, so "2MTH(15DY)"
                     ' puts DT_Bed on the 15th of the current month.
-                    DrugInfo.DT_Bed.Value = Cmn_NonSQL.Return_Date(Now.Year.ToString & Now.Month.ToString.PadLeft(2, "0") & Int_Time.Substring(Mdi + 4, Debi - Mdi - 4).ToString.PadLeft(2, "0"), #12/31/2099#)
+                    DrugInfo.DT_Bed.Value = Cmn_NonSQL.Return_Date(Now.Year.ToString & Now.Month.ToString.PadLeft(2, "0") & Int_Time.Substring(MTH_Pos + 4, DY_Pos - MTH_Pos - 4).ToString.PadLeft(2, "0"), #12/31/2099#)
                 Else
 
-                    Dim Mdi As Integer = Int_Time.IndexOf("MTH")
+                    Dim MTH_Pos As Integer = Int_Time.IndexOf("MTH")
                     ' For the weekday form such as "1MTH(3TU)", the two letters just before the
                     ' closing ")" name the weekday. They are wrapped in parentheses so they can be
                     ' compared with the abbreviation constants.
@@ -104,7 +104,7 @@ Partial Module DrugInfo_Module
                             ' to 28 hold exactly four of each weekday, so ordinals 1 to 4 are
                             ' always found; for any higher ordinal the loop runs out and DT_Bed is
                             ' left on the 28th.
-                            If X = Int_Time.Substring(Mdi + 4, 1) Then
+                            If X = Int_Time.Substring(MTH_Pos + 4, 1) Then
                                 Exit For
                             End If
                         End If
@@ -113,9 +113,9 @@ Partial Module DrugInfo_Module
                 End If
 
                 DrugInfo.DT_Bed.Visible = True
-                Dim Di As Integer = Int_Time.IndexOf("MTH")
+                Dim MTH_Index As Integer = Int_Time.IndexOf("MTH")
 
-                Int_Time = Int_Time.Substring(0, Di)
+                Int_Time = Int_Time.Substring(0, MTH_Index)
 
             ElseIf Int_Time.IndexOf("~") > 0 Then
                 DrugInfo.Bed_ListBox.SetItemChecked(7, True)

@@ -455,18 +455,18 @@ Partial Module DrugInfo_Module
     ''' many entries as AM_Intake_List.
     ''' </summary>
     Public Sub Show_Intake_Grid()
-        Dim Seven As String
+        Dim Morning As String
         Dim Noon As String
         Dim SPM As String
-        Dim House As String
+        Dim Bedtime As String
 
         DrugInfo.DataGrid1.Rows.Clear()
         For Idx As Integer = 0 To AM_Intake_List.Count - 1
-            Seven = Return_Grid_Qty(AM_Intake_List(Idx))
+            Morning = Return_Grid_Qty(AM_Intake_List(Idx))
             Noon = Return_Grid_Qty(PM_Intake_List(Idx))
             SPM = Return_Grid_Qty(SP_Intake_List(Idx))
-            House = Return_Grid_Qty(HS_Intake_List(Idx))
-            DrugInfo.DataGrid1.Rows.Add(Seven, Noon, SPM, House, Instruction_List(Idx))
+            Bedtime = Return_Grid_Qty(HS_Intake_List(Idx))
+            DrugInfo.DataGrid1.Rows.Add(Morning, Noon, SPM, Bedtime, Instruction_List(Idx))
         Next
         ' Cur_Intake_No must be a valid row, so the grid must have at least one row.
         DrugInfo.DataGrid1.Rows(Cur_Intake_No).Selected = True

@@ -16,24 +16,24 @@ Partial Public Class PrintAll_Dialog
         ' 60, so it follows those controls when the window resizes.
         PrintAll_DGV.Width = Start_Date.Location.X - 20
         PrintAll_DGV.Height = Clear_Btn.Location.Y - 60
-        Dim Nittany_Lost As Integer = 0
+        Dim Checked_Reports As Integer = 0
         ' Counts the ticked report-type menu items, 0 to 11. The more are ticked, the shorter the
         ' list box.
-        If MedAdminReportMARToolStripMenuItem.Checked Then Nittany_Lost += 1
-        If PhysORderSheetPOSToolStripMenuItem.Checked Then Nittany_Lost += 1
-        If MedDeliveryChecklistMDCToolStripMenuItem.Checked Then Nittany_Lost += 1
-        If MedVerifReportMVRToolStripMenuItem.Checked Then Nittany_Lost += 1
-        If RxListRxLstToolStripMenuItem.Checked Then Nittany_Lost += 1
-        If ProfileReportToolStripMenuItem.Checked Then Nittany_Lost += 1
-        If MedicationForecastToolStripMenuItem.Checked Then Nittany_Lost += 1
-        If PRNSheetToolStripMenuItem.Checked Then Nittany_Lost += 1
-        If ControlledDrugReportCDRToolStripMenuItem.Checked Then Nittany_Lost += 1
-        If MOR_ToolStripMenuItem.Checked Then Nittany_Lost += 1
-        If POC_ToolStripMenuItem.Checked Then Nittany_Lost += 1
+        If MedAdminReportMARToolStripMenuItem.Checked Then Checked_Reports += 1
+        If PhysORderSheetPOSToolStripMenuItem.Checked Then Checked_Reports += 1
+        If MedDeliveryChecklistMDCToolStripMenuItem.Checked Then Checked_Reports += 1
+        If MedVerifReportMVRToolStripMenuItem.Checked Then Checked_Reports += 1
+        If RxListRxLstToolStripMenuItem.Checked Then Checked_Reports += 1
+        If ProfileReportToolStripMenuItem.Checked Then Checked_Reports += 1
+        If MedicationForecastToolStripMenuItem.Checked Then Checked_Reports += 1
+        If PRNSheetToolStripMenuItem.Checked Then Checked_Reports += 1
+        If ControlledDrugReportCDRToolStripMenuItem.Checked Then Checked_Reports += 1
+        If MOR_ToolStripMenuItem.Checked Then Checked_Reports += 1
+        If POC_ToolStripMenuItem.Checked Then Checked_Reports += 1
         ' "/" is floating-point division, so each ticked report type takes about 8.33 pixels from
         ' the list box, not 25 per full group of three. Example: 11 ticked gives 11 / 3 * 25 =
         ' 91.67.
-        Dim PERCENT_CHG As Double = (Nittany_Lost) / 3 * 25
+        Dim PERCENT_CHG As Double = (Checked_Reports) / 3 * 25
         ' CInt rounds to the nearest integer. Example: a form height of 800 with two 23-pixel
         ' buttons and 11 report types gives 800 - 23 - 23 - 91.67 - 330 = 332.33, so 332.
         FacilityCListBox.Height = CInt(Me.Height - Print_SElect_Btn.Height - OK_Button.Height - PERCENT_CHG - 330)
