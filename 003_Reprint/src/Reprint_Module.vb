@@ -424,7 +424,7 @@ Module Reprint_Module
         Dim RecFound As Boolean = False
         Dim MLStruc As Non_SQL.M_Line_Struc
         Dim F_Line_Found As Boolean = False
-        Dim PRRRTyPe As String
+        Dim Data_Line As String
 
         If Common.OpenConnection2(Connection.Conn, DB_To_Use, True, True) Then
             For J = 0 To Reprint.DataGridView2.SelectedRows.Count - 1
@@ -436,8 +436,8 @@ Module Reprint_Module
 
                 Connection.Rdr = Connection.Cmd.ExecuteReader
                 While Connection.Rdr.Read
-                    PRRRTyPe = Connection.Rdr.Item(0)
-                    If PRRRTyPe.Substring(0, 1).ToUpper = "F" Then
+                    Data_Line = Connection.Rdr.Item(0)
+                    If Data_Line.Substring(0, 1).ToUpper = "F" Then
                         RecFound = False
                         If Not F_Line_Found And NPrnStruc.Count > 0 AndAlso NPrnStruc.Item(NPrnStruc.Count - 1).StartsWith("I") Then
 
@@ -447,7 +447,7 @@ Module Reprint_Module
 
                         End If
                         F_Line_Found = False
-                        PStruc = Common.Read_F_Line(PRRRTyPe.Substring(1, PRRRTyPe.Length - 1), False, 0)
+                        PStruc = Common.Read_F_Line(Data_Line.Substring(1, Data_Line.Length - 1), False, 0)
                         If (PStruc.LastName.ToUpper & ", " & PStruc.FirstName.ToUpper = Reprint.DataGridView2.SelectedRows.Item(J).Cells(0).Value.ToString AndAlso (Not Version_Supports_BirthDate(Reprint.DataGridView2.SelectedRows.Item(J).Cells("Version").Value) Or (Version_Supports_BirthDate(Reprint.DataGridView2.SelectedRows.Item(J).Cells("Version").Value) And PStruc.BirthDate = Reprint.DataGridView2.SelectedRows.Item(J).Cells("BirthDate").Value.ToString))) Then
                             Load_Required_Config(PStruc)
                             NPrnStruc.Add(Reprint.DataGridView2.SelectedRows.Item(J).Cells(7).Value.ToString)
@@ -455,10 +455,10 @@ Module Reprint_Module
                             NPrnStruc.Add("I" & Reprint.DataGridView2.SelectedRows.Item(J).Cells(6).Value.ToString & "|" & Common.Return_TimeStamp(Reprint.DataGridView2.SelectedRows.Item(J).Cells(5).Value.ToString) & "|" & DB_To_Use)
                             RecFound = True
                         End If
-                    ElseIf PRRRTyPe.Substring(0, 1) = "M" And RecFound Then ' Append Med Lines if we are pulling all Lines --- We Check the Serial Number to only send back the serial number
-                        MLStruc = Common.Read_M_Line(PRRRTyPe, Config.Std.Force_Db_Desc)
+                    ElseIf Data_Line.Substring(0, 1) = "M" And RecFound Then ' Append Med Lines if we are pulling all Lines --- We Check the Serial Number to only send back the serial number
+                        MLStruc = Common.Read_M_Line(Data_Line, Config.Std.Force_Db_Desc)
                         If (What = "CDR" And Cmn_Nonsql.CDR_Valid_Controlled_Med(Config.Rpt.CtrlDrug_CSA_Level, MLStruc.CSA_Schedule)) Or (What <> "CDR") Then
-                            NPrnStruc.Add(PRRRTyPe)
+                            NPrnStruc.Add(Data_Line)
                             F_Line_Found = True
                         End If
 
