@@ -79,7 +79,7 @@ Partial Module DrugInfo_Module
                     DrugInfo.AM_ListBox.SetItemChecked(3, True)
                     pos = Int_Time.IndexOf("MTH")
                     pos2 = Int_Time.IndexOf("DY")
-                    DrugInfo.DT_Am.Value = Cmn_NonSQL.Return_Date(Now.Year.ToString & Now.Month.ToString.PadLeft(2, "0"c) & Int_Time.Substring(pos + 4, pos2 - pos - 4).ToString.PadLeft(2, "0"c), #12/31/2099#)
+                    DrugInfo.DT_Am.Value = Cmn_NonSQL.Return_Date(Now.Year.ToString & Now.Month.ToString.PadLeft(2, "0"c) & Int_Time.Substring(pos + 4, pos2 - pos - 4).PadLeft(2, "0"c), #12/31/2099#)
                 Else
                     pos = Int_Time.IndexOf("MTH")
                     week_abbrev = "(" & Int_Time.Substring(Int_Time.Length - 3, 2) & ")"

@@ -68,7 +68,7 @@ Partial Module DrugInfo_Module
                     Dim DY_Pos As Integer = Int_Time.IndexOf("DY")
                     ' The text between "MTH(" and "DY" is the day of the month, so "2MTH(15DY)"
                     ' puts DT_Bed on the 15th of the current month.
-                    DrugInfo.DT_Bed.Value = Cmn_NonSQL.Return_Date(Now.Year.ToString & Now.Month.ToString.PadLeft(2, "0") & Int_Time.Substring(MTH_Pos + 4, DY_Pos - MTH_Pos - 4).ToString.PadLeft(2, "0"), #12/31/2099#)
+                    DrugInfo.DT_Bed.Value = Cmn_NonSQL.Return_Date(Now.Year.ToString & Now.Month.ToString.PadLeft(2, "0") & Int_Time.Substring(MTH_Pos + 4, DY_Pos - MTH_Pos - 4).PadLeft(2, "0"), #12/31/2099#)
                 Else
 
                     Dim MTH_Pos As Integer = Int_Time.IndexOf("MTH")

@@ -110,7 +110,7 @@ Partial Module DrugInfo_Module
                     ' The day number runs from four characters past the start of MTH up to DY. For
                     ' example, with MTH at index 1 and DY at index 7, it is Substring(5, 2). It is
                     ' padded to two digits and joined to the current year and month.
-                    DrugInfo.DT_Noon.Value = Cmn_NonSQL.Return_Date(Now.Year.ToString & Now.Month.ToString.PadLeft(2, "0"c) & Int_Time.Substring(pos + 4, pos2 - pos - 4).ToString.PadLeft(2, "0"c), #12/31/2099#)
+                    DrugInfo.DT_Noon.Value = Cmn_NonSQL.Return_Date(Now.Year.ToString & Now.Month.ToString.PadLeft(2, "0"c) & Int_Time.Substring(pos + 4, pos2 - pos - 4).PadLeft(2, "0"c), #12/31/2099#)
                 Else
                     pos = Int_Time.IndexOf("MTH")
                     ' Expects the code to end with a weekday abbreviation such as "(MO)". The two
@@ -366,7 +366,7 @@ Show_Qty:
                     pos2 = Int_Time.IndexOf("DY")
                     ' Same day-number slice as for noon: from MTH+4 up to DY, padded to two
                     ' digits.
-                    DrugInfo.DT_Ev.Value = Cmn_NonSQL.Return_Date(Now.Year.ToString & Now.Month.ToString.PadLeft(2, "0"c) & Int_Time.Substring(pos + 4, pos2 - pos - 4).ToString.PadLeft(2, "0"c), #12/31/2099#)
+                    DrugInfo.DT_Ev.Value = Cmn_NonSQL.Return_Date(Now.Year.ToString & Now.Month.ToString.PadLeft(2, "0"c) & Int_Time.Substring(pos + 4, pos2 - pos - 4).PadLeft(2, "0"c), #12/31/2099#)
                 Else
                     pos = Int_Time.IndexOf("MTH")
                     week_abbrev = "(" & Int_Time.Substring(Int_Time.Length - 3, 2) & ")"

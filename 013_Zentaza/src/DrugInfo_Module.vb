@@ -164,11 +164,11 @@ Partial Module DrugInfo_Module
 
         ' Both counters are filled before deciding, so a batch edit made together with any other
         ' edit gives 1, not 2. With no differences at all, the value stays at the 0 set above.
-        If CBool(No_Rx_Change > 0) And CBool(Secondary_Change = 0) Then
+        If No_Rx_Change > 0 And Secondary_Change = 0 Then
             DrugInfo_Changes_Made = 2
             Exit Sub
         End If
-        If CBool(Secondary_Change > 0) Then
+        If Secondary_Change > 0 Then
             DrugInfo_Changes_Made = 1
         End If
 

@@ -138,7 +138,7 @@ Public Class Import_Dialog
 
                 act_record_ct += 1
 
-                If sParts.Length = 1 And sParts(0).ToString.StartsWith("$$$") Then
+                If sParts.Length = 1 And sParts(0).StartsWith("$$$") Then
                     'Insert Key
 
                     extra_split = Split(sParts(0), "$$$")
@@ -154,7 +154,7 @@ Public Class Import_Dialog
 
                 ' Photo, grouping and extra lines attach to the patient of the most recent patient
                 ' line. They must follow that patient's line in the file.
-                If sParts.Length = 1 And sParts(0).ToString.StartsWith("&&&") Then
+                If sParts.Length = 1 And sParts(0).StartsWith("&&&") Then
                     'break photo marker into segments
 
                     photo_split = Split(sParts(0), "&&&")
@@ -167,7 +167,7 @@ Public Class Import_Dialog
                     GoTo Next_Record
                 End If
 
-                If sParts(0).ToString.StartsWith("+++") Then
+                If sParts(0).StartsWith("+++") Then
                     'break grouping marker into segments in array
                     grouping_split = Split(sParts(0), "+++")
                     ' Indexes 2 to 5 are read, so at least 6 parts are needed.
@@ -180,7 +180,7 @@ Public Class Import_Dialog
                     GoTo Next_Record
                 End If
 
-                If sParts(0).ToString.StartsWith("???") Then
+                If sParts(0).StartsWith("???") Then
                     'Patient Extra Info
                     'break Extra markers into segments
                     extra_split = Split(sParts(0), "???")
@@ -214,7 +214,7 @@ Public Class Import_Dialog
                     .PRESCRIBER = sParts(33).Replace(Replace_Chapeau, "^")
                     Try
                         ' A non-numeric refill count becomes 99.
-                        .REFILLS = CInt(sParts(34).ToString)
+                        .REFILLS = CInt(sParts(34))
                     Catch ex As Exception
                         .REFILLS = 99
                     End Try
@@ -402,7 +402,7 @@ Public Class Import_Dialog
                         End Try
                         ' Only values starting with "20" are read as dates, and blank means now.
                         ' Any other value keeps the previous patient's date.
-                        If sParts(21).ToString.StartsWith("20") Then
+                        If sParts(21).StartsWith("20") Then
                             Try
                                 .LAST_DISP_DATE = Cmn_NonSQL.Return_Date(sParts(21), Now)
                             Catch ex As Exception

@@ -56,7 +56,7 @@ Public Class Med_Selection
                         Dim Params() As String
                         Params = Split(TreeView1.Nodes.Item(I).Nodes.Item(J).Tag.ToString, "|")
                         ' Field 1 of a medication tag must parse as an integer.
-                        Mrx_List.Pills(J) = CInt(Params(1).ToString)
+                        Mrx_List.Pills(J) = CInt(Params(1))
                     End If
                 Next
                 Print_Liste.Add(Mrx_List)

@@ -113,10 +113,10 @@ Partial Module Patient_Info_Module
             If .SUSPEND = "T" Then .SUSPEND = "Y"
             .Config_Name = PatientInfo.Config_List.Text.Replace("'", "''")
             ' CInt throws if the doctor ID text is not numeric.
-            .PATIENT_DR_ID = CInt(PatientInfo.Patient_Dr_ID.Text.ToString)
-            .Import_Freeze = CBool(PatientInfo.Import_Freeze.Checked.ToString)
+            .PATIENT_DR_ID = CInt(PatientInfo.Patient_Dr_ID.Text)
+            .Import_Freeze = PatientInfo.Import_Freeze.Checked
             .DayCare = PatientInfo.DayCare_Value.Text
-            .Deep_Blister = CBool(PatientInfo.Deep_Blister.Checked.ToString)
+            .Deep_Blister = PatientInfo.Deep_Blister.Checked
         End With
         Return Patient_Info
 

@@ -338,7 +338,7 @@ Write_Rec:
                 All_Fields.Add("IMPORT_FREEZE")
 
             If PatientInfo.DayCare_Value.Text <> Old_Patient_Info.DayCare Then _
-                SQL_Connectors1.Cmd.CommandText &= "DAYCARE = '" & PatientInfo.DayCare_Value.Text.ToString.Replace("'", "''") & "', " : _
+                SQL_Connectors1.Cmd.CommandText &= "DAYCARE = '" & PatientInfo.DayCare_Value.Text.Replace("'", "''") & "', " : _
                 All_Fields.Add("DAYCARE")
 
             If PatientInfo.Deep_Blister.Checked <> Old_Patient_Info.Deep_Blister Then _

@@ -109,7 +109,7 @@ Partial Public Class PrintAll_Dialog
                 CBool(PrintAll_DGV.Rows(Ind).Cells("CDR").Value) Or CBool(PrintAll_DGV.Rows(Ind).Cells("POC").Value) Or
                 CBool(PrintAll_DGV.Rows(Ind).Cells("MOR").Value) Or CBool(PrintAll_DGV.Rows(Ind).Cells("RXLIST").Value) Then
                 ' IDNO must hold a value, because ToString on an empty cell throws.
-                Item.ID = CStr(PrintAll_DGV.Rows(Ind).Cells("IDNO").Value.ToString)
+                Item.ID = PrintAll_DGV.Rows(Ind).Cells("IDNO").Value.ToString
                 Item.Label = CBool(PrintAll_DGV.Rows(Ind).Cells(Type_Label).Value)
                 Item.MAR = CBool(PrintAll_DGV.Rows(Ind).Cells("MAR").Value)
                 Item.POS = CBool(PrintAll_DGV.Rows(Ind).Cells("POS").Value)
@@ -134,7 +134,7 @@ Partial Public Class PrintAll_Dialog
         Next
         ' File_Creation works from Print_Liste, so the list must be filled before this call. The
         ' day count is passed as text.
-        PrintInfo.File_Creation(CDate(Start_Date.Value), CStr(Num_Days.Value.ToString), Fill_Date.Value, Out_Of_Cycle.Checked)
+        PrintInfo.File_Creation(Start_Date.Value, Num_Days.Value.ToString, Fill_Date.Value, Out_Of_Cycle.Checked)
         ' Cleared so the next opening of the dialog does not start with stale entries.
         Print_Liste.Clear()
         DialogResult = DialogResult.OK
@@ -180,11 +180,11 @@ Partial Public Class PrintAll_Dialog
         If Me.Tag.ToString.Length > 0 Then
             Sp_Range = Split(CStr(Me.Tag), ":")
             ' MinDate is lowered first, so assigning an earlier date to Value does not throw.
-            If Main_Module.Cmn_NonSQL.Return_Date(CStr(Sp_Range(0)), #12/31/2099#).Date < Start_Date.MinDate Then
-                Start_Date.MinDate = Main_Module.Cmn_NonSQL.Return_Date(CStr(Sp_Range(0)), #12/31/2099#).Date
+            If Main_Module.Cmn_NonSQL.Return_Date(Sp_Range(0), #12/31/2099#).Date < Start_Date.MinDate Then
+                Start_Date.MinDate = Main_Module.Cmn_NonSQL.Return_Date(Sp_Range(0), #12/31/2099#).Date
             End If
-            Start_Date.Value = Main_Module.Cmn_NonSQL.Return_Date(CStr(Sp_Range(0)), #12/31/2099#).Date
-            spl_res = Split(CStr(Sp_Range(1)), ",")
+            Start_Date.Value = Main_Module.Cmn_NonSQL.Return_Date(Sp_Range(0), #12/31/2099#).Date
+            spl_res = Split(Sp_Range(1), ",")
         Else
             ' Without a Tag, the start date defaults to tomorrow.
             Start_Date.Value = Now.Date.AddDays(1)
