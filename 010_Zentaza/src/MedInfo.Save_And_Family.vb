@@ -401,7 +401,7 @@ Partial Public Class MedInfo
             Else
                 brush = Brushes.Black
             End If
-            e.Graphics.DrawString(CStr(Med_Combo.Items.Item(e.Index).ToString), aFont, brush, e.Bounds)
+            e.Graphics.DrawString(Med_Combo.Items.Item(e.Index).ToString, aFont, brush, e.Bounds)
             If aFont IsNot e.Font Then aFont.Dispose()
         Else
 
