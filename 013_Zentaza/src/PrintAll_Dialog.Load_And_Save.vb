@@ -39,17 +39,17 @@ Partial Public Class PrintAll_Dialog
         Dim SQL_Conn = New SQLite_Connectors(1)
         ' The database is touched only if some menu check differs from the loaded Manual_Config.
         ' Otherwise the function returns False without opening a connection.
-        If CBool(MedAdminReportMARToolStripMenuItem.Checked <> Manual_Config.MI_PRTSEL_MAR) Or
-            CBool(MedVerifReportMVRToolStripMenuItem.Checked <> Manual_Config.MI_PRTSEL_MVR) Or
-            CBool(MedDeliveryChecklistMDCToolStripMenuItem.Checked <> Manual_Config.MI_PRTSEL_MDC) Or
-            CBool(PhysORderSheetPOSToolStripMenuItem.Checked <> Manual_Config.MI_PRTSEL_POS) Or
-            CBool(ProfileReportToolStripMenuItem.Checked <> Manual_Config.MI_PRTSEL_Profile) Or
-            CBool(RxListRxLstToolStripMenuItem.Checked <> Manual_Config.MI_PRTSEL_RxList) Or
-            CBool(MedicationForecastToolStripMenuItem.Checked <> Manual_Config.MI_PRTSEL_MFR) Or
-            CBool(PRNSheetToolStripMenuItem.Checked <> Manual_Config.MI_PRTSEL_Prn_Sheet) Or
-            CBool(POC_ToolStripMenuItem.Checked <> Manual_Config.MI_PRTSEL_POC) Or
-            CBool(MOR_ToolStripMenuItem.Checked <> Manual_Config.MI_PRTSEL_MOR) Or
-            CBool(ControlledDrugReportCDRToolStripMenuItem.Checked <> Manual_Config.MI_PRTSEL_Ctrl_Drug) Then
+        If MedAdminReportMARToolStripMenuItem.Checked <> Manual_Config.MI_PRTSEL_MAR Or
+            MedVerifReportMVRToolStripMenuItem.Checked <> Manual_Config.MI_PRTSEL_MVR Or
+            MedDeliveryChecklistMDCToolStripMenuItem.Checked <> Manual_Config.MI_PRTSEL_MDC Or
+            PhysORderSheetPOSToolStripMenuItem.Checked <> Manual_Config.MI_PRTSEL_POS Or
+            ProfileReportToolStripMenuItem.Checked <> Manual_Config.MI_PRTSEL_Profile Or
+            RxListRxLstToolStripMenuItem.Checked <> Manual_Config.MI_PRTSEL_RxList Or
+            MedicationForecastToolStripMenuItem.Checked <> Manual_Config.MI_PRTSEL_MFR Or
+            PRNSheetToolStripMenuItem.Checked <> Manual_Config.MI_PRTSEL_Prn_Sheet Or
+            POC_ToolStripMenuItem.Checked <> Manual_Config.MI_PRTSEL_POC Or
+            MOR_ToolStripMenuItem.Checked <> Manual_Config.MI_PRTSEL_MOR Or
+            ControlledDrugReportCDRToolStripMenuItem.Checked <> Manual_Config.MI_PRTSEL_Ctrl_Drug Then
             If Common.OpenConnection2(SQL_Conn.Conn, Common.Manual_Interface_DataBase, True, True) Then
                 ' True means only that the connection opened. It is set before any statement runs.
                 Save_PRTSEL_Config = True
