@@ -66,13 +66,13 @@ Public Class PrintAll_Dialog
             MsgBox("No records found. ")
         ElseIf Not Load_Failed Then
             Try
-                Dim Temp = ""
+                Dim Job_Text = ""
                 Dim file As System.IO.StreamWriter
                 For X = 0 To Temp_File_Line.Count - 1
-                    Temp += Temp_File_Line(X) & ControlChars.CrLf        ' Save all as drug records
+                    Job_Text += Temp_File_Line(X) & ControlChars.CrLf        ' Save all as drug records
                 Next
                 file = New System.IO.StreamWriter(Global.Common.SQL_Cls.DataDir & Global.Common.Non_SQL.DispManual, False)
-                file.Write(Cmn_NonSQL.AES_Encrypt(Temp.TrimEnd(ControlChars.Cr, ControlChars.Lf)))
+                file.Write(Cmn_NonSQL.AES_Encrypt(Job_Text.TrimEnd(ControlChars.Cr, ControlChars.Lf)))
                 file.Close()
                 file.Dispose()
             Catch ex As Exception
