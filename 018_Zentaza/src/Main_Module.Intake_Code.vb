@@ -104,7 +104,7 @@ Partial Module Main_Module
                             ' A zero quantity builds no SIG line and leaves row j as it was, but
                             ' s1 still gets an entry below.
                             If CSng(s2) > 0 Then
-                                s = Wording_Intake_Time(j) & "Qty = " & s2.ToString & ", "
+                                s = Wording_Intake_Time(j) & "Qty = " & s2 & ", "
                                 Try     'Take care of the QTY
                                     ' The interval is the two characters right after "SPC", e.g.
                                     ' "1SPC14..." gives x = 14. Text that is not a number lands in
@@ -204,7 +204,7 @@ Partial Module Main_Module
                                 Dim f3() As String = Split(Form1.Pack_Set_CB.Text, "-")
                                 SIG.Add(Wording_Intake_Time(j) & "Odd Days - Qty = " & s2 & " - " & f3(0))
                             Else
-                                SIG.Add(Wording_Intake_Time(j) & "Odd Days - Qty = " & s2.ToString)
+                                SIG.Add(Wording_Intake_Time(j) & "Odd Days - Qty = " & s2)
                             End If
                             For k = 0 To Max_Days
                                 If a = 0 Then Pill_Days(j, k) = 0
@@ -278,9 +278,9 @@ Partial Module Main_Module
                                 If CSng(s2) > 0 Then
                                     If Form1.Pack_Set_CB.Text.Contains("Split") Then     'Split, so add the split at each line
                                         Dim f3() As String = Split(Form1.Pack_Set_CB.Text, "-")
-                                        SIG.Add(Wording_Intake_Time(j) & "Qty = " & s2.ToString & ", Every day #" & f(j).Substring(P_Day_Nbr + 4, Intake - P_Day_Nbr - 4).ToString & " of the Month - " & f3(0))
+                                        SIG.Add(Wording_Intake_Time(j) & "Qty = " & s2 & ", Every day #" & f(j).Substring(P_Day_Nbr + 4, Intake - P_Day_Nbr - 4) & " of the Month - " & f3(0))
                                     Else
-                                        SIG.Add(Wording_Intake_Time(j) & "Qty = " & s2.ToString & ", Every day #" & f(j).Substring(P_Day_Nbr + 4, Intake - P_Day_Nbr - 4).ToString & " of the Month")
+                                        SIG.Add(Wording_Intake_Time(j) & "Qty = " & s2 & ", Every day #" & f(j).Substring(P_Day_Nbr + 4, Intake - P_Day_Nbr - 4) & " of the Month")
                                     End If
                                 End If
 
@@ -303,7 +303,7 @@ Partial Module Main_Module
                                 If CSng(s2) > 0 Then
 
                                     'set the form for the Days of the Month :: 1st //2 nd //3rd//4th//5th
-                                    s = Wording_Intake_Time(j) & "Qty = " & s2.ToString & ", "
+                                    s = Wording_Intake_Time(j) & "Qty = " & s2 & ", "
                                     ' Ordinals outside 1-5 add no wording and match no column
                                     ' below.
                                     Masc_Week = f(j).Substring(P_Day_Nbr + 4, 1)
@@ -439,7 +439,7 @@ Partial Module Main_Module
                             If Date_Ok(NbDays, j) = False Then
                                 s1 = s1 + "0"
                             Else
-                                s1 = s1 + s2.ToString
+                                s1 = s1 + s2
                             End If
                             '-----------------------------------------------------------------------------------------------------------------------------------------------
 
@@ -474,16 +474,16 @@ Partial Module Main_Module
                             If CSng(s2) > 0 Then
                                 If Form1.Pack_Set_CB.Text.Contains("Split") Then     'Split, so add the split at each line
                                     Dim f3() As String = Split(Form1.Pack_Set_CB.Text, "-")
-                                    SIG.Add(Wording_Intake_Time(j) & "Custom Days.  Qty = " & s2.ToString & "  Days = " & AllDays1.TrimEnd(","c) & " - " & f3(0))
+                                    SIG.Add(Wording_Intake_Time(j) & "Custom Days.  Qty = " & s2 & "  Days = " & AllDays1.TrimEnd(","c) & " - " & f3(0))
                                 Else
-                                    SIG.Add(Wording_Intake_Time(j) & "Custom Days.  Qty = " & s2.ToString & "  Days = " & AllDays1.TrimEnd(","c))
+                                    SIG.Add(Wording_Intake_Time(j) & "Custom Days.  Qty = " & s2 & "  Days = " & AllDays1.TrimEnd(","c))
                                 End If
                             End If
 
                             If Date_Ok(NbDays, j) = False Then
                                 s1 = s1 + "0"
                             Else
-                                s1 = s1 + s2.ToString
+                                s1 = s1 + s2
                             End If
                             '----------------------------------------------------------------------------------------------------------------------------------------------
 
@@ -588,7 +588,7 @@ Partial Module Main_Module
                             If Date_Ok(NbDays, j) = False Then
                                 s1 = s1 + "0"
                             Else
-                                s1 = s1 + s2.ToString
+                                s1 = s1 + s2
                             End If
                             '-----------------------------------------------------------------------------------------------------------------------------------------------
 

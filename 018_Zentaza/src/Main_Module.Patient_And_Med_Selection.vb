@@ -204,7 +204,7 @@ Partial Module Main_Module
         Dim Foreappearance As Color
         Foreappearance = Color.Empty
         If Config.Common.PTL_Photo = 0 Or Stats_Abbrev = "PTL" Then
-            If Row.Cells("Packed").Value = "Y" Or Force_Green Or Form1.Pack_Set_CB.Text.ToString.ToUpper.Contains("FILLED") Then
+            If Row.Cells("Packed").Value = "Y" Or Force_Green Or Form1.Pack_Set_CB.Text.ToUpper.Contains("FILLED") Then
                 Foreappearance = Color.LimeGreen
             End If
         ElseIf Config.Common.PTL_Photo = 1 Then

@@ -426,7 +426,7 @@ Module Photo_Module
                 ' Devices with no video capabilities, or with "SPLITTER" in the name, are not
                 ' added to Camera_List.
                 If TempCam.VideoCapabilities.Count > 0 Then
-                    If videoDevices.Item(i).Name.ToUpper.ToString.Contains("SPLITTER") Then
+                    If videoDevices.Item(i).Name.ToUpper.Contains("SPLITTER") Then
                         If Config.Common.Debug_Active Then
                             Dim SWL = New System.IO.StreamWriter(SQL_Cls.DataDir & "\Photo_Retention.log", True)
                             SWL.WriteLine("Device Ignored : " & videoDevices.Item(i).Name)
