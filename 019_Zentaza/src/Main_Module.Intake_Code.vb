@@ -87,7 +87,7 @@ Partial Module Main_Module
                             Pos = Days(i).IndexOf("SPC")
                             Qty = Days(i).Substring(0, Pos)
                             If CSng(Qty) > 0 Then
-                                Str = Wording_Intake_Time(i) & "Qty = " & Qty.ToString & ", "
+                                Str = Wording_Intake_Time(i) & "Qty = " & Qty & ", "
                                 Try
                                     ' Two digits right after "SPC" give the interval. The six
                                     ' characters after those give the start date. Values 2-31 add
@@ -176,7 +176,7 @@ Partial Module Main_Module
                                 Dim Fract_Set() As String = Split(Form1.Pack_Set_CB.Text, "-")
                                 SignatureLines.Add(Wording_Intake_Time(i) & "Odd Days - Qty = " & temp_s & " - " & Fract_Set(0))
                             Else
-                                SignatureLines.Add(Wording_Intake_Time(i) & "Odd Days - Qty = " & temp_s.ToString)
+                                SignatureLines.Add(Wording_Intake_Time(i) & "Odd Days - Qty = " & temp_s)
                             End If
                             For j = 0 To Max_Days
                                 If k = 0 Then Pill_Days(i, j) = 0
@@ -235,9 +235,9 @@ Partial Module Main_Module
                                 If CSng(temp_s) > 0 Then
                                     If Form1.Pack_Set_CB.Text.Contains("Split") = True Then
                                         Dim Fract_Set() As String = Split(Form1.Pack_Set_CB.Text, "-")
-                                        SignatureLines.Add(Wording_Intake_Time(i) & "Qty = " & temp_s.ToString & ", Every day #" & Days(i).Substring(Pos + 4, Pos_Deb - Pos - 4).ToString & " Of the Month" & " - " & Fract_Set(0))
+                                        SignatureLines.Add(Wording_Intake_Time(i) & "Qty = " & temp_s & ", Every day #" & Days(i).Substring(Pos + 4, Pos_Deb - Pos - 4) & " Of the Month" & " - " & Fract_Set(0))
                                     Else
-                                        SignatureLines.Add(Wording_Intake_Time(i) & "Qty = " & temp_s.ToString & ", Every day #" & Days(i).Substring(Pos + 4, Pos_Deb - Pos - 4).ToString & " Of the Month")
+                                        SignatureLines.Add(Wording_Intake_Time(i) & "Qty = " & temp_s & ", Every day #" & Days(i).Substring(Pos + 4, Pos_Deb - Pos - 4) & " Of the Month")
                                     End If
                                 End If
                             Else
@@ -257,7 +257,7 @@ Partial Module Main_Module
                                 ' gives "TU" and week 2.
                                 Day = Days(i).Substring(Days(i).Length - 3, 2)
                                 If CSng(temp_s) > 0 Then
-                                    Str = Wording_Intake_Time(i) & "Qty = " & temp_s.ToString & ", "
+                                    Str = Wording_Intake_Time(i) & "Qty = " & temp_s & ", "
                                     ' Only one digit is read, so the week number is 1-9. Wording
                                     ' exists for 1-5 only.
                                     Freq = CInt(Days(i).Substring(Pos + 4, 1))
@@ -381,7 +381,7 @@ Partial Module Main_Module
                                     SignatureLines.Add(Instr)
                                 End If
                             End If
-                            If Date_Ok(NbDays, i) = False Then Intake_Result = Intake_Result & "0" Else Intake_Result = Intake_Result & temp_s.ToString
+                            If Date_Ok(NbDays, i) = False Then Intake_Result = Intake_Result & "0" Else Intake_Result = Intake_Result & temp_s
                         ElseIf Days(i).IndexOf("~") > 0 Then
                             ' Everything after "~" is a ":"-separated list of dates. Dates before
                             ' start_print_Date are skipped. A date that fails to parse or indexes
@@ -408,12 +408,12 @@ Partial Module Main_Module
                             If CSng(temp_s) > 0 Then
                                 If Form1.Pack_Set_CB.Text.Contains("Split") = True Then
                                     Dim Fract_Set() As String = Split(Form1.Pack_Set_CB.Text, "-")
-                                    SignatureLines.Add(Wording_Intake_Time(i) & "Custom Days.  Qty = " & temp_s.ToString & "  Days = " & Temp_String.TrimEnd(","c) & " - " & Fract_Set(0))
+                                    SignatureLines.Add(Wording_Intake_Time(i) & "Custom Days.  Qty = " & temp_s & "  Days = " & Temp_String.TrimEnd(","c) & " - " & Fract_Set(0))
                                 Else
-                                    SignatureLines.Add(Wording_Intake_Time(i) & "Custom Days.  Qty = " & temp_s.ToString & "  Days = " & Temp_String.TrimEnd(","c))
+                                    SignatureLines.Add(Wording_Intake_Time(i) & "Custom Days.  Qty = " & temp_s & "  Days = " & Temp_String.TrimEnd(","c))
                                 End If
                             End If
-                            If Date_Ok(NbDays, i) = False Then Intake_Result = Intake_Result & "0" Else Intake_Result = Intake_Result & temp_s.ToString
+                            If Date_Ok(NbDays, i) = False Then Intake_Result = Intake_Result & "0" Else Intake_Result = Intake_Result & temp_s
                         ElseIf Days(i).IndexOf(")") > 0 And Days(i).IndexOf("MTH") <= 0 Then
                             Pos = Days(i).IndexOf("(")
                             If Pos <= 0 Then
@@ -482,7 +482,7 @@ Partial Module Main_Module
                                 If k = 0 OrElse Single_Dose_Per_Intake(x) <> 0 Then Pill_Days(i, j) = Single_Dose_Per_Intake(x)
                             Next
                             Remove_Invalid_Dates(RX_HoldUntilDate, Rx_StartDate, Rx_End_Date, start_print_Date, NbDays, i)
-                            If Date_Ok(NbDays, i) = False Then Intake_Result = Intake_Result & "0" Else Intake_Result = Intake_Result & temp_s.ToString
+                            If Date_Ok(NbDays, i) = False Then Intake_Result = Intake_Result & "0" Else Intake_Result = Intake_Result & temp_s
                         Else
                             ' A plain number is the daily dose. Text that is not a number raises
                             ' out of this function, because this branch has no Try.

@@ -53,7 +53,7 @@ Partial Module Main_Module
             SQL1.Cmd.CommandText &= " And T1.PACK_GUID = T3.PACK_GUID"
             ' Negative MOT_TIME values are left out of the count of distinct dosing times.
             SQL1.Cmd.CommandText &= " And MOT_TIME >= 0 "
-            SQL1.Cmd.Parameters.AddWithValue("@FILENO", FileName.ToString)
+            SQL1.Cmd.Parameters.AddWithValue("@FILENO", FileName)
             SQL1.Cmd.Parameters.AddWithValue("@NAME", FullName)
             SQL1.Cmd.Parameters.AddWithValue("@BIRTHDATE", BirthDate)
             SQL1.Cmd.Parameters.AddWithValue("@LABEL_TYPE", Label_Type)
