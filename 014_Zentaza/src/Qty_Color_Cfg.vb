@@ -248,18 +248,18 @@ Public Class Qty_Color_Cfg
                             Tmp_Sub = Meds_In(I).Substring(J + 1, Len(Meds_In(I)) - J - 1)
                             J = Meds_In(I).IndexOf("^")
                             Tmp_Sub = Meds_In(I).Substring(0, J)
-                            S += Tmp_Sub.ToString
+                            S += Tmp_Sub
                             Not_Ev_Day += 1
 
                         ElseIf Meds_In(I).IndexOf("~") > 0 Then
                             Tmp_Sub = Meds_In(I).Substring(0, Meds_In(I).IndexOf("~"))
-                            S += Tmp_Sub.ToString
+                            S += Tmp_Sub
                             Not_Ev_Day += 1
 
                         ElseIf Meds_In(I).IndexOf(")") > 0 And Meds_In(I).IndexOf("MTH") <= 0 Then
 
                             Tmp_Sub = Meds_In(I).Substring(0, Meds_In(I).IndexOf("("))
-                            S += Tmp_Sub.ToString
+                            S += Tmp_Sub
                             Not_Ev_Day += 1
                         Else
                             S += Meds_In(I)
