@@ -132,8 +132,7 @@ Partial Module Main_Module
     Public Function Reverse_Asc(S As String) As String
         Dim RetVal As String = ""
         For i = 0 To S.Length - 1
-            Dim x As Integer = (Asc(S(i)) - 65)
-            RetVal &= ChrW(90 - x)
+            RetVal &= ChrW(90 - (Asc(S(i)) - 65))
         Next
         Return RetVal
     End Function

@@ -206,11 +206,10 @@ Partial Module Main_Module
                 ' The timer is stopped while the modal dialog is open, so ticks do not keep
                 ' counting or reopen the dialog behind it.
                 Auto_Logoff_Timer.Stop()
-                Dim Result As DialogResult = Auto_Logoff.ShowDialog
                 ' Abort logs the logoff under the board's name (VFA or pick-to-light) and then
                 ' ends the whole process with End. Any other result (keep working) starts the idle
                 ' count again and restarts the timer.
-                If (Result = DialogResult.Abort) Then
+                If (Auto_Logoff.ShowDialog = DialogResult.Abort) Then
                     If (Stats_Abbrev = "VFA") Then
                         usrProfile.Log_Security_Event(usrProfile.Log_Auto_Logoff, pUserProfile.User_Id, "VISUAL FILL BOARD", "")
                     Else

@@ -209,11 +209,10 @@ capture_again:
             RemoveHandler PhotoCapture.NewFrame, AddressOf CAPTURAR_Event
             Try
                 Using g As Graphics = Graphics.FromImage(CropImage)
-                    Dim negociCamRect As Rectangle = Config.Common.Camera_Calibration
                     ' Copies the Camera_Calibration rectangle of the frame to the top-left of
                     ' CropImage at the same size. CropImage was created at exactly that size in
                     ' Load.
-                    g.DrawImage(camImage, New Rectangle(0, 0, Config.Common.Camera_Calibration.Width, Config.Common.Camera_Calibration.Height), negociCamRect, GraphicsUnit.Pixel)
+                    g.DrawImage(camImage, New Rectangle(0, 0, Config.Common.Camera_Calibration.Width, Config.Common.Camera_Calibration.Height), Config.Common.Camera_Calibration, GraphicsUnit.Pixel)
 
                     PictureBox1.Tag = "P"
                     If PictureBox1.BackgroundImage IsNot Nothing Then
