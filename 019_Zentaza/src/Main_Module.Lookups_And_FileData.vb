@@ -553,8 +553,7 @@ Partial Module Main_Module
                 If .Rdr.Read Then H_line = .Rdr(0).ToString
                 .Rdr.Close()
 
-                Dim Temp_Line As Common.Non_SQL.M_Line_Struc = Common.Read_M_Line(H_line, False)
-                Dim HIC_Elmts As String() = Split(Temp_Line.RX_Intake_Code, ";")
+                Dim HIC_Elmts As String() = Split(Common.Read_M_Line(H_line, False).RX_Intake_Code, ";")
                 Dim OIC_Elmts As String() = Split(Orig_Int_Code, ";")
 
                 ' Slots are merged only when both codes have exactly four fields; otherwise "" is
