@@ -338,8 +338,7 @@ Public Class Pill_Rack
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Add_Med_Btn.Click
-        Dim Result As DialogResult = Add_Med_Rack.ShowDialog()
-        If Result = Windows.Forms.DialogResult.OK Then
+        If Add_Med_Rack.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Fill_Grid()
         End If
 
@@ -577,8 +576,7 @@ Public Class Pill_Rack
 
                 ' Share of scanned NDCs that got a drawer. Example: 240 of 300 gives 80. The text
                 ' is cut to 5 characters, so 33.333… shows as 33.33.
-                Dim Percent As Double = k / Best_List1.Count * 100
-                Dim str As String = Percent.ToString
+                Dim str As String = (k / Best_List1.Count * 100).ToString
                 If str.Length > 5 Then str = str.Substring(0, 5)
                 MsgBox("NDC's set in " & k.ToString & " drawers" & vbCrLf & vbCrLf & _
                                 "Coverage of NDC's in Blister Pack supported : " & k.ToString & _
@@ -589,9 +587,7 @@ Public Class Pill_Rack
 
     End Sub
     Private Sub NDC_Srch_Click(sender As System.Object, e As System.EventArgs) Handles NDC_Srch.Click
-        Dim Result As DialogResult = MedInfo.ShowDialog()
-
-        If Result = Windows.Forms.DialogResult.OK Then
+        If MedInfo.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Dim found As Boolean = False
             For i As Integer = 0 To PTL_Rack.Count - 1
                 ' At width 9 a code shorter than 9 characters matches no drawer.
@@ -828,8 +824,7 @@ Public Class Pill_Rack
                 Try
                     dlg.UseEXDialog = True
                     dlg.AllowPrintToFile = False
-                    Dim Dlg_Result As DialogResult = dlg.ShowDialog
-                    If Dlg_Result = System.Windows.Forms.DialogResult.OK Then
+                    If dlg.ShowDialog = System.Windows.Forms.DialogResult.OK Then
                         printdoc.PrinterSettings = dlg.PrinterSettings
                         Call Set_Paper_Size()
                         printdoc.Print()

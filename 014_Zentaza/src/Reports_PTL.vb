@@ -605,8 +605,7 @@ Public Class Reports_PTL
                 BoxInfo.Y = BoxInfo.Y + 2 'Added to allow a smaller buffer between barcode and code
 
                 ' The asterisks are the Code 39 start and stop characters.
-                Dim String1 As String = "*" + Info + "*"
-                ev.Graphics.DrawString(String1, LeFont, System.Drawing.Brushes.Black, BoxInfo, PrintFormat)
+                ev.Graphics.DrawString("*" + Info + "*", LeFont, System.Drawing.Brushes.Black, BoxInfo, PrintFormat)
 
                 If Data_Format <> "NO_HR" Then 'This is either BARCODE_LOT or BARCODE_EXP
                     Dim LeFormat As New StringFormat
@@ -726,8 +725,7 @@ Public Class Reports_PTL
 
     Public Sub Draw_Ellipse(ev As Drawing.Printing.PrintPageEventArgs, BoxInfo As Drawing.RectangleF)
 
-        Dim MyPen As Pen = New Pen(Color.Black, 2)
-        ev.Graphics.DrawEllipse(MyPen, BoxInfo)
+        ev.Graphics.DrawEllipse(New Pen(Color.Black, 2), BoxInfo)
 
     End Sub
 
