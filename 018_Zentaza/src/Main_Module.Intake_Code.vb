@@ -33,7 +33,7 @@ Partial Module Main_Module
         Dim f() As String
         Dim f1() As String
         Dim SpecDate_String As Date
-        Dim Masc_Week As Integer
+        Dim Week_Ordinal As Integer
         Dim intake_Qty(8) As Single
 
         Intake_Code = Intake_Code
@@ -306,12 +306,12 @@ Partial Module Main_Module
                                     s = Wording_Intake_Time(j) & "Qty = " & s2 & ", "
                                     ' Ordinals outside 1-5 add no wording and match no column
                                     ' below.
-                                    Masc_Week = f(j).Substring(P_Day_Nbr + 4, 1)
-                                    If Masc_Week = 1 Then s = s & "Every First "
-                                    If Masc_Week = 2 Then s = s & "Every Second "
-                                    If Masc_Week = 3 Then s = s & "Every Third "
-                                    If Masc_Week = 4 Then s = s & "Every Fourth "
-                                    If Masc_Week = 5 Then s = s & "Every fifth "
+                                    Week_Ordinal = f(j).Substring(P_Day_Nbr + 4, 1)
+                                    If Week_Ordinal = 1 Then s = s & "Every First "
+                                    If Week_Ordinal = 2 Then s = s & "Every Second "
+                                    If Week_Ordinal = 3 Then s = s & "Every Third "
+                                    If Week_Ordinal = 4 Then s = s & "Every Fourth "
+                                    If Week_Ordinal = 5 Then s = s & "Every fifth "
                                 End If
 
                                 ' Day follows DayOfWeek numbering, Sunday = 0 to Saturday = 6.

@@ -201,33 +201,33 @@ Partial Module Main_Module
     ''' gives salmon, and "0" gives white.
     ''' </summary>
     Public Sub Set_Med_Row_Status_And_Color(Row As DataGridViewRow, Optional Force_Green As Boolean = False)
-        Dim Foreappearance As Color
-        Foreappearance = Color.Empty
+        Dim Back_Color As Color
+        Back_Color = Color.Empty
         If Config.Common.PTL_Photo = 0 Or Stats_Abbrev = "PTL" Then
             If Row.Cells("Packed").Value = "Y" Or Force_Green Or Form1.Pack_Set_CB.Text.ToUpper.Contains("FILLED") Then
-                Foreappearance = Color.LimeGreen
+                Back_Color = Color.LimeGreen
             End If
         ElseIf Config.Common.PTL_Photo = 1 Then
             If Row.Cells(3).Tag = "1" Then
-                Foreappearance = Color.LimeGreen
+                Back_Color = Color.LimeGreen
             ElseIf Row.Cells(3).Tag = "1*" Then
-                Foreappearance = Color.LightSalmon
+                Back_Color = Color.LightSalmon
             ElseIf Row.Cells(3).Tag = "0" Then
-                Foreappearance = Color.White
+                Back_Color = Color.White
             End If
         ElseIf Config.Common.PTL_Photo = 2 Then
             If Row.Cells(3).Tag = "2" Then
-                Foreappearance = Color.LimeGreen
+                Back_Color = Color.LimeGreen
             ElseIf Row.Cells(3).Tag = "2*" Then
-                Foreappearance = Color.LightSalmon
+                Back_Color = Color.LightSalmon
             ElseIf Row.Cells(3).Tag = "0" Then
-                Foreappearance = Color.White
+                Back_Color = Color.White
             End If
         End If
         ' Color.Empty means nothing matched, so the row keeps its current colors.
-        If Foreappearance <> Color.Empty Then
+        If Back_Color <> Color.Empty Then
             For i = 0 To 2
-                Row.Cells(i).Style.BackColor = Foreappearance
+                Row.Cells(i).Style.BackColor = Back_Color
             Next
         End If
     End Sub
