@@ -29,7 +29,7 @@ Public Class Calibrate_Dialog
 
         ' Only changed values are written back.
         If Init_Resolution <> Curr_Resolution Then
-            Common.Save_Local_Config_Element("CAMERA_RESOLUTION", "", CInt(Curr_Resolution.ToString), "Y", "Public", True)
+            Common.Save_Local_Config_Element("CAMERA_RESOLUTION", "", Curr_Resolution, "Y", "Public", True)
         End If
 
         If Init_Camera_GUID <> Camera_List(Camera_Index).Camera_GUID Then
