@@ -30,7 +30,7 @@ Partial Module Main_Module
         Dim i, j, k, l, Intake, x, P_Month, P_Day, P_Day_Nbr, QTY_Offset, Day As Integer
         Dim s As String = ""
         Dim s1, s2, s3, Mth_Fld As String
-        Dim f() As String
+        Dim Days() As String
         Dim f1() As String
         Dim SpecDate_String As Date
         Dim Week_Ordinal As Integer
@@ -74,10 +74,10 @@ Partial Module Main_Module
                 SIG.Add("PRN Qty of " & Get_PRN_Qty_Int(Intake_Code).ToString & " for " & NbDays.ToString & " cells")
             End If
         ElseIf Intake > 0 Then      'In this version Separated by ;
-            f = Split(Intake_Code, ";")
+            Days = Split(Intake_Code, ";")
             ' Exactly four fields are required, one per intake time 0-3. Any other count returns
             ' False and leaves the grid cleared.
-            If f.Length <> 4 Then
+            If Days.Length <> 4 Then
                 Intake_Code = "XXXX"
                 intakeQty_adj = -1
             Else
@@ -85,22 +85,22 @@ Partial Module Main_Module
                     'Start of the Date UDAF stuff
                     'It is possible that in each cell we got separated with '##'  as the separator then just keep the day. exp:20210105665##20210117665##20210129665##20210209665##20210221665##20210305665
 
-                    Dim f2() As String = Split(f(j), "##")
+                    Dim f2() As String = Split(Days(j), "##")
 
-                    ' Each sub-cell is written back into f(j) and parsed on its own. Only the
+                    ' Each sub-cell is written back into Days(j) and parsed on its own. Only the
                     ' first sub-cell zeroes row j, so a later sub-cell keeps the grid of an earlier
                     ' one, and each adds its own SIG line and s1 entry.
                     For a = 0 To f2.Length - 1
-                        f(j) = f2(a)
+                        Days(j) = f2(a)
 
 
                         ' Markers are tested in this order and the first match wins: SPC, ODDS,
                         ' EVEN, MTH, ^, ~, ")", then a plain quantity. Each test uses "> 0", so
                         ' the quantity must come before the marker; a marker at position 0 is not
                         ' matched.
-                        If f(j).IndexOf("SPC") > 0 Then    'IN THIS CASE, THE DATE IS ACTUALLY 4 Digit for the Start Date for the Packet as MMYY
-                            i = f(j).IndexOf("SPC")
-                            s2 = f(j).Substring(0, i)
+                        If Days(j).IndexOf("SPC") > 0 Then    'IN THIS CASE, THE DATE IS ACTUALLY 4 Digit for the Start Date for the Packet as MMYY
+                            i = Days(j).IndexOf("SPC")
+                            s2 = Days(j).Substring(0, i)
                             ' A zero quantity builds no SIG line and leaves row j as it was, but
                             ' s1 still gets an entry below.
                             If CSng(s2) > 0 Then
@@ -110,7 +110,7 @@ Partial Module Main_Module
                                     ' "1SPC14..." gives x = 14. Text that is not a number lands in
                                     ' the Catch and returns False. Only 2-31 get wording; any
                                     ' other value leaves just the quantity and the date.
-                                    x = CStr(f(j).Substring(i + 3, 2))   'Week
+                                    x = CStr(Days(j).Substring(i + 3, 2))   'Week
                                     If x = 2 Then s = s & "Every Other Day Starting on "
                                     If x = 3 Then s = s & "Every 3 Days Starting on "
                                     If x = 4 Then s = s & "Every 4 Days Starting on "
@@ -147,7 +147,7 @@ Partial Module Main_Module
                                 End Try
                                 Try         'Take care of the start date
                                     ' The start date is the six characters after the interval.
-                                    SpecDate_String = Cmn_NonSQL.Return_Date(CStr(f(j).Substring(i + 5, 6)), (New Date(2099, 12, 31)))
+                                    SpecDate_String = Cmn_NonSQL.Return_Date(CStr(Days(j).Substring(i + 5, 6)), (New Date(2099, 12, 31)))
 
                                     ' Can be negative when the start date falls before the print
                                     ' start. E.g. a start date two days before gives -2.
@@ -192,11 +192,11 @@ Partial Module Main_Module
                             End If
                             '-----------------------------------------------------------------------------------------------------------------------------------------------
                             '*QTY ODDS*   -------------------------------------------------------------------------------------------------------------------------
-                        ElseIf f(j).IndexOf("ODDS") > 0 Then
+                        ElseIf Days(j).IndexOf("ODDS") > 0 Then
                             ' Intake is reused from here on as a position in the cell, not the ";"
                             ' index.
-                            Intake = f(j).IndexOf("ODDS")
-                            s2 = f(j).Substring(0, Intake)
+                            Intake = Days(j).IndexOf("ODDS")
+                            s2 = Days(j).Substring(0, Intake)
                             ' With a "Split" pack setting, wording lines end with the pack text
                             ' before its first "-". If the text has no "-", the whole text is
                             ' used.
@@ -222,9 +222,9 @@ Partial Module Main_Module
                             End If
                             '-----------------------------------------------------------------------------------------------------------------------------------------------
                             '*QTY EVENS*
-                        ElseIf f(j).IndexOf("EVEN") > 0 Then
-                            Intake = f(j).IndexOf("EVEN")
-                            s2 = f(j).Substring(0, Intake)
+                        ElseIf Days(j).IndexOf("EVEN") > 0 Then
+                            Intake = Days(j).IndexOf("EVEN")
+                            s2 = Days(j).Substring(0, Intake)
                             If Form1.Pack_Set_CB.Text.Contains("Split") Then     'Split, so add the split at each line
                                 Dim f3() As String = Split(Form1.Pack_Set_CB.Text, "-")
                                 SIG.Add(Wording_Intake_Time(j) & "Even Days - Qty = " & s2 & " - " & f3(0))
@@ -248,18 +248,18 @@ Partial Module Main_Module
                             '----------------------------------------------------------------------------------------------------------------------------------------------
 
                             '*MTH*
-                        ElseIf f(j).IndexOf("MTH") > 0 Then
-                            Intake = f(j).IndexOf("MTH")
-                            s2 = f(j).Substring(0, Intake)
+                        ElseIf Days(j).IndexOf("MTH") > 0 Then
+                            Intake = Days(j).IndexOf("MTH")
+                            s2 = Days(j).Substring(0, Intake)
                             ' Day-of-month form, e.g. "1MTH(15DY)": MTH at 1, "(" at 4, DY at 7,
                             ' ")" at 9.
-                            If f(j).IndexOf("DY") > 0 Then  'Every day # of every Month. - Nested Flag - Patch
+                            If Days(j).IndexOf("DY") > 0 Then  'Every day # of every Month. - Nested Flag - Patch
                                 ' P_Day_Nbr, P_Day and P_Month hold character positions in this
                                 ' branch, not day or month numbers.
-                                P_Day_Nbr = f(j).IndexOf("MTH") ' Represent the Position of the Nth
-                                Intake = f(j).IndexOf("DY")     'Represent the position of the day nbr
-                                P_Day = f(j).IndexOf("(")               'Represent the start of the Masc
-                                P_Month = f(j).IndexOf(")")
+                                P_Day_Nbr = Days(j).IndexOf("MTH") ' Represent the Position of the Nth
+                                Intake = Days(j).IndexOf("DY")     'Represent the position of the day nbr
+                                P_Day = Days(j).IndexOf("(")               'Represent the start of the Masc
+                                P_Month = Days(j).IndexOf(")")
                                 ' "(" must sit between MTH and DY and ")" after DY. Otherwise the
                                 ' call returns False.
                                 If P_Day = -1 Or P_Month = -1 Or P_Day > Intake Or P_Month < Intake Or P_Day < P_Day_Nbr Or P_Month < P_Day_Nbr Then
@@ -271,23 +271,23 @@ Partial Module Main_Module
                                     If a = 0 Then Pill_Days(j, k) = 0
                                     ' Takes the text between "MTH(" and "DY", so "15" in the
                                     ' example. Days 29-31 match only in months that have them.
-                                    If start_print_Date.AddDays(k).Day = CInt(f(j).Substring(P_Day_Nbr + 4, Intake - P_Day_Nbr - 4)) Then
+                                    If start_print_Date.AddDays(k).Day = CInt(Days(j).Substring(P_Day_Nbr + 4, Intake - P_Day_Nbr - 4)) Then
                                         Pill_Days(j, k) = s2
                                     End If
                                 Next
                                 If CSng(s2) > 0 Then
                                     If Form1.Pack_Set_CB.Text.Contains("Split") Then     'Split, so add the split at each line
                                         Dim f3() As String = Split(Form1.Pack_Set_CB.Text, "-")
-                                        SIG.Add(Wording_Intake_Time(j) & "Qty = " & s2 & ", Every day #" & f(j).Substring(P_Day_Nbr + 4, Intake - P_Day_Nbr - 4) & " of the Month - " & f3(0))
+                                        SIG.Add(Wording_Intake_Time(j) & "Qty = " & s2 & ", Every day #" & Days(j).Substring(P_Day_Nbr + 4, Intake - P_Day_Nbr - 4) & " of the Month - " & f3(0))
                                     Else
-                                        SIG.Add(Wording_Intake_Time(j) & "Qty = " & s2 & ", Every day #" & f(j).Substring(P_Day_Nbr + 4, Intake - P_Day_Nbr - 4) & " of the Month")
+                                        SIG.Add(Wording_Intake_Time(j) & "Qty = " & s2 & ", Every day #" & Days(j).Substring(P_Day_Nbr + 4, Intake - P_Day_Nbr - 4) & " of the Month")
                                     End If
                                 End If
 
                             Else
-                                P_Day_Nbr = f(j).IndexOf("MTH") ' Represent the Position of the Nth
-                                P_Day = f(j).IndexOf("(")       'Represent the start of the Masc
-                                P_Month = f(j).IndexOf(")")
+                                P_Day_Nbr = Days(j).IndexOf("MTH") ' Represent the Position of the Nth
+                                P_Day = Days(j).IndexOf("(")       'Represent the start of the Masc
+                                P_Month = Days(j).IndexOf(")")
                                 If P_Day = -1 Or P_Month = -1 Or P_Day < P_Day_Nbr Or P_Month < P_Day_Nbr Then      'No RULE Therefore mark as error ..... WRONG
                                     intakeQty_adj = -1
                                     Return Not intakeQty_adj
@@ -295,7 +295,7 @@ Partial Module Main_Module
                                 ' Weekday form, e.g. "1MTH(2TU)": the two characters before the
                                 ' last one give "TU", and the character after "MTH(" gives the
                                 ' ordinal 2.
-                                Mth_Fld = f(j).Substring(f(j).Length - 3, 2)  'Represent the Day of the Month programmed
+                                Mth_Fld = Days(j).Substring(Days(j).Length - 3, 2)  'Represent the Day of the Month programmed
 
 
                                 '*QTY MTH*
@@ -306,7 +306,7 @@ Partial Module Main_Module
                                     s = Wording_Intake_Time(j) & "Qty = " & s2 & ", "
                                     ' Ordinals outside 1-5 add no wording and match no column
                                     ' below.
-                                    Week_Ordinal = f(j).Substring(P_Day_Nbr + 4, 1)
+                                    Week_Ordinal = Days(j).Substring(P_Day_Nbr + 4, 1)
                                     If Week_Ordinal = 1 Then s = s & "Every First "
                                     If Week_Ordinal = 2 Then s = s & "Every Second "
                                     If Week_Ordinal = 3 Then s = s & "Every Third "
@@ -366,7 +366,7 @@ Partial Module Main_Module
                                         ' 8-14 gives 2, 29-31 gives 5. E.g. the 15th gives 21 \ 7
                                         ' = 3. Ordinal 5 only matches in months where that weekday
                                         ' occurs five times.
-                                        If ((start_print_Date.AddDays(k).Day + 6) \ 7) = CInt(f(j).Substring(P_Day_Nbr + 4, 1)) Then
+                                        If ((start_print_Date.AddDays(k).Day + 6) \ 7) = CInt(Days(j).Substring(P_Day_Nbr + 4, 1)) Then
                                             Pill_Days(j, k) = s2
                                         End If
 
@@ -375,7 +375,7 @@ Partial Module Main_Module
                                 Next
                             End If
 
-                            If CSng(s2) > 0 AndAlso Not f(j).IndexOf("DY") > 0 Then
+                            If CSng(s2) > 0 AndAlso Not Days(j).IndexOf("DY") > 0 Then
                                 If Form1.Pack_Set_CB.Text.Contains("Split") Then     'Split, so add the split at each line
                                     Dim f3() As String = Split(Form1.Pack_Set_CB.Text, "-")
                                     SIG.Add(s & " - " & f3(0))
@@ -396,13 +396,13 @@ Partial Module Main_Module
                             '-----------------------------------------------------------------------------------------------------------------------------------------------
 
                             '*QTY Caret*
-                        ElseIf f(j).IndexOf("^") > 0 Then   'it is a custom Date Use the ^ as separator 
+                        ElseIf Days(j).IndexOf("^") > 0 Then   'it is a custom Date Use the ^ as separator 
 
-                            Intake = f(j).IndexOf("^")
-                            s2 = f(j).Substring(0, Intake)
+                            Intake = Days(j).IndexOf("^")
+                            s2 = Days(j).Substring(0, Intake)
                             ' Format is qty^n:n:..., e.g. "1^1:8:15". Every value after "^" is a
                             ' 1-based column number.
-                            f1 = Split(f(j).Substring(Intake + 1, Strings.Len(f(j)) - Intake - 1), ":")
+                            f1 = Split(Days(j).Substring(Intake + 1, Strings.Len(Days(j)) - Intake - 1), ":")
 
                             For k = 0 To Max_Days
                                 If a = 0 Then Pill_Days(j, k) = 0
@@ -443,10 +443,10 @@ Partial Module Main_Module
                             End If
                             '-----------------------------------------------------------------------------------------------------------------------------------------------
 
-                        ElseIf f(j).IndexOf("~") > 0 Then
+                        ElseIf Days(j).IndexOf("~") > 0 Then
                             ' Format is qty~date:date:..., with each date parsed by Return_Date.
-                            Dim f4() As String = Split(f(j).Substring(f(j).IndexOf("~") + 1, f(j).Length - f(j).IndexOf("~") - 1), ":")
-                            s2 = f(j).Substring(0, f(j).IndexOf("~"))
+                            Dim f4() As String = Split(Days(j).Substring(Days(j).IndexOf("~") + 1, Days(j).Length - Days(j).IndexOf("~") - 1), ":")
+                            s2 = Days(j).Substring(0, Days(j).IndexOf("~"))
                             For k = 0 To Max_Days
                                 If a = 0 Then Pill_Days(j, k) = 0
                             Next
@@ -488,24 +488,24 @@ Partial Module Main_Module
                             '----------------------------------------------------------------------------------------------------------------------------------------------
 
                             '*Rule () - This is, for example, 1(SU) means on sundays*
-                        ElseIf f(j).IndexOf(")") > 0 And f(j).IndexOf("MTH") <= 0 Then
+                        ElseIf Days(j).IndexOf(")") > 0 And Days(j).IndexOf("MTH") <= 0 Then
                             ' Handles weekday lists such as "1(SU)(WE)". MTH cells were already
                             ' taken by the MTH branch.
-                            Intake = f(j).IndexOf("(")
+                            Intake = Days(j).IndexOf("(")
 
                             If Intake <= 0 Then 'Special Exemption for MEDSIDE and other misc. For regular case, j
-                                If f(j) = "0" Then
+                                If Days(j) = "0" Then
                                     For k = 0 To Max_Days       'We do not have any Rule but a 0, clean up the GRID
                                         Pill_Days(j, k) = 0     'Whatever in the grid before DOES NOT show up
                                     Next
                                 End If
                             End If
 
-                            ' The quantity is kept in s2 because f(j) is consumed group by group
+                            ' The quantity is kept in s2 because Days(j) is consumed group by group
                             ' in the loop below.
-                            s2 = f(j).Substring(0, f(j).IndexOf("("))   'Get Quantity
-                            Intake = f(j).IndexOf("(")
-                            P_Day_Nbr = f(j).IndexOf(")")
+                            s2 = Days(j).Substring(0, Days(j).IndexOf("("))   'Get Quantity
+                            Intake = Days(j).IndexOf("(")
+                            P_Day_Nbr = Days(j).IndexOf(")")
                             ' Weekdays not named in the cell stay 0, so the fill below clears
                             ' them.
                             For k = 0 To 7
@@ -517,7 +517,7 @@ Partial Module Main_Module
                             End If
 
                             Do While P_Day_Nbr <> -1        'while we still have rules
-                                s3 = f(j).Substring(Intake + 1, P_Day_Nbr - Intake - 1)
+                                s3 = Days(j).Substring(Intake + 1, P_Day_Nbr - Intake - 1)
                                 ' Codes are compared upper-cased here. Any code that is not a
                                 ' weekday returns False.
                                 If UCase(s3) = "SU" Then
@@ -562,9 +562,9 @@ Partial Module Main_Module
 
                                 ' Drops everything up to this ")" so the next group is found.
                                 ' "1(SU)(WE)" becomes "(WE)", then "", which ends the loop.
-                                f(j) = f(j).Substring(P_Day_Nbr + 1, Strings.Len(f(j)) - P_Day_Nbr - 1)
-                                Intake = f(j).IndexOf("(")
-                                P_Day_Nbr = f(j).IndexOf(")")
+                                Days(j) = Days(j).Substring(P_Day_Nbr + 1, Strings.Len(Days(j)) - P_Day_Nbr - 1)
+                                Intake = Days(j).IndexOf("(")
+                                P_Day_Nbr = Days(j).IndexOf(")")
                             Loop
                             If CSng(s2) > 0 Then
                             If Form1.Pack_Set_CB.Text.Contains("Split") Then     'Split, so add the split at each line
@@ -596,16 +596,16 @@ Partial Module Main_Module
                             ' Plain quantity, every day. Columns 0 To NbDays are filled inclusive,
                             ' so NbDays must not exceed Max_Days. A zero quantity leaves row j
                             ' untouched and skips Remove_Invalid_Dates.
-                            If CSng(f(j)) > 0 Then
+                            If CSng(Days(j)) > 0 Then
                                 'it is daily everyday with a QTY
                                 For k = 0 To NbDays
-                                    Pill_Days(j, k) = f(j)  'Put the QTY in the Grid
+                                    Pill_Days(j, k) = Days(j)  'Put the QTY in the Grid
                                 Next
                                 If Form1.Pack_Set_CB.Text.Contains("Split") Then     'Split, so add the split at each line
                                     Dim f3() As String = Split(Form1.Pack_Set_CB.Text, "-")
-                                    SIG.Add(Wording_Intake_Time(j) & "Qty = " & CSng(f(j)).ToString & ", Every Day - " & f3(0))
+                                    SIG.Add(Wording_Intake_Time(j) & "Qty = " & CSng(Days(j)).ToString & ", Every Day - " & f3(0))
                                 Else
-                                    SIG.Add(Wording_Intake_Time(j) & "Qty = " & CSng(f(j)).ToString & ", Every Day")
+                                    SIG.Add(Wording_Intake_Time(j) & "Qty = " & CSng(Days(j)).ToString & ", Every Day")
                                 End If
                                 'Remove Invalid Dates
                                 Remove_Invalid_Dates(RX_HoldUntilDate, Rx_StartDate, Rx_End_Date, start_print_Date, NbDays, j)
@@ -613,7 +613,7 @@ Partial Module Main_Module
                             If Date_Ok(NbDays, j) = False Then
                                 s1 = s1 + "0"
                             Else
-                                s1 = s1 + f(j)
+                                s1 = s1 + Days(j)
                             End If
                         End If
                         '----------------------------------------------------------------------------------
