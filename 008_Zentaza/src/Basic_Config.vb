@@ -125,7 +125,7 @@ Public Class Basic_Config
 
 
             ' At least 4 characters after trimming are required.
-            If Dflt_ph_name.Text.ToString.Trim.Length <= 3 Then
+            If Dflt_ph_name.Text.Trim.Length <= 3 Then
                 Dflt_ph_name.BackColor = Color.Coral
                 Button1.Enabled = False
             Else

@@ -333,7 +333,7 @@ Partial Public Class CS_Maker
             Case 1
                 ' Items starting with "--" always go to the top of the grid, grayed, with cell
                 ' width and X forced to 0.
-                If cbo_Info.Text.ToString.StartsWith("--") Then
+                If cbo_Info.Text.StartsWith("--") Then
                     dgvHdr1.Rows.Insert(0, {cbo_Info.Text, CInt(Num_Locx.Value), CInt(Num_LocY.Value), CInt(Num_Max_Wdth.Value), _
                                   cb_FontName.Text, CInt(Num_FontSize.Value), cb_FontStyle.Text, cb_Justify.Text, _
                                   Format1, tb_Text.Text})
@@ -367,7 +367,7 @@ Partial Public Class CS_Maker
                 End If
                 Redraw_Top_Grid(sender, e)
             Case 2
-                If cbo_Info.Text.ToString.StartsWith("--") Then
+                If cbo_Info.Text.StartsWith("--") Then
                     dgvHDR2.Rows.Insert(0, {cbo_Info.Text, CInt(Num_Locx.Value), CInt(Num_LocY.Value), CInt(Num_Max_Wdth.Value), _
                                   cb_FontName.Text, CInt(Num_FontSize.Value), cb_FontStyle.Text, cb_Justify.Text, _
                                   Format1, tb_Text.Text})

@@ -97,7 +97,7 @@ Partial Public Class CS_Maker
         If dgv.SelectedRows.Count = 1 Then
             ' Only grids whose name contains HDR get the move buttons, which means dgvHdr1 and
             ' dgvHDR2 but not dgvTopHD. Rows whose info is RXPM, RXSP or RXHS never show them.
-            If dgv.Name.ToString.ToUpper.Contains("HDR") Then
+            If dgv.Name.ToUpper.Contains("HDR") Then
                 If dgv.SelectedRows(0).Cells(C_Info).Value = "RXPM" Or dgv.SelectedRows(0).Cells(C_Info).Value = "RXSP" Or dgv.SelectedRows(0).Cells(C_Info).Value = "RXHS" Then
                     LeftBtn.Visible = False
                     RightBtn.Visible = False
@@ -143,7 +143,7 @@ Partial Public Class CS_Maker
             End Try
             ' The first row can't move left and the last row can't move right. An RXAM row within
             ' the last four rows can't move right either.
-            If dgv.Name.ToString.ToUpper.Contains("HDR") Then
+            If dgv.Name.ToUpper.Contains("HDR") Then
                 If Row_Idx = 0 Then
                     LeftBtn.Visible = False
                 End If

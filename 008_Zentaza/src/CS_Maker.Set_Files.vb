@@ -212,7 +212,7 @@ Sortie:
                 CS_SQL_Opt.Cmd.Parameters.Clear()
 
                 'On ajoute le set à la liste des sets custom ; 
-                CS_SQL_Opt.Cmd.CommandText = "INSERT INTO SETS (SET_NO, SET_NAME) VALUES (" + Set_No.ToString + ",'" + Set_Name.ToString.Replace("'", "''") + "')"
+                CS_SQL_Opt.Cmd.CommandText = "INSERT INTO SETS (SET_NO, SET_NAME) VALUES (" + Set_No.ToString + ",'" + Set_Name.Replace("'", "''") + "')"
                 Try
                     CS_SQL_Opt.Cmd.ExecuteNonQuery()
                 Catch ex As Exception

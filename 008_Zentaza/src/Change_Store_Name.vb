@@ -22,7 +22,7 @@ Public Class Change_Store_Name
                 Store_Param.ParameterName = "@Store_No"
                 ' Store_No is a hidden label; non-numeric text throws here and is reported as a
                 ' save error.
-                Store_Param.Value = CLng(Store_No.Text.ToString)
+                Store_Param.Value = CLng(Store_No.Text)
                 Datastore_Select1.Cmd.Parameters.Add(Store_Param)
                 Datastore_Select1.Cmd.ExecuteNonQuery()
                 Me.DialogResult = DialogResult.OK
@@ -74,7 +74,7 @@ Public Class Change_Store_Name
     Private Sub Info_TextChanged(sender As Object, e As EventArgs) Handles Dflt_ph_name.TextChanged
         Button1.Enabled = True
         Try
-            If Dflt_ph_name.Text.ToString.Trim.Length <= 3 Then
+            If Dflt_ph_name.Text.Trim.Length <= 3 Then
                 Dflt_ph_name.BackColor = Color.Coral
                 Button1.Enabled = False
             Else

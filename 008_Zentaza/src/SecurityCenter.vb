@@ -158,10 +158,10 @@ Partial Public Class SecurityCenter
             D1.Cmd.CommandText &= "@EMAIL_ADDR,@LAST_TMST,"
             D1.Cmd.CommandText &= "@MOD_USERID)"
             D1.Cmd.Parameters.AddWithValue("@USER_ID", User_Id)
-            D1.Cmd.Parameters.AddWithValue("@LOGON_USER_ID", Userid2_TB.Text.ToString)
-            D1.Cmd.Parameters.AddWithValue("@USER_NAME", UserName_TB.Text.ToString)
-            D1.Cmd.Parameters.AddWithValue("@PASSWORD", Userid2_TB.Text.ToString)
-            D1.Cmd.Parameters.AddWithValue("@EMAIL_ADDR", Email_TB.Text.ToString)
+            D1.Cmd.Parameters.AddWithValue("@LOGON_USER_ID", Userid2_TB.Text)
+            D1.Cmd.Parameters.AddWithValue("@USER_NAME", UserName_TB.Text)
+            D1.Cmd.Parameters.AddWithValue("@PASSWORD", Userid2_TB.Text)
+            D1.Cmd.Parameters.AddWithValue("@EMAIL_ADDR", Email_TB.Text)
             D1.Cmd.Parameters.AddWithValue("@LAST_TMST", updateTime)
             D1.Cmd.Parameters.AddWithValue("@MOD_USERID", pUserProfile.Logon_User_Id)
             Try
