@@ -72,9 +72,9 @@ Public Class Patch_Patcher
         Call Download_Patch(Patch1.Component, Patch1.Extension, Patch1.Patch_Version)
     End Sub
 
-    Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub Patch_Patcher_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Timer_Count = 1
-        Ti1.Start()
+        Close_Timer.Start()
         AddHandler _Downloader.FileDownloadFailed, AddressOf Download_Fail
         AddHandler _Downloader.FileDownloadComplete, AddressOf Download_Good
         Common.Exec_Load_Config(Config, False, True, False, False, -1)
@@ -126,9 +126,9 @@ Public Class Patch_Patcher
         End Try
     End Function
 
-    Private WithEvents Ti1 As New Timers.Timer(1000)
+    Private WithEvents Close_Timer As New Timers.Timer(1000)
     Private Timer_Count As Integer = 0
-    Private Sub Timer2_Tick(sender As System.Object, e As System.EventArgs) Handles Ti1.Elapsed
+    Private Sub Close_Timer_Tick(sender As System.Object, e As System.EventArgs) Handles Close_Timer.Elapsed
         Timer_Count += 1
         If Timer_Count = 20 Then
             Me.Invoke(dc)
