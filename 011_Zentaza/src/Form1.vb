@@ -252,7 +252,7 @@ Public Class Form1
         Me.Close()
     End Sub
 
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Show_Dtl_Btn.Click
+    Private Sub Show_Dtl_Btn_Click(sender As Object, e As EventArgs) Handles Show_Dtl_Btn.Click
         Update_Detail.ShowDialog
     End Sub
 
