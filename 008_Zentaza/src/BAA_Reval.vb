@@ -125,7 +125,7 @@ Public Class BAA_Reval
         End If
     End Sub
 
-    Private Sub TextBox1_TextChanged(sender As Object, e As EventArgs) Handles E_SIGN_FirstName.TextChanged, E_SIGN_LastNAme.TextChanged, E_SIGN_eMail.TextChanged
+    Private Sub E_SIGN_TextChanged(sender As Object, e As EventArgs) Handles E_SIGN_FirstName.TextChanged, E_SIGN_LastNAme.TextChanged, E_SIGN_eMail.TextChanged
         Set_Buttons()
     End Sub
 

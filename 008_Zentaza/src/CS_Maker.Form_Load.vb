@@ -241,7 +241,7 @@ Partial Public Class CS_Maker
         If pharmacist.Trim.Length = 0 Then pharmacist = "Pharmacist Name"
     End Sub
 
-    Private Sub Form1_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub CS_Maker_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         Icon = Common.Get_App_Icon(False)
         If ArialNarrow6Reg IsNot Nothing Then ArialNarrow6Reg.Dispose()
 
@@ -278,7 +278,7 @@ Partial Public Class CS_Maker
         ' This must run after Config.Common is assigned, since it reads from it.
         Load_Default_Pharm_Info()
         Call Get_All_Custom_Sets()
-        AddHandler Me.Resize, AddressOf Form1_Resize
+        AddHandler Me.Resize, AddressOf CS_Maker_Resize
         Read_DataFile()
 
 

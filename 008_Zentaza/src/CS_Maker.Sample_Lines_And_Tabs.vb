@@ -407,9 +407,9 @@ Partial Public Class CS_Maker
     End Sub 'END TabControl1_SelectedIndexChanged
 
 
-    Private Sub Form1_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CS_Maker_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
         ' Reduce flicker while resizing the form.
-        RemoveHandler Me.Resize, New EventHandler(AddressOf Form1_Resize)
+        RemoveHandler Me.Resize, New EventHandler(AddressOf CS_Maker_Resize)
 
         ' Both sizes follow the form size. For example, a 1200 x 900 form gives a 960 x 286 tab
         ' control and 940 x 286 grids.
@@ -424,8 +424,8 @@ Partial Public Class CS_Maker
         TabControl1.Refresh()
 
         ' Restore the deleted event handler.
-        AddHandler Me.Resize, New EventHandler(AddressOf Form1_Resize)
-    End Sub 'END Form1_Resize
+        AddHandler Me.Resize, New EventHandler(AddressOf CS_Maker_Resize)
+    End Sub 'END CS_Maker_Resize
 
     ' When We select a new variable to modify either from Info dropbox or DGV
     Private Sub cbo_Info_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbo_Info.SelectedIndexChanged

@@ -156,7 +156,7 @@ Public Class Choose_DB_Image
         End If
     End Sub
 
-    Private Sub PictureBox1_Click(sender As Object, e As EventArgs) Handles PictureBox12.DoubleClick, PictureBox11.DoubleClick, PictureBox10.DoubleClick, PictureBox9.DoubleClick, PictureBox8.DoubleClick, PictureBox7.DoubleClick, PictureBox6.DoubleClick, PictureBox5.DoubleClick, PictureBox4.DoubleClick, PictureBox3.DoubleClick, PictureBox2.DoubleClick, PictureBox1.DoubleClick
+    Private Sub PictureBox_DoubleClick(sender As Object, e As EventArgs) Handles PictureBox12.DoubleClick, PictureBox11.DoubleClick, PictureBox10.DoubleClick, PictureBox9.DoubleClick, PictureBox8.DoubleClick, PictureBox7.DoubleClick, PictureBox6.DoubleClick, PictureBox5.DoubleClick, PictureBox4.DoubleClick, PictureBox3.DoubleClick, PictureBox2.DoubleClick, PictureBox1.DoubleClick
         DialogResult = System.Windows.Forms.DialogResult.OK
         ' Tag holds the file name and is set whenever a box is made visible, so only shown images
         ' can be chosen.

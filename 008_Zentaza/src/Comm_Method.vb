@@ -237,7 +237,7 @@ Public Class Comm_Method
        
     End Sub
 
-    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Try_Pagekite.Click
+    Private Sub Try_Pagekite_Click(sender As Object, e As EventArgs) Handles Try_Pagekite.Click
         Call Set_All_Buttons(False)
 
         If Thread_Web IsNot Nothing Then

@@ -14,7 +14,7 @@ Public Class Customizer_Loader
         Me.Close()
     End Sub
 
-    Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub Customizer_Loader_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Icon = Common_Module.Common.Get_App_Icon(False)
 
         Config_DB_Icon.Visible = False

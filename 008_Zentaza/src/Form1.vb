@@ -9,7 +9,7 @@ Partial Public Class Form1
     ''' This cause the DGV to save any change as soon as they happen, otherwise the variable datasets are not updated
     ''' by the change in the DGV values
     ''' </summary>
-    Sub dataGridView1_CurrentCellDirtyStateChanged(ByVal sender As Object, ByVal e As EventArgs) Handles Drug_Forms_DGV.CurrentCellDirtyStateChanged
+    Sub Drug_Forms_DGV_CurrentCellDirtyStateChanged(ByVal sender As Object, ByVal e As EventArgs) Handles Drug_Forms_DGV.CurrentCellDirtyStateChanged
         If Me.Drug_Forms_DGV.IsCurrentCellDirty Then
             Me.Drug_Forms_DGV.CommitEdit(DataGridViewDataErrorContexts.Commit)
         End If
@@ -452,7 +452,7 @@ Partial Public Class Form1
         Call Set_HL7_Buttons()
     End Sub
 
-    Private Sub Button50_Click(sender As Object, e As EventArgs) Handles New_Files_Btn.Click
+    Private Sub New_Files_Btn_Click(sender As Object, e As EventArgs) Handles New_Files_Btn.Click
         If FolderBrowserDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             HL7_NewFiles.Text = Cmn_NonSQL.ResolveToUNC(FolderBrowserDialog1.SelectedPath)
         End If
@@ -582,7 +582,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub Button50_Click_1(sender As Object, e As EventArgs) Handles Button50.Click
+    Private Sub Button50_Click(sender As Object, e As EventArgs) Handles Button50.Click
         Paper_Adj.ShowDialog()
         ' Change validation runs whatever way the paper adjustment dialog was closed.
         Call Validate_Change_In_Config(True)

@@ -19,10 +19,10 @@ Public Class New_Drug_Form
         End If
     End Sub
 
-    Private Sub MaskedTextBox1_TextChanged(sender As System.Object, e As System.EventArgs) Handles Form_Abbrev.TextChanged
+    Private Sub Form_Abbrev_TextChanged(sender As System.Object, e As System.EventArgs) Handles Form_Abbrev.TextChanged
         ' Detached while the text is rewritten below, otherwise each removal re-enters this
         ' handler; reattached at the end.
-        RemoveHandler Form_Abbrev.TextChanged, AddressOf MaskedTextBox1_TextChanged
+        RemoveHandler Form_Abbrev.TextChanged, AddressOf Form_Abbrev_TextChanged
         Already_Defined.Visible = False
         OK_Button.Enabled = True
         ' Space is allowed. Lowercase is absent because the box forces upper case.
@@ -50,7 +50,7 @@ Redo:
             OK_Button.Enabled = False
         End If
 
-        AddHandler Form_Abbrev.TextChanged, AddressOf MaskedTextBox1_TextChanged
+        AddHandler Form_Abbrev.TextChanged, AddressOf Form_Abbrev_TextChanged
 
     End Sub
 

@@ -153,7 +153,7 @@ Public Class New_Language
     ''' selection, e.Index is -1 and item 0 is drawn, which relies on Load always adding the
     ''' placeholder first.
     ''' </summary>
-    Private Sub comboBox1_Drawitem(sender As Object, e As System.Windows.Forms.DrawItemEventArgs) Handles Lang.DrawItem
+    Private Sub Lang_DrawItem(sender As Object, e As System.Windows.Forms.DrawItemEventArgs) Handles Lang.DrawItem
         Dim itx As New Integer
         Dim Txt_Brush As Brush = Brushes.Black
 

@@ -20,10 +20,10 @@ Public Class New_SIG
         End If
     End Sub
 
-    Private Sub MaskedTextBox1_TextChanged(sender As Object, e As EventArgs) Handles SIG_Abbrev.TextChanged
+    Private Sub SIG_Abbrev_TextChanged(sender As Object, e As EventArgs) Handles SIG_Abbrev.TextChanged
         ' Detached while running so a text change made here cannot re-enter this handler;
         ' reattached at the end.
-        RemoveHandler SIG_Abbrev.TextChanged, AddressOf MaskedTextBox1_TextChanged
+        RemoveHandler SIG_Abbrev.TextChanged, AddressOf SIG_Abbrev_TextChanged
 
         Already_Defined.Visible = False
         OK_Button.Enabled = True
@@ -41,7 +41,7 @@ Public Class New_SIG
             OK_Button.Enabled = False
         End If
 
-        AddHandler SIG_Abbrev.TextChanged, AddressOf MaskedTextBox1_TextChanged
+        AddHandler SIG_Abbrev.TextChanged, AddressOf SIG_Abbrev_TextChanged
     End Sub
 
     Private Sub New_SIG_Load(sender As Object, e As EventArgs) Handles MyBase.Load

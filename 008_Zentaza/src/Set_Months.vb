@@ -20,7 +20,7 @@ Public Class Set_Months
     ''' the OK state always reflect the whole form. A new box needs both an entry in this Handles
     ''' list and its own check below. The handler reads neither sender nor e.
     ''' </summary>
-    Private Sub Feb_2_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Jan_1.TextChanged, Jan_2.TextChanged, Feb_1.TextChanged, Feb_2.TextChanged, Mar_1.TextChanged, Mar_2.TextChanged, Apr_1.TextChanged, Apr_2.TextChanged, May_1.TextChanged, May_2.TextChanged, Jun_1.TextChanged, Jun_2.TextChanged, Jul_1.TextChanged, Jul_2.TextChanged, Aug_1.TextChanged, Aug_2.TextChanged, Sep_1.TextChanged, Sep_2.TextChanged, Oct_1.TextChanged, Oct_2.TextChanged, Nov_1.TextChanged, Nov_2.TextChanged, Dec_1.TextChanged, Dec_2.TextChanged
+    Private Sub Month_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Jan_1.TextChanged, Jan_2.TextChanged, Feb_1.TextChanged, Feb_2.TextChanged, Mar_1.TextChanged, Mar_2.TextChanged, Apr_1.TextChanged, Apr_2.TextChanged, May_1.TextChanged, May_2.TextChanged, Jun_1.TextChanged, Jun_2.TextChanged, Jul_1.TextChanged, Jul_2.TextChanged, Aug_1.TextChanged, Aug_2.TextChanged, Sep_1.TextChanged, Sep_2.TextChanged, Oct_1.TextChanged, Oct_2.TextChanged, Nov_1.TextChanged, Nov_2.TextChanged, Dec_1.TextChanged, Dec_2.TextChanged
         OK_Button.Enabled = True
         ' Set by any blank box. Checking continues past the first blank, so every empty box turns
         ' red, not just the first one found.
@@ -189,6 +189,6 @@ Public Class Set_Months
         ' Runs the check once on load, so boxes that are already blank show red and OK starts
         ' disabled before any typing. Passing Nothing for e is fine, since the handler never reads
         ' it.
-        Feb_2_TextChanged(Me, Nothing)
+        Month_TextChanged(Me, Nothing)
     End Sub
 End Class

@@ -168,7 +168,7 @@ Public Class Unhandled
     ''' The timer ticks every 1000 ms and adds one dot each time. After 30 ticks, about 30 seconds,
     ''' Close unlocks even if sending has not finished.
     ''' </summary>
-    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer_File.Tick
+    Private Sub Timer_File_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer_File.Tick
 
         Wait_Time += 1
         Wait_Label.Text &= "."
