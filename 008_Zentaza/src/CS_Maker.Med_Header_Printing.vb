@@ -438,11 +438,11 @@ Partial Public Class CS_Maker
                         ltp = M_Line2.Rx_Instr
                     End If
                 End If
-                Dim TWTITH As Integer = CInt(ev.MeasureString(ltp, printfont).Width)
+                Dim Text_Width As Integer = CInt(ev.MeasureString(ltp, printfont).Width)
                 ' Characters are cut from the end until the text fits the 600-wide data box.
-                While TWTITH > HeaderArea.Width
+                While Text_Width > HeaderArea.Width
                     ltp = ltp.Substring(0, Len(ltp) - 1)
-                    TWTITH = CInt(ev.MeasureString(ltp, printfont).Width)
+                    Text_Width = CInt(ev.MeasureString(ltp, printfont).Width)
                 End While
                 Print_Information(ev, ltp, printfont, HeaderArea.X + 1, CurrPos, Generic_Orient, "", "EN")
                 ev.DrawRectangle(Pens.Black, HeaderArea)

@@ -78,19 +78,19 @@ Partial Public Class CS_Maker
                         Y.MAX_WIDTH = 30
                     End If
                 ElseIf x.INFO = "IMAGE" And T_clr Then
-                    Dim mmyLimit1 As Image
+                    Dim Field_Image As Image
                     Try
-                        mmyLimit1 = Common.Get_DB_Image(x.TEXT)
-                        mmyLimit1.Tag = x.TEXT
+                        Field_Image = Common.Get_DB_Image(x.TEXT)
+                        Field_Image.Tag = x.TEXT
                     Catch ex As Exception
-                        mmyLimit1 = My.Resources.imagenotfound
+                        Field_Image = My.Resources.imagenotfound
                     End Try
                     ' Drawn height comes from the aspect ratio, e.g. MAX_WIDTH 100 on a 400x200
                     ' image gives ratio 2, height 50, bottom LOC_Y + 50.
-                    If (x.LOC_Y + (x.MAX_WIDTH / (mmyLimit1.Width / mmyLimit1.Height))) > HdrLimit Then HdrLimit = x.LOC_Y + (x.MAX_WIDTH / (mmyLimit1.Width / mmyLimit1.Height))
-                    If mmyLimit1.Equals(App_Logo) Then Logo_press = True
+                    If (x.LOC_Y + (x.MAX_WIDTH / (Field_Image.Width / Field_Image.Height))) > HdrLimit Then HdrLimit = x.LOC_Y + (x.MAX_WIDTH / (Field_Image.Width / Field_Image.Height))
+                    If Field_Image.Equals(App_Logo) Then Logo_press = True
                     ' The image is only loaded here to measure it, so it is released right away.
-                    mmyLimit1.Dispose()
+                    Field_Image.Dispose()
                 ElseIf x.INFO = "PHOTOID" Then
                     Dim Patient_Phot As Image = Nothing, RatioXY As Single
                     If Config.Std.Photo_Hdr Then
