@@ -133,7 +133,6 @@ Partial Public Class CS_Maker
 
         End With
 
-        Dim TMB1 = Now
         ' Column edges: table column w runs from HdrCols(w) to HdrCols(w + 1) for w 1 to 9, e.g.
         ' Rx Name spans 95 to 170, 75 wide. The 0 to 7 strip is not part of the table.
         Dim HdrCols = {0, 7, 25, 95, 170, 345, 375, 585, 620, 645, 799}
