@@ -403,11 +403,11 @@ Partial Public Class CS_Maker
                 ' The check runs when MEDS, MEDFONT or NO_MEDS is being added.
                 If cbo_Info.Text = "MEDFONT" Or cbo_Info.Text = "MEDS" Or cbo_Info.Text = "NO_MEDS" Then
                     For Bctr As Integer = 0 To dgvBlist.RowCount - 1
-                        If dgvBlist.Rows(Bctr).Cells(0).Value.ToString = "NO_MEDS" Then
+                        If dgvBlist.Rows(Bctr).Cells(C_Info).Value.ToString = "NO_MEDS" Then
                             NoMeds_Exist = True
-                        ElseIf dgvBlist.Rows(Bctr).Cells(0).Value.ToString = "MEDS" Then
+                        ElseIf dgvBlist.Rows(Bctr).Cells(C_Info).Value.ToString = "MEDS" Then
                             Meds_Exist = True
-                        ElseIf dgvBlist.Rows(Bctr).Cells(0).Value.ToString = "MEDFONT" Then
+                        ElseIf dgvBlist.Rows(Bctr).Cells(C_Info).Value.ToString = "MEDFONT" Then
                             Meds_Exist = True
                         End If
                     Next

@@ -44,7 +44,7 @@ Partial Public Class CS_Maker
                         For I As Integer = 0 To sender.RowCount - 1
                             If Not sender.Rows(I).Cells(C_Info).value.ToString.StartsWith("--") Then
 
-                                If (sender.Rows(I).Cells(0).value.ToString = "RXAM") And sender.Rows(I).Cells(C_MaxWidth).Value < 21 Then
+                                If (sender.Rows(I).Cells(C_Info).value.ToString = "RXAM") And sender.Rows(I).Cells(C_MaxWidth).Value < 21 Then
                                     sender.Rows(I).Cells(C_MaxWidth).Value = 21
                                 ElseIf sender.Rows(I).Cells(C_MaxWidth).Value < 10 Then
                                     sender.Rows(I).Cells(C_MaxWidth).Value = 10
@@ -106,18 +106,18 @@ Partial Public Class CS_Maker
         ' RXPM, RXSP and RXHS copy the RXAM width seen earlier in row order. If RXAM comes later
         ' they get 0 here, and the next loop raises them to 21.
         For I As Integer = 0 To dgv.Rows.Count - 1
-            If dgv.Rows(I).Cells(0).value.ToString = "RXAM" Then
+            If dgv.Rows(I).Cells(C_Info).value.ToString = "RXAM" Then
                 If dgv.Rows(I).Cells(C_MaxWidth).Value < 21 Then
                     dgv.Rows(I).Cells(C_MaxWidth).Value = 21
                 ElseIf dgv.Rows(I).Cells(C_MaxWidth).Value > 27 Then
                     dgv.Rows(I).Cells(C_MaxWidth).Value = 27
                 End If
 
-                If dgv.Rows(I).Cells(0).value.ToString = "RXAM" Then
+                If dgv.Rows(I).Cells(C_Info).value.ToString = "RXAM" Then
                     Rxam_Val = dgv.Rows(I).Cells(C_MaxWidth).Value
                 End If
 
-            ElseIf dgv.Rows(I).Cells(0).value.ToString = "RXPM" Or dgv.Rows(I).Cells(0).value.ToString = "RXSP" Or dgv.Rows(I).Cells(0).value.ToString = "RXHS" Then
+            ElseIf dgv.Rows(I).Cells(C_Info).value.ToString = "RXPM" Or dgv.Rows(I).Cells(C_Info).value.ToString = "RXSP" Or dgv.Rows(I).Cells(C_Info).value.ToString = "RXHS" Then
 
                 If dgv.Rows(I).Cells(C_MaxWidth).Value <> Rxam_Val Then
                     dgv.Rows(I).Cells(C_MaxWidth).Value = Rxam_Val
@@ -130,7 +130,7 @@ Partial Public Class CS_Maker
 
         'Stops Rxam Rxpm RxHs RxSp from going below 21
         For I As Integer = 0 To dgv.Rows.Count - 1
-            If dgv.Rows(I).Cells(0).value.ToString = "RXAM" Or dgv.Rows(I).Cells(0).value.ToString = "RXPM" Or dgv.Rows(I).Cells(0).value.ToString = "RXSP" Or dgv.Rows(I).Cells(0).value.ToString = "RXHS" Then
+            If dgv.Rows(I).Cells(C_Info).value.ToString = "RXAM" Or dgv.Rows(I).Cells(C_Info).value.ToString = "RXPM" Or dgv.Rows(I).Cells(C_Info).value.ToString = "RXSP" Or dgv.Rows(I).Cells(C_Info).value.ToString = "RXHS" Then
                 If dgv.Rows(I).Cells(C_MaxWidth).Value < 21 Then
                     dgv.Rows(I).Cells(C_MaxWidth).Value = 21
                 End If
@@ -156,7 +156,7 @@ Partial Public Class CS_Maker
 
             For I As Integer = 0 To dgv.Rows.Count - 1
 
-                If dgv.Rows(I).Cells(0).value.ToString = "RXAM" Then
+                If dgv.Rows(I).Cells(C_Info).value.ToString = "RXAM" Then
                     If dgv.Rows(I).Cells(C_MaxWidth).Value >= 21 And dgv.Rows(I).Cells(C_MaxWidth).Value <= 27 Then
 
                         ' With RXAM in 21..27, the four block columns are left out of the share.
@@ -166,9 +166,9 @@ Partial Public Class CS_Maker
                     End If
                 End If
 
-                Select Case dgv.Rows(I).Cells(0).Value.ToString
+                Select Case dgv.Rows(I).Cells(C_Info).Value.ToString
                     Case "RXNAME", "RXINSTR", "RXDESC", "RXPRESC"
-                        If dgv.Rows(I).Cells(0).value.ToString <> NO_ADJUST_ROW Then
+                        If dgv.Rows(I).Cells(C_Info).value.ToString <> NO_ADJUST_ROW Then
                             Rows_Avail_To_modify += 1
                         End If
                 End Select
@@ -179,7 +179,7 @@ Partial Public Class CS_Maker
 
             For I As Integer = 0 To dgv.Rows.Count - 1
 
-                Select Case dgv.Rows(I).Cells(0).value.ToString
+                Select Case dgv.Rows(I).Cells(C_Info).value.ToString
 
                     Case "RXAM", "RXPM", "RXSP", "RXHS" 'These are bloc 21 for med list
 
@@ -189,7 +189,7 @@ Partial Public Class CS_Maker
 
                     Case Else
 
-                        If dgv.Rows(I).Cells(0).Value.ToString <> NO_ADJUST_ROW Then
+                        If dgv.Rows(I).Cells(C_Info).Value.ToString <> NO_ADJUST_ROW Then
                             dgv.Rows(I).Cells(C_MaxWidth).Value += Reduction
                         End If
 
@@ -216,10 +216,10 @@ Partial Public Class CS_Maker
                     'Adjust NAME, INSTR, DESC, PRESC with remaining delta
                     'These are the only ones to adjust
 
-                    Select Case dgv.Rows(I).Cells(0).value.ToString()
+                    Select Case dgv.Rows(I).Cells(C_Info).value.ToString()
                         Case "RXNAME", "RXINSTR", "RXDESC", "RXPRESC"
 
-                            If dgv.Rows(I).Cells(0).value.ToString <> NO_ADJUST_ROW Then
+                            If dgv.Rows(I).Cells(C_Info).value.ToString <> NO_ADJUST_ROW Then
                                 dgv.Rows(I).Cells(C_MaxWidth).Value += Reduction_Delta
                                 Reduction_Total = Reduction_Total - Reduction_Delta
                             End If
@@ -244,7 +244,7 @@ Partial Public Class CS_Maker
 
                 For I As Integer = 0 To dgv.Rows.Count - 1
 
-                    Select Case dgv.Rows(I).Cells(0).value.ToString()
+                    Select Case dgv.Rows(I).Cells(C_Info).value.ToString()
                         Case "RXNAME"
                             If NO_ADJUST_ROW <> "RXNAME" Then dgv.Rows(I).Cells(C_MaxWidth).Value -= Reduction
                     End Select

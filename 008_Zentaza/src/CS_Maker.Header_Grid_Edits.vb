@@ -42,11 +42,11 @@ Partial Public Class CS_Maker
         If e.ColumnIndex <> C_MaxWidth Then Exit Sub
         If Not In_edit_Mode Then Exit Sub
         ' The four time fields share one width. An edit to one is copied to all of them.
-        If dgvHDR2.Rows(e.RowIndex).Cells(0).Value = "RXAM" Or dgvHDR2.Rows(e.RowIndex).Cells(0).Value = "RXPM" Or dgvHDR2.Rows(e.RowIndex).Cells(0).Value = "RXSP" Or dgvHDR2.Rows(e.RowIndex).Cells(0).Value = "RXHS" Then
+        If dgvHDR2.Rows(e.RowIndex).Cells(C_Info).Value = "RXAM" Or dgvHDR2.Rows(e.RowIndex).Cells(C_Info).Value = "RXPM" Or dgvHDR2.Rows(e.RowIndex).Cells(C_Info).Value = "RXSP" Or dgvHDR2.Rows(e.RowIndex).Cells(C_Info).Value = "RXHS" Then
             ' Detached so the copies below do not fire this handler again.
             RemoveHandler dgvHDR2.CellValueChanged, AddressOf dgvHDR2_CellValueChanged
             For i As Integer = 0 To dgvHDR2.RowCount - 1
-                If dgvHDR2.Rows(i).Cells(0).Value = "RXAM" Or dgvHDR2.Rows(i).Cells(0).Value = "RXPM" Or dgvHDR2.Rows(i).Cells(0).Value = "RXSP" Or dgvHDR2.Rows(i).Cells(0).Value = "RXHS" Then
+                If dgvHDR2.Rows(i).Cells(C_Info).Value = "RXAM" Or dgvHDR2.Rows(i).Cells(C_Info).Value = "RXPM" Or dgvHDR2.Rows(i).Cells(C_Info).Value = "RXSP" Or dgvHDR2.Rows(i).Cells(C_Info).Value = "RXHS" Then
                     dgvHDR2.Rows(i).Cells(C_MaxWidth).Value = dgvHDR2.Rows(e.RowIndex).Cells(C_MaxWidth).Value
 
                 End If
@@ -62,10 +62,10 @@ Partial Public Class CS_Maker
     Private Sub dgvHDR1_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs) Handles dgvHdr1.CellValueChanged
         If e.ColumnIndex <> C_MaxWidth Then Exit Sub
         If Not In_edit_Mode Then Exit Sub
-        If dgvHdr1.Rows(e.RowIndex).Cells(0).Value = "RXAM" Or dgvHdr1.Rows(e.RowIndex).Cells(0).Value = "RXPM" Or dgvHdr1.Rows(e.RowIndex).Cells(0).Value = "RXSP" Or dgvHdr1.Rows(e.RowIndex).Cells(0).Value = "RXHS" Then
+        If dgvHdr1.Rows(e.RowIndex).Cells(C_Info).Value = "RXAM" Or dgvHdr1.Rows(e.RowIndex).Cells(C_Info).Value = "RXPM" Or dgvHdr1.Rows(e.RowIndex).Cells(C_Info).Value = "RXSP" Or dgvHdr1.Rows(e.RowIndex).Cells(C_Info).Value = "RXHS" Then
             RemoveHandler dgvHdr1.CellValueChanged, AddressOf dgvHDR1_CellValueChanged
             For i As Integer = 0 To dgvHdr1.RowCount - 1
-                If dgvHdr1.Rows(i).Cells(0).Value = "RXAM" Or dgvHdr1.Rows(i).Cells(0).Value = "RXPM" Or dgvHdr1.Rows(i).Cells(0).Value = "RXSP" Or dgvHdr1.Rows(i).Cells(0).Value = "RXHS" Then
+                If dgvHdr1.Rows(i).Cells(C_Info).Value = "RXAM" Or dgvHdr1.Rows(i).Cells(C_Info).Value = "RXPM" Or dgvHdr1.Rows(i).Cells(C_Info).Value = "RXSP" Or dgvHdr1.Rows(i).Cells(C_Info).Value = "RXHS" Then
                     dgvHdr1.Rows(i).Cells(C_MaxWidth).Value = dgvHdr1.Rows(e.RowIndex).Cells(C_MaxWidth).Value
                 End If
             Next

@@ -95,20 +95,20 @@ Partial Public Class CS_Maker
             ' ArialNarrow9Reg stays if there is none.
             If TP = 5 Then
                 For i As Integer = 0 To dgvPRN.RowCount - 1
-                    If dgvPRN.Rows(i).Cells(0).Value = "RXAM" Then
+                    If dgvPRN.Rows(i).Cells(C_Info).Value = "RXAM" Then
                         printfont = Set_New_Font(CType(dgvPRN.Rows(i).Cells(C_Font_Nm).Value.ToString, String), CInt(dgvPRN.Rows(i).Cells(C_Font_Sz).Value.ToString), dgvPRN.Rows(i).Cells(C_Font_St).Value.ToString, GraphicsUnit.World, 0, False)
                     End If
                 Next i
             Else
                 If Config.Std.Hdr_Format = "2" Then
                     For i As Integer = 0 To dgvHDR2.RowCount - 1
-                        If dgvHDR2.Rows(i).Cells(0).Value = "RXAM" Then
+                        If dgvHDR2.Rows(i).Cells(C_Info).Value = "RXAM" Then
                             printfont = Set_New_Font(CType(dgvHDR2.Rows(i).Cells(C_Font_Nm).Value.ToString, String), CInt(dgvHDR2.Rows(i).Cells(C_Font_Sz).Value.ToString), dgvHDR2.Rows(i).Cells(C_Font_St).Value.ToString, GraphicsUnit.World, 0, False)
                         End If
                     Next i
                 Else
                     For i As Integer = 0 To dgvHdr1.RowCount - 1
-                        If dgvHdr1.Rows(i).Cells(0).Value = "RXAM" Then
+                        If dgvHdr1.Rows(i).Cells(C_Info).Value = "RXAM" Then
                             printfont = Set_New_Font(CType(dgvHdr1.Rows(i).Cells(C_Font_Nm).Value.ToString, String), CInt(dgvHdr1.Rows(i).Cells(C_Font_Sz).Value.ToString), dgvHdr1.Rows(i).Cells(C_Font_St).Value.ToString, GraphicsUnit.World, 0, False)
                         End If
                     Next i
