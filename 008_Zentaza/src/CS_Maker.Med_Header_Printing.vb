@@ -96,20 +96,20 @@ Partial Public Class CS_Maker
             If TP = 5 Then
                 For i As Integer = 0 To dgvPRN.RowCount - 1
                     If dgvPRN.Rows(i).Cells(C_Info).Value = "RXAM" Then
-                        printfont = Set_New_Font(CType(dgvPRN.Rows(i).Cells(C_Font_Nm).Value.ToString, String), CInt(dgvPRN.Rows(i).Cells(C_Font_Sz).Value.ToString), dgvPRN.Rows(i).Cells(C_Font_St).Value.ToString, GraphicsUnit.World, 0, False)
+                        printfont = Set_New_Font(dgvPRN.Rows(i).Cells(C_Font_Nm).Value.ToString, CInt(dgvPRN.Rows(i).Cells(C_Font_Sz).Value.ToString), dgvPRN.Rows(i).Cells(C_Font_St).Value.ToString, GraphicsUnit.World, 0, False)
                     End If
                 Next i
             Else
                 If Config.Std.Hdr_Format = "2" Then
                     For i As Integer = 0 To dgvHDR2.RowCount - 1
                         If dgvHDR2.Rows(i).Cells(C_Info).Value = "RXAM" Then
-                            printfont = Set_New_Font(CType(dgvHDR2.Rows(i).Cells(C_Font_Nm).Value.ToString, String), CInt(dgvHDR2.Rows(i).Cells(C_Font_Sz).Value.ToString), dgvHDR2.Rows(i).Cells(C_Font_St).Value.ToString, GraphicsUnit.World, 0, False)
+                            printfont = Set_New_Font(dgvHDR2.Rows(i).Cells(C_Font_Nm).Value.ToString, CInt(dgvHDR2.Rows(i).Cells(C_Font_Sz).Value.ToString), dgvHDR2.Rows(i).Cells(C_Font_St).Value.ToString, GraphicsUnit.World, 0, False)
                         End If
                     Next i
                 Else
                     For i As Integer = 0 To dgvHdr1.RowCount - 1
                         If dgvHdr1.Rows(i).Cells(C_Info).Value = "RXAM" Then
-                            printfont = Set_New_Font(CType(dgvHdr1.Rows(i).Cells(C_Font_Nm).Value.ToString, String), CInt(dgvHdr1.Rows(i).Cells(C_Font_Sz).Value.ToString), dgvHdr1.Rows(i).Cells(C_Font_St).Value.ToString, GraphicsUnit.World, 0, False)
+                            printfont = Set_New_Font(dgvHdr1.Rows(i).Cells(C_Font_Nm).Value.ToString, CInt(dgvHdr1.Rows(i).Cells(C_Font_Sz).Value.ToString), dgvHdr1.Rows(i).Cells(C_Font_St).Value.ToString, GraphicsUnit.World, 0, False)
                         End If
                     Next i
                 End If
@@ -370,7 +370,7 @@ Partial Public Class CS_Maker
                     ElseIf dgv.Rows(i).Cells(C_Font_St).Value.ToString = "ITALIC" Then
                         styles = FontStyle.Italic
                     End If
-                    Return CustomFont.GetInstance(CType(dgv.Rows(i).Cells(C_Font_Nm).Value.ToString, String), CInt(dgv.Rows(i).Cells(C_Font_Sz).Value), styles)
+                    Return CustomFont.GetInstance(dgv.Rows(i).Cells(C_Font_Nm).Value.ToString, CInt(dgv.Rows(i).Cells(C_Font_Sz).Value), styles)
                 End If
             Catch ex As Exception
 

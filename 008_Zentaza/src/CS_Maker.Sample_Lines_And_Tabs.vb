@@ -497,7 +497,7 @@ Partial Public Class CS_Maker
                 cb_format.Tag = "2D"
             End If
 
-        ElseIf CType(cbo_Info.Text.ToUpper, String).StartsWith("RX") Then
+        ElseIf cbo_Info.Text.ToUpper.StartsWith("RX") Then
             If Not cb_format.Tag = "RX" Then
                 cb_format.Items.Clear()
                 cb_format.Items.AddRange(lFormatRXFields)
