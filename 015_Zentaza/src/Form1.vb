@@ -205,8 +205,8 @@ Public Class Form1
                     Common.MySQL_Auth.Port = LocalPortNo
                     ' The connection counts as good only when the result splits into exactly four
                     ' "|" parts. Otherwise the process ends.
-                    Dim Test As Boolean = Split(Common.Test_DBMS_Connection(Common.MySQL_Auth), "|").Length = 4
-                    If Test = False Then
+                    Dim Connected As Boolean = Split(Common.Test_DBMS_Connection(Common.MySQL_Auth), "|").Length = 4
+                    If Connected = False Then
                         MsgBox("Unable to Connect to MySQL Port:" & LocalPortNo.ToString)
                         End
                     Else
