@@ -502,9 +502,11 @@ Partial Public Class SQL_Cls
 
                 ' Rows whose LABEL_TYPE is not STD or PRN qualify at any age, so the later bounds
                 ' in Date_List can be newer than Retention_TimeStamp. The batch SELECTs and
-                ' DELETEs below test only their timestamp column against the bound. Every row up
-                ' to such a bound therefore moves, whatever its LABEL_TYPE, and every child table
-                ' follows the same bound. The ORDER BY sorts CALL_TSTMP as stored text.
+                ' DELETEs below therefore leave every row stamped like a STD or PRN HISTORY row
+                ' inside the retention period, and every child table follows the same bound. The
+                ' ORDER BY sorts CALL_TSTMP as stored text.
+                Dim Recent_STD_PRN As String = " NOT IN (SELECT CALL_TSTMP FROM HISTORY WHERE CALL_TSTMP >= @Retention AND LABEL_TYPE IN ('STD','PRN'))"
+                SQLConnector.Cmd.Parameters.AddWithValue("@Retention", Retention_TimeStamp)
                 SQLConnector.Cmd.CommandText = "SELECT DISTINCT CALL_TSTMP FROM HISTORY WHERE CALL_TSTMP < '" & Retention_TimeStamp & "' OR LABEL_TYPE NOT IN ('STD','PRN') ORDER BY CALL_TSTMP"
 
                 SQLConnector.Rdr = SQLConnector.Cmd.ExecuteReader
@@ -563,7 +565,7 @@ Partial Public Class SQL_Cls
                         To_Proceed = True
                         SQLConnector.Cmd.CommandText = "SELECT NAME, DATERANGE, FILENAME, LABEL_TYPE, CALL_TSTMP, CALLER, RESULT, F_LINE, FACILITY, PAPERTYPE, PAPERSIZE, CONFIG, PTL_FILLED, VERSION, BIRTHDATE"
                         SQL_COMMAND = SQLConnector.Cmd
-                        SQL_COMMAND.CommandText &= " FROM HISTORY WHERE CALL_TSTMP <= '" & Date_List.Item(ii) & "'"
+                        SQL_COMMAND.CommandText &= " FROM HISTORY WHERE CALL_TSTMP <= '" & Date_List.Item(ii) & "' AND CALL_TSTMP" & Recent_STD_PRN
 
                         SQLConnector.Rdr = SQLConnector.Cmd.ExecuteReader
                     Catch ex As Exception
@@ -644,7 +646,7 @@ Partial Public Class SQL_Cls
 
                     If To_Proceed Then
 
-                        SQLConnector.Cmd.CommandText = "DELETE FROM HISTORY WHERE CALL_TSTMP <= '" & Date_List.Item(ii) & "'"
+                        SQLConnector.Cmd.CommandText = "DELETE FROM HISTORY WHERE CALL_TSTMP <= '" & Date_List.Item(ii) & "' AND CALL_TSTMP" & Recent_STD_PRN
                         Try
                             DELETED_NBROWS = DELETED_NBROWS + SQLConnector.Cmd.ExecuteNonQuery
 
@@ -682,7 +684,7 @@ Partial Public Class SQL_Cls
 
                         Try
                             To_Proceed = True
-                            SQLConnector.Cmd.CommandText = "SELECT CALL_TSTMP,SERIAL,SHEET_NO,PATIENT_SEQ_NO FROM HIST_SERIAL WHERE CALL_TSTMP <= '" & Date_List.Item(ii) & "'"
+                            SQLConnector.Cmd.CommandText = "SELECT CALL_TSTMP,SERIAL,SHEET_NO,PATIENT_SEQ_NO FROM HIST_SERIAL WHERE CALL_TSTMP <= '" & Date_List.Item(ii) & "' AND CALL_TSTMP" & Recent_STD_PRN
                             SQLConnector.Rdr = SQLConnector.Cmd.ExecuteReader
                         Catch ex As Exception
                             RaiseEvent Archive_Task_Debug("Error : " & SQLConnector.Cmd.CommandText & vbNewLine & ex.Message)
@@ -734,7 +736,7 @@ Partial Public Class SQL_Cls
                         If To_Proceed Then SQLConnector_Archive.Trx.Commit()
 
                         If To_Proceed Then
-                            SQLConnector.Cmd.CommandText = "DELETE FROM HIST_SERIAL WHERE CALL_TSTMP <= '" & Date_List.Item(ii) & "'"
+                            SQLConnector.Cmd.CommandText = "DELETE FROM HIST_SERIAL WHERE CALL_TSTMP <= '" & Date_List.Item(ii) & "' AND CALL_TSTMP" & Recent_STD_PRN
                             Try
                                 DELETED_NBROWS = DELETED_NBROWS + SQLConnector.Cmd.ExecuteNonQuery
                                 SQLConnector.Trx.Commit()
@@ -763,7 +765,7 @@ Partial Public Class SQL_Cls
                         'HIST_DETAIL
                         Try
                             To_Proceed = True
-                            SQLConnector.Cmd.CommandText = "SELECT CALL_TSTMP, DATERANGE, NBMEDS, SERIAL, PRN_DRUG_NAME, PRN_NB_CELLS FROM HIST_DETAIL WHERE CALL_TSTMP <= '" & Date_List.Item(ii) & "'"
+                            SQLConnector.Cmd.CommandText = "SELECT CALL_TSTMP, DATERANGE, NBMEDS, SERIAL, PRN_DRUG_NAME, PRN_NB_CELLS FROM HIST_DETAIL WHERE CALL_TSTMP <= '" & Date_List.Item(ii) & "' AND CALL_TSTMP" & Recent_STD_PRN
                             SQLConnector.Rdr = SQLConnector.Cmd.ExecuteReader
                         Catch ex As Exception
                             RaiseEvent Archive_Task_Debug("Error : " & SQLConnector.Cmd.CommandText & vbNewLine & ex.Message)
@@ -812,7 +814,7 @@ Partial Public Class SQL_Cls
                         If To_Proceed Then SQLConnector_Archive.Trx.Commit()
 
                         If To_Proceed Then
-                            SQLConnector.Cmd.CommandText = "DELETE FROM HIST_DETAIL WHERE CALL_TSTMP <= '" & Date_List.Item(ii) & "'"
+                            SQLConnector.Cmd.CommandText = "DELETE FROM HIST_DETAIL WHERE CALL_TSTMP <= '" & Date_List.Item(ii) & "' AND CALL_TSTMP" & Recent_STD_PRN
                             Try
                                 DELETED_NBROWS = DELETED_NBROWS + SQLConnector.Cmd.ExecuteNonQuery
                                 SQLConnector.Trx.Commit()
@@ -843,7 +845,7 @@ Partial Public Class SQL_Cls
 
                         Try
                             To_Proceed = True
-                            SQLConnector.Cmd.CommandText = "SELECT CALL_TSTAMP, LINE, SEQ FROM HIST_SOFTFILE WHERE CALL_TSTAMP <= '" & Date_List.Item(ii) & "'"
+                            SQLConnector.Cmd.CommandText = "SELECT CALL_TSTAMP, LINE, SEQ FROM HIST_SOFTFILE WHERE CALL_TSTAMP <= '" & Date_List.Item(ii) & "' AND CALL_TSTAMP" & Recent_STD_PRN
                             SQLConnector.Rdr = SQLConnector.Cmd.ExecuteReader
                         Catch ex As Exception
                             RaiseEvent Archive_Task_Debug("Error : " & SQLConnector.Cmd.CommandText & vbNewLine & ex.Message)
@@ -884,7 +886,7 @@ Partial Public Class SQL_Cls
                         If To_Proceed Then SQLConnector_Archive.Trx.Commit()
 
                         If To_Proceed Then
-                            SQLConnector.Cmd.CommandText = "DELETE FROM HIST_SOFTFILE WHERE CALL_TSTAMP <= '" & Date_List.Item(ii) & "'"
+                            SQLConnector.Cmd.CommandText = "DELETE FROM HIST_SOFTFILE WHERE CALL_TSTAMP <= '" & Date_List.Item(ii) & "' AND CALL_TSTAMP" & Recent_STD_PRN
 
                             Try
                                 DELETED_NBROWS = DELETED_NBROWS + SQLConnector.Cmd.ExecuteNonQuery
@@ -912,7 +914,7 @@ Partial Public Class SQL_Cls
                         'HIST_SOFTFILE_DETAIL
                         Try
                             To_Proceed = True
-                            SQLConnector.Cmd.CommandText = "SELECT CALL_TSTAMP, NB_CELLS, PRINT_DETAIL FROM HIST_SOFTFILE_DETAIL WHERE CALL_TSTAMP <= '" & Date_List.Item(ii) & "'"
+                            SQLConnector.Cmd.CommandText = "SELECT CALL_TSTAMP, NB_CELLS, PRINT_DETAIL FROM HIST_SOFTFILE_DETAIL WHERE CALL_TSTAMP <= '" & Date_List.Item(ii) & "' AND CALL_TSTAMP" & Recent_STD_PRN
                             SQLConnector.Rdr = SQLConnector.Cmd.ExecuteReader
                         Catch ex As Exception
                             RaiseEvent Archive_Task_Debug("Error : " & SQLConnector.Cmd.CommandText & vbNewLine & ex.Message)
@@ -956,7 +958,7 @@ Partial Public Class SQL_Cls
                         If To_Proceed Then SQLConnector_Archive.Trx.Commit()
 
                         If To_Proceed Then
-                            SQLConnector.Cmd.CommandText = "DELETE FROM HIST_SOFTFILE_DETAIL WHERE CALL_TSTAMP <= '" & Date_List.Item(ii) & "'"
+                            SQLConnector.Cmd.CommandText = "DELETE FROM HIST_SOFTFILE_DETAIL WHERE CALL_TSTAMP <= '" & Date_List.Item(ii) & "' AND CALL_TSTAMP" & Recent_STD_PRN
 
                             Try
                                 DELETED_NBROWS = DELETED_NBROWS + SQLConnector.Cmd.ExecuteNonQuery
@@ -997,7 +999,7 @@ Partial Public Class SQL_Cls
                             SQL_COMMAND = SQLConnector.Cmd
                             SQL_COMMAND.CommandText &= "PRESC_FAX, PRESC_EMAIL, TREATMENT "
                             SQL_COMMAND = SQLConnector.Cmd
-                            SQL_COMMAND.CommandText &= " FROM HIST_MEDS WHERE CALL_TSTMP <= '" & Date_List.Item(ii) & "'"
+                            SQL_COMMAND.CommandText &= " FROM HIST_MEDS WHERE CALL_TSTMP <= '" & Date_List.Item(ii) & "' AND CALL_TSTMP" & Recent_STD_PRN
 
                             SQLConnector.Rdr = SQLConnector.Cmd.ExecuteReader
                         Catch ex As Exception
@@ -1170,7 +1172,7 @@ Partial Public Class SQL_Cls
                         If To_Proceed Then SQLConnector_Archive.Trx.Commit()
 
                         If To_Proceed Then
-                            SQLConnector.Cmd.CommandText = "DELETE FROM HIST_MEDS WHERE CALL_TSTMP <= '" & Date_List.Item(ii) & "'"
+                            SQLConnector.Cmd.CommandText = "DELETE FROM HIST_MEDS WHERE CALL_TSTMP <= '" & Date_List.Item(ii) & "' AND CALL_TSTMP" & Recent_STD_PRN
 
                             Try
                                 DELETED_NBROWS = DELETED_NBROWS + SQLConnector.Cmd.ExecuteNonQuery
@@ -1208,7 +1210,7 @@ Partial Public Class SQL_Cls
                             SQL_COMMAND = SQLConnector.Cmd
                             ' DISTINCT in the subquery has no effect on which blister rows match,
                             ' because IN already ignores repeated PACK_GUIDs.
-                            SQL_COMMAND.CommandText &= " WHERE PACK_GUID IN ( SELECT DISTINCT PACK_GUID FROM VFA_PAGES WHERE TSTAMP <= '" & Date_List.Item(ii) & "')"
+                            SQL_COMMAND.CommandText &= " WHERE PACK_GUID IN ( SELECT DISTINCT PACK_GUID FROM VFA_PAGES WHERE TSTAMP <= '" & Date_List.Item(ii) & "' AND TSTAMP" & Recent_STD_PRN & ")"
 
                             SQLConnector.Rdr = SQLConnector.Cmd.ExecuteReader
                         Catch ex As Exception
@@ -1265,7 +1267,7 @@ Partial Public Class SQL_Cls
                             ' The delete uses the same subquery as the SELECT, so only blister
                             ' rows whose pages are still in the source and within the bound are
                             ' removed.
-                            SQLConnector.Cmd.CommandText = "DELETE FROM VFA_BLISTER WHERE PACK_GUID IN ( SELECT DISTINCT PACK_GUID FROM VFA_PAGES WHERE TSTAMP <= '" & Date_List.Item(ii) & "')"
+                            SQLConnector.Cmd.CommandText = "DELETE FROM VFA_BLISTER WHERE PACK_GUID IN ( SELECT DISTINCT PACK_GUID FROM VFA_PAGES WHERE TSTAMP <= '" & Date_List.Item(ii) & "' AND TSTAMP" & Recent_STD_PRN & ")"
                             Try
                                 DELETED_NBROWS = DELETED_NBROWS + SQLConnector.Cmd.ExecuteNonQuery
                                 SQLConnector.Trx.Commit()
@@ -1295,7 +1297,7 @@ Partial Public Class SQL_Cls
                         ' FILENO,MOT_TIME, PACK_DATES,   PACK_GUID,  PACK_ID,   PAGENO, PRINT_GUID, SERIAL,  TP_COLORS,  TSTAMP
                         Try
                             To_Proceed = True
-                            SQLConnector.Cmd.CommandText = "SELECT FILENO,MOT_TIME,PACK_DATES,PACK_GUID,PACK_ID,PAGENO,PRINT_GUID,SERIAL,TP_COLORS,TSTAMP, PACK_INFO, ADD_HDR, FILLED FROM VFA_PAGES WHERE TSTAMP <= '" & Date_List.Item(ii) & "'"
+                            SQLConnector.Cmd.CommandText = "SELECT FILENO,MOT_TIME,PACK_DATES,PACK_GUID,PACK_ID,PAGENO,PRINT_GUID,SERIAL,TP_COLORS,TSTAMP, PACK_INFO, ADD_HDR, FILLED FROM VFA_PAGES WHERE TSTAMP <= '" & Date_List.Item(ii) & "' AND TSTAMP" & Recent_STD_PRN
                             SQLConnector.Rdr = SQLConnector.Cmd.ExecuteReader
                         Catch ex As Exception
                             RaiseEvent Archive_Task_Debug("Error : " & SQLConnector.Cmd.CommandText & vbNewLine & ex.Message)
@@ -1357,7 +1359,7 @@ Partial Public Class SQL_Cls
                         If To_Proceed Then SQLConnector_Archive.Trx.Commit()
 
                         If To_Proceed Then
-                            SQLConnector.Cmd.CommandText = "DELETE FROM VFA_PAGES WHERE TSTAMP <= '" & Date_List.Item(ii) & "'"
+                            SQLConnector.Cmd.CommandText = "DELETE FROM VFA_PAGES WHERE TSTAMP <= '" & Date_List.Item(ii) & "' AND TSTAMP" & Recent_STD_PRN
                             Try
                                 DELETED_NBROWS = DELETED_NBROWS + SQLConnector.Cmd.ExecuteNonQuery
                                 SQLConnector.Trx.Commit()
@@ -1387,7 +1389,7 @@ Partial Public Class SQL_Cls
                             To_Proceed = True
                             SQLConnector.Cmd.CommandText = "SELECT BOARD_SEQ,CALL_TSTAMP,MED_GUID,PACK_GUID,PACK_ID,PHOTO1,PHOTO2, PHOTO1_RES, PHOTO2_RES "
                             SQL_COMMAND = SQLConnector.Cmd
-                            SQL_COMMAND.CommandText &= " FROM HIST_PTL_PHOTO WHERE CALL_TSTAMP <= '" & Date_List.Item(ii) & "'"
+                            SQL_COMMAND.CommandText &= " FROM HIST_PTL_PHOTO WHERE CALL_TSTAMP <= '" & Date_List.Item(ii) & "' AND CALL_TSTAMP" & Recent_STD_PRN
 
                             SQLConnector.Rdr = SQLConnector.Cmd.ExecuteReader
                         Catch ex As Exception
@@ -1441,7 +1443,7 @@ Partial Public Class SQL_Cls
                         If To_Proceed Then SQLConnector_Archive.Trx.Commit()
 
                         If To_Proceed Then
-                            SQLConnector.Cmd.CommandText = "DELETE FROM HIST_PTL_PHOTO WHERE CALL_TSTAMP <= '" & Date_List.Item(ii) & "'"
+                            SQLConnector.Cmd.CommandText = "DELETE FROM HIST_PTL_PHOTO WHERE CALL_TSTAMP <= '" & Date_List.Item(ii) & "' AND CALL_TSTAMP" & Recent_STD_PRN
                             Try
                                 DELETED_NBROWS = DELETED_NBROWS + SQLConnector.Cmd.ExecuteNonQuery
                                 SQLConnector.Trx.Commit()
@@ -1454,7 +1456,7 @@ Partial Public Class SQL_Cls
                         ' HIST_BACKUP and HIST_BACKUP_DETAIL are only deleted, never copied. Rows
                         ' with exactly this TSTAMP value are deleted in every batch, whatever the
                         ' bound.
-                        SQLConnector.Cmd.CommandText = "DELETE FROM HIST_BACKUP WHERE TSTAMP <= '" & Date_List.Item(ii) & "' OR TSTAMP = '2099-12-31 00:00:00.00'"
+                        SQLConnector.Cmd.CommandText = "DELETE FROM HIST_BACKUP WHERE (TSTAMP <= '" & Date_List.Item(ii) & "' AND TSTAMP < @Retention) OR TSTAMP = '2099-12-31 00:00:00.00'"
                         Try
                             DELETED_NBROWS = DELETED_NBROWS + SQLConnector.Cmd.ExecuteNonQuery
                         Catch ex As Exception
@@ -1463,7 +1465,7 @@ Partial Public Class SQL_Cls
                             Proceed = False
                         End Try
 
-                        SQLConnector.Cmd.CommandText = "DELETE FROM HIST_BACKUP_DETAIL WHERE TSTAMP <= '" & Date_List.Item(ii) & "' OR TSTAMP = '2099-12-31 00:00:00.00'"
+                        SQLConnector.Cmd.CommandText = "DELETE FROM HIST_BACKUP_DETAIL WHERE (TSTAMP <= '" & Date_List.Item(ii) & "' AND TSTAMP < @Retention) OR TSTAMP = '2099-12-31 00:00:00.00'"
                         Try
                             DELETED_NBROWS = DELETED_NBROWS + SQLConnector.Cmd.ExecuteNonQuery
                         Catch ex As Exception
@@ -1493,7 +1495,7 @@ Partial Public Class SQL_Cls
                             To_Proceed = True
                             SQLConnector.Cmd.CommandText = "SELECT CALL_TSTMP, SEQ, PRINT_TYPE, LOC_X, LOC_X2, LOC_Y, LOC_Y2, WIDTH, HEIGHT, FONTNAME, FONTSIZE, FONTSTYLE, INFO, ORIENTATION, ALIGNMENT, COULEUR "
                             SQL_COMMAND = SQLConnector.Cmd
-                            SQL_COMMAND.CommandText &= " FROM HIST_PRINTOUT WHERE CALL_TSTMP <= '" & Date_List.Item(ii) & "'"
+                            SQL_COMMAND.CommandText &= " FROM HIST_PRINTOUT WHERE CALL_TSTMP <= '" & Date_List.Item(ii) & "' AND CALL_TSTMP" & Recent_STD_PRN
 
                             SQLConnector.Rdr = SQLConnector.Cmd.ExecuteReader
                         Catch ex As Exception
@@ -1567,7 +1569,7 @@ Partial Public Class SQL_Cls
                         End If
 
                         If To_Proceed Then
-                            SQLConnector.Cmd.CommandText = "DELETE FROM HIST_PRINTOUT WHERE CALL_TSTMP <= '" & Date_List.Item(ii) & "'"
+                            SQLConnector.Cmd.CommandText = "DELETE FROM HIST_PRINTOUT WHERE CALL_TSTMP <= '" & Date_List.Item(ii) & "' AND CALL_TSTMP" & Recent_STD_PRN
                             Try
                                 DELETED_NBROWS = DELETED_NBROWS + SQLConnector.Cmd.ExecuteNonQuery
                                 SQLConnector.Trx.Commit()

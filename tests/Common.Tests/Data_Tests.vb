@@ -56,7 +56,8 @@ Public Class Data_Tests
     End Sub
 
     ' The service's move of old history to the archive: a pack page keeps its FILENO as stored, so
-    ' it still matches its printout's FILENAME in the archive.
+    ' it still matches its printout's FILENAME in the archive. A newer MAR printout moves at any age,
+    ' but a STD printout inside the retention period stays in HISTORY.
     <Fact>
     Public Sub Archive_Move_Keeps_Page_File_Number()
         Dim Cmn = New_Common()
@@ -65,8 +66,12 @@ Public Class Data_Tests
         Dim Old As String = "2020-01-01 10:00:00.00"
         TestData.Exec(Cmn, Cmn.History_DataBase, "INSERT INTO HISTORY (NAME, FILENAME, LABEL_TYPE, CALL_TSTMP) VALUES ('DOE', 'F1.PDF', 'STD', '" & Old & "')")
         TestData.Exec(Cmn, Cmn.History_DataBase, "INSERT INTO VFA_PAGES (FILENO, PACK_GUID, TSTAMP) VALUES ('F1.PDF', 'P1', '" & Old & "')")
+        TestData.Exec(Cmn, Cmn.History_DataBase, "INSERT INTO HISTORY (NAME, FILENAME, LABEL_TYPE, CALL_TSTMP) VALUES ('DOE', 'F2.PDF', 'STD', '" & Format(Now.AddDays(-1), "yyyy-MM-dd HH:mm:ss.ff") & "')")
+        TestData.Exec(Cmn, Cmn.History_DataBase, "INSERT INTO HISTORY (NAME, FILENAME, LABEL_TYPE, CALL_TSTMP) VALUES ('DOE', 'F3.PDF', 'MAR', '" & Format(Now, "yyyy-MM-dd HH:mm:ss.ff") & "')")
 
         Cmn.Move_History_To_Archive(185, 0, Cmn.MySQL_Auth.Port)
+
+        Assert.Equal({"F2.PDF"}, TestData.Query(Cmn, Cmn.History_DataBase, "SELECT FILENAME FROM HISTORY"))
 
         Assert.Equal({"F1.PDF"}, TestData.Query(Cmn, Cmn.Archive_DataBase, "SELECT T1.FILENO FROM VFA_PAGES T1, HISTORY T2 WHERE T1.FILENO = T2.FILENAME"))
     End Sub
