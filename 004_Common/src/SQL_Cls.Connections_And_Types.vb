@@ -283,6 +283,7 @@ Partial Public Class SQL_Cls
                     Conn_Old.Rdr.Close()
                 Catch ex As Exception
                     Send_Error(Reflection.MethodBase.GetCurrentMethod().Name, Conn_Old.Cmd.CommandText, ex.Message)
+                    Err_Cnt += 1
                 End Try
             End If
             If Insert_List.Count > 0 Then

@@ -38,6 +38,21 @@ Public Class Data_Tests
         Assert.Equal("INSERT INTO T (NAME,QTY,PRICE) VALUES ('ABCDEFGHIJ',0,1234567.891)", Stmt)
     End Sub
 
+    ' 017's table copy to DISPSTATS: when a row of the old table cannot be read, no row is copied
+    ' and the old table stays whole.
+    <Fact>
+    Public Sub Table_Copy_Keeps_Old_Table_When_A_Row_Cannot_Be_Read()
+        Dim Cmn = New_Common()
+        Assert.Empty(Cmn.Validate_SQlite_Database(Cmn.Stats_DataBase))
+        TestData.Exec(Cmn, Cmn.Manual_Interface_DataBase, "CREATE TABLE EULA (VERSION VARCHAR(10), ACCEPTED VARCHAR(1), ACCEP_BY VARCHAR(50), ACCEP_TIME DATETIME, ACCEP_WSNAME VARCHAR(50), FREE_TIME INTEGER)")
+        TestData.Exec(Cmn, Cmn.Manual_Interface_DataBase, "INSERT INTO EULA VALUES ('1', 'Y', 'ADMIN', '2026-01-02 10:00:00', 'WS1', 0), ('2', 'Y', 'ADMIN', 'yesterday', 'WS1', 0)")
+
+        Cmn.Transfer_Table_From_DB("EULA", Cmn.Manual_Interface_DataBase, Cmn.Stats_DataBase)
+
+        Assert.Equal({"2"}, TestData.Query(Cmn, Cmn.Manual_Interface_DataBase, "SELECT COUNT(*) FROM EULA"))
+        Assert.Equal({"0"}, TestData.Query(Cmn, Cmn.Stats_DataBase, "SELECT COUNT(*) FROM EULA"))
+    End Sub
+
     ' The service's archive cleanup with no HISTORY row past retention: the other old rows
     ' (serials, pages of an old pack and that pack's blisters) are still deleted.
     <Fact>
