@@ -315,6 +315,9 @@ XIT:
                     Return_Data.Warning_Msg = ex.Message
                 End Try
                 A.Conn.Close()
+            Else
+                Return_Data.Success = False
+                Return_Data.Warning_Msg = "Unable to Open DB Connection"
             End If
             A.Dispose()
         End If

@@ -53,6 +53,19 @@ Public Class Data_Tests
         Assert.Equal({"0"}, TestData.Query(Cmn, Cmn.Stats_DataBase, "SELECT COUNT(*) FROM EULA"))
     End Sub
 
+    ' A patient import update whose database cannot be opened is not reported as a success.
+    <Fact>
+    Public Sub Patient_Import_Update_Fails_When_The_Database_Cannot_Open()
+        Dim Cmn = New_Common()
+        IO.File.WriteAllText(IO.Path.Combine(SQL_Cls.DataDir, Cmn.Manual_Interface_DataBase & SQL_Cls.SqLite_DB_Ext), "not a database")
+        Dim Old_Info = New Non_SQL().Reset_PAtient_Info()
+        Old_Info.SEX = "M"
+        Dim New_Info = Old_Info
+        New_Info.LastName = "DOE"
+
+        Assert.False(Cmn.DO_Import_Update(New_Info, Old_Info).Success)
+    End Sub
+
     ' The service's archive cleanup with no HISTORY row past retention: the other old rows
     ' (serials, pages of an old pack and that pack's blisters) are still deleted.
     <Fact>
