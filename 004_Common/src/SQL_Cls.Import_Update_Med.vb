@@ -24,77 +24,108 @@ Partial Public Class SQL_Cls
       Select Case RT(Cnt).Prop.Trim.ToUpper
 
         Case "RXNO"
-          SQL += "RXNO = '" & Med_Info.RXNO.ToString.Replace("'", "''") & "',"
+          SQL += "RXNO = @RXNO,"
+          SC.Cmd.Parameters.AddWithValue("@RXNO", Med_Info.RXNO.ToString)
         Case "ORIG_RX_DATE"
           SQL += "ORIG_RX_DATE = '" & Format(Med_Info.Orig_Rx_Date, "yyyy-MM-dd") & "',"
         Case "NDC"
-          SQL += "NDC = '" & Med_Info.NDC.ToString.Replace("'", "''") & "',"
+          SQL += "NDC = @NDC,"
+          SC.Cmd.Parameters.AddWithValue("@NDC", Med_Info.NDC.ToString)
         Case "NAME"
-          SQL += "NAME = '" & Med_Info.NAME.ToString.Replace("'", "''") & "',"
+          SQL += "NAME = @NAME,"
+          SC.Cmd.Parameters.AddWithValue("@NAME", Med_Info.NAME.ToString)
         Case "DESCRIPTION"
-          SQL += "DESCRIPTION = '" & Med_Info.DESCRIPTION.ToString.Replace("'", "''") & "',"
+          SQL += "DESCRIPTION = @DESCRIPTION,"
+          SC.Cmd.Parameters.AddWithValue("@DESCRIPTION", Med_Info.DESCRIPTION.ToString)
         Case "MANUFACTURER"
-          SQL += "MANUFACTURER = '" & Med_Info.MANUFACTURER.ToString.Replace("'", "''") & "',"
+          SQL += "MANUFACTURER = @MANUFACTURER,"
+          SC.Cmd.Parameters.AddWithValue("@MANUFACTURER", Med_Info.MANUFACTURER.ToString)
         Case "PRESCRIBER"
-          SQL += "PRESCRIBER = '" & Med_Info.PRESCRIBER.ToString.Replace("'", "''") & "',"
+          SQL += "PRESCRIBER = @PRESCRIBER,"
+          SC.Cmd.Parameters.AddWithValue("@PRESCRIBER", Med_Info.PRESCRIBER.ToString)
         Case "REFILLS"
           SQL += "REPEATABILITY = " & Med_Info.REFILLS.ToString.Replace("'", "''") & ","
         Case "INSTRUCTIONS"
-          SQL += "INSTRUCTIONS = '" & Med_Info.INSTRUCTIONS.ToString.Replace("'", "''") & "',"
+          SQL += "INSTRUCTIONS = @INSTRUCTIONS,"
+          SC.Cmd.Parameters.AddWithValue("@INSTRUCTIONS", Med_Info.INSTRUCTIONS.ToString)
         Case "INTAKE_CODE"
-          SQL += "INTAKE_TIME = '" & Med_Info.INTAKE_Code.ToString.Replace("'", "''") & "',"
+          SQL += "INTAKE_TIME = @INTAKE_TIME,"
+          SC.Cmd.Parameters.AddWithValue("@INTAKE_TIME", Med_Info.INTAKE_Code.ToString)
         Case "DRUG_FORM"
-          SQL += "DRUG_FORM = '" & Med_Info.DRUG_FORM.ToString.Replace("'", "''") & "',"
+          SQL += "DRUG_FORM = @DRUG_FORM,"
+          SC.Cmd.Parameters.AddWithValue("@DRUG_FORM", Med_Info.DRUG_FORM.ToString)
         Case "SIDE_EFFECTS"
-          SQL += "SIDE_EFFECTS = '" & Med_Info.Side_Effects.ToString.Replace("'", "''") & "',"
+          SQL += "SIDE_EFFECTS = @SIDE_EFFECTS,"
+          SC.Cmd.Parameters.AddWithValue("@SIDE_EFFECTS", Med_Info.Side_Effects.ToString)
         Case "PRN_QTY"
-          SQL += "PRN_QTY = " & Med_Info.PRN_QTY.ToString.Replace("'", "''") & ","
+          SQL += "PRN_QTY = @PRN_QTY,"
+          SC.Cmd.Parameters.AddWithValue("@PRN_QTY", Med_Info.PRN_QTY.ToString)
         Case "ON_HOLD"
-          SQL += "ON_HOLD = '" & Med_Info.ON_HOLD.ToString.Replace("'", "''") & "',"
+          SQL += "ON_HOLD = @ON_HOLD,"
+          SC.Cmd.Parameters.AddWithValue("@ON_HOLD", Med_Info.ON_HOLD.ToString)
         Case "PROFILE_ONLY"
-          SQL += "PROFILE_ONLY = '" & Med_Info.PROFILE_ONLY.ToString.Replace("'", "''") & "',"
+          SQL += "PROFILE_ONLY = @PROFILE_ONLY,"
+          SC.Cmd.Parameters.AddWithValue("@PROFILE_ONLY", Med_Info.PROFILE_ONLY.ToString)
         Case "TREATMENT"
-          SQL += "TREATMENT = '" & Med_Info.Treatment.ToString.Replace("'", "''") & "',"
+          SQL += "TREATMENT = @TREATMENT,"
+          SC.Cmd.Parameters.AddWithValue("@TREATMENT", Med_Info.Treatment.ToString)
         Case "MANUAL_INPUT"
-          SQL += "MANUAL_INPUT = '" & Med_Info.Manual_Input.ToString.Replace("'", "''") & "',"
+          SQL += "MANUAL_INPUT = @MANUAL_INPUT,"
+          SC.Cmd.Parameters.AddWithValue("@MANUAL_INPUT", Med_Info.Manual_Input.ToString)
         Case "HOLD_DATE"
           SQL += "HOLD_DATE = '" & Format(Med_Info.HOLD_DATE, "yyyy-MM-dd") & "',"
         Case "BRAND_NAME"
-          SQL += "BRAND_NAME = '" & Med_Info.BRAND_NAME.ToString.Replace("'", "''") & "',"
+          SQL += "BRAND_NAME = @BRAND_NAME,"
+          SC.Cmd.Parameters.AddWithValue("@BRAND_NAME", Med_Info.BRAND_NAME.ToString)
         Case "START_DATE"
           SQL += "START_DATE = '" & Format(Med_Info.START_DATE, "yyyy-MM-dd") & "',"
         Case "END_DATE"
           SQL += "END_DATE = '" & Format(Med_Info.END_DATE, "yyyy-MM-dd") & "',"
         Case "IMPRINT"
-          SQL += "IMPRINT = '" & Med_Info.IMPRINT.ToString.Replace("'", "''") & "',"
+          SQL += "IMPRINT = @IMPRINT,"
+          SC.Cmd.Parameters.AddWithValue("@IMPRINT", Med_Info.IMPRINT.ToString)
         Case "AM_RECEIVED"
-          SQL += "AM_RECEIVED = '" & Med_Info.AM_RECEIVED.ToString.Replace("'", "''") & "',"
+          SQL += "AM_RECEIVED = @AM_RECEIVED,"
+          SC.Cmd.Parameters.AddWithValue("@AM_RECEIVED", Med_Info.AM_RECEIVED.ToString)
         Case "PM_RECEIVED"
-          SQL += "PM_RECEIVED = '" & Med_Info.PM_RECEIVED.ToString.Replace("'", "''") & "',"
+          SQL += "PM_RECEIVED = @PM_RECEIVED,"
+          SC.Cmd.Parameters.AddWithValue("@PM_RECEIVED", Med_Info.PM_RECEIVED.ToString)
         Case "SP_RECEIVED"
-          SQL += "SP_RECEIVED = '" & Med_Info.SP_RECEIVED.ToString.Replace("'", "''") & "',"
+          SQL += "SP_RECEIVED = @SP_RECEIVED,"
+          SC.Cmd.Parameters.AddWithValue("@SP_RECEIVED", Med_Info.SP_RECEIVED.ToString)
         Case "HS_RECEIVED"
-          SQL += "HS_RECEIVED = '" & Med_Info.HS_RECEIVED.ToString.Replace("'", "''") & "',"
+          SQL += "HS_RECEIVED = @HS_RECEIVED,"
+          SC.Cmd.Parameters.AddWithValue("@HS_RECEIVED", Med_Info.HS_RECEIVED.ToString)
         Case "GENERIC"
-          SQL += "GENERIC_NAME = '" & Med_Info.GENERIC.ToString.Replace("'", "''") & "',"
+          SQL += "GENERIC_NAME = @GENERIC_NAME,"
+          SC.Cmd.Parameters.AddWithValue("@GENERIC_NAME", Med_Info.GENERIC.ToString)
         Case "MAIN_INDICATION"
-          SQL += "MAIN_INDICATION = '" & Med_Info.MAIN_INDICATION.ToString.Replace("'", "''") & "',"
+          SQL += "MAIN_INDICATION = @MAIN_INDICATION,"
+          SC.Cmd.Parameters.AddWithValue("@MAIN_INDICATION", Med_Info.MAIN_INDICATION.ToString)
         Case "RX_NOTE"
-          SQL += "RX_NOTE = '" & Med_Info.RX_NOTE.ToString.Replace("'", "''") & "',"
+          SQL += "RX_NOTE = @RX_NOTE,"
+          SC.Cmd.Parameters.AddWithValue("@RX_NOTE", Med_Info.RX_NOTE.ToString)
         Case "SPC_PROCESS"
-          SQL += "SPC_PROCESS = '" & Med_Info.SPC_PROCESS.ToString.Replace("'", "''") & "',"
+          SQL += "SPC_PROCESS = @SPC_PROCESS,"
+          SC.Cmd.Parameters.AddWithValue("@SPC_PROCESS", Med_Info.SPC_PROCESS.ToString)
         Case "AM_HOA"
-          SQL += "AM_HOA = '" & Med_Info.AM_HOA.ToString.Replace("'", "''") & "',"
+          SQL += "AM_HOA = @AM_HOA,"
+          SC.Cmd.Parameters.AddWithValue("@AM_HOA", Med_Info.AM_HOA.ToString)
         Case "PM_HOA"
-          SQL += "PM_HOA = '" & Med_Info.PM_HOA.ToString.Replace("'", "''") & "',"
+          SQL += "PM_HOA = @PM_HOA,"
+          SC.Cmd.Parameters.AddWithValue("@PM_HOA", Med_Info.PM_HOA.ToString)
         Case "SP_HOA"
-          SQL += "SP_HOA = '" & Med_Info.SP_HOA.ToString.Replace("'", "''") & "',"
+          SQL += "SP_HOA = @SP_HOA,"
+          SC.Cmd.Parameters.AddWithValue("@SP_HOA", Med_Info.SP_HOA.ToString)
         Case "HS_HOA"
-          SQL += "HS_HOA = '" & Med_Info.HS_HOA.ToString.Replace("'", "''") & "',"
+          SQL += "HS_HOA = @HS_HOA,"
+          SC.Cmd.Parameters.AddWithValue("@HS_HOA", Med_Info.HS_HOA.ToString)
         Case "CAUTIONARY_STATEMENT"
-          SQL += "CAUTION = '" & Med_Info.Cautionary_Statement.ToString.Replace("'", "''") & "',"
+          SQL += "CAUTION = @CAUTION,"
+          SC.Cmd.Parameters.AddWithValue("@CAUTION", Med_Info.Cautionary_Statement.ToString)
         Case "LNG_INSTR"
-          SQL += "LNG_INSTR = '" & Med_Info.Lng_Instr.ToString.Replace("'", "''") & "',"
+          SQL += "LNG_INSTR = @LNG_INSTR,"
+          SC.Cmd.Parameters.AddWithValue("@LNG_INSTR", Med_Info.Lng_Instr.ToString)
         Case "PRESC_ID"
           SQL += "PRESC_ID = " & Med_Info.Presc_ID.ToString.Replace("'", "''") & ","
         Case Else
@@ -146,43 +177,43 @@ Partial Public Class SQL_Cls
     SQL += " AM_RECEIVED, PM_RECEIVED, SP_RECEIVED, HS_RECEIVED, SUSPEND, CALLER, CONFIG_NAME, LAST_IMPORT_DATE, PATIENT_DR_ID, IMPORT_FREEZE, DAYCARE, DEEP_BLIST ) VALUES ("
 
 
-    SQL += "'" & Patient_Info.FirstName.Replace("'", "''") & "',"
-    SQL += "'" & Patient_Info.LastName.Replace("'", "''") & "',"
-    SQL += "'" & Patient_Info.FileNo.Replace("'", "''") & "',"
-    SQL += "'" & Patient_Info.BIRTHDATE & "',"
+    SQL += "@FirstName,"
+    SQL += "@LastName,"
+    SQL += "@FileNo,"
+    SQL += "@BIRTHDATE,"
     SQL += Patient_Info.IDNO.ToString & ","
-    SQL += "'" & Patient_Info.ADRESS1.Replace("'", "''") & "',"
-    SQL += "'" & Patient_Info.ADRESS2.Replace("'", "''") & "',"
-    SQL += "'" & Patient_Info.CITY.Replace("'", "''") & "',"
-    SQL += "'" & Patient_Info.STATE.Replace("'", "''") & "',"
-    SQL += "'" & Patient_Info.ZIP.Replace("'", "''") & "',"
-    SQL += "'" & Patient_Info.PHONE.Replace("'", "''") & "',"
-    SQL += "'" & Patient_Info.BIRTHNAME.Replace("'", "''") & "',"
-    SQL += "'" & Patient_Info.LOCATION.Replace("'", "''") & "',"
-    SQL += "'" & Patient_Info.FACILITY_ID.Replace("'", "''") & "',"
-    SQL += "'" & Patient_Info.LANGUAGE.Replace("'", "''") & "',"
-    SQL += "'" & Patient_Info.COMMENT.Replace("'", "''") & "',"
-    SQL += "'" & Patient_Info.DIAGNOSIS.Replace("'", "''") & "',"
-    SQL += "'" & Patient_Info.OTHER_INFO.Replace("'", "''") & "',"
-    SQL += "'" & Patient_Info.ALLERGIES.Replace("'", "''") & "',"
-    SQL += "'" & Patient_Info.SEX.Replace("'", "''") & "',"
-    SQL += "'" & Patient_Info.PATIENT_DOCTOR.Replace("'", "''") & "',"
+    SQL += "@ADRESS1,"
+    SQL += "@ADRESS2,"
+    SQL += "@CITY,"
+    SQL += "@STATE,"
+    SQL += "@ZIP,"
+    SQL += "@PHONE,"
+    SQL += "@BIRTHNAME,"
+    SQL += "@LOCATION,"
+    SQL += "@FACILITY_ID,"
+    SQL += "@LANGUAGE,"
+    SQL += "@COMMENT,"
+    SQL += "@DIAGNOSIS,"
+    SQL += "@OTHER_INFO,"
+    SQL += "@ALLERGIES,"
+    SQL += "@SEX,"
+    SQL += "@PATIENT_DOCTOR,"
     SQL += "'" & Format(Patient_Info.LAST_DISP_DATE, "yyyy-MM-dd") & "',"
-    SQL += "'" & Patient_Info.INTAKE_TIMES.Replace("'", "''") & "',"
-    SQL += "'" & Patient_Info.CUSTOM_SET.Replace("'", "''") & "',"
-    SQL += "'" & Patient_Info.LOCKED & "',"
-    SQL += "'" & Patient_Info.LAST_TSTMP & "',"
-    SQL += "'" & Patient_Info.AM_Rcv_Time.Replace("'", "''") & "',"
-    SQL += "'" & Patient_Info.PM_Rcv_Time.Replace("'", "''") & "',"
-    SQL += "'" & Patient_Info.SP_Rcv_Time.Replace("'", "''") & "',"
-    SQL += "'" & Patient_Info.HS_Rcv_Time.Replace("'", "''") & "',"
-    SQL += "'" & Patient_Info.SUSPEND.Replace("'", "''") & "',"
-    SQL += "'" & Patient_Info.Caller.Replace("'", "''") & "',"
-    SQL += "'" & Patient_Info.Config_Name.Replace("'", "''") & "',"
+    SQL += "@INTAKE_TIMES,"
+    SQL += "@CUSTOM_SET,"
+    SQL += "@LOCKED,"
+    SQL += "@LAST_TSTMP,"
+    SQL += "@AM_Rcv_Time,"
+    SQL += "@PM_Rcv_Time,"
+    SQL += "@SP_Rcv_Time,"
+    SQL += "@HS_Rcv_Time,"
+    SQL += "@SUSPEND,"
+    SQL += "@Caller,"
+    SQL += "@Config_Name,"
     SQL += "'" & Format(Patient_Info.LAST_Import, "yyyy-MM-dd HH:mm:ss") & "',"
     SQL += Patient_Info.PATIENT_DR_ID.ToString & ","
     SQL += "'" & Patient_Info.Import_Freeze.ToString & "',"
-    SQL += "'" & Patient_Info.DayCare.ToString & "',"
+    SQL += "@DayCare,"
     SQL += "'" & Patient_Info.Deep_Blister.ToString & "')"
 
 
@@ -192,6 +223,40 @@ Partial Public Class SQL_Cls
 
     If OpenConnection2(SC.Conn, Manual_Interface_DataBase, True, True) Then
       SC.Cmd.CommandText = SQL
+      With SC.Cmd.Parameters
+        .AddWithValue("@FirstName", Patient_Info.FirstName)
+        .AddWithValue("@LastName", Patient_Info.LastName)
+        .AddWithValue("@FileNo", Patient_Info.FileNo)
+        .AddWithValue("@ADRESS1", Patient_Info.ADRESS1)
+        .AddWithValue("@ADRESS2", Patient_Info.ADRESS2)
+        .AddWithValue("@CITY", Patient_Info.CITY)
+        .AddWithValue("@STATE", Patient_Info.STATE)
+        .AddWithValue("@ZIP", Patient_Info.ZIP)
+        .AddWithValue("@PHONE", Patient_Info.PHONE)
+        .AddWithValue("@BIRTHNAME", Patient_Info.BIRTHNAME)
+        .AddWithValue("@LOCATION", Patient_Info.LOCATION)
+        .AddWithValue("@FACILITY_ID", Patient_Info.FACILITY_ID)
+        .AddWithValue("@LANGUAGE", Patient_Info.LANGUAGE)
+        .AddWithValue("@COMMENT", Patient_Info.COMMENT)
+        .AddWithValue("@DIAGNOSIS", Patient_Info.DIAGNOSIS)
+        .AddWithValue("@OTHER_INFO", Patient_Info.OTHER_INFO)
+        .AddWithValue("@ALLERGIES", Patient_Info.ALLERGIES)
+        .AddWithValue("@SEX", Patient_Info.SEX)
+        .AddWithValue("@PATIENT_DOCTOR", Patient_Info.PATIENT_DOCTOR)
+        .AddWithValue("@INTAKE_TIMES", Patient_Info.INTAKE_TIMES)
+        .AddWithValue("@CUSTOM_SET", Patient_Info.CUSTOM_SET)
+        .AddWithValue("@AM_Rcv_Time", Patient_Info.AM_Rcv_Time)
+        .AddWithValue("@PM_Rcv_Time", Patient_Info.PM_Rcv_Time)
+        .AddWithValue("@SP_Rcv_Time", Patient_Info.SP_Rcv_Time)
+        .AddWithValue("@HS_Rcv_Time", Patient_Info.HS_Rcv_Time)
+        .AddWithValue("@SUSPEND", Patient_Info.SUSPEND)
+        .AddWithValue("@Caller", Patient_Info.Caller)
+        .AddWithValue("@Config_Name", Patient_Info.Config_Name)
+        .AddWithValue("@BIRTHDATE", Patient_Info.BIRTHDATE)
+        .AddWithValue("@LOCKED", Patient_Info.LOCKED)
+        .AddWithValue("@LAST_TSTMP", Patient_Info.LAST_TSTMP)
+        .AddWithValue("@DayCare", Patient_Info.DayCare)
+      End With
       Try
         SC.Cmd.ExecuteNonQuery()
         RtnValue.IDNOS.Add(Patient_Info.IDNO)
