@@ -747,6 +747,8 @@ Module Reprint_Module
                                 Else
                                     HasRX = False
                                 End If
+                            Else
+                                HasRX = False
                             End If
                         ElseIf LineType.Substring(0, 1) = "M" Then
                             If HasRX Then

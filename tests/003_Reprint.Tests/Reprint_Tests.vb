@@ -93,6 +93,18 @@ Public Class Reprint_Tests
         Assert.DoesNotContain(Lines, Function(L) L.Contains("ASPIRIN"))
     End Sub
 
+    ' Empty MAR: a file holding the chosen patient and then another one gives the chosen
+    ' patient's line and meds only.
+    <Fact>
+    Public Sub Empty_MAR_Takes_Only_The_Chosen_Patients_Meds()
+        TestData.Start()
+        TestData.Add_Printout("2026-12-10 10:00:00.00", {"M1,ASPIRIN,81 MG,WHITE ROUND,,,,,12345678901", "F2,DOE,JANE,,1960-02-02", "M2,TYLENOL,325 MG,WHITE OVAL,,,,,22345678901"}, True)
+        Reprint_Module.Timer1_Tick(Nothing, Nothing)
+        Global.Reprint.My.MyProject.Forms.Reprint.DataGridView2.Rows(0).Selected = True
+        Global.Reprint.My.MyProject.Forms.Reprint.GenerateEMPTYMARToolStripMenuItem.PerformClick()
+        Assert.Equal({"F1,SMITH,JOHN,,1950-02-02", "T BLANK_M7", "M1,ASPIRIN,81 MG,WHITE ROUND,,,,,12345678901"}, TestData.Job_Lines(Global.Common.Non_SQL.DispReprint))
+    End Sub
+
     ' Serial number list: a printout whose pack pages carry serials (their FILENO is the
     ' printout's file name) gives the list job: marker, patient line, one header per serial, its meds.
     <Fact>
