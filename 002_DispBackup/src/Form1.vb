@@ -40,6 +40,8 @@ Public Class Form1
 
         If Tbl_List(Tbl_No).Engine = "SQLITE" Then
             Backup_Module.BRS = mb.Export_Sqlite(Backup_File, Tbl_List(Tbl_No).DB_Name)
+        Else
+            Backup_Module.BRS = mb.Export_MySQL(Backup_File, Tbl_List(Tbl_No).DB_Name, Port)
         End If
         Return BRS
     End Function

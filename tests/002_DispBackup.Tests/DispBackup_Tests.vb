@@ -35,4 +35,23 @@ Public Class DispBackup_Tests
         Assert.Equal(0L, Scalar(Cmn, Cmn.Config_DataBase, "SELECT COUNT(*) FROM CMN_CONFIG WHERE ITEM = 'BACKUP IN PROGRESS'"))
     End Sub
 
+    ' Each table's export gives that table's result: one on the MySQL engine goes to the MySQL
+    ' export (not in this build, so it fails) instead of keeping the SQLite table's success before it.
+    <Fact>
+    Public Sub MySQL_Table_Gets_Its_Own_Export_Result()
+        TestData.New_DataDir(True)
+        Dim Cmn As New SQL_Cls(Nothing)
+        Directory.CreateDirectory(DispBackup.Backup_Module.Temp_Backup_Folder)
+        DispBackup.Backup_Module.Tbl_List.Clear()
+        DispBackup.Backup_Module.Tbl_List.Add(New SQL_Cls.Tbl_Struc With {.DB_Name = Cmn.Config_DataBase, .Tb_Name = "CMN_CONFIG", .Engine = "SQLITE"})
+        DispBackup.Backup_Module.Tbl_List.Add(New SQL_Cls.Tbl_Struc With {.DB_Name = Cmn.Config_DataBase, .Tb_Name = "LCL_CONFIG", .Engine = "MYSQL"})
+        Dim Form As New DispBackup.Form1
+        DispBackup.Backup_Module.Tbl_No = 0
+        Assert.True(Form.MySQL_Backup().Export_Successful)
+        DispBackup.Backup_Module.Tbl_No = 1
+        Dim Ret = Form.MySQL_Backup()
+        Assert.False(Ret.Export_Successful)
+        Assert.StartsWith("MySQL export of " & Cmn.Config_DataBase, Ret.Return_Msg)
+        Form.Dispose()
+    End Sub
 End Class
