@@ -480,15 +480,14 @@ Public Class Custom_Export
                             Sql_Conn.Cmd.CommandText &= " FROM MEDS T2 "
                             Sql_Conn.Cmd.CommandText &= " WHERE T2.IDNO IN " & P_IDNOS
                         End If
-                        ' This adds patient-only rows with blank med columns. The NOT EXISTS
-                        ' covers the whole ID list, so these rows appear only when none of the
-                        ' listed patients has a MEDS row.
+                        ' This adds patient-only rows with blank med columns for each listed
+                        ' patient that has no MEDS row.
                         If P_cols.Trim.Length > 0 And m_Cols.Trim.Length > 0 Then
                             Sql_Conn.Cmd.CommandText &= " UNION "
                             Sql_Conn.Cmd.CommandText &= " SELECT " & P_cols & N_m_Cols
                             Sql_Conn.Cmd.CommandText &= " FROM PATIENT T1"
                             Sql_Conn.Cmd.CommandText &= " WHERE T1.IDNO IN " & P_IDNOS
-                            Sql_Conn.Cmd.CommandText &= " AND NOT EXISTS ( SELECT 1 FROM MEDS WHERE IDNO IN " & P_IDNOS & ")"
+                            Sql_Conn.Cmd.CommandText &= " AND NOT EXISTS ( SELECT 1 FROM MEDS WHERE IDNO = T1.IDNO)"
                         End If
                         ' Item 0 is always "No Sort", which matches no field header, so no ORDER
                         ' BY is added. Only patient fields can be sort keys. The ordinal is the
