@@ -210,8 +210,7 @@ Partial Public Class PrintAll_Dialog
 #Region "Select_MOR"
 
     ''' <summary>
-    ''' Same steps as PRN_Sheet_Label_Click, applied to the MOR column. The facility checkbox
-    ''' updated here is Chk_Fac_Ctrl_Drug.
+    ''' Same steps as PRN_Sheet_Label_Click, applied to the MOR column and Chk_Fac_MOR.
     ''' </summary>
     Private Sub MOR_Label_Click(sender As Object, e As EventArgs, Menu_Clicked As String)
 
@@ -253,12 +252,12 @@ Partial Public Class PrintAll_Dialog
 
         If SelectAllToolStripMenuItem.Checked Then
             If FacilityCListBox.SelectedItems.Count > 0 Then
-                Chk_Fac_Ctrl_Drug.Checked = True
+                Chk_Fac_MOR.Checked = True
             Else
-                Chk_Fac_Ctrl_Drug.Checked = False
+                Chk_Fac_MOR.Checked = False
             End If
         Else
-            Chk_Fac_Ctrl_Drug.Checked = False
+            Chk_Fac_MOR.Checked = False
         End If
 
         If PrintAll_DGV.RowCount > 100 Then
