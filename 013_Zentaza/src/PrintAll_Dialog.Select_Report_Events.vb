@@ -273,8 +273,7 @@ Partial Public Class PrintAll_Dialog
 #Region "Select_POC"
 
     ''' <summary>
-    ''' Same steps as PRN_Sheet_Label_Click, applied to the POC column. The facility checkbox
-    ''' updated here is Chk_Fac_Ctrl_Drug.
+    ''' Same steps as PRN_Sheet_Label_Click, applied to the POC column and Chk_Fac_POC.
     ''' </summary>
     Private Sub POC_Label_Click(sender As Object, e As EventArgs, Menu_Clicked As String)
 
@@ -315,12 +314,12 @@ Partial Public Class PrintAll_Dialog
         If SelectAllToolStripMenuItem.Checked Then
             If FacilityCListBox.SelectedItems.Count > 0 Then
 
-                Chk_Fac_Ctrl_Drug.Checked = True
+                Chk_Fac_POC.Checked = True
             Else
-                Chk_Fac_Ctrl_Drug.Checked = False
+                Chk_Fac_POC.Checked = False
             End If
         Else
-            Chk_Fac_Ctrl_Drug.Checked = False
+            Chk_Fac_POC.Checked = False
         End If
         If PrintAll_DGV.RowCount > 100 Then
             Wait_Dialog.Hide()
