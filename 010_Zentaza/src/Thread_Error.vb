@@ -172,7 +172,7 @@ Public Class Thread_Error
         Me.Log_Events.Clear()
         ' When Cfg equals the default value, the configuration is reloaded instead of being taken
         ' from the caller.
-        If Not Cfg.Equals(Nothing) Then
+        If Not Cfg.Equals(New Common_Config_Struc) Then
             Medinfo_Module.Config.Common = Cfg
         Else
             Call Medinfo_Module.Common.Exec_Load_Common_Config(Medinfo_Module.Config.Common, -1)

@@ -256,4 +256,14 @@ Public Class MedInfo_Tests
         Children.Where(Function(P) P > 0).ToList.ForEach(Sub(P) Process.GetProcessById(P).Kill())
         Assert.DoesNotContain(0, Children)
     End Sub
+    ' Sending the stored errors with an unset (default) configuration reloads the configuration
+    ' instead of taking the empty one in its place.
+    <Fact>
+    Public Sub Error_Send_With_Unset_Config_Reloads_It()
+        TestData.Start()
+        Medinfo_Module.Common.Validate_SQlite_Database(Medinfo_Module.Common.Error_DataBase)
+        Dim Unset As Global.Common.Non_SQL.Common_Config_Struc = Nothing
+        Call New Thread_Error().Send_Error_Messages(Unset)
+        Assert.NotNull(Medinfo_Module.Config.Common.Pharm_Info)
+    End Sub
 End Class
