@@ -267,7 +267,7 @@ Public Class Thread_Error
         Log_Events.Clear()
 
         ' A default (empty) structure means no config was passed, so it is loaded instead.
-        If Not Cfg.Equals(Nothing) Then
+        If Not Cfg.Equals(New Common_Config_Struc) Then
             Config.Common = Cfg
         Else
             Common.Exec_Load_Common_Config(Config.Common, -1)
