@@ -53,7 +53,7 @@ Partial Public Class Form1
                     ElseIf Color_Khaki = 0.25 Then
                         Return My.Resources.KhakiQuarter
                     ElseIf Color_Khaki = 0.5 Then
-                        Return My.Resources.Khaki1Half
+                        Return My.Resources.KhakiHalf
                     ElseIf Color_Khaki = 1.5 Then
                         Return My.Resources.Khaki1Half
                     Else
