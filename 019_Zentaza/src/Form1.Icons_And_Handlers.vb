@@ -56,7 +56,7 @@ Partial Public Class Form1
                         ElseIf Color_Khaki = 0.25 Then
                             TmpImg = My.Resources.KhakiQuarter
                         ElseIf Color_Khaki = 0.5 Then
-                            TmpImg = My.Resources.Khaki1Half
+                            TmpImg = My.Resources.KhakiHalf
                         ElseIf Color_Khaki = 1.5 Then
                             TmpImg = My.Resources.Khaki1Half
                         Else

@@ -25,13 +25,13 @@ Public Class Robot_Tests
 
     ' A DataDir built through the code's own schema path, the robot folders set in the preferences
     ' (YUY_IN_LOC, YUY_ACK_LOC), one robot-bound patient with pack P1 (id 04521), and the program started.
-    Shared Function Start() As Form1
+    Shared Function Start(Optional Extra_Config As String = "") As Form1
         Dim Dir As String = Test_DB.New_DataDir("zentaza019_", Function(C) {C.History_DataBase, C.Stats_DataBase, C.Drug_DataBase})
         Drop = Path.Combine(Dir, "drop") : Ack = Path.Combine(Dir, "ack")
         Directory.CreateDirectory(Drop) : Directory.CreateDirectory(Ack)
         Dim Cmn As New Global.Common.SQL_Cls(Nothing)
         Exec(Cmn.Config_DataBase, "INSERT INTO LCL_CONFIG (ITEM, VALUECHAR, VALUEINT, KEEP, CONFIG_NO) VALUES ('YUY_IN_LOC', '" & Drop & "', -1, 'Y', -1);" &
-             "INSERT INTO LCL_CONFIG (ITEM, VALUECHAR, VALUEINT, KEEP, CONFIG_NO) VALUES ('YUY_ACK_LOC', '" & Ack & "', -1, 'Y', -1)")
+             "INSERT INTO LCL_CONFIG (ITEM, VALUECHAR, VALUEINT, KEEP, CONFIG_NO) VALUES ('YUY_ACK_LOC', '" & Ack & "', -1, 'Y', -1);" & Extra_Config)
         Exec(Cmn.History_DataBase,
              "INSERT INTO HISTORY (NAME, DATERANGE, FILENAME, LABEL_TYPE, CALL_TSTMP, F_LINE, VERSION, BIRTHDATE, PAPERSIZE) VALUES ('SMITH, JOHN', '12/10 - 12/16', '1', 'STD', '" & Tstmp & "', 'F1,SMITH,JOHN,,1950-02-02,1 MAIN ST,,TOWN,ST,12345,,2026-12-10,7', '6.0', '1950-02-02', 'Letter');" &
              "INSERT INTO VFA_PAGES (FILENO, TSTAMP, PACK_GUID, PACK_ID, PAGENO, PACK_INFO, FILLED, MOT_TIME, PACK_DATES, TP_COLORS, TALVORIA) VALUES ('1', '" & Tstmp & "', 'P1', '04521', 1, '', 'N', 1, '12/10/2026', '', 'T');" &
@@ -101,6 +101,40 @@ Public Class Robot_Tests
         F.Pack_filled.PerformClick()
         Assert.Empty(Directory.GetFiles(Drop, "Zentaza_*.txt"))
         Assert.Equal("N", Test_DB.Query(Main_Module.Common.History_DataBase, "SELECT FILLED FROM VFA_PAGES WHERE PACK_GUID = 'P1'").Single)
+    End Sub
+
+    ' The names of the pictures the window asks its resources for (the icons may look alike).
+    Class Named_Resources
+        Inherits System.Resources.ResourceManager
+        Public Names As New List(Of String)
+        Sub New()
+            MyBase.New("Zentaza.Resources", GetType(Form1).Assembly)
+        End Sub
+        Public Overrides Function GetObject(Name As String, Culture As Globalization.CultureInfo) As Object
+            Names.Add(Name)
+            Return MyBase.GetObject(Name, Culture)
+        End Function
+    End Class
+
+    ' QC icons with khaki for one half: the pack's half-dose cell shows the khaki half cup, not the
+    ' one-and-a-half one.
+    <Fact>
+    Public Sub Khaki_Half_Cell_Shows_The_Half_Icon()
+        Dim Res = GetType(Form1).Assembly.GetType("Zentaza.My.Resources.Resources").GetField("resourceMan", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)
+        Dim Named As New Named_Resources
+        Res.SetValue(Nothing, Named)
+        Try
+            Dim F = Start("INSERT INTO LCL_CONFIG (ITEM, VALUECHAR, VALUEINT, KEEP, CONFIG_NO) VALUES ('VFA_COLOR_USE', 'QC', 0, 'Y', -1), ('VFA_QTY_COLOR', '0.5^^KHAKI', 1, 'Y', -1)")
+            Exec(Main_Module.Common.History_DataBase, "UPDATE VFA_BLISTER SET DATA = '1|0.5$2|0.5'")
+            F.DGV_Patient.Rows(0).Selected = True
+            Application.DoEvents()
+            F.DGV_Med.Rows(0).Selected = True
+            Application.DoEvents()
+            Assert.Contains("KhakiHalf", Named.Names)
+            Assert.DoesNotContain("Khaki1Half", Named.Names)
+        Finally
+            Res.SetValue(Nothing, Nothing)
+        End Try
     End Sub
 
     Declare Function readlink Lib "libc" (Link As String, Buf As Byte(), Size As Integer) As Integer
