@@ -241,7 +241,6 @@ Partial Module Main_Module
 
                 Dim Temp_Line As String = ""
                 Dim TmpMline As Common.Non_SQL.M_Line_Struc = Cmn_NonSQL.Reset_M_Line
-                Imported = 0
 
                 For i As Integer = 0 To FileData.Count - 1
                     ' An error on one line is swallowed so that the remaining lines are still read.

@@ -125,6 +125,34 @@ Public Class VFA_Tests
         End Try
     End Sub
 
+    ' Jobs 1 and 2, a pack whose meds are not in the history (HIST_MEDS): its med lines come from the
+    ' stored print file, where a line with an unknown GUID takes the GUID of the same med (name, Rx
+    ' number, NDC) printed in another pack of the file. Picking the patient repairs it and then ends.
+    <Fact>
+    Public Sub Print_File_Line_Is_Repaired_And_The_Read_Ends()
+        Dim F = TestData.Start_With_Pack()
+        Dim Hist As String = Main_Module.Common.History_DataBase
+        Test_DB.Exec(Hist, "DELETE FROM HIST_MEDS;" &
+             "INSERT INTO VFA_PAGES (FILENO, TSTAMP, PACK_GUID, PACK_ID, PAGENO, PACK_INFO, FILLED, MOT_TIME, PACK_DATES, TP_COLORS) VALUES ('1', '2026-12-03 10:00:00.00', 'P2', '4522', 1, '', 'Y', 1, '12/03/2026', '');" &
+             "INSERT INTO VFA_BLISTER (PACK_GUID, MED_GUID, DATA, BLISTER_DATE, BLISTER_HOA, BLISTER_INTAKE, HEADER_QTY, PACKED) VALUES ('P2', 'N1', '1|1', '12/03/2026', '0800', 'AM', '', 'Y');" &
+             "INSERT INTO HIST_MEDS (GUID, RX_NO, DRUG_NAME, DRUG_FORM, DRUG_DESC, NDC_NO, INTAKE_CODE, INSTRUCT, CALL_TSTMP) VALUES ('N1', 'RX1', 'ASPIRIN', 'TAB', '81 MG', '" & TestData.NDC & "', '1;0;0;0', 'ONE DAILY', '2026-12-03 10:00:00.00');" &
+             "INSERT INTO HIST_FILEDATA_ROOT (FILE_SEQ, FILENAME) VALUES (1, '1');" &
+             "INSERT INTO HIST_FILEDATA (SEQ, FILE_SEQ, DATA) VALUES (1, 1, 'F1,SMITH,JOHN,,1950-02-02,1 MAIN ST,,TOWN,ST,12345,,2026-12-10,7')," &
+             "(2, 1, 'MRX1,ASPIRIN,TAB,81 MG,28,ONE DAILY,,1;0;0;0," & TestData.NDC & ",0,1,,,,,,,,,,,,,,,,2026-12-01,STD,,,,,,,,,,2027-12-31,N,,,,,,,,,,2000-01-01,,,,,,,1,G1,')")
+        ' Should the read go round for good, emptying the print file after 20 s lets it end.
+        Dim Stuck As Boolean = False
+        Using Watch As New Threading.Timer(Sub()
+                                               Stuck = True
+                                               Test_DB.Exec(Hist, "DELETE FROM HIST_FILEDATA")
+                                           End Sub, Nothing, 20000, Threading.Timeout.Infinite)
+            F.DGV_Patient.ClearSelection()
+            F.DGV_Patient.Rows(0).Selected = True
+            Application.DoEvents()
+        End Using
+        Assert.False(Stuck)
+        Assert.EndsWith(",1,N1,", Test_DB.Query(Hist, "SELECT DATA FROM HIST_FILEDATA WHERE SEQ = 2").Single)
+    End Sub
+
     ' Job 4: with photos (and debug) on and the camera calibrated, the start logs the camera list in
     ' the data folder; a photo taken for the picked med is stored in HIST_PTL_PHOTO, Photo Search
     ' finds it again and a double-click on it (CellDoubleClick, which Mono raises) shows it.
