@@ -174,7 +174,7 @@ Partial Module Main_Module
 
         Dim F As FileInfo
 
-        Dim ret As String = ""
+        Dim ret As String = Initial_Image
 
         ' The dialog opens on the previous image's folder and file only if that file still exists.
         ' An empty or missing path leaves the dialog where it was.
@@ -201,7 +201,7 @@ Partial Module Main_Module
         End If
 
         ' Holds the chosen path only when a file was picked and passed the size check. Otherwise
-        ' it is an empty string.
+        ' it is the image given, so the box keeps it.
         Return ret
     End Function
 

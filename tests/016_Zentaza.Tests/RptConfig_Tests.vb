@@ -122,7 +122,7 @@ Public Class RptConfig_Tests
     End Sub
 
     ' Job 3: a header image picked in the file dialog is stored in DISPIMG IMAGES and named in its
-    ' field; a file over 1,000,000 bytes is refused.
+    ' field; a file over 1,000,000 bytes is refused, and it and a cancelled dialog leave the field as it was.
     <Fact>
     Public Sub Header_Image_Is_Stored_And_Oversized_One_Refused()
         TestData.Start()
@@ -136,8 +136,11 @@ Public Class RptConfig_Tests
             TestData.On_Modal(Sub(F) TestData.Pick_File(Form1.OpenFileDialog1, Picked), "DialogForm")
             If Picked = Big Then TestData.On_Modal(Sub(F) F.DialogResult = DialogResult.OK, "MessageBoxForm")
             TestData.Raise(Form1.MAr_Top_Image_Choose, "OnClick", EventArgs.Empty)
-            Assert.Equal(If(Picked = Small, Small, ""), Form1.MAR_Top_Image.Text)
+            Assert.Equal(Small, Form1.MAR_Top_Image.Text)
         Next
+        TestData.On_Modal(Sub(F) F.DialogResult = DialogResult.Cancel, "DialogForm")
+        TestData.Raise(Form1.MAr_Top_Image_Choose, "OnClick", EventArgs.Empty)
+        Assert.Equal(Small, Form1.MAR_Top_Image.Text)
         Assert.Equal({Small}, Test_DB.Query(Main_Module.Common.Image_DataBase, "SELECT FILENAME FROM IMAGES"))
         Assert.True(Form1.Save_Btn.Enabled)
     End Sub
