@@ -286,8 +286,8 @@ Partial Module Main_Module
                     + Form1.FontDialog1.Font.Size.ToString + "##" _
                     + CStr(CInt(Form1.FontDialog1.Font.Style))
             Else
-                ' Cancelling the dialog does not keep the previous font. It returns this default.
-                ret = "Arial Narrow##10##0"
+                ' Cancelling the dialog keeps the previous font.
+                ret = in_Font
 
             End If
         Catch ex As Exception

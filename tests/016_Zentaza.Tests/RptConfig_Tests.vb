@@ -159,7 +159,8 @@ Public Class RptConfig_Tests
         Assert.Equal({"MAR TOP1 1|Name: %FIRSTNAME%|0"}, Reporting("MAR TOP1 1"))
     End Sub
 
-    ' Job 2: a font chosen in the font window is kept as "Name##Size##Style" and saved.
+    ' Job 2: a font chosen in the font window is kept as "Name##Size##Style" and saved; cancelling
+    ' the font window later keeps it.
     <Fact>
     Public Sub Chosen_Font_Is_Saved()
         TestData.Start()
@@ -169,6 +170,9 @@ Public Class RptConfig_Tests
         Assert.Contains("Size: 12", Form1.QOH_BOT_TEXT.Columns(0).HeaderText)
         Form1.Save_Btn.PerformClick()
         Assert.Equal({"QOH FONT BOT|" & Main_Module.Config.Rpt.QOH_Bot_Font & "|0"}, Reporting("QOH FONT BOT"))
+        TestData.On_Modal(Sub(F) F.DialogResult = DialogResult.Cancel)
+        TestData.Raise(Form1.QOH_BOT_FONT, "OnClick", EventArgs.Empty)
+        Assert.EndsWith("##12##0", Main_Module.Config.Rpt.QOH_Bot_Font)
     End Sub
 
     ' Job 8: a "?" help mark shows its explanation.
