@@ -54,11 +54,11 @@ Public Class Basic_Config
             Cls.Cmd.ExecuteNonQuery()
             ' If a pharmacist is already stored and the name changed, that row is updated. If none
             ' is stored, a row is inserted. An unchanged name writes nothing.
-            If Pharmacist.Text <> Config.Common.Pharm_Info(0).Pharmacist(0).Pharmacist And Config.Common.Pharm_Info(0).Pharmacist(0).Pharmacist.Trim.Length > 0 Then
+            If Config.Common.Pharm_Info(0).Pharmacist.Count > 0 AndAlso Pharmacist.Text <> Config.Common.Pharm_Info(0).Pharmacist(0).Pharmacist AndAlso Config.Common.Pharm_Info(0).Pharmacist(0).Pharmacist.Trim.Length > 0 Then
                 Cls.Cmd.CommandText = "UPDATE STORES SET VALUECHAR = @VALUE WHERE ITEM = 'PHARMACIST' AND VALUEINT = 0 AND STORE_NO = 0"
                 Set_Value(Cls.Cmd, Pharmacist.Text)
                 Cls.Cmd.ExecuteNonQuery()
-            ElseIf Config.Common.Pharm_Info(0).Pharmacist(0).Pharmacist.Trim.Length = 0 Then
+            ElseIf Config.Common.Pharm_Info(0).Pharmacist.Count = 0 OrElse Config.Common.Pharm_Info(0).Pharmacist(0).Pharmacist.Trim.Length = 0 Then
                 Cls.Cmd.CommandText = "INSERT INTO STORES (ITEM, VALUECHAR, VALUEINT, STORE_NO) VALUES ('PHARMACIST',@VALUE,0,0)"
                 Set_Value(Cls.Cmd, Pharmacist.Text)
                 Cls.Cmd.ExecuteNonQuery()

@@ -80,6 +80,19 @@ Public Class UAC_Tests
         F.Dispose()
     End Sub
 
+    ' No pharmacist held yet (an empty list, which the screen's Load allows): Continue stores the pharmacist with the rest.
+    <Fact>
+    Public Sub Pharmacy_Info_Is_Saved_When_No_Pharmacist_Is_Held()
+        Srv.New_DataDir()
+        UAC_Module.Config.Common.Pharm_Info = New List(Of Global.Common.Non_SQL.Pharmacy_Struc) From {UAC_Module.Common.Reset_Pharmacy(New Global.Common.Non_SQL.Pharmacy_Struc)}
+        Dim F As New Basic_Config
+        F.Show()
+        Answer_Dialogs(Nothing, Nothing)
+        Assert.Equal("Jane Doe", Query("DISPCFG", "SELECT VALUECHAR FROM STORES WHERE ITEM = 'PHARMACIST'"))
+        Assert.Equal("Main Street Pharmacy", Query("DISPCFG", "SELECT VALUECHAR FROM STORES WHERE ITEM = 'PHARMNAME'"))
+        Assert.True(F.IsDisposed)
+    End Sub
+
     <Fact>
     Public Sub Database_Update_Creates_The_Databases()
         Srv.New_DataDir()
