@@ -185,10 +185,11 @@ Module Module1
             Restore_Dialog.ProgressBar1.Value = Start_Pct + (Cur_Bytes / Total_Bytes) * Range_Pct
             Common.DoEvents()
         Next
-        'Wait ending of last thread
+        'Wait ending of last thread; its end comes through this thread's messages, also when no table has shown progress
         Do While D.IsBusy
             Threading.Thread.Sleep(Wait_Time)
             Show_Table_Progress(Wait_Time)
+            Common.DoEvents()
         Loop
     End Sub
 

@@ -61,6 +61,31 @@ Public Class Restore_Tests
         Assert.Contains(Error_Lines, Function(L) L.StartsWith("Error Importing DISPCFG from DISPCFG-CMN_CONFIG.SQLITEBKP"))
     End Sub
 
+    ' No table file of the backup can be read (the configuration's, each damaged): under the restore
+    ' screen's message loop the wait for the last table still ends, each file reported.
+    <Fact>
+    Public Sub Unreadable_Backup_Ends_Under_The_Restore_Screen()
+        Dim Cmn As New SQL_Cls(Nothing)
+        Backup_Into_Empty_DataDir(Cmn)
+        For Each Bkp As String In Directory.GetFiles(Path.Combine(SQL_Cls.DataDir, "Restore"), "*.SQLITEBKP")
+            If Bkp.Contains("DISPCFG-") Then File.WriteAllText(Bkp, "not a backup" & vbCrLf & File.ReadAllText(Bkp)) Else File.Delete(Bkp)
+        Next
+        Zentaza.Module1.Args = Nothing                                   ' as at the program's start
+        Dim Ctx = Threading.SynchronizationContext.Current
+        Threading.SynchronizationContext.SetSynchronizationContext(New Windows.Forms.WindowsFormsSynchronizationContext)
+        Dim Stuck As Boolean = False
+        Using Rescue As New Threading.Timer(Sub()
+                                                Stuck = True
+                                                Zentaza.Module1.Args = New SQLBackup.ImportProgressArgs With {.CurrentBytes = 1, .TotalBytes = 1}
+                                            End Sub, Nothing, 20000, Threading.Timeout.Infinite)
+            Zentaza.Module1.Restore_All_Sql_Database_Backups(30, 69)
+        End Using
+        Threading.SynchronizationContext.SetSynchronizationContext(Ctx)
+        Assert.False(Stuck)
+        Assert.NotEmpty(Zentaza.Module1.Restore_Details_List)
+        Assert.All(Zentaza.Module1.Restore_Details_List, Sub(D) Assert.Equal(-1, D.Rowcount))
+    End Sub
+
     ' OK after a restore relaunches the printing program from the program folder; the next restore's
     ' running-programs step lists it and goes on once it has ended.
     <Fact>
