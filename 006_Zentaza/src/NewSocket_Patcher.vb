@@ -44,11 +44,13 @@ Public Class NewSocket_Patcher
             Dim remoteEP As New IPEndPoint(addresses(0), port) 'dns lookup here
             ' Create a TCP/IP socket.  
             Dim client As New Socket(AddressFamily.InterNetwork, SocketType.Stream, ProtocolType.Tcp)
+            connectDone.Reset() 'the events are shared: an earlier call left them set
             client.BeginConnect(remoteEP, New AsyncCallback(AddressOf ConnectCallback), client)
             connectDone.WaitOne(5000)
             Thread.Sleep(200) 'give a little rest to the connection
 
             If client.Connected Then
+                sendDone.Reset()
                 Send(client, Out_Msg)
                 sendDone.WaitOne(5000)
                 Thread.Sleep(200)

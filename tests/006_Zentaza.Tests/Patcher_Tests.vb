@@ -63,6 +63,42 @@ Public Class Patcher_Tests
         F.Dispose()
     End Sub
 
+    ' Two socket calls in one run; the server takes the second only after a moment (its queue is full). The
+    ' second call waits for its own connect, then sends.
+    <Fact>
+    Public Sub Second_Socket_Call_Waits_For_Its_Connect()
+        Environment.SetEnvironmentVariable("ZENTAZA_SERVER", "http://127.0.0.54:80")   ' a loopback address of its own: the socket port is fixed
+        Dim Server As New Net.Sockets.Socket(Net.Sockets.AddressFamily.InterNetwork, Net.Sockets.SocketType.Stream, Net.Sockets.ProtocolType.Tcp)
+        Server.Bind(New Net.IPEndPoint(Net.IPAddress.Parse("127.0.0.54"), 51490))
+        Server.Listen(0)
+        Dim Errors As New Concurrent.ConcurrentQueue(Of String)
+        Dim On_Error As NewSocket_Patcher.OnErrorEventHandler = Sub(Msg) Errors.Enqueue(Msg)
+        AddHandler NewSocket_Patcher.OnError, On_Error
+        Dim Received As Integer = 0
+        For Each Late As Boolean In {False, True}
+            Dim Filler As New Net.Sockets.Socket(Net.Sockets.AddressFamily.InterNetwork, Net.Sockets.SocketType.Stream, Net.Sockets.ProtocolType.Tcp)
+            If Late Then Filler.Connect("127.0.0.54", 51490)                  ' fills the queue; the call's connect waits for room
+            Dim Caller As New Threading.Thread(Sub() Call New NewSocket_Patcher().Socket_Client("PATCHES{|}{|}True{|}True{|}9.0.0.0{|}{|}{|}{|}{|}STATS"))
+            Caller.Start()
+            If Late Then Threading.Thread.Sleep(600) : Server.Accept().Close()
+            If Server.Poll(5000000, Net.Sockets.SelectMode.SelectRead) Then
+                Using Conn As Net.Sockets.Socket = Server.Accept()
+                    Conn.ReceiveTimeout = 3000
+                    Try
+                        If Conn.Receive(New Byte(1023) {}) > 0 Then Received += 1 : Conn.Send(Text.Encoding.ASCII.GetBytes("?"))
+                    Catch ex As Net.Sockets.SocketException
+                    End Try
+                End Using
+            End If
+            Assert.True(Caller.Join(10000))
+            Filler.Close()
+        Next
+        RemoveHandler NewSocket_Patcher.OnError, On_Error
+        Server.Close()
+        Assert.DoesNotContain("No Connection to Zentaza Server", Errors)
+        Assert.Equal(2, Received)
+    End Sub
+
     <Fact>
     Public Sub A_Failed_File_Rolls_Everything_Back()
         Dim F As Form1 = Run_Patcher(Serve("Drug Database", "new 1") & "|" & Serve("RptConfig", "new 2", 1))
