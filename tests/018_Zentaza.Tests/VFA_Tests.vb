@@ -97,32 +97,14 @@ Public Class VFA_Tests
         Assert.Equal("0", Test_DB.Query(Main_Module.Common.Config_DataBase, "SELECT COUNT(*) FROM LCL_CONFIG WHERE ITEM LIKE 'PTL_%COLOR%'").Single)
     End Sub
 
-    ' The names of the pictures the window asks its resources for (the icons may look alike).
-    Class Named_Resources
-        Inherits System.Resources.ResourceManager
-        Public Names As New List(Of String)
-        Sub New()
-            MyBase.New("Zentaza.Resources", GetType(Form1).Assembly)
-        End Sub
-        Public Overrides Function GetObject(Name As String, Culture As Globalization.CultureInfo) As Object
-            Names.Add(Name)
-            Return MyBase.GetObject(Name, Culture)
-        End Function
-    End Class
-
     ' QC icons: khaki for one half takes the khaki half cup, not the one-and-a-half one.
     <Fact>
     Public Sub Khaki_Half_Takes_The_Half_Icon()
         Dim F = TestData.Start_With_Pack("INSERT INTO LCL_CONFIG (ITEM, VALUECHAR, VALUEINT, KEEP, CONFIG_NO) VALUES ('VFA_COLOR_USE', 'QC', 0, 'Y', -1)")
-        Dim Res = GetType(Form1).Assembly.GetType("Zentaza.My.Resources.Resources").GetField("resourceMan", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)
-        Dim Named As New Named_Resources
-        Res.SetValue(Nothing, Named)
-        Try
+        Using Named As New Named_Resources(GetType(Form1).Assembly)
             F.Select_Icon("K", 99, 99, 99, 99, 99, 0.5, 99, 99, 0.5)
             Assert.Equal({"KhakiHalf"}, Named.Names)
-        Finally
-            Res.SetValue(Nothing, Nothing)
-        End Try
+        End Using
     End Sub
 
     ' Jobs 1 and 2, a pack whose meds are not in the history (HIST_MEDS): its med lines come from the

@@ -103,27 +103,11 @@ Public Class Robot_Tests
         Assert.Equal("N", Test_DB.Query(Main_Module.Common.History_DataBase, "SELECT FILLED FROM VFA_PAGES WHERE PACK_GUID = 'P1'").Single)
     End Sub
 
-    ' The names of the pictures the window asks its resources for (the icons may look alike).
-    Class Named_Resources
-        Inherits System.Resources.ResourceManager
-        Public Names As New List(Of String)
-        Sub New()
-            MyBase.New("Zentaza.Resources", GetType(Form1).Assembly)
-        End Sub
-        Public Overrides Function GetObject(Name As String, Culture As Globalization.CultureInfo) As Object
-            Names.Add(Name)
-            Return MyBase.GetObject(Name, Culture)
-        End Function
-    End Class
-
     ' QC icons with khaki for one half: the pack's half-dose cell shows the khaki half cup, not the
     ' one-and-a-half one.
     <Fact>
     Public Sub Khaki_Half_Cell_Shows_The_Half_Icon()
-        Dim Res = GetType(Form1).Assembly.GetType("Zentaza.My.Resources.Resources").GetField("resourceMan", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)
-        Dim Named As New Named_Resources
-        Res.SetValue(Nothing, Named)
-        Try
+        Using Named As New Named_Resources(GetType(Form1).Assembly)
             Dim F = Start("INSERT INTO LCL_CONFIG (ITEM, VALUECHAR, VALUEINT, KEEP, CONFIG_NO) VALUES ('VFA_COLOR_USE', 'QC', 0, 'Y', -1), ('VFA_QTY_COLOR', '0.5^^KHAKI', 1, 'Y', -1)")
             Exec(Main_Module.Common.History_DataBase, "UPDATE VFA_BLISTER SET DATA = '1|0.5$2|0.5'")
             F.DGV_Patient.Rows(0).Selected = True
@@ -132,9 +116,7 @@ Public Class Robot_Tests
             Application.DoEvents()
             Assert.Contains("KhakiHalf", Named.Names)
             Assert.DoesNotContain("Khaki1Half", Named.Names)
-        Finally
-            Res.SetValue(Nothing, Nothing)
-        End Try
+        End Using
     End Sub
 
     Declare Function readlink Lib "libc" (Link As String, Buf As Byte(), Size As Integer) As Integer

@@ -52,3 +52,24 @@ Public Module Test_DB
         Return Rows
     End Function
 End Module
+
+' The names of the pictures a program asks its resources for (the icons may look alike): it stands in
+' for the program's My.Resources manager until it is disposed.
+Public Class Named_Resources
+    Inherits System.Resources.ResourceManager
+    Implements IDisposable
+    Public Names As New List(Of String)
+    Private ReadOnly Manager As Reflection.FieldInfo
+    Sub New(Program As Reflection.Assembly)
+        MyBase.New("Zentaza.Resources", Program)
+        Manager = Program.GetType("Zentaza.My.Resources.Resources").GetField("resourceMan", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)
+        Manager.SetValue(Nothing, Me)
+    End Sub
+    Public Overrides Function GetObject(Name As String, Culture As Globalization.CultureInfo) As Object
+        Names.Add(Name)
+        Return MyBase.GetObject(Name, Culture)
+    End Function
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Manager.SetValue(Nothing, Nothing)
+    End Sub
+End Class
