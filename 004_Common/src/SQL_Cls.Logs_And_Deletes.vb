@@ -109,8 +109,7 @@ Partial Public Class SQL_Cls
     End Function
     ''' <summary>
     ''' Groups edits under one header. A new header is made only when the patient changed, IDNO is
-    ''' 0, or the last header is more than 2 minutes old. Otherwise it returns -1, which
-    ''' Insert_Log_Details treats as "write nothing".
+    ''' 0, or the last header is more than 2 minutes old. Otherwise it returns the last header's ID.
     ''' </summary>
     Public Function Insert_Log_Reuse(IDNO As Integer, Patient As String, User As String, Source As String) As Integer
         Dim Change_ID As Integer = -1
@@ -138,8 +137,8 @@ Partial Public Class SQL_Cls
             Last_TimeStamp = Cmn_NonSQL.Return_Date(SQL_Con.Rdr.Item(1))
         End If
         If SQL_Con.Rdr IsNot Nothing Then SQL_Con.Rdr.Close()
-        ' Example: the same patient was last logged at 10:00:00. At 10:01:30 the call returns -1;
-        ' at 10:02:30 it creates a new header.
+        ' Example: the same patient was last logged at 10:00:00. At 10:01:30 the call returns that
+        ' header's ID; at 10:02:30 it creates a new header.
         If (Last_Patient <> IDNO) Or (IDNO = 0) Or (Last_TimeStamp < Now.AddMinutes(-2)) Then
             Change_ID += 1
             SQL_Con.Cmd.CommandText = "INSERT INTO MANUAL_LOG (CHANGE_ID, IDNO, USERID, PC_NAME, PATIENT_NAME, SOURCE, TSTMP) " &
@@ -156,8 +155,6 @@ Partial Public Class SQL_Cls
             Catch ex As Exception
                 Send_Error(System.Reflection.MethodInfo.GetCurrentMethod.Name, SQL_Con.Cmd.CommandText, ex.Message)
             End Try
-        Else
-            Change_ID = -1
         End If
         SQL_Con.Conn.Close()
         SQL_Con.Dispose()

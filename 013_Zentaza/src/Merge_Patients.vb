@@ -472,7 +472,7 @@ Public Class Merge_Patients
                     Rtn_Struc = Common.Delete_Med_By_ID_And_No(IDNO(Fld_Pos), NewList(Fld_Pos1))
                     Rtn_Str = "Rx:" & RtrnStr(0) & "  Med:" & RtrnStr(1)
                     If Rtn_Struc.Success And Rtn_Struc.Meds_Affected = 1 Then
-                        ' A log header is written for each deleted row, not once per patient.
+                        ' Each deleted row asks for a header; within two minutes the patient's last one is reused.
                         Log_No = Common.Insert_Log_Reuse(IDNO(Fld_Pos), NAME(Fld_Pos), "Zentaza", "Merge Cleanup")
                         Call Common.Insert_Log_Details(Log_No, "DELETE DUPLICATE MED", "", Rtn_Str, "")
                     End If
