@@ -264,11 +264,11 @@ XIT:
             Params.Add(New SQLiteParameter("@OTHER_INFO", PatientInfo.OTHER_INFO))
             Num_Fields += 1
         End If
-        ' Substring(0, 1) throws on an empty SEX, and this happens outside any Try. The comparison
-        ' is case-sensitive: "m" against a stored "M" counts as a change and writes "M".
-        If PatientInfo.SEX.Substring(0, 1) <> Old_Patient_Info.SEX Then
+        ' An empty SEX compares and writes as empty. The comparison is case-sensitive: "m" against
+        ' a stored "M" counts as a change and writes "M".
+        If Left(PatientInfo.SEX, 1) <> Old_Patient_Info.SEX Then
             StrSql &= "SEX = @SEX,"
-            Params.Add(New SQLiteParameter("@SEX", PatientInfo.SEX.Substring(0, 1).ToUpper))
+            Params.Add(New SQLiteParameter("@SEX", Left(PatientInfo.SEX, 1).ToUpper))
             Num_Fields += 1
         End If
         If PatientInfo.PATIENT_DOCTOR.Trim <> Old_Patient_Info.PATIENT_DOCTOR Then
