@@ -171,12 +171,13 @@ Partial Public Class SQL_Cls : Implements IDisposable
                     Cmd.Cmd.ExecuteNonQuery()
                 Next
 
-                Cmd.Trx.Commit()
-
                 For idx = 0 To inserts.Count - 1
                     Cmd.Cmd.CommandText = inserts(idx)
                     Cmd.Cmd.ExecuteNonQuery()
                 Next
+
+                ' Deletes and inserts commit together; a failure leaves the duplicates as they were.
+                Cmd.Trx.Commit()
 
             Catch ex As Exception
 
