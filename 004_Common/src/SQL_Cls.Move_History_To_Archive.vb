@@ -463,7 +463,7 @@ Partial Public Class SQL_Cls
                         Catch ex As Exception
                             ' An error on one file name is logged and the loop moves on. Whatever
                             ' that file name already inserted or deleted stays in the open
-                            ' transactions, which are then not committed after the loop.
+                            ' transactions, which are then rolled back after the loop.
                             RaiseEvent Archive_Task_Debug("Error : " & SQLConnector.Cmd.CommandText & vbNewLine & ex.Message)
                             Send_Error(Reflection.MethodBase.GetCurrentMethod().Name, SQLConnector.Cmd.CommandText, ex.Message)
                             Proceed = False
@@ -476,7 +476,7 @@ Partial Public Class SQL_Cls
                     Ret_List.Clear()
                     ' The archive commits before the source. If the source commit fails, the file
                     ' data exists in both databases rather than in neither.
-                    If To_Proceed Then SQLConnector_Archive.Trx.Commit()
+                    If To_Proceed Then SQLConnector_Archive.Trx.Commit() Else SQLConnector_Archive.Trx.Rollback() : SQLConnector.Trx.Rollback()
                     If To_Proceed Then SQLConnector.Trx.Commit()
 
                 End If
@@ -640,9 +640,9 @@ Partial Public Class SQL_Cls
 
                     ' The archive copy is committed before the source delete starts. Source rows
                     ' are deleted and committed only when every insert of this table and batch
-                    ' succeeded. When To_Proceed is False, neither commit runs and the source rows
-                    ' stay.
-                    If To_Proceed Then SQLConnector_Archive.Trx.Commit()
+                    ' succeeded. When To_Proceed is False, both are rolled back and the source
+                    ' rows stay.
+                    If To_Proceed Then SQLConnector_Archive.Trx.Commit() Else SQLConnector_Archive.Trx.Rollback() : SQLConnector.Trx.Rollback()
 
                     If To_Proceed Then
 
@@ -733,7 +733,7 @@ Partial Public Class SQL_Cls
                         If SQLConnector.Rdr IsNot Nothing Then
                             SQLConnector.Rdr.Close()
                         End If
-                        If To_Proceed Then SQLConnector_Archive.Trx.Commit()
+                        If To_Proceed Then SQLConnector_Archive.Trx.Commit() Else SQLConnector_Archive.Trx.Rollback() : SQLConnector.Trx.Rollback()
 
                         If To_Proceed Then
                             SQLConnector.Cmd.CommandText = "DELETE FROM HIST_SERIAL WHERE CALL_TSTMP <= '" & Date_List.Item(ii) & "' AND CALL_TSTMP" & Recent_STD_PRN
@@ -811,7 +811,7 @@ Partial Public Class SQL_Cls
                         If SQLConnector.Rdr IsNot Nothing Then
                             SQLConnector.Rdr.Close()
                         End If
-                        If To_Proceed Then SQLConnector_Archive.Trx.Commit()
+                        If To_Proceed Then SQLConnector_Archive.Trx.Commit() Else SQLConnector_Archive.Trx.Rollback() : SQLConnector.Trx.Rollback()
 
                         If To_Proceed Then
                             SQLConnector.Cmd.CommandText = "DELETE FROM HIST_DETAIL WHERE CALL_TSTMP <= '" & Date_List.Item(ii) & "' AND CALL_TSTMP" & Recent_STD_PRN
@@ -883,7 +883,7 @@ Partial Public Class SQL_Cls
                         If SQLConnector.Rdr IsNot Nothing Then
                             SQLConnector.Rdr.Close()
                         End If
-                        If To_Proceed Then SQLConnector_Archive.Trx.Commit()
+                        If To_Proceed Then SQLConnector_Archive.Trx.Commit() Else SQLConnector_Archive.Trx.Rollback() : SQLConnector.Trx.Rollback()
 
                         If To_Proceed Then
                             SQLConnector.Cmd.CommandText = "DELETE FROM HIST_SOFTFILE WHERE CALL_TSTAMP <= '" & Date_List.Item(ii) & "' AND CALL_TSTAMP" & Recent_STD_PRN
@@ -955,7 +955,7 @@ Partial Public Class SQL_Cls
                         If SQLConnector.Rdr IsNot Nothing Then
                             SQLConnector.Rdr.Close()
                         End If
-                        If To_Proceed Then SQLConnector_Archive.Trx.Commit()
+                        If To_Proceed Then SQLConnector_Archive.Trx.Commit() Else SQLConnector_Archive.Trx.Rollback() : SQLConnector.Trx.Rollback()
 
                         If To_Proceed Then
                             SQLConnector.Cmd.CommandText = "DELETE FROM HIST_SOFTFILE_DETAIL WHERE CALL_TSTAMP <= '" & Date_List.Item(ii) & "' AND CALL_TSTAMP" & Recent_STD_PRN
@@ -1169,7 +1169,7 @@ Partial Public Class SQL_Cls
                         If SQLConnector.Rdr IsNot Nothing Then
                             SQLConnector.Rdr.Close()
                         End If
-                        If To_Proceed Then SQLConnector_Archive.Trx.Commit()
+                        If To_Proceed Then SQLConnector_Archive.Trx.Commit() Else SQLConnector_Archive.Trx.Rollback() : SQLConnector.Trx.Rollback()
 
                         If To_Proceed Then
                             SQLConnector.Cmd.CommandText = "DELETE FROM HIST_MEDS WHERE CALL_TSTMP <= '" & Date_List.Item(ii) & "' AND CALL_TSTMP" & Recent_STD_PRN
@@ -1260,7 +1260,7 @@ Partial Public Class SQL_Cls
                         If SQLConnector.Rdr IsNot Nothing Then
                             SQLConnector.Rdr.Close()
                         End If
-                        If To_Proceed Then SQLConnector_Archive.Trx.Commit()
+                        If To_Proceed Then SQLConnector_Archive.Trx.Commit() Else SQLConnector_Archive.Trx.Rollback() : SQLConnector.Trx.Rollback()
 
                         If To_Proceed Then
 
@@ -1356,7 +1356,7 @@ Partial Public Class SQL_Cls
                         If SQLConnector.Rdr IsNot Nothing Then
                             SQLConnector.Rdr.Close()
                         End If
-                        If To_Proceed Then SQLConnector_Archive.Trx.Commit()
+                        If To_Proceed Then SQLConnector_Archive.Trx.Commit() Else SQLConnector_Archive.Trx.Rollback() : SQLConnector.Trx.Rollback()
 
                         If To_Proceed Then
                             SQLConnector.Cmd.CommandText = "DELETE FROM VFA_PAGES WHERE TSTAMP <= '" & Date_List.Item(ii) & "' AND TSTAMP" & Recent_STD_PRN
@@ -1440,7 +1440,7 @@ Partial Public Class SQL_Cls
                         If SQLConnector.Rdr IsNot Nothing Then
                             SQLConnector.Rdr.Close()
                         End If
-                        If To_Proceed Then SQLConnector_Archive.Trx.Commit()
+                        If To_Proceed Then SQLConnector_Archive.Trx.Commit() Else SQLConnector_Archive.Trx.Rollback() : SQLConnector.Trx.Rollback()
 
                         If To_Proceed Then
                             SQLConnector.Cmd.CommandText = "DELETE FROM HIST_PTL_PHOTO WHERE CALL_TSTAMP <= '" & Date_List.Item(ii) & "' AND CALL_TSTAMP" & Recent_STD_PRN
@@ -1579,6 +1579,8 @@ Partial Public Class SQL_Cls
                                 Send_Error(Reflection.MethodBase.GetCurrentMethod().Name, SQLConnector.Cmd.CommandText, ex.Message)
                                 Proceed = False
                             End Try
+                        Else
+                            SQLConnector.Trx.Rollback()
                         End If
 
                         ' The history phase spans ten points above Start_PCT + 3. With Start_PCT
@@ -1922,7 +1924,7 @@ Partial Public Class SQL_Cls
                     If SQLConnector.Rdr IsNot Nothing Then
                         SQLConnector.Rdr.Close()
                     End If
-                    If To_Proceed Then SQLConnector_Archive.Trx.Commit()
+                    If To_Proceed Then SQLConnector_Archive.Trx.Commit() Else SQLConnector_Archive.Trx.Rollback()
 
 
                     If To_Proceed Then
