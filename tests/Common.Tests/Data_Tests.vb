@@ -66,6 +66,44 @@ Public Class Data_Tests
         Assert.False(Cmn.DO_Import_Update(New_Info, Old_Info).Success)
     End Sub
 
+    ' An imported patient record with an empty sex still updates the patient.
+    <Fact>
+    Public Sub Patient_Import_Update_Takes_An_Empty_Sex()
+        Dim Cmn = New_Common()
+        Assert.Empty(Cmn.Validate_SQlite_Database(Cmn.Manual_Interface_DataBase))
+        TestData.Exec(Cmn, Cmn.Manual_Interface_DataBase, "INSERT INTO PATIENT (IDNO, LASTNAME, SEX) VALUES (7, 'DOE', 'M')")
+        Dim Old_Info = New Non_SQL().Reset_PAtient_Info()
+        Old_Info.IDNO = 7 : Old_Info.LastName = "DOE" : Old_Info.SEX = "M"
+        Dim New_Info = Old_Info
+        New_Info.LastName = "ROE" : New_Info.SEX = ""
+
+        Assert.True(Cmn.DO_Import_Update(New_Info, Old_Info).Success)
+        Assert.Equal({"ROE."}, TestData.Query(Cmn, Cmn.Manual_Interface_DataBase, "SELECT LASTNAME, SEX FROM PATIENT"))
+    End Sub
+
+    ' Edits of one patient within two minutes go under one log header.
+    <Fact>
+    Public Sub Log_Header_Is_Reused_For_The_Same_Patient()
+        Dim Cmn = New_Common()
+        Assert.Empty(Cmn.Validate_SQlite_Database(Cmn.History_DataBase))
+        Dim First As Integer = Cmn.Insert_Log_Reuse(7, "DOE", "Zentaza", "Merge Cleanup")
+
+        Assert.Equal(First, Cmn.Insert_Log_Reuse(7, "DOE", "Zentaza", "Merge Cleanup"))
+    End Sub
+
+    ' 017's removal of duplicate REPORTING rows: when a re-insert fails, the duplicates stay.
+    <Fact>
+    Public Sub Config_Duplicates_Stay_When_The_Reinsert_Fails()
+        Dim Cmn = New_Common()
+        TestData.Exec(Cmn, Cmn.Config_DataBase, "DELETE FROM REPORTING")
+        TestData.Exec(Cmn, Cmn.Config_DataBase, "INSERT INTO REPORTING (CONFIG_NO, ITEM, VALUEINT, VALUECHAR, KEEP) VALUES (1, 'X', 1, 'A', 'N'), (1, 'X', 1, 'A', 'N')")
+        TestData.Exec(Cmn, Cmn.Config_DataBase, "CREATE TRIGGER NO_X BEFORE INSERT ON REPORTING WHEN NEW.ITEM = 'X' BEGIN SELECT RAISE(ABORT, 'no'); END")
+
+        Cmn.Remove_Config_Duplicates()
+
+        Assert.Equal({"2"}, TestData.Query(Cmn, Cmn.Config_DataBase, "SELECT COUNT(*) FROM REPORTING"))
+    End Sub
+
     ' The service's archive cleanup with no HISTORY row past retention: the other old rows
     ' (serials, pages of an old pack and that pack's blisters) are still deleted.
     <Fact>
@@ -102,6 +140,25 @@ Public Class Data_Tests
         Assert.Equal({"F2.PDF"}, TestData.Query(Cmn, Cmn.History_DataBase, "SELECT FILENAME FROM HISTORY"))
 
         Assert.Equal({"F1.PDF"}, TestData.Query(Cmn, Cmn.Archive_DataBase, "SELECT T1.FILENO FROM VFA_PAGES T1, HISTORY T2 WHERE T1.FILENO = T2.FILENAME"))
+    End Sub
+
+    ' A history batch whose archive insert fails stays in HISTORY, and the later phases (manual
+    ' logs) still move.
+    <Fact>
+    Public Sub Archive_Move_Goes_On_After_A_Failed_Batch()
+        Dim Cmn = New_Common()
+        Assert.Empty(Cmn.Validate_SQlite_Database(Cmn.History_DataBase))
+        Assert.Empty(Cmn.Validate_SQlite_Database(Cmn.Archive_DataBase))
+        TestData.Exec(Cmn, Cmn.History_DataBase, "INSERT INTO HISTORY (NAME, FILENAME, LABEL_TYPE, CALL_TSTMP) VALUES ('GOOD', 'F1.PDF', 'STD', '2020-01-01 10:00:00.00'), ('BAD', 'F2.PDF', 'STD', '2020-01-02 10:00:00.00')")
+        TestData.Exec(Cmn, Cmn.History_DataBase, "INSERT INTO MANUAL_LOG (CHANGE_ID, IDNO, TSTMP) VALUES (1, 7, '2020-01-01 10:00:00'), (2, 7, '2020-01-01 10:00:00')")
+        TestData.Exec(Cmn, Cmn.Archive_DataBase, "CREATE TRIGGER NO_BAD BEFORE INSERT ON HISTORY WHEN NEW.NAME = 'BAD' BEGIN SELECT RAISE(ABORT, 'no'); END")
+
+        Cmn.Move_History_To_Archive(185, 0, Cmn.MySQL_Auth.Port)
+
+        Assert.Equal({"BAD"}, TestData.Query(Cmn, Cmn.History_DataBase, "SELECT NAME FROM HISTORY"))
+        Assert.Equal({"GOOD"}, TestData.Query(Cmn, Cmn.Archive_DataBase, "SELECT NAME FROM HISTORY"))
+        Assert.Equal({"1"}, TestData.Query(Cmn, Cmn.Archive_DataBase, "SELECT CHANGE_ID FROM MANUAL_LOG"))
+        Assert.Equal({"2"}, TestData.Query(Cmn, Cmn.History_DataBase, "SELECT CHANGE_ID FROM MANUAL_LOG"))
     End Sub
 
     ' Drug Database records a newly added NDC with Sent = False: it does not read as sent, and a
