@@ -551,13 +551,10 @@ Changes:
                 SWL.Close()
                 SWL.Dispose()
             End If
-            ' Capture is fully stopped before VideoResolution is changed. The new resolution takes
-            ' effect when Start is called.
-            PhotoCapture.SignalToStop()
-            While PhotoCapture.IsRunning
-                Thread.Sleep(100)
-            End While
-            PhotoCapture.Stop()
+            ' Capture is stopped (Stop_Camera forces it or gives up on a camera that does not
+            ' respond) before VideoResolution is changed. The new resolution takes effect when
+            ' Start is called.
+            Stop_Camera()
             ' The current capability is saved so it can be put back if no capability falls in the
             ' requested band.
             Dim TempCapture As VideoCapabilities = PhotoCapture.VideoResolution
