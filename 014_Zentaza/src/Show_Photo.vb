@@ -296,9 +296,10 @@ Close_Connection:
 
         AddHandler PhotoCapture.NewFrame, New NewFrameEventHandler(AddressOf CAPTURAR_Event)
         PhotoCapture.Start()
-        ' Blocks the UI thread until CAPTURAR_Event stores a first frame. The loop ends only when
-        ' a frame arrives. It must finish before View_Photos, which may crop camImage.
-        While camImage Is Nothing
+        ' Blocks the UI thread until CAPTURAR_Event stores a first frame, at most about 5 s
+        ' (Counter). It must finish before View_Photos, which may crop camImage; with no frame,
+        ' CaptureCamera reports the error.
+        While camImage Is Nothing And Counter < 50
             Threading.Thread.Sleep(100)
             Counter += 1
         End While
