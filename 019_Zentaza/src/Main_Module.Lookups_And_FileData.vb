@@ -59,7 +59,7 @@ Partial Module Main_Module
 
                 Form1.DGV_Patient.Rows.Item(RowIx).Cells("Nb_Packs").Value = Todo.ToString
 
-                If Todo = -1 Then
+                If Todo = 0 Then
                     Row_Color = Color.LightGray
                 ElseIf Todo = Filled Then
                     Row_Color = Color.LimeGreen

@@ -76,6 +76,10 @@ Public Class Robot_Tests
         Assert.Equal("Y", Test_DB.Query(Main_Module.Common.History_DataBase, "SELECT FILLED FROM VFA_PAGES WHERE PACK_GUID = 'P1'").Single)
         Assert.Equal("Completed", Test_DB.Query(Main_Module.Common.History_DataBase, "SELECT STATUS FROM YUY_LOG WHERE YUY_PACK = '77'").Single)
         Assert.False(File.Exists(Ack_File))
+        ' A patient whose pages are not found is grey, not filled (green).
+        Exec(Main_Module.Common.History_DataBase, "DELETE FROM VFA_PAGES")
+        Main_Module.Set_Patient_Color("1", "SMITH, JOHN", "STD", "1950-02-02", 0)
+        Assert.Equal(Drawing.Color.LightGray, F.DGV_Patient.Rows(0).Cells(0).Style.BackColor)
     End Sub
 
     ' Picking the med shows its NDC and directions, also for an interval schedule whose start
