@@ -53,8 +53,8 @@ Partial Module Main_Module
 
     ''' <summary>
     ''' Counts the patient's VFA pages and the filled ones. Rows without a Universal version are
-    ''' older printouts with no pages (grey); all filled is green, some filled light green, PRN
-    ''' yellow. With PTL_Filled = 3 filled rows are hidden.
+    ''' older printouts with no pages (grey), as are rows whose pages are not found; all filled is
+    ''' green, some filled light green, PRN yellow. With PTL_Filled = 3 filled rows are hidden.
     ''' </summary>
     Private Sub Set_Row_Color(ByVal Row As DataGridViewRow, ByVal Fileno As Object, ByVal PatientName As Object, ByVal Label_Type As Object, ByVal Patient_Birth As Object, ByVal Universal As Object)
 
@@ -91,7 +91,7 @@ Partial Module Main_Module
         End If
 
         Row.Cells(8).Value = If(Todo < 0, "", Todo.ToString)
-        If Todo = -1 Then
+        If Todo <= 0 Then
             Row_Color = Color.LightGray
         ElseIf Todo = Filled Then
             Row_Color = Color.LimeGreen

@@ -22,6 +22,10 @@ Public Class VFA_Tests
         F.Pack_filled.PerformClick()
         Assert.Equal("Y", Test_DB.Query(Main_Module.Common.History_DataBase, "SELECT FILLED FROM VFA_PAGES WHERE PACK_GUID = 'P1'").Single)
         Assert.Contains(TestData.Dialogs, Function(D) D.Contains("Packs Marked Complete"))
+        ' A patient whose pages are not found is grey, not filled (green).
+        Test_DB.Exec(Main_Module.Common.History_DataBase, "DELETE FROM VFA_PAGES")
+        Main_Module.Set_Single_Patient_Color("1", "SMITH, JOHN", "STD", "1950-02-02", 0, "6.0")
+        Assert.Equal(Drawing.Color.LightGray, F.DGV_Patient.Rows(0).Cells(0).Style.BackColor)
     End Sub
 
     ' Job 4: a weekly schedule whose start (Dec 20) falls after this print (Dec 10, 7 days) is still read,
