@@ -194,7 +194,7 @@ Partial Public Class CS_Maker
             Mydel = HdrCols(w)
             ' Overlong text is cut one character at a time until it fits and ends on a space,
             ' hyphen, period or comma, so it breaks at a word edge. The separator stays in the
-            ' text. If no such edge fits, cutting stops once the measured width reaches zero.
+            ' text. If the text that fits holds no such edge, it is kept cut at the column's width.
             If MedLtp_len > (HdrCols(w + 1) - HdrCols(w)) Then
                 If MedLtp_len > 0 Then   ' To avoid killing a non existent string in estimate
                     Do
@@ -202,7 +202,7 @@ Partial Public Class CS_Maker
                         ltp_Size = ev.MeasureString(ltp, printfont)
                         MedLtp_len = ltp_Size.Width
                         If MedLtp_len = 0 Then Exit Do 'To avoid killing a non existent string in estimate
-                        If MedLtp_len < (HdrCols(w + 1) - HdrCols(w)) And (ltp(Len(ltp) - 1) = " " Or ltp(Len(ltp) - 1) = "-" Or ltp(Len(ltp) - 1) = "." Or ltp(Len(ltp) - 1) = ",") Then Exit Do
+                        If MedLtp_len < (HdrCols(w + 1) - HdrCols(w)) And (ltp(Len(ltp) - 1) = " " Or ltp(Len(ltp) - 1) = "-" Or ltp(Len(ltp) - 1) = "." Or ltp(Len(ltp) - 1) = "," Or ltp.IndexOfAny({" "c, "-"c, "."c, ","c}) < 0) Then Exit Do
 
 
                     Loop

@@ -62,6 +62,30 @@ Public Class Designer_Tests
         Assert.Equal("20", Stored)
     End Sub
 
+    ' The PRN table of the preview: a drug form wider than its column, with no space, hyphen, period or
+    ' comma to break at, still prints, cut at the column's width.
+    <Fact>
+    Public Sub Long_Form_Without_A_Space_Prints_In_The_Prn_Table()
+        Config_Tests.Start()
+        Dim Cs = MyProject.Forms.CS_Maker
+        Cs.Show()
+        Dim Fld = GetType(CS_Maker).GetField("M_Line1", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Dim Med As Global.Common.Non_SQL.M_Line_Struc = Fld.GetValue(Cs)
+        Dim Ink As New List(Of Integer)
+        For Each Form_Name As String In {"", "SUSPENSION"}
+            Med.RX_Form = Form_Name
+            Fld.SetValue(Cs, Med)
+            Using Bmp As New Drawing.Bitmap(800, 300), G As Drawing.Graphics = Drawing.Graphics.FromImage(Bmp)
+                G.Clear(Drawing.Color.White)
+                Cs.Print_Header_PRN(G, 1)
+                ' Dark dots inside the Form column (345 to 375).
+                Ink.Add(Enumerable.Range(347, 27).Sum(Function(X) Enumerable.Range(0, 300).Count(Function(Y) Bmp.GetPixel(X, Y).GetBrightness < 0.5)))
+            End Using
+        Next
+        Cs.Close()
+        Assert.True(Ink(1) > Ink(0))
+    End Sub
+
     ' Remove pressed again once the grid is empty, and the right button of an RXAM block that ends
     ' the grid: nothing moves and nothing fails.
     <Fact>
