@@ -34,7 +34,7 @@ Public Class Customizer_Loader
     Public Sub Delete_Set(ByVal Set_Name As String)
         Dim SQL_Cls As New Common.SQL_Cls.SQL_Connectors(1)
         If Common_Module.Common.OpenConnection2(SQL_Cls.Conn, Common_Module.Common.Custom_DataBase, True, True) Then
-            SQL_Cls.Cmd.CommandText = "SELECT SET_NO FROM SETS WHERE UPPER(LTRIM(RTRIM(SET_NAME))) = @SetName"
+            SQL_Cls.Cmd.CommandText = "SELECT MIN(SET_NO) FROM SETS WHERE UPPER(LTRIM(RTRIM(SET_NAME))) = @SetName"
             SQL_Cls.Cmd.Parameters.AddWithValue("@SetName", Set_Name.ToUpper.Trim)
             Dim SNO As Integer
             Try
@@ -162,8 +162,8 @@ Exit2: 'And finally the commit
     Public Function Do_Apply_Customization(ByVal Set_Name As String) As Boolean
         If Set_Already_Exists(Set_Name) Then
             If MsgBox("This Custom Set already Exists." & vbCrLf & vbCrLf & "Do you want to replace it ?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
-                Delete_Set(Set_Name)
-                Return Insert_New_Set(Set_Name)
+                ' The old set goes only once the new one is in, so a set that fails to load keeps it.
+                If Insert_New_Set(Set_Name) Then Delete_Set(Set_Name) : Return True
             End If
         Else
             Return Insert_New_Set(Set_Name)
