@@ -85,8 +85,9 @@ Public Class Thread_BAA
 
     Private Sub BAA_Session_Rejected(ByVal Msg As String)
         Log_Events.Add("Error sending BAA Socket : " & Msg)
-        ' 150 is well past BAA_Timer_Max_Count, so a later timer tick still sees a failure.
-        RaiseEvent BAA_Success(False) : BAA_Timer_Count = 150
+        ' The failure is reported here, so the timer is stopped first and reports it no second time.
+        ' 150 is well past BAA_Timer_Max_Count.
+        Key_Timer.Stop() : RaiseEvent BAA_Success(False) : BAA_Timer_Count = 150
         Common.Save_Local_Web_Error(ThreadName, System.Reflection.MethodInfo.GetCurrentMethod.Name, Msg, "BAA Socket Fail")
         Dispose_Socket() : Me.Dispose()
     End Sub
@@ -134,11 +135,13 @@ Public Class Thread_BAA
         ' The socket is used only when Comm_Method starts with "S" and "S" is not disabled. HTTP
         ' needs "1", "2" and "P" all enabled and a non-blank URL.
         If Config.Common.Comm_Method.StartsWith("S") And Not Config.Common.Comm_Method_Disabled.Contains("S") Then
+            Key_Timer.Start()
             Thread_Socket.RunWorkerAsync()
         Else
             If Not Config.Common.Comm_Method_Disabled.Contains("1") And Not Config.Common.Comm_Method_Disabled.Contains("2") And
                             Not Config.Common.Comm_Method_Disabled.Contains("P") And Config.Common.Zentaza_Service_URL.Trim.Length > 0 Then
                 Try
+                    Key_Timer.Start()
                     Dim Msg As String = Cmn_NonSQL.Return_HTTP_Key_Msg(Xmit_Key)
                     Log_Events.Add("Trying to send BAA using " & Config.Common.Zentaza_Service_URL)
                     Dim ByteStream As Byte() = System.Text.Encoding.UTF8.GetBytes(Msg)
@@ -163,9 +166,9 @@ Public Class Thread_BAA
                     Me.Dispose()
                 Catch ex As Exception
                     Log_Events.Add("Error sending BAA on " & Config.Common.Zentaza_Service_URL & " : " & ex.Message)
-                    ' The next tick raises the count to 76, which is at least 75, so it reports
-                    ' failure again.
-                    BAA_Timer_Count = BAA_Timer_Max_Count
+                    ' The failure is reported below, so the timer is stopped and reports it no
+                    ' second time.
+                    Key_Timer.Stop() : BAA_Timer_Count = BAA_Timer_Max_Count
                     Common.Save_Local_Web_Error(ThreadName, System.Reflection.MethodInfo.GetCurrentMethod.Name, ex.Message, Config.Common.Zentaza_Service_URL)
                     RaiseEvent BAA_Success(False) : Me.Dispose()
                 End Try
@@ -178,11 +181,12 @@ Public Class Thread_BAA
     End Sub
 
     Private Sub Key_Timer_Tick(sender As Object, e As System.EventArgs) Handles Key_Timer.Elapsed
-        ' The timer is stopped on every tick, so each Start yields one tick at most.
+        ' The timer is stopped on every tick and started again while no response has come and the
+        ' limit is not reached, so a server that never answers is reported once as a failure.
         Key_Timer.Stop()
         If Not BAA_Response Then
             BAA_Timer_Count += 1
-            If BAA_Timer_Count >= BAA_Timer_Max_Count Then RaiseEvent BAA_Success(False)
+            If BAA_Timer_Count >= BAA_Timer_Max_Count Then RaiseEvent BAA_Success(False) Else Key_Timer.Start()
         End If
     End Sub
 

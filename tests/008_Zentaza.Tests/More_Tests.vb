@@ -181,6 +181,16 @@ Public Class More_Tests
             View.ShowDialog()
             Assert.Equal("", Failure)
             Assert.Contains("Business Associate Agreement, version 2", Shown_Text)
+            ' A service that takes the agreement and never answers: about 25 s on, the send is reported failed.
+            Dim Silent As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+            Silent.Start()
+            Config.Common.Zentaza_Service_URL = "http://127.0.0.1:" & CType(Silent.LocalEndpoint, Net.IPEndPoint).Port & "/"
+            Dim Outcome As Boolean? = Nothing, Thr As New Thread_BAA
+            AddHandler Thr.BAA_Success, Sub(Result) Outcome = Result
+            Thr.Xmit_BAA("WS1|Jane|Doe|john@pharmacy.example|" & Format(Now, "yyyy-MM-dd HH:mm:ss"))
+            Mail_Tests.Wait_For(Function() Outcome.HasValue, 40)
+            Silent.Stop()
+            Assert.True(Outcome.HasValue AndAlso Not Outcome.Value)
         Finally
             Config_Tests.Stop_Servers(Srv)
             Common_Module.Common.Cmn_NonSQL = New Global.Common.Non_SQL
