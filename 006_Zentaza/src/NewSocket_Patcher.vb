@@ -80,9 +80,14 @@ Public Class NewSocket_Patcher
         Dim state As New StateObject()
         Dim processedok As Boolean = False
         Try
-            Dim bytesRead As Integer = 0
+            Dim bytesRead As Integer = 0, Got As Integer
             state.workSocket = client
-            client.Receive(state.buffer, SocketFlags.None)
+            client.ReceiveTimeout = 5000 'a server that does not answer ends the call with an error
+            ' The reply may come in several segments: read on until it decrypts or the server closes.
+            Do
+                Got = client.Receive(state.buffer, bytesRead, StateObject.BufferSize - bytesRead, SocketFlags.None)
+                bytesRead += Got
+            Loop While Got > 0 AndAlso Decrypt_Response(Encoding.ASCII.GetString(state.buffer, 0, bytesRead).TrimEnd(Chr(0))) Is Nothing
             For indx As Integer = 0 To StateObject.BufferSize - 1
                 If state.buffer(indx) = 0 Then
                     bytesRead = indx

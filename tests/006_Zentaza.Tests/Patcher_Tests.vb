@@ -99,6 +99,41 @@ Public Class Patcher_Tests
         Assert.Equal(2, Received)
     End Sub
 
+    ' The server's answer comes in two parts: the call reads it whole and hands on the patch list. A server
+    ' that takes the call and never answers ends it with an error.
+    <Fact>
+    Public Sub Socket_Answer_In_Two_Parts_Is_Read_Whole()
+        Environment.SetEnvironmentVariable("ZENTAZA_SERVER", "http://127.0.0.55:80")
+        Dim Server As New Net.Sockets.TcpListener(Net.IPAddress.Parse("127.0.0.55"), 51490)
+        Server.Start()
+        Dim Pdb As New Security.Cryptography.Rfc2898DeriveBytes("<AES_PASSWORD>", Text.Encoding.ASCII.GetBytes("<AES_SALT_PLACEHOLDER>"))
+        Dim Answer As Byte() = Text.Encoding.ASCII.GetBytes(Convert.ToBase64String(New Global.Common.Non_SQL().AES_Encrypt(Text.Encoding.UTF8.GetBytes(
+            "PATCHES{|}RptConfig;exe;5;5;9.0.0.0{|}True{|}True{|}9.0.0.0{|}OK{|}{|}{|}{|}STATS"), Pdb.GetBytes(32), Pdb.GetBytes(16))))
+        Dim Got As New Concurrent.ConcurrentQueue(Of String)
+        Dim On_Answer As NewSocket_Patcher.OnSuccess_SEventHandler = Sub(Stats) Got.Enqueue(Stats.Parameters)
+        Dim On_Error As NewSocket_Patcher.OnErrorEventHandler = Sub(Msg) Got.Enqueue("Error")
+        AddHandler NewSocket_Patcher.OnSuccess_S, On_Answer
+        AddHandler NewSocket_Patcher.OnError, On_Error
+        For Each Answers As Boolean In {True, False}
+            Dim Caller As New Threading.Thread(Sub() Call New NewSocket_Patcher().Socket_Client("PATCHES{|}{|}True{|}True{|}9.0.0.0{|}{|}{|}{|}{|}STATS"))
+            Caller.Start()
+            Assert.True(Stub_Server.Wait_For(Function() Server.Pending, 10))
+            Using Conn As Net.Sockets.TcpClient = Server.AcceptTcpClient()
+                Conn.GetStream().Read(New Byte(1023) {}, 0, 1024)
+                If Answers Then
+                    Conn.GetStream().Write(Answer, 0, 20)
+                    Threading.Thread.Sleep(500)
+                    Conn.GetStream().Write(Answer, 20, Answer.Length - 20)
+                End If
+                Assert.True(Caller.Join(15000))
+            End Using
+        Next
+        RemoveHandler NewSocket_Patcher.OnSuccess_S, On_Answer
+        RemoveHandler NewSocket_Patcher.OnError, On_Error
+        Server.Stop()
+        Assert.Equal({"RptConfig;exe;5;5;9.0.0.0", "Error"}, Got.ToArray)
+    End Sub
+
     <Fact>
     Public Sub A_Failed_File_Rolls_Everything_Back()
         Dim F As Form1 = Run_Patcher(Serve("Drug Database", "new 1") & "|" & Serve("RptConfig", "new 2", 1))
