@@ -40,9 +40,13 @@ Public Class NewSocket
                 Dim Data As Byte() = Encoding.ASCII.GetBytes(Out_Msg)
                 Stream.Write(Data, 0, Data.Length)
                 Stream.ReadTimeout = 5000
-                Dim Reply As String = Encoding.ASCII.GetString(Buffer, 0, Stream.Read(Buffer, 0, Buffer.Length)).TrimEnd(Chr(0))
-                SocketLogger.Log("Receive", Reply, CallId)
-                Dim Result As Object = Cmn_NonSQL.Return_Socket_Response(Reply)
+                ' The reply may come in several segments: read on until it parses or the server closes.
+                Dim Got As Integer = 0, Count As Integer, Result As Object
+                Do
+                    Count = Stream.Read(Buffer, Got, Buffer.Length - Got) : Got += Count
+                    Result = Cmn_NonSQL.Return_Socket_Response(Encoding.ASCII.GetString(Buffer, 0, Got).TrimEnd(Chr(0)))
+                Loop While Count > 0 AndAlso TypeOf Result Is String
+                SocketLogger.Log("Receive", Encoding.ASCII.GetString(Buffer, 0, Got).TrimEnd(Chr(0)), CallId)
                 Answered = True
                 If TypeOf Result Is Non_SQL.Xmit_Stats_Data_Struc Then
                     RaiseEvent OnSuccess_S(CType(Result, Non_SQL.Xmit_Stats_Data_Struc))
