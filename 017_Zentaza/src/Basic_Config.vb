@@ -6,12 +6,8 @@ Public Class Basic_Config
             Cls.Cmd.Transaction = Cls.Trx
             '**************** Clean the old data
             Cls.Cmd.CommandText = "DELETE FROM STORES WHERE ITEM IN ('PHARMNAME','PHARMADR1','PHARMADR2','PHARMCITY','PHARMSTATE','PHARMZIP','PHARMPHONE','PHARMFAX','PHARMDEA','PHARM_EMAIL','PHARM NPI') AND STORE_NO = 0"
-            ' This delete is committed on its own, before a second transaction is opened for the
-            ' inserts.
+            ' This delete is committed with the inserts below, in one transaction.
             Cls.Cmd.ExecuteNonQuery()
-            Cls.Trx.Commit()
-            Cls.Trx = Cls.Conn.BeginTransaction
-            Cls.Cmd.Transaction = Cls.Trx
             '********************************Insert new values
             Cls.Cmd.CommandText = "INSERT INTO STORES (ITEM, VALUECHAR, VALUEINT, STORE_NO) VALUES ('PHARMNAME',@VALUE,0,0)"
             ' Set_Value clears the command's parameters each time, so the reused command always

@@ -91,6 +91,13 @@ Public Class UAC_Tests
         Assert.Equal("Jane Doe", Query("DISPCFG", "SELECT VALUECHAR FROM STORES WHERE ITEM = 'PHARMACIST'"))
         Assert.Equal("Main Street Pharmacy", Query("DISPCFG", "SELECT VALUECHAR FROM STORES WHERE ITEM = 'PHARMNAME'"))
         Assert.True(F.IsDisposed)
+        ' A write that fails during a second Continue leaves the stored information in place.
+        Query("DISPCFG", "CREATE TRIGGER NO_EMAIL BEFORE INSERT ON STORES WHEN NEW.ITEM = 'PHARM_EMAIL' BEGIN SELECT RAISE(ABORT, 'write failed'); END")
+        Dim Again As New Basic_Config
+        Again.Show()
+        Assert.ThrowsAny(Of Exception)(Sub() Answer_Dialogs(Nothing, Nothing))
+        Assert.Equal("Main Street Pharmacy", Query("DISPCFG", "SELECT VALUECHAR FROM STORES WHERE ITEM = 'PHARMNAME'"))
+        Again.Dispose()
     End Sub
 
     <Fact>
