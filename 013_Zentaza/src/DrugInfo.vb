@@ -155,13 +155,12 @@ Public Class DrugInfo
                         Orig_Expiry = NDC_Info.Expiry
 
                         Set_Batch_Expiry_Vis()
-                        ' Polling stops only when lot or expiry actually differ. If the editor
-                        ' saves other changes, the timer keeps ticking every 3000 ms and Med_Edit
-                        ' stays disabled.
-                        Timer1.Enabled = False
-                        Med_Edit.Enabled = Can_Edit
                     End If
                 End If
+                ' Any save by the editor ends the polling, also one that leaves lot and expiry
+                ' as they were.
+                Timer1.Enabled = False
+                Med_Edit.Enabled = Can_Edit
             End If
         End If
 
