@@ -520,7 +520,7 @@ Public Class Form1
                 If Error_List.Item(I) IsNot Nothing AndAlso Error_List.Item(I).Trim.Length > 0 Then Error_Box.Items.Add(Error_List.Item(I))
             Next
 
-            Error_Box.SelectedIndex = 0
+            If Error_Box.Items.Count > 0 Then Error_Box.SelectedIndex = 0
             Button1.Enabled = True
 
 
