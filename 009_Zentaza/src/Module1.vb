@@ -514,6 +514,7 @@ Module Module1
                 Restore_Dialog.ProgressBar1.Value = 100
                 Common.DoEvents()
             Catch ex As Exception
+                Error_Lines.Add("Error Restoring Backup : " & ex.Message)
             End Try
             If Error_Lines.Count = 0 Then
                 Restore_Dialog.Restore_Success.Visible = True
