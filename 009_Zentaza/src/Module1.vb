@@ -129,6 +129,8 @@ Module Module1
                     DB = FI.Name.Substring(0, Dash_Posn)
                     Table = FI.Name.Substring(Dash_Posn + 1, Dot_Posn - Dash_Posn - 1)
                 End If
+            Else
+                Continue For
             End If
 
             If Skip_Restore(Table, DB) Then

@@ -36,13 +36,16 @@ Public Class Restore_Tests
         Return Before
     End Function
 
+    ' A file of another kind in the restore folder is passed over.
     <Fact>
     Public Sub Backup_Restores_Rows_Into_Empty_DataDir()
         Dim Cmn As New SQL_Cls(Nothing)
         Dim Before As String = Backup_Into_Empty_DataDir(Cmn)
         Assert.Contains("BACKUP FOLDER=", Before)
+        File.WriteAllText(Path.Combine(SQL_Cls.DataDir, "Restore", "NOTES.OLDBKP"), "old notes")
         Zentaza.Module1.Restore_All_Sql_Database_Backups(30, 69)
         Assert.Equal(Before, Config_Rows(Cmn))
+        Assert.Equal(Zentaza.Module1.Restore_Details_List.Count, Zentaza.Module1.Restore_Details_List.Select(Function(D) D.DB & "." & D.Table).Distinct.Count)
         Assert.All(Zentaza.Module1.Restore_Details_List, Sub(D) Assert.True(D.Rowcount >= 0, D.DB & "." & D.Table))
         Assert.Contains(Zentaza.Module1.Restore_Details_List, Function(D) D.DB = "DISPCFG" AndAlso D.Table = "CMN_CONFIG")
     End Sub
