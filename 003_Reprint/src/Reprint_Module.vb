@@ -430,7 +430,7 @@ Module Reprint_Module
             For J = 0 To Reprint.DataGridView2.SelectedRows.Count - 1
 
                 Connection.Cmd.CommandText = "SELECT DATA FROM HIST_FILEDATA_ROOT T1, HIST_FILEDATA T2 "
-                Connection.Cmd.CommandText &= " WHERE T1.FILE_SEQ = T2.FILE_SEQ "
+                Connection.Cmd.CommandText &= " WHERE T1.FILE_SEQ = T2.FILE_SEQ  AND DATA <> ''"
                 Connection.Cmd.CommandText &= "  AND  T1.FILENAME = '" + Reprint.DataGridView2.SelectedRows.Item(J).Cells(6).Value.ToString.Replace("'", "''") & "'"
                 Connection.Cmd.CommandText &= " ORDER BY SEQ"
 

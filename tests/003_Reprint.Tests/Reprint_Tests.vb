@@ -123,12 +123,12 @@ Public Class Reprint_Tests
         Assert.Contains("ASPIRIN", Lines(3))
     End Sub
 
-    ' Controlled drug report on a selection without a controlled med: the user is told and
-    ' no job goes to the printing program.
+    ' Controlled drug report on a selection without a controlled med (its file also holds an
+    ' empty line): the user is told and no job goes to the printing program.
     <Fact>
     Public Sub Controlled_Report_Without_Controlled_Meds_Says_So()
         TestData.Start()
-        TestData.Add_Printout("2026-12-10 10:00:00.00", {"M1,ASPIRIN,81 MG,WHITE ROUND,,,,,12345678901"}, True)
+        TestData.Add_Printout("2026-12-10 10:00:00.00", {"M1,ASPIRIN,81 MG,WHITE ROUND,,,,,12345678901", ""}, True)
         Reprint_Module.Timer1_Tick(Nothing, Nothing)
         Global.Reprint.My.MyProject.Forms.Reprint.DataGridView2.Rows(0).Selected = True
         Dim Tmr = TestData.Close_Boxes()
