@@ -210,7 +210,7 @@ Public Class Search_Dlg
         OK_Button.Enabled = False
     End Sub
 
-    Private Sub PAtient_TextChanged(sender As Object, e As EventArgs) Handles PAtient.TextChanged, Facility.TextChanged, SerNo.TextChanged, St_Date.ValueChanged, End_Date.ValueChanged
+    Private Sub PAtient_TextChanged(sender As Object, e As EventArgs) Handles PAtient.TextChanged, Facility.TextChanged, SerNo.TextChanged, St_Date.ValueChanged, End_Date.ValueChanged, Print_Start.ValueChanged, PRint_End.ValueChanged
         Reset_Auto_Logoff_Timer()
         Set_Buttons()
     End Sub

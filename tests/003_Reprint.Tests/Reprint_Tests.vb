@@ -246,7 +246,8 @@ Public Class Reprint_Tests
         QR.Close()
     End Sub
     ' Archive: the search dialog's patient criterion is checked against the archive and the
-    ' list is then loaded from the archive.
+    ' list is then loaded from the archive. A print date changed after the check asks for a new
+    ' check before OK.
     <Fact>
     Public Sub Archive_Search_Lists_Matching_Patients()
         TestData.Start()
@@ -256,8 +257,14 @@ Public Class Reprint_Tests
         Next
         Dim Dlg = Global.Reprint.My.MyProject.Forms.Search_Dlg
         Dim Found As String = ""
+        Dim Stale As Boolean
         Dim Fill As EventHandler = Sub()
+                                       Dlg.PrintDate_Incl.Checked = True
+                                       Dlg.Print_Start.Value = Today.AddYears(-5)
                                        Dlg.PAtient.Text = "smith"
+                                       Dlg.Validate_Button.PerformClick()
+                                       Dlg.Print_Start.Value = Today.AddYears(-4)
+                                       Stale = Dlg.OK_Button.Enabled
                                        Dlg.Validate_Button.PerformClick()
                                        Found = Dlg.Err_Label.Text
                                        Dlg.OK_Button.PerformClick()
@@ -266,6 +273,7 @@ Public Class Reprint_Tests
         Global.Reprint.My.MyProject.Forms.Reprint.ConsultArchiveToolStripMenuItem.PerformClick()
         RemoveHandler Dlg.Shown, Fill
         Assert.Contains("1 Records found", Found)
+        Assert.False(Stale)
         Dim Grid = Global.Reprint.My.MyProject.Forms.Reprint.DataGridView2
         Assert.Equal(1, Grid.Rows.Count)
         Assert.Equal("SMITH, JOHN", Grid.Rows(0).Cells(0).Value)
