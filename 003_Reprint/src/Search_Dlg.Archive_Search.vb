@@ -223,6 +223,7 @@ Public Class Search_Dlg
         Else
             AND_Patient.Text = "AND"
         End If
+        OK_Button.Enabled = False
     End Sub
 
     Private Sub AND_Facility_Click(sender As Object, e As EventArgs) Handles AND_Facility.Click
@@ -232,6 +233,7 @@ Public Class Search_Dlg
         Else
             AND_Facility.Text = "AND"
         End If
+        OK_Button.Enabled = False
     End Sub
 
     Private Sub AND_Serno_Click(sender As Object, e As EventArgs) Handles And_Serno.Click
@@ -241,6 +243,7 @@ Public Class Search_Dlg
         Else
             And_Serno.Text = "AND"
         End If
+        OK_Button.Enabled = False
     End Sub
 
     Public Sub DateRange_Changing() Handles DateRange_Incl.CheckedChanged, PrintDate_Incl.CheckedChanged

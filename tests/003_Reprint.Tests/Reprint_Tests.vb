@@ -246,8 +246,8 @@ Public Class Reprint_Tests
         QR.Close()
     End Sub
     ' Archive: the search dialog's patient criterion is checked against the archive and the
-    ' list is then loaded from the archive. A print date changed after the check asks for a new
-    ' check before OK.
+    ' list is then loaded from the archive. A print date or connector changed after the check asks
+    ' for a new check before OK.
     <Fact>
     Public Sub Archive_Search_Lists_Matching_Patients()
         TestData.Start()
@@ -265,6 +265,10 @@ Public Class Reprint_Tests
                                        Dlg.Validate_Button.PerformClick()
                                        Dlg.Print_Start.Value = Today.AddYears(-4)
                                        Stale = Dlg.OK_Button.Enabled
+                                       Dlg.Validate_Button.PerformClick()
+                                       Dlg.AND_Patient.PerformClick()
+                                       Dlg.AND_Patient.PerformClick()
+                                       Stale = Stale Or Dlg.OK_Button.Enabled
                                        Dlg.Validate_Button.PerformClick()
                                        Found = Dlg.Err_Label.Text
                                        Dlg.OK_Button.PerformClick()
