@@ -163,8 +163,8 @@ Public Class Search_Dlg
         If Facility.Text.Trim.Length > 0 Then
             FacExists = True
         End If
-        ' The serial connector appears only when the label date range is also checked.
-        If (SerNo.Text.Trim.Length > 0) And (DateRange_Incl.Checked = True) Then
+        ' The serial connector appears only when a date range (label or print) is also checked.
+        If (SerNo.Text.Trim.Length > 0) And (DateRange_Incl.Checked = True Or PrintDate_Incl.Checked = True) Then
             SerNoExists = True
         End If
         If FacExists Then

@@ -246,8 +246,8 @@ Public Class Reprint_Tests
         QR.Close()
     End Sub
     ' Archive: the search dialog's patient criterion is checked against the archive and the
-    ' list is then loaded from the archive. A print date or connector changed after the check asks
-    ' for a new check before OK.
+    ' list is then loaded from the archive. A serial with a print date only is checked too, and a
+    ' print date or connector changed after the check asks for a new check before OK.
     <Fact>
     Public Sub Archive_Search_Lists_Matching_Patients()
         TestData.Start()
@@ -261,6 +261,9 @@ Public Class Reprint_Tests
         Dim Fill As EventHandler = Sub()
                                        Dlg.PrintDate_Incl.Checked = True
                                        Dlg.Print_Start.Value = Today.AddYears(-5)
+                                       Dlg.SerNo.Text = "S1"
+                                       Dlg.Validate_Button.PerformClick()
+                                       Dlg.SerNo.Text = ""
                                        Dlg.PAtient.Text = "smith"
                                        Dlg.Validate_Button.PerformClick()
                                        Dlg.Print_Start.Value = Today.AddYears(-4)
