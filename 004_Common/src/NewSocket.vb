@@ -41,12 +41,13 @@ Public Class NewSocket
                 Stream.Write(Data, 0, Data.Length)
                 Stream.ReadTimeout = 5000
                 ' The reply may come in several segments: read on until it parses or the server closes.
-                Dim Got As Integer = 0, Count As Integer, Result As Object
+                Dim Got As Integer = 0, Count As Integer, Reply As String, Result As Object
                 Do
                     Count = Stream.Read(Buffer, Got, Buffer.Length - Got) : Got += Count
-                    Result = Cmn_NonSQL.Return_Socket_Response(Encoding.ASCII.GetString(Buffer, 0, Got).TrimEnd(Chr(0)))
+                    Reply = Encoding.ASCII.GetString(Buffer, 0, Got).TrimEnd(Chr(0))
+                    Result = Cmn_NonSQL.Return_Socket_Response(Reply)
                 Loop While Count > 0 AndAlso TypeOf Result Is String
-                SocketLogger.Log("Receive", Encoding.ASCII.GetString(Buffer, 0, Got).TrimEnd(Chr(0)), CallId)
+                SocketLogger.Log("Receive", Reply, CallId)
                 Answered = True
                 If TypeOf Result Is Non_SQL.Xmit_Stats_Data_Struc Then
                     RaiseEvent OnSuccess_S(CType(Result, Non_SQL.Xmit_Stats_Data_Struc))
