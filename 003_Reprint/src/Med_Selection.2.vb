@@ -12,7 +12,7 @@ Public Class Med_Selection
         Me.DialogResult = Windows.Forms.DialogResult.Cancel
     End Sub
 
-    Private Sub Med_Selection_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub Med_Selection_Load_Checkboxes(sender As Object, e As EventArgs) Handles MyBase.Load
         TreeView1.CheckBoxes = Config.Common.Options.Select_Checkboxes
     End Sub
 
