@@ -464,25 +464,23 @@ Public Class Config_Tests
         Dim Srv As Process = Start_Servers(Root)
         Try
             Start()
-            Dim Dlg = MyProject.Forms.Customizer_Loader
-            On_Shown(Dlg, Sub()
-                              Dlg.DGV1.Rows(0).Selected = True
-                              Answering("", Sub() Click(Dlg.Select_Button))
-                              Dlg.Close()
-                          End Sub)
-            Click(F.Customizer_MenuItem)
+            ' Options > Download Custom Sets, first row, Choose; each download opens a new dialog.
+            Dim Download = Sub()
+                               MyProject.Forms.Customizer_Loader = Nothing
+                               Dim Dlg = MyProject.Forms.Customizer_Loader
+                               On_Shown(Dlg, Sub()
+                                                 Dlg.DGV1.Rows(0).Selected = True
+                                                 Answering("", Sub() Click(Dlg.Select_Button))
+                                                 Dlg.Close()
+                                             End Sub)
+                               Click(F.Customizer_MenuItem)
+                           End Sub
+            Download()
             Assert.Equal(1L, Query("DISPCUST", "SELECT COUNT(*) FROM SETS WHERE SET_NAME = 'Hilltop Pharmacy, Springfield, IL'"))
             Assert.Equal("Hilltop Pharmacy, Springfield, IL", F.Custom_SetName.Text)
             ' Replacing it with a set that does not load (its row lacks values) keeps the set there was.
             IO.File.WriteAllText(IO.Path.Combine(Root, "Customization", "HILLTOP.TXT"), "1,""HDR"",""PHARMNAME"")" & vbCrLf)
-            MyProject.Forms.Customizer_Loader = Nothing
-            Dlg = MyProject.Forms.Customizer_Loader
-            On_Shown(Dlg, Sub()
-                              Dlg.DGV1.Rows(0).Selected = True
-                              Answering("", Sub() Click(Dlg.Select_Button))
-                              Dlg.Close()
-                          End Sub)
-            Click(F.Customizer_MenuItem)
+            Download()
             Assert.Equal(1L, Query("DISPCUST", "SELECT COUNT(*) FROM CUSTOMSET C JOIN SETS S ON S.SET_NO = C.SET_NO WHERE S.SET_NAME = 'Hilltop Pharmacy, Springfield, IL'"))
         Finally
             Stop_Servers(Srv)
